@@ -1,0 +1,59 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Button41 As System.Windows.Forms.Button
+    Friend WithEvents Button40 As System.Windows.Forms.Button
+    Friend WithEvents Button39 As System.Windows.Forms.Button
+    Friend WithEvents Button38 As System.Windows.Forms.Button
+    Friend WithEvents Button37 As System.Windows.Forms.Button
+    Friend WithEvents Button35 As System.Windows.Forms.Button
+    Friend WithEvents Button34 As System.Windows.Forms.Button
+    Friend WithEvents TextBox6 As System.Windows.Forms.TextBox
+    Friend WithEvents Button33 As System.Windows.Forms.Button
+    Friend WithEvents Button32 As System.Windows.Forms.Button
+    Friend WithEvents Button30 As System.Windows.Forms.Button
+    Friend WithEvents Button29 As System.Windows.Forms.Button
+    Friend WithEvents Button28 As System.Windows.Forms.Button
+    Friend WithEvents Button27 As System.Windows.Forms.Button
+    Friend WithEvents Button26 As System.Windows.Forms.Button
+    Friend WithEvents Button24 As System.Windows.Forms.Button
+    Friend WithEvents Button23 As System.Windows.Forms.Button
+    Friend WithEvents Button21 As System.Windows.Forms.Button
+    Friend WithEvents TextBox5 As System.Windows.Forms.TextBox
+    Friend WithEvents WebBrowser3 As System.Windows.Forms.WebBrowser
+    Friend WithEvents WebBrowser2 As System.Windows.Forms.WebBrowser
+    Friend WithEvents ToolStripMenuItem12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 软件桌面ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Button45 As System.Windows.Forms.Button
+    Friend WithEvents NotifyIcon1 As System.Windows.Forms.NotifyIcon
+    Friend WithEvents ContextMenuStrip6 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem13 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem14 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem15 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImageList3 As System.Windows.Forms.ImageList
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Button67 As System.Windows.Forms.Button
+    Friend WithEvents ColumnHeader83 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader89 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader90 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents TabPage16 As System.Windows.Forms.TabPage
+    Friend WithEvents TabControl19 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage29 As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox19 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button57 As System.Windows.Forms.Button
+    Friend WithEvents Button55 As System.Windows.Forms.Button
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents Button53 As System.Windows.Forms.Button
+    Friend WithEvents seosogourank As System.Windows.Forms.CheckBox
+    Friend WithEvents seoalexa As System.Windows.Forms.CheckBox
+    Friend WithEvents seopr As System.Windows.Forms.CheckBox
+    Friend WithEvents seozd As System.Windows.Forms.CheckBox
+    Friend WithEvents seosnap As System.Windows.Forms.CheckBox
+    Friend WithEvents seolink As System.Windows.Forms.CheckBox
+    Friend WithEvents seoindex As System.Windows.Forms.CheckBox
+    Friend WithEvents seoyoudao As System.Windows.Forms.CheckBox
+    Friend WithEvents seosogou As System.Windows.Forms.CheckBox
+    Friend WithEvents seososo As System.Windows.Forms.CheckBox
+    Friend WithEvents seoyahoo As System.Windows.Forms.CheckBox
+
+End Class

@@ -1,0 +1,65 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Button105 As System.Windows.Forms.Button
+    Friend WithEvents ListView25 As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader164 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader165 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents TabPage35 As System.Windows.Forms.TabPage
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents lblchecklink As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents lblcheckdate As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents Button8 As System.Windows.Forms.Button
+    Friend WithEvents ListView1 As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader5 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader6 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader7 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader9 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents ListView3 As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader10 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader11 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Button12 As System.Windows.Forms.Button
+    Friend WithEvents ListView2 As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader8 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents TabPage6 As System.Windows.Forms.TabPage
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Button46 As System.Windows.Forms.Button
+    Friend WithEvents Button48 As System.Windows.Forms.Button
+    Friend WithEvents Button49 As System.Windows.Forms.Button
+    Friend WithEvents ListView26 As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader118 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader119 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader120 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader121 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader122 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader123 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Splitter6 As System.Windows.Forms.Splitter
+    Friend WithEvents GroupBox13 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox15 As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckBox8 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_bing As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_youdao As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_soso As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_sogou As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_yahoo As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_google As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_baidu As System.Windows.Forms.CheckBox
+    Friend WithEvents Button50 As System.Windows.Forms.Button
+    Friend WithEvents Button51 As System.Windows.Forms.Button
+    Friend WithEvents Button59 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox14 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDown1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+
+End Class

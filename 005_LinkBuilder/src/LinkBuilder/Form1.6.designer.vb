@@ -1,0 +1,74 @@
+Namespace LinkBuilder
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TabControl8 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage22 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage28 As System.Windows.Forms.TabPage
+    Friend WithEvents Splitter4 As System.Windows.Forms.Splitter
+    Friend WithEvents Panel10 As System.Windows.Forms.Panel
+    Friend WithEvents TextBox9 As System.Windows.Forms.TextBox
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents Panel11 As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox13 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents Panel12 As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox14 As System.Windows.Forms.PictureBox
+    Friend WithEvents TreeView7 As System.Windows.Forms.TreeView
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuAddNode As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuEditNode As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDelNode As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents txtsiteclass As System.Windows.Forms.TextBox
+    Friend WithEvents TabControl19 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage29 As System.Windows.Forms.TabPage
+    Friend WithEvents seoalexa As System.Windows.Forms.CheckBox
+    Friend WithEvents seopr As System.Windows.Forms.CheckBox
+    Friend WithEvents seozd As System.Windows.Forms.CheckBox
+    Friend WithEvents seosnap As System.Windows.Forms.CheckBox
+    Friend WithEvents seolink As System.Windows.Forms.CheckBox
+    Friend WithEvents seoindex As System.Windows.Forms.CheckBox
+    Friend WithEvents seoyoudao As System.Windows.Forms.CheckBox
+    Friend WithEvents seosogou As System.Windows.Forms.CheckBox
+    Friend WithEvents seososo As System.Windows.Forms.CheckBox
+    Friend WithEvents seoyahoo As System.Windows.Forms.CheckBox
+    Friend WithEvents seogoogle As System.Windows.Forms.CheckBox
+    Friend WithEvents seobaidu As System.Windows.Forms.CheckBox
+    Friend WithEvents Label71 As System.Windows.Forms.Label
+    Friend WithEvents Label72 As System.Windows.Forms.Label
+    Friend WithEvents ListView18 As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader91 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader92 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader93 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader94 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader95 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ListView19 As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader98 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader99 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader100 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader101 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader102 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader103 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents TabPage30 As System.Windows.Forms.TabPage
+    Friend WithEvents lblsite As System.Windows.Forms.Label
+    Friend WithEvents Label74 As System.Windows.Forms.Label
+    Friend WithEvents Label75 As System.Windows.Forms.Label
+    Friend WithEvents Button98 As System.Windows.Forms.Button
+    Friend WithEvents Button99 As System.Windows.Forms.Button
+    Friend WithEvents Button100 As System.Windows.Forms.Button
+    Friend WithEvents ListView20 As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader104 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader105 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader106 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader107 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader108 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader109 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader110 As System.Windows.Forms.ColumnHeader
+End Class
+End Namespace

@@ -1,0 +1,5 @@
+Namespace LinkBuilder
+Public Class badlink
+
+End Class
+End Namespace

@@ -1,0 +1,294 @@
+Imports System.Data.OleDb
+Imports MySQLDriverCS
+
+Partial Public Class MainForm
+    Inherits System.Windows.Forms.Form
+
+#Region "控件声明"
+    Friend WithEvents TabPage6 As System.Windows.Forms.TabPage
+    Friend WithEvents ListView3 As System.Windows.Forms.ListView
+#End Region
+
+#Region "批量伪原创"
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
+        On Error Resume Next
+        If lblver.Text = "免费版" Then MsgBox("免费版不支持此功能，请升级正式版！", MsgBoxStyle.Information, "提示") : Exit Sub
+        If Button8.Text = "开始批量伪原创" Then
+            plwyc_isdoing = True '开始批量伪原创
+            If CheckLvSel(ListView2) = True Then
+                status1.Text = "进行中..."
+                Button8.Text = "暂停批量伪原创"
+                Dim i, seln, tit As Integer
+                Dim body As String 'content
+                tit = 0
+                seln = CheckLvSelNum(ListView2)
+                statuspg.Maximum = seln
+                statuspg.Value = tit
+                statuspg.Minimum = 0
+
+                Dim strs
+                Dim s_tmp, wstr_sql, ttl As String
+                For i = 0 To ListView2.Items.Count - 1
+                    If plwyc_isdoing = False Then
+                        status1.Text = "已暂停"
+                        Button8.Text = "开始批量伪原创"
+                        Exit Sub
+                    End If
+                    If ListView2.Items(i).Checked = True Then
+                        statuspg.Value = statuspg.Value + 1
+                        ttl = ListView2.Items(i).Text.Trim
+                        body = db_query("content", "content", "id=" & ListView2.Items(i).Tag)
+                        s_tmp = wyc(ComboBox5.Text.Trim, ttl, body)
+                        strs = Split(s_tmp, "[=zswyc=]")
+                        ttl = strs(0)
+                        body = strs(1)
+                        wstr_sql = "update content set content = '" & body.Replace("'", "’") & "',title = '" & ttl.Replace("'", "’") & "' where id = " & ListView2.Items(i).Tag
+                        db_do(wstr_sql)
+
+                        tit = tit + 1
+                        ListView2.Items(i).Checked = False
+                        status4.Text = tit & "/" & statuspg.Maximum
+                        My.Application.DoEvents()
+                    End If
+                Next
+                Button8.Text = "开始批量伪原创"
+                status1.Text = "就绪"
+                MsgBox("成功完成" & tit & "条数据的批量伪原创！", MsgBoxStyle.Information, "提示")
+            Else
+                MsgBox("请至少选取一条数据进行批量伪原创！", MsgBoxStyle.Information, "提示")
+            End If
+            Button8.Text = "开始批量伪原创"
+        Else
+            plwyc_isdoing = False
+            Button8.Text = "开始批量伪原创"
+        End If
+    End Sub
+
+    Private Sub Button41_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button41.Click
+        On Error Resume Next
+        If lblver.Text = "免费版" Then MsgBox("免费版不支持此功能，请升级正式版！", MsgBoxStyle.Information, "提示") : Exit Sub
+        If Button41.Text = "开始批量伪原创" Then
+            If accessConn Is Nothing Then
+                MsgBox("请先打开数据库获取数据表！", MsgBoxStyle.Information, "提示")
+                Exit Sub
+            End If
+            plwyc_isdoing = True '开始批量伪原创
+
+            If CheckLvSel(ListView3) = True Then
+                Dim oleCmd As New OleDbCommand
+                oleCmd.Connection = accessConn
+                Button41.Text = "暂停批量伪原创"
+                status1.Text = "进行中..."
+                Dim i, seln, tit As Integer
+                Dim b As String
+                tit = 0
+                seln = CheckLvSelNum(ListView3)
+                statuspg.Maximum = seln
+                statuspg.Value = tit
+                statuspg.Minimum = 0
+                Dim strs
+                Dim s_tmp, wstr_sql, ttl As String
+                For i = 0 To ListView3.Items.Count - 1
+                    If plwyc_isdoing = False Then
+                        status1.Text = "已暂停"
+                        Button41.Text = "开始批量伪原创"
+                        Exit Sub
+                    End If
+
+                    If ListView3.Items(i).Checked = True Then
+                        statuspg.Value = statuspg.Value + 1
+                        ttl = ListView3.Items(i).Text.Trim
+                        b = ListView3.Items(i).SubItems(1).Text
+                        s_tmp = wyc(ComboBox6.Text.Trim, ttl, b)
+                        strs = Split(s_tmp, "[=zswyc=]")
+                        ttl = strs(0)
+                        b = strs(1)
+                        wstr_sql = "update " & ComboBox7.Text.Trim & " set " & ComboBox9.Text.Trim & " = '" & b.Replace("'", "’") & "'," & ComboBox8.Text.Trim & " = '" & ttl.Replace("'", "’") & "' where " & ComboBox68.Text.Trim & " = " & ListView3.Items(i).Tag
+                        oleCmd.CommandText = wstr_sql
+                        oleCmd.ExecuteNonQuery()
+                        If Err.Description <> "" Then
+                            wstr_sql = "update " & ComboBox7.Text.Trim & " set " & ComboBox9.Text.Trim & " = '" & b.Replace("'", "’") & "'," & ComboBox8.Text.Trim & " = '" & ttl.Replace("'", "’") & "' where " & ComboBox68.Text.Trim & " = '" & ListView3.Items(i).Tag & "'"
+                            oleCmd.CommandText = wstr_sql
+                            oleCmd.ExecuteNonQuery()
+                        End If
+
+                        tit = tit + 1
+                        ListView3.Items(i).Checked = False
+                        status4.Text = tit & "/" & statuspg.Maximum
+                        My.Application.DoEvents()
+                    End If
+                Next
+                Button41.Text = "开始批量伪原创"
+                status1.Text = "就绪"
+                dbconn = myConn
+                MsgBox("批量伪原创完成！", MsgBoxStyle.Information, "提示")
+            Else
+                MsgBox("请至少选取一条数据进行批量伪原创！", MsgBoxStyle.Information, "提示")
+            End If
+            Button41.Text = "开始批量伪原创"
+        Else
+            plwyc_isdoing = False
+            Button41.Text = "开始批量伪原创"
+        End If
+    End Sub
+
+    Private Sub Button65_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button65.Click
+        On Error Resume Next
+        If lblver.Text = "免费版" Then MsgBox("免费版不支持此功能，请升级正式版！", MsgBoxStyle.Information, "提示") : Exit Sub
+        If Button65.Text = "开始批量伪原创" Then
+            If sqlserverConn Is Nothing Then
+                MsgBox("请先打开数据库获取数据表！", MsgBoxStyle.Information, "提示")
+                Exit Sub
+            End If
+            plwyc_isdoing = True '开始批量伪原创
+            If CheckLvSel(ListView10) = True Then
+                Button65.Text = "暂停批量伪原创"
+                status1.Text = "进行中..."
+                Dim i, seln, tit As Integer
+                Dim b As String
+                tit = 0
+                seln = CheckLvSelNum(ListView10)
+                statuspg.Maximum = seln
+                statuspg.Value = tit
+                statuspg.Minimum = 0
+                sqldbconn = sqlserverConn
+
+                Dim strs
+                Dim s_tmp, wstr_sql, ttl As String
+                For i = 0 To ListView10.Items.Count - 1
+                    If plwyc_isdoing = False Then
+                        Button65.Text = "开始批量伪原创"
+                        Exit Sub
+                    End If
+
+                    If ListView10.Items(i).Checked = True Then
+                        statuspg.Value = statuspg.Value + 1
+                        ttl = ListView10.Items(i).Text.Trim
+                        b = ListView10.Items(i).SubItems(1).Text
+                        s_tmp = wyc(ComboBox44.Text.Trim, ttl, b)
+                        strs = Split(s_tmp, "[=zswyc=]")
+                        ttl = strs(0)
+                        b = strs(1)
+                        wstr_sql = "update " & ComboBox47.Text.Trim & " set " & ComboBox45.Text.Trim & " = '" & b.Replace("'", "’") & "'," & ComboBox46.Text.Trim & " = '" & ttl.Replace("'", "’") & "' where " & ComboBox52.Text.Trim & " = " & ListView10.Items(i).Tag
+                        sqldb_do(wstr_sql)
+                        If Err.Description <> "" Then
+                            wstr_sql = "update " & ComboBox47.Text.Trim & " set " & ComboBox45.Text.Trim & " = '" & b.Replace("'", "’") & "'," & ComboBox46.Text.Trim & " = '" & ttl.Replace("'", "’") & "' where " & ComboBox52.Text.Trim & " = '" & ListView10.Items(i).Tag & "'"
+                            sqldb_do(wstr_sql)
+                        End If
+
+                        tit = tit + 1
+                        ListView10.Items(i).Checked = False
+                        status4.Text = tit & "/" & statuspg.Maximum
+                        My.Application.DoEvents()
+                    End If
+                Next
+                status1.Text = "就绪"
+                Button65.Text = "开始批量伪原创"
+                MsgBox("批量伪原创完成！", MsgBoxStyle.Information, "提示")
+            Else
+                MsgBox("请至少选取一条数据进行批量伪原创！", MsgBoxStyle.Information, "提示")
+            End If
+            Button65.Text = "开始批量伪原创"
+        Else
+            plwyc_isdoing = False
+            Button65.Text = "开始批量伪原创"
+        End If
+    End Sub
+
+    Private Sub Button70_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button70.Click
+        On Error Resume Next
+        If lblver.Text = "免费版" Then MsgBox("免费版不支持此功能，请升级正式版！", MsgBoxStyle.Information, "提示") : Exit Sub
+        If Button70.Text = "开始批量伪原创" Then
+            If mysqlConn Is Nothing Then
+                MsgBox("请先打开数据库获取数据表！", MsgBoxStyle.Information, "提示")
+                Exit Sub
+            End If
+            plwyc_isdoing = True '开始批量伪原创
+            If CheckLvSel(ListView11) = True Then
+                Button70.Text = "暂停批量伪原创"
+                status1.Text = "进行中..."
+
+                Dim i, seln, tit As Integer
+                Dim b As String
+                tit = 0
+                seln = CheckLvSelNum(ListView11)
+                statuspg.Maximum = seln
+                statuspg.Value = tit
+                statuspg.Minimum = 0
+
+                Dim strs
+                Dim s_tmp, wstr_sql, ttl As String
+                For i = 0 To ListView11.Items.Count - 1
+                    If plwyc_isdoing = False Then
+                        Button70.Text = "开始批量伪原创"
+                        status1.Text = "已暂停"
+                        Exit Sub
+                    End If
+
+                    If ListView11.Items(i).Checked = True Then
+                        statuspg.Value = statuspg.Value + 1
+                        ttl = ListView11.Items(i).Text.Trim
+                        b = ListView11.Items(i).SubItems(1).Text
+                        s_tmp = wyc(ComboBox48.Text.Trim, ttl, b)
+                        strs = Split(s_tmp, "[=zswyc=]")
+                        ttl = strs(0)
+                        b = strs(1)
+                        wstr_sql = "update " & ComboBox51.Text.Trim & " set " & ComboBox49.Text.Trim & " = '" & b.Replace("\", "\\").Replace("'", "’") & "'," & ComboBox50.Text.Trim & " = '" & ttl.Replace("\", "\\").Replace("'", "’") & "' where " & ComboBox53.Text.Trim & " = " & ListView11.Items(i).Tag
+                        mysqldb_do(wstr_sql)
+
+                        If Err.Description <> "" Then
+                            wstr_sql = "update " & ComboBox51.Text.Trim & " set " & ComboBox49.Text.Trim & " = '" & b.Replace("\", "\\").Replace("'", "’") & "'," & ComboBox50.Text.Trim & " = '" & ttl.Replace("\", "\\").Replace("'", "’") & "' where " & ComboBox53.Text.Trim & " = '" & ListView11.Items(i).Tag & "'"
+                            mysqldb_do(wstr_sql)
+                        End If
+
+                        tit = tit + 1
+                        ListView11.Items(i).Checked = False
+                        status4.Text = tit & "/" & statuspg.Maximum
+                        My.Application.DoEvents()
+                    End If
+                Next
+                Button70.Text = "开始批量伪原创"
+                status1.Text = "就绪"
+                MsgBox("批量伪原创完成！", MsgBoxStyle.Information, "提示")
+            Else
+                MsgBox("请至少选取一条数据进行批量伪原创！", MsgBoxStyle.Information, "提示")
+            End If
+            Button70.Text = "开始批量伪原创"
+        Else
+            plwyc_isdoing = False
+            Button70.Text = "开始批量伪原创"
+        End If
+    End Sub
+
+    Private Sub mysqldb_do(ByVal sql As String)
+        If mysqlConn.State = ConnectionState.Closed Then mysqlConn.Open()
+
+        Dim mc As New MySQLCommand
+        mc.Connection = mysqlConn
+        mc.CommandText = sql
+        mc.ExecuteNonQuery()
+        mc.Dispose()
+    End Sub
+#End Region
+
+#Region "防采集"
+    Private Sub TabPage6_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabPage6.Resize
+        GroupBox23.Height = TabPage6.Height - 80
+        GroupBox24.Height = TabPage6.Height - 80
+        GroupBox24.Width = TabPage6.Width - 265
+        Panel25.Width = TabPage6.Width - 280
+        Panel26.Width = TabPage6.Width - 280
+        Panel27.Width = TabPage6.Width - 280
+    End Sub
+    Private Sub GroupBox23_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox23.Resize
+        ListView12.Height = GroupBox23.Height - 70
+        Button74.Top = GroupBox23.Height - 40
+        Button77.Top = GroupBox23.Height - 40
+        Button78.Top = GroupBox23.Height - 40
+    End Sub
+    Private Sub Button79_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button79.Click
+        SelectAll(Button79, ListView13)
+    End Sub
+#End Region
+
+End Class
