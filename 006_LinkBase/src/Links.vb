@@ -208,7 +208,7 @@ Public Class Links
             End If
             ' The end marker is searched for only after the start marker, so GetMemo("a: b。c", ":
             ' ", "。") returns "b".
-            Endposition = InStr(Startposition + Len(firststr), temp, endstr)
+            Endposition = InStr(CInt(Startposition + Len(firststr)), temp, endstr)
             If Endposition = 0 Then
                 GetMemo = ""
                 Exit Function

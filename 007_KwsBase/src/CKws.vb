@@ -188,7 +188,7 @@ Public Class CKws
                 GetMemo = ""
                 Exit Function
             End If
-            s2 = InStr(s1 + Len(firststr), temp, endstr)
+            s2 = InStr(CInt(s1 + Len(firststr)), temp, endstr)
             If s2 = 0 Then
                 GetMemo = ""
                 Exit Function

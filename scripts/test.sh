@@ -1,0 +1,15 @@
+#!/usr/bin/env bash
+# Builds every part and runs every test project under Mono (with a virtual display where none is set).
+set -euo pipefail
+cd "$(dirname "$0")/.."
+export MONO_IOMAP=all
+dotnet build Tools.sln
+log=$(mktemp)
+status=0
+if [ -n "${DISPLAY:-}" ]; then run=(); else run=(xvfb-run -a); fi
+"${run[@]}" dotnet test Tools.sln --no-build 2>&1 | tee "$log" || status=$?
+passed=$(grep -oE 'Passed: +[0-9]+' "$log" | awk '{s+=$2} END {print s+0}')
+failed=$(grep -oE 'Failed: +[0-9]+' "$log" | awk '{s+=$2} END {print s+0}')
+echo "$passed passed, $failed failed"
+rm -f "$log"
+exit $status
