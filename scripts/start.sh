@@ -1,0 +1,23 @@
+#!/usr/bin/env bash
+# Starts one program the way its users run it: bash scripts/start.sh 003|004|005|008|011
+# Builds it if needed, starts the web stand-in on 127.0.0.1 as the HTTP proxy, then runs the
+# program under Mono (under xvfb-run where no display is set).
+set -euo pipefail
+root=$(cd "$(dirname "$0")/.." && pwd)
+case "${1:-}" in
+  003*) proj=003_SeoBuilder/src/SeoBuilder.vbproj; exe=SeoBuilder.exe ;;
+  004*) proj=004_ZalleNix/src/App.vbproj; exe=ZalleNix.exe ;;
+  005*) proj=005_LinkBuilder/src/App.vbproj; exe=LinkBuilder.exe ;;
+  008*) proj=008_Update/src/Update.vbproj; exe=Update.exe ;;
+  011*) proj=011_test/src/test.vbproj; exe=test.exe ;;
+  *) echo "usage: $0 003|004|005|008|011" >&2; exit 2 ;;
+esac
+dotnet build "$root/stubs/web/web.vbproj" -v q -nologo >/dev/null
+dotnet build "$root/$proj" -v q -nologo >/dev/null
+port=${WEB_PORT:-8118}
+mono "$root/stubs/web/bin/web.exe" --port "$port" --corpus "$root/stubs/web/corpus" --static "${WEB_STATIC:-$root/stubs/web/static}" &
+web=$!
+trap 'kill $web 2>/dev/null' EXIT
+export http_proxy=http://127.0.0.1:$port MONO_IOMAP=all
+cd "$root/$(dirname "$proj")/bin"
+if [ -n "${DISPLAY:-}" ]; then mono "$exe"; else xvfb-run -a mono "$exe"; fi
