@@ -15,9 +15,9 @@ esac
 dotnet build "$root/stubs/web/web.vbproj" -v q -nologo >/dev/null
 dotnet build "$root/$proj" -v q -nologo >/dev/null
 port=${WEB_PORT:-8118}
-mono "$root/stubs/web/bin/web.exe" --port "$port" --corpus "$root/stubs/web/corpus" --static "${WEB_STATIC:-$root/stubs/web/static}" &
+mono "$root/stubs/web/bin/Debug/web.exe" --port "$port" --corpus "$root/stubs/web/corpus" --static "${WEB_STATIC:-$root/stubs/web/static}" &
 web=$!
 trap 'kill $web 2>/dev/null' EXIT
 export http_proxy=http://127.0.0.1:$port MONO_IOMAP=all
-cd "$root/$(dirname "$proj")/bin"
+cd "$root/$(dirname "$proj")/bin/Debug"
 if [ -n "${DISPLAY:-}" ]; then mono "$exe"; else xvfb-run -a mono "$exe"; fi
