@@ -107,6 +107,27 @@ Public Class spider
 
     End Function
 
+    '按博客站点搜索,host为sina/163/baidu,count为条数
+    Public Function GetBaiduBlogContent(ByVal kw As String, ByVal host As String, ByVal count As Integer) As String
+        Dim url As String = "http://blogsearch.baidu.com/s?tn=baidublog&pba=1%7C2%7C4%7C8&sst=0&blc=1&wd=" & System.Web.HttpUtility.UrlEncode(Trim(kw) & " site:" & GetBlogHostName(host), System.Text.Encoding.GetEncoding("gb2312")) & "&rn=" & count
+        Dim content = GetHttpPage(url, "gb2312", 10)
+        Return content
+
+    End Function
+
+    Private Function GetBlogHostName(ByVal host As String) As String
+        Select Case host
+            Case "sina"
+                Return "blog.sina.com.cn"
+            Case "163"
+                Return "blog.163.com"
+            Case "baidu"
+                Return "hi.baidu.com"
+            Case Else
+                Return host
+        End Select
+    End Function
+
     Public Function GetBaiduBlogSp(ByVal content As String)
         Dim RetArr As Object
         RetArr = Split(content, "<li class=""d""")
@@ -620,6 +641,65 @@ Public Class spider
 
         Return cont
 
+    End Function
+
+    '从已下载的博客网页取正文,host为sina/163/baidu
+    Public Function GetBlogContent(ByVal html As String, ByVal header As String, ByVal host As String) As String
+        On Error Resume Next
+        Dim cont As String = ""
+        Select Case host
+            Case "sina"
+                cont = GetMemo(html, "<!-- 正文开始 -->", "<!-- 正文结束 -->")
+            Case "163"
+                cont = GetMemo(html, "nbw-blog ztag"">", "</div>")
+            Case "baidu"
+                cont = GetMemo(html, "id=""main-content"">", "<div id=""miniAd""")
+        End Select
+        If cont = "" Then
+            cont = GetContent(html, GetChkstr(header), "")
+        End If
+        If InStr(LCase(cont), "<title>") <> 0 Then cont = ""
+        cont = ReplaceHtml("</?iframe[^>]*>", LCase(cont))
+        Return cont
+    End Function
+
+    '博客网页标题
+    Public Function GetBlogTitle(ByVal html As String, ByVal host As String) As String
+        On Error Resume Next
+        Dim title As String = GetMemo(html, "<title>", "</title>")
+        If title = "" Then title = GetMemo(html, "<TITLE>", "</TITLE>")
+        Select Case host
+            Case "163"
+                title = Split(title, " - ")(0)
+            Case Else
+                title = Split(title, "_")(0)
+        End Select
+        title = ReplaceHtml("</?[^>]*>", title)
+        Return Trim(title)
+    End Function
+
+    '博客网页发表时间
+    Public Function GetBlogDt(ByVal html As String, ByVal host As String) As String
+        On Error Resume Next
+        Dim body As String = html
+        Select Case host
+            Case "sina"
+                body = Split(html, "<!-- 正文开始 -->")(0)
+            Case "163"
+                body = Split(html, "nbw-blog ztag"">")(0)
+            Case "baidu"
+                body = Split(html, "id=""main-content"">")(0)
+        End Select
+        Dim m As Match = Regex.Match(body, "\d{4}(-|/|年)\d{1,2}(-|/|月)\d{1,2}日?( +\d{1,2}:\d{1,2}(:\d{1,2})?)?")
+        If Not m.Success Then m = Regex.Match(html, "\d{4}(-|/|年)\d{1,2}(-|/|月)\d{1,2}日?( +\d{1,2}:\d{1,2}(:\d{1,2})?)?")
+        Dim st As String = m.Value
+        st = Replace(st, "年", "-")
+        st = Replace(st, "月", "-")
+        st = Replace(st, "日", "")
+        If Not IsDate(st) Then
+            st = Today
+        End If
+        Return st
     End Function
     Public Function GetContent(ByVal WebSrc As String, ByVal chkstr As String, ByVal htmurl As String) As String 'chkstr有效的检查字符串
         On Error Resume Next

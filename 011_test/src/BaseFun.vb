@@ -330,7 +330,7 @@ Module BaseFun
             Else
                 StartPos = StartPos + Len(firststr)
             End If
-            EndPos = InStr(StartPos, temp, endstr)
+            EndPos = InStr(CInt(StartPos), temp, endstr)
             If EndPos = 0 Then
                 GetMemo = ""
                 Exit Function

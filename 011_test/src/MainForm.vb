@@ -15,6 +15,7 @@ Partial Public Class MainForm
     Private listkwsinfo As New Dictionary(Of String, List(Of String))()
     Private listrule As New List(Of String)()
     Private listrulestat As New Dictionary(Of String, Int32)()
+    Private isread As Boolean
 
     Public Sub New()
         InitializeComponent()
