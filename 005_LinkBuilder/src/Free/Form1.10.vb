@@ -40,7 +40,6 @@ Partial Public Class Form1
     ''' new thread.
     ''' </summary>
     Dim tPr As Thread
-    Dim tCheck As Thread
 
     Friend WithEvents TreeView3 As System.Windows.Forms.TreeView
     Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox

@@ -21,10 +21,6 @@ Partial Public Class Form1
     Friend WithEvents Button51 As System.Windows.Forms.Button
     Friend WithEvents Button63 As System.Windows.Forms.Button
 
-    ''' <summary>
-    ''' maxnum is the last page number fetched by the scraping loops.
-    ''' </summary>
-    Dim maxnum As Integer
 
 #Region "辅助"
     Private Delegate Sub SetTextDelegate(ByVal k As String, ByVal d As String)
@@ -36,140 +32,10 @@ Partial Public Class Form1
     Private Delegate Sub SetTextDelegate5(ByVal v0 As String, ByVal v1 As String, ByVal v2 As String, ByVal v3 As String, ByVal v4 As String, ByVal v5 As String, ByVal v6 As String)
     Private Delegate Sub SetTextDelegate6(ByVal v0 As String, ByVal v1 As String, ByVal v2 As String, ByVal v3 As String, ByVal v4 As String, ByVal v5 As String, ByVal v6 As String, ByVal v7 As String)
 
-    ''' <summary>
-    ''' Fetches pages 1 to maxnum by replacing "[#]" in the URL template with the page number. With
-    ''' maxnum = 3 it reads three pages. With maxnum &lt; 1 nothing is fetched, but the controls are
-    ''' still re-enabled.
-    ''' </summary>
-    Public Sub GetChinaZ(ByVal chku As String)
-        On Error Resume Next
-
-        Dim pagenum As Integer = 1
-        Dim nku As String
-        Dim splitstr As Object
-        Dim k As Integer
-        Dim h As Integer
-        Dim chuang, liuliang, shoulu, renqi, pingfen, riqi, lianjie, qq As String
-        For k = pagenum To maxnum
-            lianjie = chku.Replace("[#]", k)
-            nku = BaseFun.GetHttpPage(lianjie, "utf-8", 10)
-            splitstr = Split(nku, "width=""140"">")
-            ' Index 0 is the text before the first listing marker, so listings start at 1. A page
-            ' with no marker adds nothing.
-            For h = 1 To UBound(splitstr)
-                chuang = BaseFun.GetMemo(splitstr(h), "title=""", """")
-                liuliang = BaseFun.GetMemo(splitstr(h), "/?wd=", """")
-                shoulu = BaseFun.GetMemo(splitstr(h), "class=""lan"">", "<")
-                ' Non-numeric counts are stored as "0" so the numeric column sort sees a number.
-                If Not IsNumeric(shoulu) Then shoulu = "0"
-                pingfen = BaseFun.GetMemo(splitstr(h), "Google收录：", "<")
-                If Not IsNumeric(pingfen) Then pingfen = "0"
-                renqi = BaseFun.GetMemo(splitstr(h), "td>Alexa排名：", "<")
-                If Not IsNumeric(renqi) Then renqi = "0"
-                riqi = BaseFun.GetMemo(splitstr(h), "images/pr0", ".gif")
-                If Not IsNumeric(riqi) Then riqi = "0"
-                lianjie = BaseFun.GetMemo(splitstr(h), "lan"" title=""", """")
-                ' lianjie is reused here for the listing date. It falls back to today when the
-                ' text does not parse as a date, and is overwritten with the next page URL at the
-                ' top of the outer loop.
-                If Not IsDate(lianjie) Then lianjie = Date.Today
-                SetLinkMarket(chuang, liuliang, riqi, renqi, shoulu, lianjie, pingfen, qq)
-            Next h
-        Next k
-        SetLinkMarketOK()
-    End Sub
-
-    ''' <summary>
-    ''' Same paging scheme as GetChinaZ, but pages are decoded as gb2312 and each listing row starts
-    ''' at a "tr1" table row.
-    ''' </summary>
-    Public Sub GetIpLink(ByVal chku As String)
-        On Error Resume Next
-
-        Dim pagenum As Integer = 1
-        Dim nku As String
-        Dim splitstr, split2 As Object
-        Dim k As Integer
-        Dim h As Integer
-        Dim chuang, liuliang, shoulu, renqi, pingfen, riqi, lianjie, qq As String
-        For k = pagenum To maxnum
-            lianjie = chku.Replace("[#]", k)
-            nku = BaseFun.GetHttpPage(lianjie, "gb2312", 10)
-            splitstr = Split(nku, "<tr class=""tr1"" id=""tr1")
-            For h = 1 To UBound(splitstr)
-                chuang = BaseFun.GetMemo(splitstr(h), "title=""", """")
-                liuliang = BaseFun.GetMemo(splitstr(h), "green""  >", "<")
-                ' The counts are taken from the text after the second, third and fourth `green"`
-                ' markers in the row.
-                split2 = Split(splitstr(h), "green""")
-                shoulu = BaseFun.GetMemo(split2(2), ">", "<")
-                pingfen = BaseFun.GetMemo(split2(3), ">", "<")
-                renqi = BaseFun.GetMemo(split2(4), ">", "<")
-                riqi = BaseFun.GetMemo(splitstr(h), "/pagerank", ".gif")
-                If Not IsNumeric(riqi) Then riqi = "0"
-                ' These listings carry no date, so "-" fills that column.
-                lianjie = "-"
-                qq = BaseFun.GetMemo(splitstr(h), "alt=""QQ:", """")
-                SetLinkMarket(chuang, liuliang, riqi, renqi, shoulu, lianjie, pingfen, qq)
-            Next h
-        Next k
-        SetLinkMarketOK()
-    End Sub
-    ''' <summary>
-    ''' Runs once after all pages are scraped and re-enables the search button and options, on the
-    ''' UI thread.
-    ''' </summary>
-    Private Sub SetLinkMarketOK()
-        If Me.InvokeRequired Then
-            Dim d As New SetTextDelegate0(AddressOf SetLinkMarketOK)
-            Invoke(d, String.Empty, String.Empty)
-        Else
-            Button23.Text = "开始搜索"
-            Button23.Enabled = True
-            GroupBox10.Enabled = True
-        End If
-    End Sub
-    ''' <summary>
-    ''' Builds one ListView11 row. The columns are v0, v1, a fixed "0", then v2 to v7, so list
-    ''' column n+1 holds argument vn for n ≥ 2. The column-click sort types below depend on this
-    ''' layout.
-    ''' </summary>
-    Private Sub SetLinkMarket(ByVal v0 As String, ByVal v1 As String, ByVal v2 As String, ByVal v3 As String, ByVal v4 As String, ByVal v5 As String, ByVal v6 As String, ByVal v7 As String)
-        On Error Resume Next
-        ' Called from the scraping thread, so the call is re-run on the UI thread with the
-        ' matching eight-string delegate.
-        If Me.InvokeRequired Then
-            Dim d As New SetTextDelegate6(AddressOf SetLinkMarket)
-            Invoke(d, v0, v1, v2, v3, v4, v5, v6, v7)
-        Else
-            ListView11.Items.Add(v0)
-            ' Items.Count - 1 is the row just added. No other row can be added in between, because
-            ' this branch runs only on the UI thread.
-            ListView11.Items(ListView11.Items.Count - 1).SubItems.Add(v1)
-            ListView11.Items(ListView11.Items.Count - 1).SubItems.Add("0")
-            ListView11.Items(ListView11.Items.Count - 1).SubItems.Add(v2)
-            ListView11.Items(ListView11.Items.Count - 1).SubItems.Add(v3)
-            ListView11.Items(ListView11.Items.Count - 1).SubItems.Add(v4)
-            ListView11.Items(ListView11.Items.Count - 1).SubItems.Add(v5)
-            ListView11.Items(ListView11.Items.Count - 1).SubItems.Add(v6)
-            ListView11.Items(ListView11.Items.Count - 1).SubItems.Add(v7)
-        End If
-    End Sub
 #End Region
 
 #Region "通过DZ论坛网址首页查找"
 
-    ''' <summary>
-    ''' On Error Resume Next lets the status and controls reset even if the worker thread was never
-    ''' started or is Nothing.
-    ''' </summary>
-    Private Sub Button49_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        On Error Resume Next
-        status1.Text = "就绪"
-        tCheck.Abort()
-        ListView9.Enabled = True
-        Button23.Enabled = True
-    End Sub
 #End Region
 
 #Region "友链出售列表操作"
@@ -203,24 +69,10 @@ Partial Public Class Form1
         MsgBox("免费版不支持此功能，请升级正式版！", vbInformation, "提示")
     End Sub
 
-    Private Sub Button51_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        BaseFun.SelectAll(Button51, ListView7)
-    End Sub
-
-    Private Sub Button50_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        BaseFun.DelListDb(ListView7, "")
-    End Sub
 #End Region
 
 #Region "友链列表操作"
 
-    Private Sub Button63_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        BaseFun.SelectAll(Button63, ListView11)
-    End Sub
-
-    Private Sub Button59_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        BaseFun.DelListDb(ListView11, "")
-    End Sub
 #End Region
 
 #Region "设置事件处理"

@@ -171,7 +171,7 @@ Module BaseFun
                 GetMemo = ""
                 Exit Function
             Else
-                firstend = InStr(firststart + Len(firststr), temp, endstr)
+                firstend = InStr(CInt(firststart + Len(firststr)), temp, endstr)
                 If firstend = 0 Then
                     GetMemo = ""
                     Exit Function

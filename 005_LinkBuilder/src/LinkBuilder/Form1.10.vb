@@ -12,6 +12,8 @@ Partial Public Class Form1
     Private s1 As Boolean
     Private checklinok As Boolean
     Private tPr As Thread
+    Dim tCheck As Thread
+
     Private tCheckLink As Thread
     Private allyunstring As String
     Private yunkws As String
@@ -534,6 +536,23 @@ Partial Public Class Form1
                 MsgBox("查询结束，共查询到" & ListView17.Items.Count & "个外链！", MsgBoxStyle.Information, "提示")
             End If
         End If
+    End Sub
+
+    ' Timer4 starts this: the PR of each listed page not yet marked "ok".
+    Private Sub CheckPr()
+        On Error Resume Next
+        s1 = True
+        Dim i As Integer
+        Dim url1 As String
+        Dim u As New PR
+        For i = 0 To list.Count - 1
+            url1 = list.Item(i)
+            If listPr(url1) <> "ok" Then
+                SetPR(url1, u.GetPageRank(url1, 0))
+                listPr(url1) = "ok"
+            End If
+        Next
+        s1 = False
     End Sub
 
     ''' <summary>

@@ -9,6 +9,11 @@ Imports System.Drawing
 Namespace LinkBuilder
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
+    ''' <summary>
+    ''' maxnum is the last page number fetched by the scraping loops.
+    ''' </summary>
+    Dim maxnum As Integer
+
 
     Private Sub Button23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button23.Click
         On Error Resume Next
@@ -77,6 +82,23 @@ Partial Public Class Form1
                 tCheck = New Thread(AddressOf az)
                 tCheck.Start(url)
         End Select
+    End Sub
+
+    ' Thread starts for Button23, one per link market.
+    Private Sub aw(ByVal o As Object)
+        GetGo9Go(o)
+    End Sub
+
+    Private Sub ax(ByVal o As Object)
+        GetZzZhu(o)
+    End Sub
+
+    Private Sub ay(ByVal o As Object)
+        GetChinaZ(o)
+    End Sub
+
+    Private Sub az(ByVal o As Object)
+        GetIpLink(o)
     End Sub
 
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
@@ -542,5 +564,235 @@ Partial Public Class Form1
         ContextMenuStrip5.Show(Button58, e.Location)
     End Sub
  
+    ''' <summary>
+    ''' Fetches pages 1 to maxnum by replacing "[#]" in the URL template with the page number. With
+    ''' maxnum = 3 it reads three pages. With maxnum &lt; 1 nothing is fetched, but the controls are
+    ''' still re-enabled.
+    ''' </summary>
+    Public Sub GetChinaZ(ByVal chku As String)
+        On Error Resume Next
+
+        Dim pagenum As Integer = 1
+        Dim nku As String
+        Dim splitstr As Object
+        Dim k As Integer
+        Dim h As Integer
+        Dim chuang, liuliang, shoulu, renqi, pingfen, riqi, lianjie, qq As String
+        For k = pagenum To maxnum
+            lianjie = chku.Replace("[#]", k)
+            nku = BaseFun.GetHttpPage(lianjie, "utf-8", 10)
+            splitstr = Split(nku, "width=""140"">")
+            ' Index 0 is the text before the first listing marker, so listings start at 1. A page
+            ' with no marker adds nothing.
+            For h = 1 To UBound(splitstr)
+                chuang = BaseFun.GetMemo(splitstr(h), "title=""", """")
+                liuliang = BaseFun.GetMemo(splitstr(h), "/?wd=", """")
+                shoulu = BaseFun.GetMemo(splitstr(h), "class=""lan"">", "<")
+                ' Non-numeric counts are stored as "0" so the numeric column sort sees a number.
+                If Not IsNumeric(shoulu) Then shoulu = "0"
+                pingfen = BaseFun.GetMemo(splitstr(h), "Google收录：", "<")
+                If Not IsNumeric(pingfen) Then pingfen = "0"
+                renqi = BaseFun.GetMemo(splitstr(h), "td>Alexa排名：", "<")
+                If Not IsNumeric(renqi) Then renqi = "0"
+                riqi = BaseFun.GetMemo(splitstr(h), "images/pr0", ".gif")
+                If Not IsNumeric(riqi) Then riqi = "0"
+                lianjie = BaseFun.GetMemo(splitstr(h), "lan"" title=""", """")
+                ' lianjie is reused here for the listing date. It falls back to today when the
+                ' text does not parse as a date, and is overwritten with the next page URL at the
+                ' top of the outer loop.
+                If Not IsDate(lianjie) Then lianjie = Date.Today
+                SetLinkMarket(chuang, liuliang, riqi, renqi, shoulu, lianjie, pingfen, qq)
+            Next h
+        Next k
+        SetLinkMarketOK()
+    End Sub
+
+    ''' <summary>
+    ''' Same paging scheme as GetChinaZ, but pages are decoded as gb2312 and each listing row starts
+    ''' at a "tr1" table row.
+    ''' </summary>
+    Public Sub GetIpLink(ByVal chku As String)
+        On Error Resume Next
+
+        Dim pagenum As Integer = 1
+        Dim nku As String
+        Dim splitstr, split2 As Object
+        Dim k As Integer
+        Dim h As Integer
+        Dim chuang, liuliang, shoulu, renqi, pingfen, riqi, lianjie, qq As String
+        For k = pagenum To maxnum
+            lianjie = chku.Replace("[#]", k)
+            nku = BaseFun.GetHttpPage(lianjie, "gb2312", 10)
+            splitstr = Split(nku, "<tr class=""tr1"" id=""tr1")
+            For h = 1 To UBound(splitstr)
+                chuang = BaseFun.GetMemo(splitstr(h), "title=""", """")
+                liuliang = BaseFun.GetMemo(splitstr(h), "green""  >", "<")
+                ' The counts are taken from the text after the second, third and fourth `green"`
+                ' markers in the row.
+                split2 = Split(splitstr(h), "green""")
+                shoulu = BaseFun.GetMemo(split2(2), ">", "<")
+                pingfen = BaseFun.GetMemo(split2(3), ">", "<")
+                renqi = BaseFun.GetMemo(split2(4), ">", "<")
+                riqi = BaseFun.GetMemo(splitstr(h), "/pagerank", ".gif")
+                If Not IsNumeric(riqi) Then riqi = "0"
+                ' These listings carry no date, so "-" fills that column.
+                lianjie = "-"
+                qq = BaseFun.GetMemo(splitstr(h), "alt=""QQ:", """")
+                SetLinkMarket(chuang, liuliang, riqi, renqi, shoulu, lianjie, pingfen, qq)
+            Next h
+        Next k
+        SetLinkMarketOK()
+    End Sub
+    ''' <summary>
+    ''' Runs once after all pages are scraped and re-enables the search button and options, on the
+    ''' UI thread.
+    ''' </summary>
+    Private Sub SetLinkMarketOK()
+        If Me.InvokeRequired Then
+            Dim d As New SetTextDelegate0(AddressOf SetLinkMarketOK)
+            Invoke(d, String.Empty, String.Empty)
+        Else
+            Button23.Text = "开始搜索"
+            Button23.Enabled = True
+            GroupBox10.Enabled = True
+        End If
+    End Sub
+    ''' <summary>
+    ''' Builds one ListView11 row. The columns are v0, v1, a fixed "0", then v2 to v7, so list
+    ''' column n+1 holds argument vn for n ≥ 2. The column-click sort types below depend on this
+    ''' layout.
+    ''' </summary>
+    Private Sub SetLinkMarket(ByVal v0 As String, ByVal v1 As String, ByVal v2 As String, ByVal v3 As String, ByVal v4 As String, ByVal v5 As String, ByVal v6 As String, ByVal v7 As String)
+        On Error Resume Next
+        ' Called from the scraping thread, so the call is re-run on the UI thread with the
+        ' matching eight-string delegate.
+        If Me.InvokeRequired Then
+            Dim d As New SetTextDelegate6(AddressOf SetLinkMarket)
+            Invoke(d, v0, v1, v2, v3, v4, v5, v6, v7)
+        Else
+            ListView11.Items.Add(v0)
+            ' Items.Count - 1 is the row just added. No other row can be added in between, because
+            ' this branch runs only on the UI thread.
+            ListView11.Items(ListView11.Items.Count - 1).SubItems.Add(v1)
+            ListView11.Items(ListView11.Items.Count - 1).SubItems.Add("0")
+            ListView11.Items(ListView11.Items.Count - 1).SubItems.Add(v2)
+            ListView11.Items(ListView11.Items.Count - 1).SubItems.Add(v3)
+            ListView11.Items(ListView11.Items.Count - 1).SubItems.Add(v4)
+            ListView11.Items(ListView11.Items.Count - 1).SubItems.Add(v5)
+            ListView11.Items(ListView11.Items.Count - 1).SubItems.Add(v6)
+            ListView11.Items(ListView11.Items.Count - 1).SubItems.Add(v7)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' On Error Resume Next lets the status and controls reset even if the worker thread was never
+    ''' started or is Nothing.
+    ''' </summary>
+    Private Sub Button49_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button49.Click
+        On Error Resume Next
+        status1.Text = "就绪"
+        tCheck.Abort()
+        ListView9.Enabled = True
+        Button23.Enabled = True
+    End Sub
+
+    Private Sub Button51_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button51.Click
+        BaseFun.SelectAll(Button51, ListView7)
+    End Sub
+
+    Private Sub Button50_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button50.Click
+        BaseFun.DelListDb(ListView7, "")
+    End Sub
+
+    Private Sub Button63_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button63.Click
+        BaseFun.SelectAll(Button63, ListView11)
+    End Sub
+
+    Private Sub Button59_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button59.Click
+        BaseFun.DelListDb(ListView11, "")
+    End Sub
+
+    Public Sub GetGo9Go(ByVal chku As String)
+        Dim allPageMemo
+        Dim i, ii As Integer
+        Dim urlstr As String
+        Dim temppagerank, tempWzName, tempWzLink, tempAlexa, tempJh As String
+        Dim tempallpage, summary
+        Dim tempresult, tempUin As String
+        On Error Resume Next
+        ' Pages 1 to maxnum are fetched. "[#]" in chku becomes the page number, so "list_[#].html" on
+        ' page 3 becomes "list_3.html".
+        For i = 1 To maxnum
+            tempresult = chku.Replace("[#]", CStr(i))
+            temppagerank = GetHttpPage(tempresult, "gb2312", 10)
+            ' Element 0 is the text before the first listing marker, so the loop below starts at 1.
+            allPageMemo = Split(temppagerank, "<td width=""140""><a")
+            For ii = 1 To UBound(allPageMemo)
+                tempWzName = GetMemo(allPageMemo(ii), "title=""", """")
+                tempWzLink = GetMemo(allPageMemo(ii), "/jh/", ".html")
+                tempallpage = Split(allPageMemo(ii), "class=""green")
+                tempJh = GetMemo(tempallpage(1), ">", "<")
+                tempAlexa = GetMemo(tempallpage(2), ">", "<")
+                urlstr = GetMemo(tempallpage(3), ">", "<")
+                ' temppagerank is reused: it first held the page HTML and now holds the rank taken from
+                ' the image name.
+                temppagerank = GetMemo(allPageMemo(ii), "images/pagerank", ".gif")
+                summary = Split(allPageMemo(ii), "<td")
+                tempresult = GetMemo(summary(4), ">", "<")
+                urlstr = GetMemo(summary(7), ">", "<")
+                tempUin = GetMemo(allPageMemo(ii), "&uin=", "&")
+                ' On Error Resume Next skips failing lookups. If a row's markup is short, values kept from
+                ' an earlier row can be passed on.
+                SetLinkMarket(tempWzName, tempWzLink, temppagerank, urlstr, tempJh, tempresult, tempAlexa, tempUin)
+            Next
+        Next
+        ' Called once, after all pages have been processed.
+        SetLinkMarketOK()
+    End Sub
+
+    Public Sub GetZzZhu(ByVal chku As String)
+        Dim allPageMemo
+        Dim i, ii As Integer
+        Dim urlstr As String
+        Dim temppagerank, tempWzName, tempWzLink, tempAlexa, tempJh As String
+        Dim tempresult, tempUin As String
+        On Error Resume Next
+        For i = 1 To maxnum
+            tempresult = chku.Replace("[#]", CStr(i))
+            temppagerank = GetHttpPage(tempresult, "gb2312", 10)
+            allPageMemo = Split(temppagerank, "display.php?id=")
+            For ii = 1 To UBound(allPageMemo)
+                tempWzName = GetMemo(allPageMemo(ii), "title=""", """")
+                tempWzLink = GetMemo(allPageMemo(ii), "('", "')")
+                tempJh = GetMemo(allPageMemo(ii), "百度详细收录"" class=""green"">", "<")
+                ' Counts that are not numeric are stored as "0".
+                If Not IsNumeric(tempJh) Then
+                    tempJh = "0"
+                End If
+                tempresult = GetMemo(allPageMemo(ii), "GOOGLE详细收录""  class=""green"">", "<")
+                If Not IsNumeric(tempresult) Then
+                    tempresult = "0"
+                End If
+                tempAlexa = GetMemo(allPageMemo(ii), "greenalexa"">", "<")
+                If Not IsNumeric(tempAlexa) Then
+                    tempAlexa = "0"
+                End If
+                temppagerank = GetMemo(allPageMemo(ii), "pagerank", ".gif")
+                If Not IsNumeric(temppagerank) Then
+                    temppagerank = "0"
+                End If
+                urlstr = GetMemo(allPageMemo(ii), "百度快照"" class=""green"">", "<")
+                ' A snapshot date that cannot be parsed falls back to today's date.
+                If Not IsDate(urlstr) Then
+                    urlstr = CStr(Date.Today)
+                End If
+                tempUin = GetMemo(allPageMemo(ii), "uin=", "&")
+
+                SetLinkMarket(tempWzName, tempWzLink, temppagerank, tempAlexa, tempJh, urlstr, tempresult, tempUin)
+            Next
+        Next
+        SetLinkMarketOK()
+    End Sub
+
 End Class
 End Namespace

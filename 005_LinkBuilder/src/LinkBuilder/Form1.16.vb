@@ -72,9 +72,9 @@ Partial Public Class Form1
         ListView18.ListViewItemSorter = obj
         Select Case e.Column
             Case 0
-                obj.Type = ListViewItemComparer.ComparedType.Str
+                obj.Type = ListViewItemComparer.ComparedType.IsString
             Case Else
-                obj.Type = ListViewItemComparer.ComparedType.Int
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
         End Select
         obj.Column = e.Column
         ' Each click toggles between Ascending and None. obj is one comparer shared by every list
@@ -102,11 +102,11 @@ Partial Public Class Form1
         ' number.
         Select Case e.Column
             Case 0 To 1
-                obj.Type = ListViewItemComparer.ComparedType.Str
+                obj.Type = ListViewItemComparer.ComparedType.IsString
             Case 4
-                obj.Type = ListViewItemComparer.ComparedType.Date1
+                obj.Type = ListViewItemComparer.ComparedType.IsDate
             Case Else
-                obj.Type = ListViewItemComparer.ComparedType.Int
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
         End Select
         obj.Column = e.Column
         If obj.Sorting = System.Windows.Forms.SortOrder.Ascending Then
@@ -131,12 +131,12 @@ Partial Public Class Form1
         ' Columns 0 and 3 compare as dates, and all other columns as numbers.
         Select Case e.Column
             Case 0
-                obj.Type = ListViewItemComparer.ComparedType.Date1
+                obj.Type = ListViewItemComparer.ComparedType.IsDate
             Case 3
-                obj.Type = ListViewItemComparer.ComparedType.Date1
+                obj.Type = ListViewItemComparer.ComparedType.IsDate
 
             Case Else
-                obj.Type = ListViewItemComparer.ComparedType.Int
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
         End Select
         obj.Column = e.Column
         If obj.Sorting = System.Windows.Forms.SortOrder.Ascending Then
@@ -156,11 +156,11 @@ Partial Public Class Form1
         ListView21.ListViewItemSorter = obj
         Select Case e.Column
             Case 0
-                obj.Type = ListViewItemComparer.ComparedType.Str
+                obj.Type = ListViewItemComparer.ComparedType.IsString
             Case 4
-                obj.Type = ListViewItemComparer.ComparedType.Date1
+                obj.Type = ListViewItemComparer.ComparedType.IsDate
             Case Else
-                obj.Type = ListViewItemComparer.ComparedType.Int
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
         End Select
         obj.Column = e.Column
         If obj.Sorting = System.Windows.Forms.SortOrder.Ascending Then
@@ -181,12 +181,12 @@ Partial Public Class Form1
         ListView1.ListViewItemSorter = obj
         Select Case e.Column
             Case 0
-                obj.Type = ListViewItemComparer.ComparedType.Str
+                obj.Type = ListViewItemComparer.ComparedType.IsString
             ' Columns 4 and 7 hold dates, column 0 is text, and the rest compare as numbers.
             Case 4, 7
-                obj.Type = ListViewItemComparer.ComparedType.Date1
+                obj.Type = ListViewItemComparer.ComparedType.IsDate
             Case Else
-                obj.Type = ListViewItemComparer.ComparedType.Int
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
         End Select
         obj.Column = e.Column
         If obj.Sorting = System.Windows.Forms.SortOrder.Ascending Then

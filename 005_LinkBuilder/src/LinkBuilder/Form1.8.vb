@@ -2,11 +2,6 @@ Namespace LinkBuilder
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Signature shared by SetCheckLink0 and SetCheckLink1, so a worker thread can pass four
-    ''' strings to the UI thread.
-    ''' </summary>
-    Private Delegate Sub SetTextDelegate2(ByVal v0 As String, ByVal v1 As String, ByVal v2 As String, ByVal v3 As String)
 
     Private Sub Button127_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim i As Integer, b As Boolean

@@ -23,6 +23,9 @@ Partial Public Class Form1
     Private listCheck As New Dictionary(Of String, String)
     Private checkbadgo As Boolean = True
     Private checkbadok As Boolean = False
+    Private chklinktxt As Boolean
+    Private lastexport As String
+    Private alltags As String
 
     Public Sub New()
         InitializeComponent()
