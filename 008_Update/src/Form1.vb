@@ -146,7 +146,7 @@ Public Class Form1
         For i = 0 To ListView1.Items.Count - 1
             rf = ListView1.Items(i).Tag
             lf = Application.StartupPath & ListView1.Items(i).SubItems(1).Text
-            lf = Replace(lf, "\\", "\") & ListView1.Items(i).Text.Trim
+            lf = Replace(Replace(lf, "\\", "\") & ListView1.Items(i).Text.Trim, "\", Path.DirectorySeparatorChar)
             If Not IsInsideFolder(Application.StartupPath, lf) Then
                 Continue For
             End If
