@@ -74,6 +74,8 @@ Module BaseFun
     Public CurrentVer As String = "1.2"
     ''验证url
     Public chkloginUrl As String = "http://www.ralvitro.example/lormevio_user.html"
+    ''验证数据库服务器(app.config LoginServer)
+    Public LoginServer As String = ""
     ''建立数据库连接
     Public Sub GetConnected()
         ''定义本地数据库
@@ -97,11 +99,32 @@ Module BaseFun
         SoftName = System.Configuration.ConfigurationManager.AppSettings("SoftName")
         SoftUrl = System.Configuration.ConfigurationManager.AppSettings("SoftUrl")
         SoftVer = System.Configuration.ConfigurationManager.AppSettings("SoftVer")
+        LoginServer = System.Configuration.ConfigurationManager.AppSettings("LoginServer")
         ' Or evaluates both sides. In VB, comparing Nothing with "" is True, so either test alone
         ' would catch a missing key.
         If SoftUrl Is Nothing Or SoftUrl = "" Then
             SoftUrl = "http://www.ralvitro.example/"
         End If
+    End Sub
+    ''读取同义词库:柔和替换用常用词(stat=1)和自定义词库,暴力替换用全部
+    Public Sub InitWords()
+        On Error Resume Next
+        Dim easy As New StringBuilder
+        Dim hard As New StringBuilder
+        Dim rs As OleDb.OleDbDataReader = db_record("select kws1,kws2,stat from kws")
+        While rs.Read()
+            If rs(2) = 1 Then easy.Append(rs(0) & "#" & rs(1) & "|")
+            hard.Append(rs(0) & "#" & rs(1) & "|")
+        End While
+        rs.Close()
+        rs = db_record("select kws1,kws2 from mykws")
+        While rs.Read()
+            easy.Append(rs(0) & "#" & rs(1) & "|")
+            hard.Append(rs(0) & "#" & rs(1) & "|")
+        End While
+        rs.Close()
+        easystr = easy.ToString
+        hardstr = hard.ToString
     End Sub
     ''初始化注册表
     Public Sub InitReg()

@@ -117,7 +117,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub WebBrowser4_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs)
+    Private Sub WebBrowser4_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles WebBrowser4.DocumentCompleted
         On Error Resume Next
         Dim doc As HtmlDocument
         Dim ele As HtmlElement = Nothing
@@ -176,7 +176,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub msdoc_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.HtmlElementEventArgs)
+    Private Sub msdoc_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.HtmlElementEventArgs) Handles msdoc.Click
         On Error Resume Next
         Dim spidername, spiderpwd, spiderflash, issave, autologin As String
         Dim bissave, bautologin As Boolean
@@ -228,7 +228,7 @@ Partial Public Class MainForm
     Private Sub checksqllogin(ByVal u As String, ByVal p As String, ByVal m As String, ByVal issave As String, ByVal autologin As String)
         On Error Resume Next
         Dim usercheckok As String = ""
-        Dim sqlconn As New SqlConnection("Server=203.0.113.10;User ID=db_user;Password=db_password;Database=dalrenix")
+        Dim sqlconn As New SqlConnection("Server=" & LoginServer & ";User ID=db_user;Password=db_password;Database=dalrenix")
         sqlconn.Open()
         Dim sqlcmd As New SqlCommand
         Dim rs As SqlDataReader

@@ -309,7 +309,7 @@ Partial Public Class MainForm
     ''' Reads version values from the "prever" and "ver" input elements of the loaded page and
     ''' compares them with BaseFun.ver to decide whether to announce an upgrade or start one.
     ''' </summary>
-    Private Sub WebBrowser5_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs)
+    Private Sub WebBrowser5_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles WebBrowser5.DocumentCompleted
         Dim body As String = WebBrowser5.Document.Body.InnerHtml
         Dim localver As String
         localver = WebBrowser5.Document.GetElementById("prever").GetAttribute("value")

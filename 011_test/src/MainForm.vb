@@ -21,6 +21,25 @@ Partial Public Class MainForm
         InitializeComponent()
     End Sub
 
+    Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        On Error Resume Next
+        InitSoft()
+        InitReg()
+        GetConnected()
+        dbconn = myConn
+        InitWords()
+        WebBrowser4.ScriptErrorsSuppressed = True
+        WebBrowser4.Navigate(Application.StartupPath & "\loginweb\login.html")
+        If SoftKey = "" Then
+            WebBrowser5.Navigate("http://update.dalrenix.example/wyc/ver.htm")
+        Else
+            WebBrowser5.Navigate("http://update.dalrenix.example/wyc/" & SoftKey & "/ver.htm")
+        End If
+        WebBrowser1.Navigate(Application.StartupPath & "\HTMLedit\editor.htm")
+        WebBrowser3.Navigate(Application.StartupPath & "\HTMLedit\editor.htm")
+        WebBrowser2.Navigate(Application.StartupPath & "\HTMLedit\blankpage1.htm")
+    End Sub
+
 	<System.Diagnostics.DebuggerNonUserCode()>
 	Protected Overrides Sub Dispose(ByVal disposing As Boolean)
 		Try

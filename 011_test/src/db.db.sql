@@ -1,0 +1,8 @@
+-- 011_test's local database (db.db): the plain schema of the tables its code uses; the Jet stand-in makes db.db from it on first open.
+create table content (id integer primary key autoincrement, title text, content text, dt text, adddt text, htmurl text, cls text, author text, fromwhere text);
+create table wyc (id integer primary key autoincrement, title text, tihuan integer default 0, moshi integer default 0, pinlv integer default 0, dldl integer default 0, yjdl integer default 0, fjzh integer default 0, fjck text default '', ffgjc integer default 0, htmtag text default '', ljth text default '', ljthpl integer default 0, nrcr text default '', nrgjcxz integer default 0, nrcrms integer default 0, btcr text default '', btgjcxz integer default 0, btcrms integer default 0);
+create table mykws (id integer primary key autoincrement, kws1 text, kws2 text, class text);
+create table badkws (id integer primary key autoincrement, kws text, rpkws text);
+create table ctkws (id integer primary key autoincrement, kw text, source text, maxnum integer, dts text, class text);
+create table spiderule (id integer primary key autoincrement, title text, charset1 text, charset2 text, timespan integer default 0, saveclass text, urllist text, cturlbeginhtm text, cturlendhtm text, ctbeginhtm text, ctendhtm text, titlebeginhtm text, titleendhtm text, titlemustin text, titlenotin text, contentbeginhtm text, contentendhtm text, contentmustin text, contentnotin text, timebeginhtm text, timeendhtm text, timemustin text, frombeginhtm text, fromendhtm text, frommustin text, fromnotin text, authorbeginhtm text, authorendhtm text, authormustin text, authornotin text);
+create table kws (id integer primary key autoincrement, kws1 text, kws2 text, stat integer default 0);
