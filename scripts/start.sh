@@ -14,6 +14,7 @@ case "${1:-}" in
 esac
 dotnet build "$root/stubs/web/web.vbproj" -v q -nologo >/dev/null
 dotnet build "$root/$proj" -v q -nologo >/dev/null
+if [ "$exe" = test.exe ]; then bash "$root/scripts/mariadb.sh"; fi
 port=${WEB_PORT:-8118}
 mono "$root/stubs/web/bin/Debug/web.exe" --port "$port" --corpus "$root/stubs/web/corpus" --static "${WEB_STATIC:-$root/stubs/web/static}" &
 web=$!

@@ -1,5 +1,7 @@
 ' Stand-in for MySQLDriverCS (the MySQL driver 011_test was written against; no registry serves it).
 ' Only the members 011 calls, handed on to MySqlConnector (NuGet) and a real MySQL/MariaDB server.
+' The connection always talks utf8mb4 (the server converts to each column's charset), so a "SET NAMES ..." that the
+' program sends for the old driver's byte encoding is kept by the driver and not passed on.
 Namespace MySQLDriverCS
 
     ''' <summary>Builds a connection string from host, database, user, password and port.</summary>
@@ -76,6 +78,7 @@ Namespace MySQLDriverCS
         End Property
 
         Public Function ExecuteNonQuery() As Integer
+            If Text.RegularExpressions.Regex.IsMatch(cmd.CommandText, "^\s*set\s+names\b", Text.RegularExpressions.RegexOptions.IgnoreCase) Then Return 0
             Return cmd.ExecuteNonQuery()
         End Function
 
