@@ -19,6 +19,7 @@ Module BaseFun
     Public SoftUrl As String
     Public SoftInfo As String
     Public SoftVer As String
+    Public SqlServer As String
     Public regdate As String
     Public regqq As String
     Public expdate As String
@@ -40,8 +41,8 @@ Module BaseFun
     Sub GetConnected()
         Dim varstr, encodingstr As String
         Dim DbArray() As String
-        DbArray = Split(Application.StartupPath, "\")
-        Dim webroot As String = Replace(Application.StartupPath, "\" & DbArray(UBound(DbArray)), "")
+        DbArray = Split(Application.StartupPath, IO.Path.DirectorySeparatorChar)
+        Dim webroot As String = Replace(Application.StartupPath, IO.Path.DirectorySeparatorChar & DbArray(UBound(DbArray)), "")
         If System.IO.File.Exists(webroot & "\db.db") Then
             encodingstr = "Provider = Microsoft.Jet.OLEDB.4.0; Data Source =" & webroot & "\db.db"
             myConn = New OleDbConnection(encodingstr)
@@ -59,6 +60,7 @@ Module BaseFun
         SoftName = System.Configuration.ConfigurationManager.AppSettings("SoftName")
         SoftUrl = System.Configuration.ConfigurationManager.AppSettings("SoftUrl")
         SoftVer = System.Configuration.ConfigurationManager.AppSettings("SoftVer")
+        SqlServer = System.Configuration.ConfigurationManager.AppSettings("SqlServer")
         If SoftUrl Is Nothing Or SoftUrl = "" Then
             SoftUrl = "http://www.vendor.example/"
         End If
@@ -568,7 +570,7 @@ label:
         str1 = "" '接收到的字符串
         str2 = m '请求的字符串
         Dim myConnection As SqlConnection
-        Dim strConnection As String = "Server=203.0.113.10;" & "User ID=YOUR_DB_USER;" & "Password=YOUR_DB_PASSWORD;" & "Database=seores"
+        Dim strConnection As String = "Server=" & SqlServer & ";" & "User ID=YOUR_DB_USER;" & "Password=YOUR_DB_PASSWORD;" & "Database=seores"
         myConnection = New SqlConnection(strConnection)
         myConnection.Open()
 

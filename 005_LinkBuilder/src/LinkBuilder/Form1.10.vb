@@ -96,7 +96,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub GetData25(ByVal s As Integer)
         Dim objCSeo As New CSeo
-        Dim strConnectionString As String = "Server=203.0.113.10;User ID=seo;Password=YOUR_PASSWORD;Database=links"
+        Dim strConnectionString As String = "Server=" & SqlServer & ";User ID=seo;Password=YOUR_PASSWORD;Database=links"
         Dim SqlConnection As New SqlConnection(strConnectionString)
         Try
             SqlConnection.Open()
@@ -153,7 +153,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub GetData26(ByVal s As Integer)
         Dim objCSeo As New CSeo
-        Dim strConnectionString As String = "Server=203.0.113.10;User ID=seo;Password=YOUR_PASSWORD;Database=links"
+        Dim strConnectionString As String = "Server=" & SqlServer & ";User ID=seo;Password=YOUR_PASSWORD;Database=links"
         Dim SqlConnection As New SqlConnection(strConnectionString)
         Try
             SqlConnection.Open()
@@ -200,7 +200,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub GetData27(ByVal s As Integer)
         Dim objCSeo As New CSeo
-        Dim strConnectionString As String = "Server=203.0.113.10;User ID=seo;Password=YOUR_PASSWORD;Database=links"
+        Dim strConnectionString As String = "Server=" & SqlServer & ";User ID=seo;Password=YOUR_PASSWORD;Database=links"
         Dim SqlConnection As New SqlConnection(strConnectionString)
         Try
             SqlConnection.Open()
@@ -247,7 +247,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub GetData28(ByVal s As Integer)
         Dim objCSeo As New CSeo
-        Dim strConnectionString As String = "Server=203.0.113.10;User ID=seo;Password=YOUR_PASSWORD;Database=links"
+        Dim strConnectionString As String = "Server=" & SqlServer & ";User ID=seo;Password=YOUR_PASSWORD;Database=links"
         Dim SqlConnection As New SqlConnection(strConnectionString)
         Try
             SqlConnection.Open()
@@ -294,7 +294,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub GetData29(ByVal s As Integer)
         Dim objCSeo As New CSeo
-        Dim strConnectionString As String = "Server=203.0.113.10;User ID=seo;Password=YOUR_PASSWORD;Database=links"
+        Dim strConnectionString As String = "Server=" & SqlServer & ";User ID=seo;Password=YOUR_PASSWORD;Database=links"
         Dim SqlConnection As New SqlConnection(strConnectionString)
         Try
             SqlConnection.Open()
@@ -341,7 +341,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub GetData30(ByVal s As Integer)
         Dim objCSeo As New CSeo
-        Dim strConnectionString As String = "Server=203.0.113.10;User ID=seo;Password=YOUR_PASSWORD;Database=links"
+        Dim strConnectionString As String = "Server=" & SqlServer & ";User ID=seo;Password=YOUR_PASSWORD;Database=links"
         Dim SqlConnection As New SqlConnection(strConnectionString)
         Try
             SqlConnection.Open()
@@ -389,7 +389,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub GetData31(ByVal s As Integer)
         Dim objCSeo As New CSeo
-        Dim strConnectionString As String = "Server=203.0.113.10;User ID=seo;Password=YOUR_PASSWORD;Database=links"
+        Dim strConnectionString As String = "Server=" & SqlServer & ";User ID=seo;Password=YOUR_PASSWORD;Database=links"
         Dim SqlConnection As New SqlConnection(strConnectionString)
         Try
             SqlConnection.Open()
@@ -436,7 +436,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub GetData32(ByVal s As Integer)
         Dim objCSeo As New CSeo
-        Dim strConnectionString As String = "Server=203.0.113.10;User ID=seo;Password=YOUR_PASSWORD;Database=links"
+        Dim strConnectionString As String = "Server=" & SqlServer & ";User ID=seo;Password=YOUR_PASSWORD;Database=links"
         Dim SqlConnection As New SqlConnection(strConnectionString)
         Try
             SqlConnection.Open()

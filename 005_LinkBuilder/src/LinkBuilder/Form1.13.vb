@@ -292,7 +292,7 @@ Partial Public Class Form1
         Dim command As New SqlClient.SqlCommand
         Dim conn As SqlClient.SqlConnection
         Dim sql As String
-        Dim cin As String = "Server=203.0.113.10;User ID=YOUR_USER;Password=YOUR_PASSWORD;Database=linkresdb"
+        Dim cin As String = "Server=" & SqlServer & ";User ID=YOUR_USER;Password=YOUR_PASSWORD;Database=linkresdb"
         Dim dr As SqlClient.SqlDataReader
         ' Disabled during the fetch because DoEvents below lets further clicks through.
         Button19.Enabled = False

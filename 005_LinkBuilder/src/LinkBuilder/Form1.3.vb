@@ -180,7 +180,6 @@ Partial Public Class Form1
         ' Any failure below, such as no database, a combo index out of range or no network, is
         ' skipped and loading carries on.
         On Error Resume Next
-        TabControl1.Location = New System.Drawing.Point(2, 26)
         TabControl1.SelectedIndex = 0
         GetConnected()
 
