@@ -74,13 +74,13 @@ Module BaseFun
         On Error Resume Next
         SoftInfo = "是目前网络上功能最强的长尾关键词分析工具。支持常规挖掘、批量挖掘、手工挖掘、多线程挖掘、云挖掘等多种长尾词挖掘方式，瞬间可挖掘成千上外的相关关键词，同时可显示关键词的百度指数、搜索量等。此外软件还提供强大的关键词辅助分析功能：关键词对比分析、关键词排名查询、关键词竞争度分析、百度热门关键词等。"
 
-        SoftKey = Configuration.ConfigurationManager.AppSettings("SoftKey")
-        SoftName = Configuration.ConfigurationManager.AppSettings("SoftName")
-        SoftUrl = Configuration.ConfigurationManager.AppSettings("SoftUrl")
-        SoftVer = Configuration.ConfigurationManager.AppSettings("SoftVer")
-        IntroUrl = Configuration.ConfigurationManager.AppSettings("IntroUrl") '介绍页面链接：用于在线帮助。加载用户密码
-        BuyUrl = Configuration.ConfigurationManager.AppSettings("BuyUrl") '购买页面链接
-        Softqq = Configuration.ConfigurationManager.AppSettings("Softqq") '客服qq
+        SoftKey = Global.System.Configuration.ConfigurationManager.AppSettings("SoftKey")
+        SoftName = Global.System.Configuration.ConfigurationManager.AppSettings("SoftName")
+        SoftUrl = Global.System.Configuration.ConfigurationManager.AppSettings("SoftUrl")
+        SoftVer = Global.System.Configuration.ConfigurationManager.AppSettings("SoftVer")
+        IntroUrl = Global.System.Configuration.ConfigurationManager.AppSettings("IntroUrl") '介绍页面链接：用于在线帮助。加载用户密码
+        BuyUrl = Global.System.Configuration.ConfigurationManager.AppSettings("BuyUrl") '购买页面链接
+        Softqq = Global.System.Configuration.ConfigurationManager.AppSettings("Softqq") '客服qq
 
         If SoftUrl Is Nothing Or SoftUrl = "" Then SoftUrl = "http://www.softvendor.example"
         If IntroUrl = "" Then IntroUrl = SoftUrl

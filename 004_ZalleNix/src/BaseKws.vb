@@ -242,9 +242,8 @@ Module BaseKws
             ' DateDiff parses the stored text back as a date; a value of 0 means the record was
             ' already written today.
             If DateDiff("d", myReader.Item("adddate"), Date.Today) <> 0 Then
-                ' This path writes daynum and monthnum, and always takes parentkeys from TextBox1,
-                ' whatever n is.
-                setsql = "update keywords set parentkeys = ?,daynum = ?,monthnum = ?,baidunum = ?,adddate = ? where keys = ?"
+                ' This path always takes parentkeys from TextBox1, whatever n is.
+                setsql = "update keywords set parentkeys = ?,dayrank = ?,monthrank = ?,baidunum = ?,adddate = ? where keys = ?"
                 myReader.Close()
                 myCmd.CommandText = setsql
                 myCmd.Parameters.Clear()
@@ -358,7 +357,7 @@ Module BaseKws
         If n < 2 Then
             MainForm.statuspg.Value = 1
             MainForm.status4.Text = "1/" & lstview.Items.Count
-            lstview.Items(MainForm.status4.Text.Split("/")(0) - 1).ForeColor = Color.Red
+            lstview.Items(CInt(MainForm.status4.Text.Split("/")(0)) - 1).ForeColor = Color.Red
         Else
             MainForm.status4.Text = MainForm.status4.Text.Split("/")(0) & "/" & lstview.Items.Count
         End If
@@ -379,7 +378,7 @@ Module BaseKws
         For i = 0 To lstview.Items.Count - 1
             lstview.Items(i).ForeColor = Color.Black
         Next
-        lstview.Items(MainForm.status4.Text.Split("/")(0) - 1).ForeColor = Color.Red
+        lstview.Items(CInt(MainForm.status4.Text.Split("/")(0)) - 1).ForeColor = Color.Red
     End Sub
     '取未完成关键词
     Public Function GetKws() As String

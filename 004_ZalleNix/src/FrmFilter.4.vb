@@ -8,7 +8,7 @@ Namespace ZalleNix
 Partial Public Class FrmFilter
     Inherits System.Windows.Forms.Form
 
-    Dim obj As ListViewItemComparer
+    Dim obj As New ListViewItemComparer
     Dim lastlistview As String ''最后右键点击到listview
 
     Friend WithEvents ContextMenuStrip3 As System.Windows.Forms.ContextMenuStrip
@@ -344,9 +344,9 @@ Partial Public Class FrmFilter
         ' as a number.
         Select Case e.Column
             Case 0
-                obj.Type = ListViewItemComparer.ComparedType.str
+                obj.Type = ListViewItemComparer.ComparedType.IsString
             Case Else
-                obj.Type = ListViewItemComparer.ComparedType.int
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
         End Select
         obj.Column = e.Column
 
@@ -540,9 +540,9 @@ Partial Public Class FrmFilter
 
         Select Case e.Column
             Case 0
-                obj.Type = ListViewItemComparer.ComparedType.str
+                obj.Type = ListViewItemComparer.ComparedType.IsString
             Case Else
-                obj.Type = ListViewItemComparer.ComparedType.int
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
         End Select
         obj.Column = e.Column
 
@@ -564,9 +564,9 @@ Partial Public Class FrmFilter
 
         Select Case e.Column
             Case 0
-                obj.Type = ListViewItemComparer.ComparedType.str
+                obj.Type = ListViewItemComparer.ComparedType.IsString
             Case Else
-                obj.Type = ListViewItemComparer.ComparedType.int
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
         End Select
         obj.Column = e.Column
 
@@ -588,9 +588,9 @@ Partial Public Class FrmFilter
 
         Select Case e.Column
             Case 0
-                obj.Type = ListViewItemComparer.ComparedType.str
+                obj.Type = ListViewItemComparer.ComparedType.IsString
             Case Else
-                obj.Type = ListViewItemComparer.ComparedType.int
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
         End Select
         obj.Column = e.Column
 
@@ -615,9 +615,9 @@ Partial Public Class FrmFilter
         ' the rest as numbers.
         Select Case e.Column
             Case 0, 1
-                obj.Type = ListViewItemComparer.ComparedType.str
+                obj.Type = ListViewItemComparer.ComparedType.IsString
             Case Else
-                obj.Type = ListViewItemComparer.ComparedType.int
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
         End Select
 
         obj.Column = e.Column

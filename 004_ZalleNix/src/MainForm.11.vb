@@ -19,14 +19,14 @@ Partial Public Class MainForm
     ''' <summary>
     ''' Keywords in discovery order; the checker threads walk this list by index.
     ''' </summary>
-    Private list As List(Of String)
-    Private listkws As Dictionary(Of String, String)
+    Private list As New List(Of String)
+    Private listkws As New Dictionary(Of String, String)
     ''' <summary>
     ''' Per-keyword check state: "" means not yet checked, "wait" means a checker has claimed it,
     ''' "ok" means its info has been shown.
     ''' </summary>
-    Private listkwsinfo As Dictionary(Of String, String)
-    Private listkwsinfo1 As Dictionary(Of String, String)
+    Private listkwsinfo As New Dictionary(Of String, String)
+    Private listkwsinfo1 As New Dictionary(Of String, String)
     Private lastkws As String
     Private t1, t2, t3, t4, t5, t6, t7, t8, t9, t10 As Thread
     ''' <summary>
@@ -103,10 +103,6 @@ Partial Public Class MainForm
         Dim lpDirectory As String = ""
         ShellExecute(hwnd, lpOperation, lpFile, lpParameters, lpDirectory, 1)
     End Sub
-    ''' <summary>
-    ''' ANSI entry point of the shell API; a show command of 1 opens the target in a normal window.
-    ''' </summary>
-    Private Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwngnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
     Private Sub 升级正式版ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 升级正式版ToolStripMenuItem.Click
         ' A non-empty SoftKey selects BaseFun.BuyUrl; otherwise the fixed purchase page is opened.
         If BaseFun.SoftKey <> "" Then
@@ -127,7 +123,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub Button46_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button46.Click
+    Private Sub Button46_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
     Private Sub TreeView1_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
@@ -424,7 +420,7 @@ h1:
                                 myCmd.Parameters.AddWithValue("monthrank", monthint & "")
                                 myCmd.Parameters.AddWithValue("baidunum", baidunum & "")
                             Else
-                                sql = "update keywords set  daynum = ?,monthnum = ?,baidunum = ?,adddate = '" & Replace(Date.Today, "/", "-") & "' where keys = ?"
+                                sql = "update keywords set  dayrank = ?,monthrank = ?,baidunum = ?,adddate = '" & Replace(Date.Today, "/", "-") & "' where keys = ?"
                                 myCmd.Parameters.Clear()
                                 myCmd.Parameters.AddWithValue("daynum", daynum & "")
                                 myCmd.Parameters.AddWithValue("monthnum", monthint & "")

@@ -13,7 +13,7 @@ Partial Public Class MainForm
 
     Dim NowKwsOk As Boolean
 
-    Dim listcheckall As List(Of String)
+    Dim listcheckall As New List(Of String)
 
 
     ''' <summary>

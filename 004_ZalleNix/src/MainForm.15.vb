@@ -253,7 +253,7 @@ Start:
     ''' closes CheckConn and restarts at retry, which reopens it and begins again from the first
     ''' term.
     ''' </summary>
-    Private Sub CheckIndex(ByVal s As String)
+    Private Sub CheckIndex(ByVal s As Object)
         On Error Resume Next
 retry:
         If Not BaseFun.CheckConn Is Nothing Then

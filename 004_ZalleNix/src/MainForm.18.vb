@@ -179,7 +179,7 @@ Partial Public Class MainForm
         obj.Column = e.Column
         ' Each click on a column flips between the two orders.
         If obj.Sorting = SortOrder.Ascending Then
-            obj.Sorting = SortOrder.None '降序
+            obj.Sorting = System.Windows.Forms.SortOrder.None '降序
         Else
             obj.Sorting = SortOrder.Ascending
         End If

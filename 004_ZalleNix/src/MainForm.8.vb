@@ -14,7 +14,7 @@ Partial Public Class MainForm
     Friend WithEvents ListView22 As System.Windows.Forms.ListView
     Friend WithEvents ListView23 As System.Windows.Forms.ListView
 
-    Dim obj As ListViewItemComparer
+    Dim obj As New ListViewItemComparer
     Dim lastexport, lastlistview As String
     Private Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwngnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
     Dim tgoogle As Threading.Thread
@@ -316,11 +316,11 @@ jumps:
         Select Case e.Column
             ' Columns 0 and 1 compare as text, column 6 as a date, and all others as integers.
             Case 0, 1
-                obj.Type = ListViewItemComparer.ComparedType.[CString]
+                obj.Type = ListViewItemComparer.ComparedType.IsString
             Case 6
-                obj.Type = ListViewItemComparer.ComparedType.DateTime
+                obj.Type = ListViewItemComparer.ComparedType.IsDate
             Case Else
-                obj.Type = ListViewItemComparer.ComparedType.Int
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
         End Select
         obj.Column = e.Column
         ' Each click switches between Ascending and None.

@@ -396,7 +396,7 @@ Partial Public Class MainForm
             ' Only columns 0 and 1 set a type. Other columns keep whatever type the comparer held
             ' before.
             Case 0, 1
-                obj.Type = ListViewItemComparer.ComparedType.Int
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
         End Select
         Me.obj.Column = e.Column
         ' Clicks alternate between Ascending and None.

@@ -9,19 +9,14 @@ Namespace ZalleNix
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' The ANSI entry point is used, so every string passed in is converted with the system code
-    ''' page before the call. The last argument 1 is the normal-window show command.
-    ''' </summary>
-    Private Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwngnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
     Private d1 As Boolean
     Private d2 As Boolean
     Private d3 As Boolean
     Private laststate As String
-    Private listcheck As List(Of String)
-    Private listcheckkws As Dictionary(Of String, String)
-    Private listcheckinfo As Dictionary(Of String, String)
-    Private listcheckallkws As Dictionary(Of String, String)
+    Private listcheck As New List(Of String)
+    Private listcheckkws As New Dictionary(Of String, String)
+    Private listcheckinfo As New Dictionary(Of String, String)
+    Private listcheckallkws As New Dictionary(Of String, String)
     Private ischeckinfo As Boolean
     Private exportsavepath As String
     Private exporttype As String
@@ -101,8 +96,6 @@ Partial Public Class MainForm
         If list.Count > mlok And mlok > 0 Then
             '快速加载采集词库信息
             If s1 = False Then
-                ' SpiderCheckKwsInfo takes no parameter. VB's relaxed delegate conversion drops
-                ' the tcheckkws argument.
                 scheck1 = New Thread(New ParameterizedThreadStart(AddressOf SpiderCheckKwsInfo))
                 scheck1.Start(tcheckkws)
                 s1 = True
@@ -596,7 +589,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub SpiderCheckKwsInfo()
+    Private Sub SpiderCheckKwsInfo(ByVal k As Object)
 
         On Error Resume Next
 
