@@ -68,6 +68,7 @@ Module BaseFun
         Dim strConnection As String
         strConnection = "Provider = Microsoft.Jet.OLEDB.4.0; Data Source =" & Application.StartupPath & "\db.db"
         myConn = New OleDbConnection(strConnection)
+        dbconn = myConn
     End Sub
 
     Public Sub InitSoft()

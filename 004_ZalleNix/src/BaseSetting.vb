@@ -16,11 +16,17 @@ Namespace ZalleNix
 
         Private Sub InitializeComponent()
             Me.TabControl1 = New System.Windows.Forms.TabControl
+            Me.TabControl1.Name = "TabControl1"
             Me.TabPage1 = New System.Windows.Forms.TabPage
+            Me.TabPage1.Name = "TabPage1"
             Me.TabPage2 = New System.Windows.Forms.TabPage
+            Me.TabPage2.Name = "TabPage2"
             Me.TabPage3 = New System.Windows.Forms.TabPage
+            Me.TabPage3.Name = "TabPage3"
             Me.CheckBox4 = New System.Windows.Forms.CheckBox
+            Me.CheckBox4.Name = "CheckBox4"
             Me.Button1 = New System.Windows.Forms.Button
+            Me.Button1.Name = "Button1"
             Me.SuspendLayout()
             Me.TabPage1.Text = "常规设置"
             Me.TabPage2.Text = "网络设置"

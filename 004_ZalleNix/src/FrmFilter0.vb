@@ -18,12 +18,19 @@ Namespace ZalleNix
 
         Private Sub InitializeComponent()
             Me.CheckBox1 = New System.Windows.Forms.CheckBox
+            Me.CheckBox1.Name = "CheckBox1"
             Me.CheckBox2 = New System.Windows.Forms.CheckBox
+            Me.CheckBox2.Name = "CheckBox2"
             Me.TextBox1 = New System.Windows.Forms.TextBox
+            Me.TextBox1.Name = "TextBox1"
             Me.TextBox2 = New System.Windows.Forms.TextBox
+            Me.TextBox2.Name = "TextBox2"
             Me.ComboBox1 = New System.Windows.Forms.ComboBox
+            Me.ComboBox1.Name = "ComboBox1"
             Me.ComboBox2 = New System.Windows.Forms.ComboBox
+            Me.ComboBox2.Name = "ComboBox2"
             Me.Button1 = New System.Windows.Forms.Button
+            Me.Button1.Name = "Button1"
             Me.SuspendLayout()
             Me.CheckBox1.Location = New System.Drawing.Point(12, 12)
             Me.CheckBox1.Size = New System.Drawing.Size(150, 20)
@@ -92,6 +99,7 @@ Namespace ZalleNix
         Public Sub New()
             MyBase.New()
             Me.pkws = New System.Windows.Forms.Label
+            Me.pkws.Name = "pkws"
             Me.pkws.Location = New System.Drawing.Point(12, 265)
             Me.pkws.Size = New System.Drawing.Size(185, 18)
             Me.Controls.Add(Me.pkws)

@@ -23,16 +23,27 @@ Namespace ZalleNix
         Private Sub InitializeComponent()
             Dim captions() As String = {"首页结果总数：", "推广链接：", "左侧推广：", "自然排名结果：", "PR≥4的网站：", "三天内快照：", "首页为域名的：", "竞争度：", "优化难度："}
             Me.lblkey = New System.Windows.Forms.Label
+            Me.lblkey.Name = "lblkey"
             Me.lblnum = New System.Windows.Forms.Label
+            Me.lblnum.Name = "lblnum"
             Me.lblad = New System.Windows.Forms.Label
+            Me.lblad.Name = "lblad"
             Me.lblld = New System.Windows.Forms.Label
+            Me.lblld.Name = "lblld"
             Me.lblcg = New System.Windows.Forms.Label
+            Me.lblcg.Name = "lblcg"
             Me.lblpr = New System.Windows.Forms.Label
+            Me.lblpr.Name = "lblpr"
             Me.lblkz = New System.Windows.Forms.Label
+            Me.lblkz.Name = "lblkz"
             Me.lbldm = New System.Windows.Forms.Label
+            Me.lbldm.Name = "lbldm"
             Me.lbljzd = New System.Windows.Forms.Label
+            Me.lbljzd.Name = "lbljzd"
             Me.lblnandu = New System.Windows.Forms.Label
+            Me.lblnandu.Name = "lblnandu"
             Me.Button1 = New System.Windows.Forms.Button
+            Me.Button1.Name = "Button1"
             Me.SuspendLayout()
             Me.lblkey.Location = New System.Drawing.Point(12, 12)
             Me.lblkey.Size = New System.Drawing.Size(300, 18)
