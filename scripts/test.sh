@@ -7,7 +7,8 @@ dotnet build Tools.sln
 log=$(mktemp)
 status=0
 if [ -n "${DISPLAY:-}" ]; then run=(); else run=(xvfb-run -a); fi
-"${run[@]}" dotnet test Tools.sln --no-build 2>&1 | tee "$log" || status=$?
+# One test project at a time: the programs under test keep db.db in the test runner's folder, which all of them share.
+"${run[@]}" dotnet test Tools.sln --no-build -m:1 2>&1 | tee "$log" || status=$?
 passed=$(grep -oE 'Passed: +[0-9]+' "$log" | awk '{s+=$2} END {print s+0}')
 failed=$(grep -oE 'Failed: +[0-9]+' "$log" | awk '{s+=$2} END {print s+0}')
 echo "$passed passed, $failed failed"

@@ -50,8 +50,11 @@ Public Class StartTests
         Dim root = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
         Dim web = Global.web.Server.Start(0, Path.Combine(root, "stubs", "web", "corpus"), Path.Combine(root, "stubs", "web", "static"))
         WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", web.Port)
-        ' The program's folder is the test runner's: the schema is put beside it, and db.db is made afresh.
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "db.db.sql"), Path.Combine(Application.StartupPath, "db.db.sql"), True)
+        ' The program's folder is the test runner's, which other programs' tests use too: the schema is put
+        ' beside it for this test only, and db.db is made afresh.
+        Dim schema = Path.Combine(Application.StartupPath, "db.db.sql")
+        Dim before As Byte() = If(File.Exists(schema), File.ReadAllBytes(schema), Nothing)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "db.db.sql"), schema, True)
         File.Delete(Path.Combine(Application.StartupPath, "db.db"))
         AddKeywords(Application.StartupPath & "\db.db", "seo", "long tail keyword")
         Registry.CurrentUser.DeleteSubKeyTree("Software\BaiduKeywordsHelper", False)
@@ -98,6 +101,9 @@ Public Class StartTests
             closer.Stop()
             f.Dispose()
             web.Stop()
+            CType(BaseFun("myConn"), Object).Close()
+            File.Delete(Path.Combine(Application.StartupPath, "db.db"))
+            If before Is Nothing Then File.Delete(schema) Else File.WriteAllBytes(schema, before)
         End Try
     End Sub
 
