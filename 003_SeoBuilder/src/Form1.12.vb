@@ -556,22 +556,22 @@ Partial Public Class Form1
         ' from whichever list was sorted last.
         ListView19.ListViewItemSorter = obj
         ' The comparison type is chosen by header text. Renaming a header drops that column back
-        ' to sNormal.
+        ' to IsString.
         Select Case ListView19.Columns(e.Column).Text
             Case "查询网站"
-                obj.Type = ListViewItemComparer.ComparedType.sSrom
+                obj.Type = ListViewItemComparer.ComparedType.IsString
             Case "百度快照"
-                obj.Type = ListViewItemComparer.ComparedType.iSrom
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
             Case "雅虎快照"
-                obj.Type = ListViewItemComparer.ComparedType.iSrom
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
             Case "搜狗快照"
-                obj.Type = ListViewItemComparer.ComparedType.iSrom
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
             Case "搜搜快照"
-                obj.Type = ListViewItemComparer.ComparedType.iSrom
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
             Case "有道快照"
-                obj.Type = ListViewItemComparer.ComparedType.iSrom
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
             Case Else
-                obj.Type = ListViewItemComparer.ComparedType.sNormal
+                obj.Type = ListViewItemComparer.ComparedType.IsString
         End Select
         obj.Column = e.Column
         ' Clicks alternate between Ascending and None. There is no descending step.
@@ -592,12 +592,12 @@ Partial Public Class Form1
         End If
         ListView20.ListViewItemSorter = obj
         ' The type is chosen by column index, so reordering columns changes which one is compared
-        ' as iSrom.
+        ' as IsNumeric.
         Select Case e.Column
             Case 0, 3
-                obj.Type = ListViewItemComparer.ComparedType.iSrom
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
             Case Else
-                obj.Type = ListViewItemComparer.ComparedType.sNormal
+                obj.Type = ListViewItemComparer.ComparedType.IsString
         End Select
         obj.Column = e.Column
         If obj.Sorting = SortOrder.Ascending Then
@@ -616,14 +616,14 @@ Partial Public Class Form1
             Exit Sub
         End If
         ListView21.ListViewItemSorter = obj
-        ' Column 0 uses sSrom, column 4 uses iSrom, and the rest use sNormal.
+        ' Column 0 uses IsString, column 4 uses IsNumeric, and the rest use IsString.
         Select Case e.Column
             Case 0
-                obj.Type = ListViewItemComparer.ComparedType.sSrom
+                obj.Type = ListViewItemComparer.ComparedType.IsString
             Case 4
-                obj.Type = ListViewItemComparer.ComparedType.iSrom
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
             Case Else
-                obj.Type = ListViewItemComparer.ComparedType.sNormal
+                obj.Type = ListViewItemComparer.ComparedType.IsString
         End Select
         obj.Column = e.Column
         If obj.Sorting = SortOrder.Ascending Then
@@ -642,14 +642,14 @@ Partial Public Class Form1
             Exit Sub
         End If
         ListView1.ListViewItemSorter = obj
-        ' Column 0 uses sSrom, columns 4 and 7 use iSrom, and the rest use sNormal.
+        ' Column 0 uses IsString, columns 4 and 7 use IsNumeric, and the rest use IsString.
         Select Case e.Column
             Case 0
-                obj.Type = ListViewItemComparer.ComparedType.sSrom
+                obj.Type = ListViewItemComparer.ComparedType.IsString
             Case 4, 7
-                obj.Type = ListViewItemComparer.ComparedType.iSrom
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
             Case Else
-                obj.Type = ListViewItemComparer.ComparedType.sNormal
+                obj.Type = ListViewItemComparer.ComparedType.IsString
         End Select
         obj.Column = e.Column
         If obj.Sorting = SortOrder.Ascending Then

@@ -352,11 +352,11 @@ RS:
         ' Column 3 is compared as a number and column 5 as a date; the others compare as text.
         Select Case e.Column
             Case 3
-                obj.Type = ListViewItemComparer.ComparedType.Int
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
             Case 5
-                obj.Type = ListViewItemComparer.ComparedType.Date
+                obj.Type = ListViewItemComparer.ComparedType.IsDate
             Case Else
-                obj.Type = ListViewItemComparer.ComparedType.String
+                obj.Type = ListViewItemComparer.ComparedType.IsString
         End Select
         obj.Column = e.Column
         ' Repeated clicks alternate between ascending and unsorted; there is no descending order.
@@ -373,11 +373,11 @@ RS:
         ListView28.ListViewItemSorter = obj
         Select Case e.Column
             Case 3
-                obj.Type = ListViewItemComparer.ComparedType.Int
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
             Case 5
-                obj.Type = ListViewItemComparer.ComparedType.Date
+                obj.Type = ListViewItemComparer.ComparedType.IsDate
             Case Else
-                obj.Type = ListViewItemComparer.ComparedType.String
+                obj.Type = ListViewItemComparer.ComparedType.IsString
         End Select
         obj.Column = e.Column
         If obj.Sorting = SortOrder.Ascending Then

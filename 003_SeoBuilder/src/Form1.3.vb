@@ -431,7 +431,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Panel13_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Panel13_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel13.Resize
         On Error Resume Next
         ListView21.Width = Panel13.Width - 6
         ListView21.Height = Panel13.Height - 40
@@ -441,7 +441,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub GroupBox35_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox35_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox35.Resize
         On Error Resume Next
 
         ListView25.Width = GroupBox35.Width - 12

@@ -243,7 +243,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub TabPage30_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TabPage30_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabPage30.Resize
         On Error Resume Next
 
         ' With a tab height of 500, the list gets a height of 430 and the buttons go to top 470.

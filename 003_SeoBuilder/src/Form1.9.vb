@@ -44,7 +44,6 @@ Partial Public Class Form1
             gjok1 = True
         End If
     End Sub
-    Delegate Sub SetTextDelegate3(ByVal v0 As String, ByVal v1 As String, ByVal v2 As String, ByVal v3 As String, ByVal v4 As String, ByVal v5 As String, ByVal v6 As String, ByVal v7 As String, ByVal v8 As String, ByVal v9 As String, ByVal v10 As String, ByVal v11 As String, ByVal v12 As String)
 
     Private Sub SetBaseTj3(ByVal v0 As String, ByVal v1 As String, ByVal v2 As String, ByVal v3 As String, ByVal v4 As String, ByVal v5 As String, ByVal v6 As String, ByVal v7 As String, ByVal v8 As String, ByVal v9 As String, ByVal v10 As String, ByVal v11 As String, ByVal v12 As String)
         On Error Resume Next
@@ -87,7 +86,6 @@ Partial Public Class Form1
 
         End If
     End Sub
-    Delegate Sub SetTextDelegate2(ByVal v0 As String, ByVal v1 As String, ByVal v2 As String, ByVal v3 As String)
 
     '' ''添加基本数据信息进表格
     Private Sub SetBaseTj2(ByVal v0 As String, ByVal v1 As String, ByVal v2 As String, ByVal v3 As String)
@@ -106,8 +104,6 @@ Partial Public Class Form1
             ListView16.Items(3).SubItems.Add(v3)
         End If
     End Sub
-    Delegate Sub SetTextDelegate1(ByVal v0 As String, ByVal v1 As String, ByVal v2 As String)
-    Delegate Sub SetTextDelegate0(ByVal v0 As String, ByVal v1 As String, ByVal v2 As String, ByVal v3 As String, ByVal v4 As String, ByVal v5 As String)
 
     '' ''添加基本数据信息进表格
     Private Sub SetBaseTj1(ByVal v0 As String, ByVal v1 As String, ByVal v2 As Dictionary(Of String, String), ByVal v3 As String, ByVal v4 As String, ByVal v5 As String)
@@ -146,6 +142,10 @@ Partial Public Class Form1
             ListView7.Items(2).SubItems.Add(getsize(v5))
             ListView7.Items(2).SubItems.Add("<=200")
         End If
+    End Sub
+    ' Started by SetAdvTj4 with the checked site once list2 holds the same-IP sites.
+    Private Sub f(ByVal chkurl As Object)
+        BackgroundProcessCheck8(chkurl)
     End Sub
     Private Sub BackgroundProcessCheck8(ByVal chkurl As String)
         Dim s As New CSeo, ss1, ss2, ss3 As String

@@ -13,6 +13,12 @@ Partial Public Class Form1
     Dim list2 As New List(Of String)
     Dim listkey As New List(Of String)
     Dim listchkkws As New List(Of String)
+    Dim alltags As String
+    Dim checkkeypos As Integer
+    Dim iskwscheck As Boolean
+    Dim seook1 As Boolean
+    Dim t6, t7, t8, t9, t10 As System.Threading.Thread
+    Dim tCheckKeyrRank As System.Threading.Thread
 
     Public Sub New()
         InitializeComponent()
