@@ -568,10 +568,10 @@ Partial Class Form1
         Me.TabControl1.Controls.Add(Me.TabPage2)
         Me.TabControl1.Controls.Add(Me.TabPage3)
         Me.TabControl1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.TabControl1.Location = New System.Drawing.Point(0, 50)
+        Me.TabControl1.Location = New System.Drawing.Point(0, 49)
         Me.TabControl1.Name = "TabControl1"
         Me.TabControl1.SelectedIndex = 0
-        Me.TabControl1.Size = New System.Drawing.Size(1000, 608)
+        Me.TabControl1.Size = New System.Drawing.Size(1000, 609)
         Me.TabControl1.TabIndex = 0
         '
         'TabPage1
@@ -579,8 +579,10 @@ Partial Class Form1
         Me.TabPage1.Controls.Add(Me.GroupBox12)
         Me.TabPage1.Controls.Add(Me.GroupBox2)
         Me.TabPage1.Controls.Add(Me.WebBrowser1)
+        Me.TabPage1.Location = New System.Drawing.Point(4, 22)
         Me.TabPage1.Name = "TabPage1"
         Me.TabPage1.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage1.Size = New System.Drawing.Size(992, 583)
         Me.TabPage1.TabIndex = 0
         Me.TabPage1.Text = "软件桌面"
         '
@@ -592,7 +594,7 @@ Partial Class Form1
         Me.GroupBox12.Controls.Add(Me.lblver)
         Me.GroupBox12.Controls.Add(Me.Label3)
         Me.GroupBox12.Controls.Add(Me.lblexp)
-        Me.GroupBox12.Location = New System.Drawing.Point(762, 3)
+        Me.GroupBox12.Location = New System.Drawing.Point(772, 3)
         Me.GroupBox12.Name = "GroupBox12"
         Me.GroupBox12.Size = New System.Drawing.Size(210, 110)
         Me.GroupBox12.TabIndex = 0
@@ -646,7 +648,7 @@ Partial Class Form1
         '
         Me.GroupBox2.Controls.Add(Me.WebBrowser4)
         Me.GroupBox2.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.GroupBox2.Location = New System.Drawing.Point(762, 120)
+        Me.GroupBox2.Location = New System.Drawing.Point(772, 120)
         Me.GroupBox2.Name = "GroupBox2"
         Me.GroupBox2.Size = New System.Drawing.Size(210, 150)
         Me.GroupBox2.TabIndex = 1
@@ -665,7 +667,7 @@ Partial Class Form1
         Me.WebBrowser1.Location = New System.Drawing.Point(3, 3)
         Me.WebBrowser1.MinimumSize = New System.Drawing.Size(20, 20)
         Me.WebBrowser1.Name = "WebBrowser1"
-        Me.WebBrowser1.Size = New System.Drawing.Size(750, 550)
+        Me.WebBrowser1.Size = New System.Drawing.Size(750, 577)
         Me.WebBrowser1.TabIndex = 2
         '
         'TabPage21
@@ -673,8 +675,10 @@ Partial Class Form1
         Me.TabPage21.Controls.Add(Me.TabControl8)
         Me.TabPage21.Controls.Add(Me.Splitter4)
         Me.TabPage21.Controls.Add(Me.Panel10)
+        Me.TabPage21.Location = New System.Drawing.Point(4, 22)
         Me.TabPage21.Name = "TabPage21"
         Me.TabPage21.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage21.Size = New System.Drawing.Size(992, 583)
         Me.TabPage21.TabIndex = 1
         Me.TabPage21.Text = "网站监控"
         '
@@ -686,15 +690,17 @@ Partial Class Form1
         Me.TabControl8.Location = New System.Drawing.Point(186, 3)
         Me.TabControl8.Name = "TabControl8"
         Me.TabControl8.SelectedIndex = 0
-        Me.TabControl8.Size = New System.Drawing.Size(795, 553)
+        Me.TabControl8.Size = New System.Drawing.Size(803, 577)
         Me.TabControl8.TabIndex = 0
         '
         'TabPage22
         '
         Me.TabPage22.Controls.Add(Me.GroupBox32)
         Me.TabPage22.Controls.Add(Me.TabControl19)
+        Me.TabPage22.Location = New System.Drawing.Point(4, 22)
         Me.TabPage22.Name = "TabPage22"
         Me.TabPage22.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage22.Size = New System.Drawing.Size(795, 551)
         Me.TabPage22.TabIndex = 0
         Me.TabPage22.Text = "网站列表"
         '
@@ -714,7 +720,7 @@ Partial Class Form1
         Me.GroupBox32.Controls.Add(Me.Panel14)
         Me.GroupBox32.Location = New System.Drawing.Point(3, 3)
         Me.GroupBox32.Name = "GroupBox32"
-        Me.GroupBox32.Size = New System.Drawing.Size(240, 473)
+        Me.GroupBox32.Size = New System.Drawing.Size(240, 475)
         Me.GroupBox32.TabIndex = 0
         Me.GroupBox32.Text = "我的网站列表"
         '
@@ -727,7 +733,7 @@ Partial Class Form1
         Me.ListView14.HideSelection = False
         Me.ListView14.Location = New System.Drawing.Point(6, 20)
         Me.ListView14.Name = "ListView14"
-        Me.ListView14.Size = New System.Drawing.Size(228, 323)
+        Me.ListView14.Size = New System.Drawing.Size(228, 325)
         Me.ListView14.TabIndex = 0
         Me.ListView14.View = System.Windows.Forms.View.Details
         Me.ColumnHeader71.Text = "网站"
@@ -737,7 +743,7 @@ Partial Class Form1
         '
         'Button60
         '
-        Me.Button60.Location = New System.Drawing.Point(6, 348)
+        Me.Button60.Location = New System.Drawing.Point(6, 350)
         Me.Button60.Name = "Button60"
         Me.Button60.Size = New System.Drawing.Size(54, 23)
         Me.Button60.TabIndex = 1
@@ -745,7 +751,7 @@ Partial Class Form1
         '
         'Button61
         '
-        Me.Button61.Location = New System.Drawing.Point(62, 348)
+        Me.Button61.Location = New System.Drawing.Point(62, 350)
         Me.Button61.Name = "Button61"
         Me.Button61.Size = New System.Drawing.Size(54, 23)
         Me.Button61.TabIndex = 2
@@ -753,7 +759,7 @@ Partial Class Form1
         '
         'Button62
         '
-        Me.Button62.Location = New System.Drawing.Point(118, 348)
+        Me.Button62.Location = New System.Drawing.Point(118, 350)
         Me.Button62.Name = "Button62"
         Me.Button62.Size = New System.Drawing.Size(54, 23)
         Me.Button62.TabIndex = 3
@@ -761,7 +767,7 @@ Partial Class Form1
         '
         'Button95
         '
-        Me.Button95.Location = New System.Drawing.Point(174, 348)
+        Me.Button95.Location = New System.Drawing.Point(174, 350)
         Me.Button95.Name = "Button95"
         Me.Button95.Size = New System.Drawing.Size(54, 23)
         Me.Button95.TabIndex = 4
@@ -770,21 +776,21 @@ Partial Class Form1
         'Label48
         '
         Me.Label48.AutoSize = True
-        Me.Label48.Location = New System.Drawing.Point(6, 385)
+        Me.Label48.Location = New System.Drawing.Point(6, 387)
         Me.Label48.Name = "Label48"
         Me.Label48.Text = "移动到："
         '
         'ComboBox21
         '
         Me.ComboBox21.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboBox21.Location = New System.Drawing.Point(56, 381)
+        Me.ComboBox21.Location = New System.Drawing.Point(56, 383)
         Me.ComboBox21.Name = "ComboBox21"
         Me.ComboBox21.Size = New System.Drawing.Size(120, 20)
         Me.ComboBox21.TabIndex = 6
         '
         'Button96
         '
-        Me.Button96.Location = New System.Drawing.Point(180, 379)
+        Me.Button96.Location = New System.Drawing.Point(180, 381)
         Me.Button96.Name = "Button96"
         Me.Button96.Size = New System.Drawing.Size(54, 23)
         Me.Button96.TabIndex = 7
@@ -792,7 +798,7 @@ Partial Class Form1
         '
         'Button127
         '
-        Me.Button127.Location = New System.Drawing.Point(6, 408)
+        Me.Button127.Location = New System.Drawing.Point(6, 410)
         Me.Button127.Name = "Button127"
         Me.Button127.Size = New System.Drawing.Size(150, 25)
         Me.Button127.TabIndex = 8
@@ -801,7 +807,7 @@ Partial Class Form1
         'Button128
         '
         Me.Button128.Enabled = False
-        Me.Button128.Location = New System.Drawing.Point(160, 408)
+        Me.Button128.Location = New System.Drawing.Point(160, 410)
         Me.Button128.Name = "Button128"
         Me.Button128.Size = New System.Drawing.Size(74, 25)
         Me.Button128.TabIndex = 9
@@ -810,7 +816,7 @@ Partial Class Form1
         'CheckBox1
         '
         Me.CheckBox1.AutoSize = True
-        Me.CheckBox1.Location = New System.Drawing.Point(8, 453)
+        Me.CheckBox1.Location = New System.Drawing.Point(8, 455)
         Me.CheckBox1.Name = "CheckBox1"
         Me.CheckBox1.TabIndex = 10
         Me.CheckBox1.Text = "查询所有勾选网站"
@@ -821,7 +827,7 @@ Partial Class Form1
         Me.Panel14.Controls.Add(Me.Label33)
         Me.Panel14.Controls.Add(Me.NumericUpDown2)
         Me.Panel14.Controls.Add(Me.Label35)
-        Me.Panel14.Location = New System.Drawing.Point(6, 440)
+        Me.Panel14.Location = New System.Drawing.Point(6, 442)
         Me.Panel14.Name = "Panel14"
         Me.Panel14.Size = New System.Drawing.Size(228, 26)
         Me.Panel14.TabIndex = 11
@@ -859,7 +865,7 @@ Partial Class Form1
         Me.TabControl19.Location = New System.Drawing.Point(247, 3)
         Me.TabControl19.Name = "TabControl19"
         Me.TabControl19.SelectedIndex = 0
-        Me.TabControl19.Size = New System.Drawing.Size(734, 473)
+        Me.TabControl19.Size = New System.Drawing.Size(545, 475)
         Me.TabControl19.TabIndex = 1
         '
         'TabPage29
@@ -867,8 +873,10 @@ Partial Class Form1
         Me.TabPage29.Controls.Add(Me.ListView19)
         Me.TabPage29.Controls.Add(Me.GroupBox19)
         Me.TabPage29.Controls.Add(Me.ListView22)
+        Me.TabPage29.Location = New System.Drawing.Point(4, 22)
         Me.TabPage29.Name = "TabPage29"
         Me.TabPage29.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage29.Size = New System.Drawing.Size(537, 449)
         Me.TabPage29.TabIndex = 0
         Me.TabPage29.Text = "SEO指数查询"
         '
@@ -880,7 +888,7 @@ Partial Class Form1
         Me.ListView19.HideSelection = False
         Me.ListView19.Location = New System.Drawing.Point(6, 6)
         Me.ListView19.Name = "ListView19"
-        Me.ListView19.Size = New System.Drawing.Size(710, 335)
+        Me.ListView19.Size = New System.Drawing.Size(517, 339)
         Me.ListView19.TabIndex = 0
         Me.ListView19.View = System.Windows.Forms.View.Details
         '
@@ -903,9 +911,9 @@ Partial Class Form1
         Me.GroupBox19.Controls.Add(Me.Button53)
         Me.GroupBox19.Controls.Add(Me.Button55)
         Me.GroupBox19.Controls.Add(Me.Button57)
-        Me.GroupBox19.Location = New System.Drawing.Point(6, 349)
+        Me.GroupBox19.Location = New System.Drawing.Point(6, 347)
         Me.GroupBox19.Name = "GroupBox19"
-        Me.GroupBox19.Size = New System.Drawing.Size(710, 96)
+        Me.GroupBox19.Size = New System.Drawing.Size(517, 96)
         Me.GroupBox19.TabIndex = 1
         Me.GroupBox19.Text = "查询项目"
         '
@@ -988,7 +996,7 @@ Partial Class Form1
         'seosogourank
         '
         Me.seosogourank.AutoSize = True
-        Me.seosogourank.Location = New System.Drawing.Point(418, 20)
+        Me.seosogourank.Location = New System.Drawing.Point(410, 20)
         Me.seosogourank.Name = "seosogourank"
         Me.seosogourank.TabIndex = 8
         Me.seosogourank.Text = "SogouRank"
@@ -1061,7 +1069,7 @@ Partial Class Form1
         Me.ListView22.FullRowSelect = True
         Me.ListView22.GridLines = True
         Me.ListView22.HideSelection = False
-        Me.ListView22.Location = New System.Drawing.Point(600, 6)
+        Me.ListView22.Location = New System.Drawing.Point(400, 6)
         Me.ListView22.Name = "ListView22"
         Me.ListView22.Size = New System.Drawing.Size(100, 60)
         Me.ListView22.TabIndex = 2
@@ -1081,8 +1089,10 @@ Partial Class Form1
         Me.TabPage30.Controls.Add(Me.Button98)
         Me.TabPage30.Controls.Add(Me.Button99)
         Me.TabPage30.Controls.Add(Me.Button100)
+        Me.TabPage30.Location = New System.Drawing.Point(4, 22)
         Me.TabPage30.Name = "TabPage30"
         Me.TabPage30.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage30.Size = New System.Drawing.Size(537, 449)
         Me.TabPage30.TabIndex = 1
         Me.TabPage30.Text = "SEO指数历史"
         '
@@ -1104,36 +1114,36 @@ Partial Class Form1
         'Label6
         '
         Me.Label6.AutoSize = True
-        Me.Label6.Location = New System.Drawing.Point(230, 10)
+        Me.Label6.Location = New System.Drawing.Point(196, 10)
         Me.Label6.Name = "Label6"
         Me.Label6.Text = "日期："
         '
         'dt1
         '
-        Me.dt1.Location = New System.Drawing.Point(272, 6)
+        Me.dt1.Location = New System.Drawing.Point(236, 6)
         Me.dt1.Name = "dt1"
-        Me.dt1.Size = New System.Drawing.Size(120, 21)
+        Me.dt1.Size = New System.Drawing.Size(110, 21)
         Me.dt1.TabIndex = 3
         '
         'Label8
         '
         Me.Label8.AutoSize = True
-        Me.Label8.Location = New System.Drawing.Point(398, 10)
+        Me.Label8.Location = New System.Drawing.Point(350, 10)
         Me.Label8.Name = "Label8"
         Me.Label8.Text = "至"
         '
         'dt2
         '
-        Me.dt2.Location = New System.Drawing.Point(420, 6)
+        Me.dt2.Location = New System.Drawing.Point(368, 6)
         Me.dt2.Name = "dt2"
-        Me.dt2.Size = New System.Drawing.Size(120, 21)
+        Me.dt2.Size = New System.Drawing.Size(110, 21)
         Me.dt2.TabIndex = 5
         '
         'Button52
         '
-        Me.Button52.Location = New System.Drawing.Point(548, 5)
+        Me.Button52.Location = New System.Drawing.Point(484, 5)
         Me.Button52.Name = "Button52"
-        Me.Button52.Size = New System.Drawing.Size(70, 23)
+        Me.Button52.Size = New System.Drawing.Size(46, 23)
         Me.Button52.TabIndex = 6
         Me.Button52.Text = "查询"
         '
@@ -1146,7 +1156,7 @@ Partial Class Form1
         Me.ListView20.HideSelection = False
         Me.ListView20.Location = New System.Drawing.Point(6, 32)
         Me.ListView20.Name = "ListView20"
-        Me.ListView20.Size = New System.Drawing.Size(716, 373)
+        Me.ListView20.Size = New System.Drawing.Size(522, 379)
         Me.ListView20.TabIndex = 7
         Me.ListView20.View = System.Windows.Forms.View.Details
         Me.ColumnHeader12.Text = "日期"
@@ -1204,7 +1214,7 @@ Partial Class Form1
         '
         'Button98
         '
-        Me.Button98.Location = New System.Drawing.Point(6, 413)
+        Me.Button98.Location = New System.Drawing.Point(6, 419)
         Me.Button98.Name = "Button98"
         Me.Button98.Size = New System.Drawing.Size(60, 23)
         Me.Button98.TabIndex = 8
@@ -1212,7 +1222,7 @@ Partial Class Form1
         '
         'Button99
         '
-        Me.Button99.Location = New System.Drawing.Point(72, 413)
+        Me.Button99.Location = New System.Drawing.Point(72, 419)
         Me.Button99.Name = "Button99"
         Me.Button99.Size = New System.Drawing.Size(60, 23)
         Me.Button99.TabIndex = 9
@@ -1220,7 +1230,7 @@ Partial Class Form1
         '
         'Button100
         '
-        Me.Button100.Location = New System.Drawing.Point(138, 413)
+        Me.Button100.Location = New System.Drawing.Point(138, 419)
         Me.Button100.Name = "Button100"
         Me.Button100.Size = New System.Drawing.Size(60, 23)
         Me.Button100.TabIndex = 10
@@ -1230,8 +1240,10 @@ Partial Class Form1
         '
         Me.TabPage16.Controls.Add(Me.Panel13)
         Me.TabPage16.Controls.Add(Me.GroupBox35)
+        Me.TabPage16.Location = New System.Drawing.Point(4, 22)
         Me.TabPage16.Name = "TabPage16"
         Me.TabPage16.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage16.Size = New System.Drawing.Size(537, 449)
         Me.TabPage16.TabIndex = 2
         Me.TabPage16.Text = "友情链接检测"
         '
@@ -1242,9 +1254,9 @@ Partial Class Form1
         Me.Panel13.Controls.Add(Me.Button2)
         Me.Panel13.Controls.Add(Me.Button3)
         Me.Panel13.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.Panel13.Location = New System.Drawing.Point(303, 3)
+        Me.Panel13.Location = New System.Drawing.Point(263, 3)
         Me.Panel13.Name = "Panel13"
-        Me.Panel13.Size = New System.Drawing.Size(413, 437)
+        Me.Panel13.Size = New System.Drawing.Size(271, 443)
         Me.Panel13.TabIndex = 0
         '
         'ListView21
@@ -1256,7 +1268,7 @@ Partial Class Form1
         Me.ListView21.HideSelection = False
         Me.ListView21.Location = New System.Drawing.Point(3, 3)
         Me.ListView21.Name = "ListView21"
-        Me.ListView21.Size = New System.Drawing.Size(407, 397)
+        Me.ListView21.Size = New System.Drawing.Size(265, 403)
         Me.ListView21.SmallImageList = Me.ImageList3
         Me.ListView21.TabIndex = 0
         Me.ListView21.View = System.Windows.Forms.View.Details
@@ -1277,7 +1289,7 @@ Partial Class Form1
         '
         'Button1
         '
-        Me.Button1.Location = New System.Drawing.Point(3, 409)
+        Me.Button1.Location = New System.Drawing.Point(3, 415)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(60, 23)
         Me.Button1.TabIndex = 1
@@ -1285,7 +1297,7 @@ Partial Class Form1
         '
         'Button2
         '
-        Me.Button2.Location = New System.Drawing.Point(69, 409)
+        Me.Button2.Location = New System.Drawing.Point(69, 415)
         Me.Button2.Name = "Button2"
         Me.Button2.Size = New System.Drawing.Size(60, 23)
         Me.Button2.TabIndex = 2
@@ -1293,7 +1305,7 @@ Partial Class Form1
         '
         'Button3
         '
-        Me.Button3.Location = New System.Drawing.Point(135, 409)
+        Me.Button3.Location = New System.Drawing.Point(135, 415)
         Me.Button3.Name = "Button3"
         Me.Button3.Size = New System.Drawing.Size(60, 23)
         Me.Button3.TabIndex = 3
@@ -1310,7 +1322,7 @@ Partial Class Form1
         Me.GroupBox35.Dock = System.Windows.Forms.DockStyle.Left
         Me.GroupBox35.Location = New System.Drawing.Point(3, 3)
         Me.GroupBox35.Name = "GroupBox35"
-        Me.GroupBox35.Size = New System.Drawing.Size(300, 437)
+        Me.GroupBox35.Size = New System.Drawing.Size(260, 443)
         Me.GroupBox35.TabIndex = 1
         Me.GroupBox35.Text = "网站的友情链接"
         '
@@ -1323,43 +1335,43 @@ Partial Class Form1
         Me.ListView25.HideSelection = False
         Me.ListView25.Location = New System.Drawing.Point(6, 20)
         Me.ListView25.Name = "ListView25"
-        Me.ListView25.Size = New System.Drawing.Size(288, 287)
+        Me.ListView25.Size = New System.Drawing.Size(248, 293)
         Me.ListView25.TabIndex = 0
         Me.ListView25.View = System.Windows.Forms.View.Details
         Me.ColumnHeader164.Text = "链接网站"
-        Me.ColumnHeader164.Width = 150
+        Me.ColumnHeader164.Width = 130
         Me.ColumnHeader165.Text = "网站名称"
-        Me.ColumnHeader165.Width = 110
+        Me.ColumnHeader165.Width = 90
         '
         'Button102
         '
-        Me.Button102.Location = New System.Drawing.Point(6, 315)
+        Me.Button102.Location = New System.Drawing.Point(6, 321)
         Me.Button102.Name = "Button102"
-        Me.Button102.Size = New System.Drawing.Size(66, 23)
+        Me.Button102.Size = New System.Drawing.Size(58, 23)
         Me.Button102.TabIndex = 1
         Me.Button102.Text = "导出"
         '
         'Button103
         '
-        Me.Button103.Location = New System.Drawing.Point(78, 315)
+        Me.Button103.Location = New System.Drawing.Point(68, 321)
         Me.Button103.Name = "Button103"
-        Me.Button103.Size = New System.Drawing.Size(66, 23)
+        Me.Button103.Size = New System.Drawing.Size(58, 23)
         Me.Button103.TabIndex = 2
         Me.Button103.Text = "添加"
         '
         'Button104
         '
-        Me.Button104.Location = New System.Drawing.Point(150, 315)
+        Me.Button104.Location = New System.Drawing.Point(130, 321)
         Me.Button104.Name = "Button104"
-        Me.Button104.Size = New System.Drawing.Size(66, 23)
+        Me.Button104.Size = New System.Drawing.Size(58, 23)
         Me.Button104.TabIndex = 3
         Me.Button104.Text = "删除"
         '
         'Button105
         '
-        Me.Button105.Location = New System.Drawing.Point(222, 315)
+        Me.Button105.Location = New System.Drawing.Point(192, 321)
         Me.Button105.Name = "Button105"
-        Me.Button105.Size = New System.Drawing.Size(66, 23)
+        Me.Button105.Size = New System.Drawing.Size(58, 23)
         Me.Button105.TabIndex = 4
         Me.Button105.Text = "全选"
         '
@@ -1369,9 +1381,9 @@ Partial Class Form1
         Me.GroupBox34.Controls.Add(Me.NumericUpDown8)
         Me.GroupBox34.Controls.Add(Me.Label10)
         Me.GroupBox34.Controls.Add(Me.ComboBox23)
-        Me.GroupBox34.Location = New System.Drawing.Point(6, 347)
+        Me.GroupBox34.Location = New System.Drawing.Point(6, 353)
         Me.GroupBox34.Name = "GroupBox34"
-        Me.GroupBox34.Size = New System.Drawing.Size(288, 80)
+        Me.GroupBox34.Size = New System.Drawing.Size(248, 80)
         Me.GroupBox34.TabIndex = 5
         Me.GroupBox34.Text = "检测设置"
         '
@@ -1413,8 +1425,10 @@ Partial Class Form1
         Me.TabPage35.Controls.Add(Me.Panel1)
         Me.TabPage35.Controls.Add(Me.Splitter1)
         Me.TabPage35.Controls.Add(Me.GroupBox1)
+        Me.TabPage35.Location = New System.Drawing.Point(4, 22)
         Me.TabPage35.Name = "TabPage35"
         Me.TabPage35.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage35.Size = New System.Drawing.Size(537, 449)
         Me.TabPage35.TabIndex = 3
         Me.TabPage35.Text = "友链检测历史"
         '
@@ -1427,7 +1441,7 @@ Partial Class Form1
         Me.Panel1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Panel1.Location = New System.Drawing.Point(3, 3)
         Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(460, 437)
+        Me.Panel1.Size = New System.Drawing.Size(278, 443)
         Me.Panel1.TabIndex = 0
         '
         'ListView1
@@ -1439,7 +1453,7 @@ Partial Class Form1
         Me.ListView1.HideSelection = False
         Me.ListView1.Location = New System.Drawing.Point(3, 3)
         Me.ListView1.Name = "ListView1"
-        Me.ListView1.Size = New System.Drawing.Size(454, 377)
+        Me.ListView1.Size = New System.Drawing.Size(272, 383)
         Me.ListView1.SmallImageList = Me.ImageList3
         Me.ListView1.TabIndex = 0
         Me.ListView1.View = System.Windows.Forms.View.Details
@@ -1462,7 +1476,7 @@ Partial Class Form1
         '
         'Button4
         '
-        Me.Button4.Location = New System.Drawing.Point(3, 407)
+        Me.Button4.Location = New System.Drawing.Point(3, 413)
         Me.Button4.Name = "Button4"
         Me.Button4.Size = New System.Drawing.Size(60, 23)
         Me.Button4.TabIndex = 1
@@ -1470,7 +1484,7 @@ Partial Class Form1
         '
         'Button5
         '
-        Me.Button5.Location = New System.Drawing.Point(69, 407)
+        Me.Button5.Location = New System.Drawing.Point(69, 413)
         Me.Button5.Name = "Button5"
         Me.Button5.Size = New System.Drawing.Size(60, 23)
         Me.Button5.TabIndex = 2
@@ -1478,7 +1492,7 @@ Partial Class Form1
         '
         'Button8
         '
-        Me.Button8.Location = New System.Drawing.Point(135, 407)
+        Me.Button8.Location = New System.Drawing.Point(135, 413)
         Me.Button8.Name = "Button8"
         Me.Button8.Size = New System.Drawing.Size(60, 23)
         Me.Button8.TabIndex = 3
@@ -1487,9 +1501,9 @@ Partial Class Form1
         'Splitter1
         '
         Me.Splitter1.Dock = System.Windows.Forms.DockStyle.Right
-        Me.Splitter1.Location = New System.Drawing.Point(463, 3)
+        Me.Splitter1.Location = New System.Drawing.Point(281, 3)
         Me.Splitter1.Name = "Splitter1"
-        Me.Splitter1.Size = New System.Drawing.Size(3, 437)
+        Me.Splitter1.Size = New System.Drawing.Size(3, 443)
         Me.Splitter1.TabIndex = 1
         '
         'GroupBox1
@@ -1502,9 +1516,9 @@ Partial Class Form1
         Me.GroupBox1.Controls.Add(Me.lblchecklink)
         Me.GroupBox1.Controls.Add(Me.ListView3)
         Me.GroupBox1.Dock = System.Windows.Forms.DockStyle.Right
-        Me.GroupBox1.Location = New System.Drawing.Point(466, 3)
+        Me.GroupBox1.Location = New System.Drawing.Point(284, 3)
         Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(250, 437)
+        Me.GroupBox1.Size = New System.Drawing.Size(250, 443)
         Me.GroupBox1.TabIndex = 2
         Me.GroupBox1.Text = "网站友链检测记录过滤"
         '
@@ -1567,7 +1581,7 @@ Partial Class Form1
         Me.ListView3.HideSelection = False
         Me.ListView3.Location = New System.Drawing.Point(6, 370)
         Me.ListView3.Name = "ListView3"
-        Me.ListView3.Size = New System.Drawing.Size(238, 57)
+        Me.ListView3.Size = New System.Drawing.Size(238, 63)
         Me.ListView3.TabIndex = 6
         Me.ListView3.View = System.Windows.Forms.View.Details
         Me.ColumnHeader10.Text = "链接网站"
@@ -1580,8 +1594,10 @@ Partial Class Form1
         Me.TabPage6.Controls.Add(Me.Panel2)
         Me.TabPage6.Controls.Add(Me.Splitter6)
         Me.TabPage6.Controls.Add(Me.GroupBox13)
+        Me.TabPage6.Location = New System.Drawing.Point(4, 22)
         Me.TabPage6.Name = "TabPage6"
         Me.TabPage6.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage6.Size = New System.Drawing.Size(537, 449)
         Me.TabPage6.TabIndex = 4
         Me.TabPage6.Text = "关键词排名查询"
         '
@@ -1594,7 +1610,7 @@ Partial Class Form1
         Me.Panel2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Panel2.Location = New System.Drawing.Point(3, 3)
         Me.Panel2.Name = "Panel2"
-        Me.Panel2.Size = New System.Drawing.Size(450, 437)
+        Me.Panel2.Size = New System.Drawing.Size(268, 443)
         Me.Panel2.TabIndex = 0
         '
         'ListView26
@@ -1606,7 +1622,7 @@ Partial Class Form1
         Me.ListView26.HideSelection = False
         Me.ListView26.Location = New System.Drawing.Point(3, 3)
         Me.ListView26.Name = "ListView26"
-        Me.ListView26.Size = New System.Drawing.Size(444, 397)
+        Me.ListView26.Size = New System.Drawing.Size(262, 403)
         Me.ListView26.SmallImageList = Me.ImageList3
         Me.ListView26.TabIndex = 0
         Me.ListView26.View = System.Windows.Forms.View.Details
@@ -1625,7 +1641,7 @@ Partial Class Form1
         '
         'Button46
         '
-        Me.Button46.Location = New System.Drawing.Point(3, 409)
+        Me.Button46.Location = New System.Drawing.Point(3, 415)
         Me.Button46.Name = "Button46"
         Me.Button46.Size = New System.Drawing.Size(60, 23)
         Me.Button46.TabIndex = 1
@@ -1633,7 +1649,7 @@ Partial Class Form1
         '
         'Button48
         '
-        Me.Button48.Location = New System.Drawing.Point(69, 409)
+        Me.Button48.Location = New System.Drawing.Point(69, 415)
         Me.Button48.Name = "Button48"
         Me.Button48.Size = New System.Drawing.Size(60, 23)
         Me.Button48.TabIndex = 2
@@ -1641,7 +1657,7 @@ Partial Class Form1
         '
         'Button49
         '
-        Me.Button49.Location = New System.Drawing.Point(135, 409)
+        Me.Button49.Location = New System.Drawing.Point(135, 415)
         Me.Button49.Name = "Button49"
         Me.Button49.Size = New System.Drawing.Size(60, 23)
         Me.Button49.TabIndex = 3
@@ -1650,9 +1666,9 @@ Partial Class Form1
         'Splitter6
         '
         Me.Splitter6.Dock = System.Windows.Forms.DockStyle.Right
-        Me.Splitter6.Location = New System.Drawing.Point(453, 3)
+        Me.Splitter6.Location = New System.Drawing.Point(271, 3)
         Me.Splitter6.Name = "Splitter6"
-        Me.Splitter6.Size = New System.Drawing.Size(3, 437)
+        Me.Splitter6.Size = New System.Drawing.Size(3, 443)
         Me.Splitter6.TabIndex = 1
         '
         'GroupBox13
@@ -1665,9 +1681,9 @@ Partial Class Form1
         Me.GroupBox13.Controls.Add(Me.GroupBox15)
         Me.GroupBox13.Controls.Add(Me.GroupBox14)
         Me.GroupBox13.Dock = System.Windows.Forms.DockStyle.Right
-        Me.GroupBox13.Location = New System.Drawing.Point(456, 3)
+        Me.GroupBox13.Location = New System.Drawing.Point(274, 3)
         Me.GroupBox13.Name = "GroupBox13"
-        Me.GroupBox13.Size = New System.Drawing.Size(260, 437)
+        Me.GroupBox13.Size = New System.Drawing.Size(260, 443)
         Me.GroupBox13.TabIndex = 2
         Me.GroupBox13.Text = "网站的关键词列表"
         '
@@ -1681,7 +1697,7 @@ Partial Class Form1
         Me.ListView27.HideSelection = False
         Me.ListView27.Location = New System.Drawing.Point(6, 20)
         Me.ListView27.Name = "ListView27"
-        Me.ListView27.Size = New System.Drawing.Size(248, 157)
+        Me.ListView27.Size = New System.Drawing.Size(248, 164)
         Me.ListView27.TabIndex = 0
         Me.ListView27.View = System.Windows.Forms.View.Details
         Me.ColumnHeader125.Text = "关键词"
@@ -1690,7 +1706,7 @@ Partial Class Form1
         'Button50
         '
         Me.Button50.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.Button50.Location = New System.Drawing.Point(6, 183)
+        Me.Button50.Location = New System.Drawing.Point(6, 190)
         Me.Button50.Name = "Button50"
         Me.Button50.Size = New System.Drawing.Size(58, 23)
         Me.Button50.TabIndex = 1
@@ -1699,7 +1715,7 @@ Partial Class Form1
         'Button51
         '
         Me.Button51.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.Button51.Location = New System.Drawing.Point(68, 183)
+        Me.Button51.Location = New System.Drawing.Point(68, 190)
         Me.Button51.Name = "Button51"
         Me.Button51.Size = New System.Drawing.Size(58, 23)
         Me.Button51.TabIndex = 2
@@ -1708,7 +1724,7 @@ Partial Class Form1
         'Button59
         '
         Me.Button59.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.Button59.Location = New System.Drawing.Point(130, 183)
+        Me.Button59.Location = New System.Drawing.Point(130, 190)
         Me.Button59.Name = "Button59"
         Me.Button59.Size = New System.Drawing.Size(58, 23)
         Me.Button59.TabIndex = 3
@@ -1717,7 +1733,7 @@ Partial Class Form1
         'Button63
         '
         Me.Button63.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.Button63.Location = New System.Drawing.Point(192, 183)
+        Me.Button63.Location = New System.Drawing.Point(192, 190)
         Me.Button63.Name = "Button63"
         Me.Button63.Size = New System.Drawing.Size(58, 23)
         Me.Button63.TabIndex = 4
@@ -1734,7 +1750,7 @@ Partial Class Form1
         Me.GroupBox15.Controls.Add(Me.chk_bing)
         Me.GroupBox15.Controls.Add(Me.CheckBox8)
         Me.GroupBox15.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.GroupBox15.Location = New System.Drawing.Point(6, 212)
+        Me.GroupBox15.Location = New System.Drawing.Point(6, 219)
         Me.GroupBox15.Name = "GroupBox15"
         Me.GroupBox15.Size = New System.Drawing.Size(248, 92)
         Me.GroupBox15.TabIndex = 5
@@ -1814,7 +1830,7 @@ Partial Class Form1
         Me.GroupBox14.Controls.Add(Me.Label32)
         Me.GroupBox14.Controls.Add(Me.CheckBox17)
         Me.GroupBox14.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.GroupBox14.Location = New System.Drawing.Point(6, 310)
+        Me.GroupBox14.Location = New System.Drawing.Point(6, 317)
         Me.GroupBox14.Name = "GroupBox14"
         Me.GroupBox14.Size = New System.Drawing.Size(248, 118)
         Me.GroupBox14.TabIndex = 6
@@ -1878,8 +1894,10 @@ Partial Class Form1
         Me.TabPage15.Controls.Add(Me.Panel8)
         Me.TabPage15.Controls.Add(Me.Splitter7)
         Me.TabPage15.Controls.Add(Me.GroupBox16)
+        Me.TabPage15.Location = New System.Drawing.Point(4, 22)
         Me.TabPage15.Name = "TabPage15"
         Me.TabPage15.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage15.Size = New System.Drawing.Size(537, 449)
         Me.TabPage15.TabIndex = 5
         Me.TabPage15.Text = "关键词排名历史"
         '
@@ -1892,7 +1910,7 @@ Partial Class Form1
         Me.Panel8.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Panel8.Location = New System.Drawing.Point(3, 3)
         Me.Panel8.Name = "Panel8"
-        Me.Panel8.Size = New System.Drawing.Size(470, 437)
+        Me.Panel8.Size = New System.Drawing.Size(288, 443)
         Me.Panel8.TabIndex = 0
         '
         'ListView28
@@ -1904,7 +1922,7 @@ Partial Class Form1
         Me.ListView28.HideSelection = False
         Me.ListView28.Location = New System.Drawing.Point(3, 3)
         Me.ListView28.Name = "ListView28"
-        Me.ListView28.Size = New System.Drawing.Size(464, 397)
+        Me.ListView28.Size = New System.Drawing.Size(282, 403)
         Me.ListView28.SmallImageList = Me.ImageList3
         Me.ListView28.TabIndex = 0
         Me.ListView28.View = System.Windows.Forms.View.Details
@@ -1923,7 +1941,7 @@ Partial Class Form1
         '
         'Button64
         '
-        Me.Button64.Location = New System.Drawing.Point(3, 409)
+        Me.Button64.Location = New System.Drawing.Point(3, 415)
         Me.Button64.Name = "Button64"
         Me.Button64.Size = New System.Drawing.Size(60, 23)
         Me.Button64.TabIndex = 1
@@ -1931,7 +1949,7 @@ Partial Class Form1
         '
         'Button65
         '
-        Me.Button65.Location = New System.Drawing.Point(69, 409)
+        Me.Button65.Location = New System.Drawing.Point(69, 415)
         Me.Button65.Name = "Button65"
         Me.Button65.Size = New System.Drawing.Size(60, 23)
         Me.Button65.TabIndex = 2
@@ -1939,7 +1957,7 @@ Partial Class Form1
         '
         'Button66
         '
-        Me.Button66.Location = New System.Drawing.Point(135, 409)
+        Me.Button66.Location = New System.Drawing.Point(135, 415)
         Me.Button66.Name = "Button66"
         Me.Button66.Size = New System.Drawing.Size(60, 23)
         Me.Button66.TabIndex = 3
@@ -1948,9 +1966,9 @@ Partial Class Form1
         'Splitter7
         '
         Me.Splitter7.Dock = System.Windows.Forms.DockStyle.Right
-        Me.Splitter7.Location = New System.Drawing.Point(473, 3)
+        Me.Splitter7.Location = New System.Drawing.Point(291, 3)
         Me.Splitter7.Name = "Splitter7"
-        Me.Splitter7.Size = New System.Drawing.Size(3, 437)
+        Me.Splitter7.Size = New System.Drawing.Size(3, 443)
         Me.Splitter7.TabIndex = 1
         '
         'GroupBox16
@@ -1959,9 +1977,9 @@ Partial Class Form1
         Me.GroupBox16.Controls.Add(Me.GroupBox18)
         Me.GroupBox16.Controls.Add(Me.GroupBox17)
         Me.GroupBox16.Dock = System.Windows.Forms.DockStyle.Right
-        Me.GroupBox16.Location = New System.Drawing.Point(476, 3)
+        Me.GroupBox16.Location = New System.Drawing.Point(294, 3)
         Me.GroupBox16.Name = "GroupBox16"
-        Me.GroupBox16.Size = New System.Drawing.Size(240, 437)
+        Me.GroupBox16.Size = New System.Drawing.Size(240, 443)
         Me.GroupBox16.TabIndex = 2
         Me.GroupBox16.Text = "网站关键词排名记录过滤"
         '
@@ -1974,7 +1992,7 @@ Partial Class Form1
         Me.ListView29.HideSelection = False
         Me.ListView29.Location = New System.Drawing.Point(6, 20)
         Me.ListView29.Name = "ListView29"
-        Me.ListView29.Size = New System.Drawing.Size(228, 197)
+        Me.ListView29.Size = New System.Drawing.Size(228, 205)
         Me.ListView29.TabIndex = 0
         Me.ListView29.View = System.Windows.Forms.View.Details
         Me.ColumnHeader131.Text = "关键词"
@@ -1987,7 +2005,7 @@ Partial Class Form1
         Me.GroupBox18.Controls.Add(Me.Label28)
         Me.GroupBox18.Controls.Add(Me.DateTimePicker2)
         Me.GroupBox18.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.GroupBox18.Location = New System.Drawing.Point(6, 223)
+        Me.GroupBox18.Location = New System.Drawing.Point(6, 231)
         Me.GroupBox18.Name = "GroupBox18"
         Me.GroupBox18.Size = New System.Drawing.Size(228, 100)
         Me.GroupBox18.TabIndex = 1
@@ -2036,7 +2054,7 @@ Partial Class Form1
         Me.GroupBox17.Controls.Add(Me.cks_youdao)
         Me.GroupBox17.Controls.Add(Me.cks_bing)
         Me.GroupBox17.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.GroupBox17.Location = New System.Drawing.Point(6, 329)
+        Me.GroupBox17.Location = New System.Drawing.Point(6, 337)
         Me.GroupBox17.Name = "GroupBox17"
         Me.GroupBox17.Size = New System.Drawing.Size(228, 98)
         Me.GroupBox17.TabIndex = 2
@@ -2116,8 +2134,10 @@ Partial Class Form1
         '
         Me.TabPage28.Controls.Add(Me.Label46)
         Me.TabPage28.Controls.Add(Me.TextBox9)
+        Me.TabPage28.Location = New System.Drawing.Point(4, 22)
         Me.TabPage28.Name = "TabPage28"
         Me.TabPage28.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage28.Size = New System.Drawing.Size(795, 551)
         Me.TabPage28.TabIndex = 1
         Me.TabPage28.Text = "使用说明"
         '
@@ -2143,7 +2163,7 @@ Partial Class Form1
         '
         Me.Splitter4.Location = New System.Drawing.Point(183, 3)
         Me.Splitter4.Name = "Splitter4"
-        Me.Splitter4.Size = New System.Drawing.Size(3, 553)
+        Me.Splitter4.Size = New System.Drawing.Size(3, 577)
         Me.Splitter4.TabIndex = 1
         '
         'Panel10
@@ -2153,7 +2173,7 @@ Partial Class Form1
         Me.Panel10.Dock = System.Windows.Forms.DockStyle.Left
         Me.Panel10.Location = New System.Drawing.Point(3, 3)
         Me.Panel10.Name = "Panel10"
-        Me.Panel10.Size = New System.Drawing.Size(180, 553)
+        Me.Panel10.Size = New System.Drawing.Size(180, 577)
         Me.Panel10.TabIndex = 2
         '
         'Panel12
@@ -2163,7 +2183,7 @@ Partial Class Form1
         Me.Panel12.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.Panel12.Location = New System.Drawing.Point(0, 28)
         Me.Panel12.Name = "Panel12"
-        Me.Panel12.Size = New System.Drawing.Size(170, 525)
+        Me.Panel12.Size = New System.Drawing.Size(170, 549)
         Me.Panel12.TabIndex = 0
         '
         'TreeView7
@@ -2225,8 +2245,10 @@ Partial Class Form1
         '
         Me.TabPage2.Controls.Add(Me.TabControl3)
         Me.TabPage2.Controls.Add(Me.TreeView2)
+        Me.TabPage2.Location = New System.Drawing.Point(4, 22)
         Me.TabPage2.Name = "TabPage2"
         Me.TabPage2.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage2.Size = New System.Drawing.Size(992, 583)
         Me.TabPage2.TabIndex = 2
         Me.TabPage2.Text = "站长工具"
         '
@@ -2244,7 +2266,7 @@ Partial Class Form1
         Me.TabControl3.Location = New System.Drawing.Point(163, 3)
         Me.TabControl3.Name = "TabControl3"
         Me.TabControl3.SelectedIndex = 0
-        Me.TabControl3.Size = New System.Drawing.Size(818, 553)
+        Me.TabControl3.Size = New System.Drawing.Size(826, 577)
         Me.TabControl3.TabIndex = 0
         '
         'TabPage7
@@ -2253,8 +2275,10 @@ Partial Class Form1
         Me.TabPage7.Controls.Add(Me.TextBox10)
         Me.TabPage7.Controls.Add(Me.Button14)
         Me.TabPage7.Controls.Add(Me.TextBox11)
+        Me.TabPage7.Location = New System.Drawing.Point(4, 22)
         Me.TabPage7.Name = "TabPage7"
         Me.TabPage7.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage7.Size = New System.Drawing.Size(818, 551)
         Me.TabPage7.TabIndex = 0
         Me.TabPage7.Text = "Whois查询"
         '
@@ -2287,7 +2311,7 @@ Partial Class Form1
         Me.TextBox11.Multiline = True
         Me.TextBox11.Name = "TextBox11"
         Me.TextBox11.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
-        Me.TextBox11.Size = New System.Drawing.Size(700, 400)
+        Me.TextBox11.Size = New System.Drawing.Size(802, 507)
         Me.TextBox11.TabIndex = 3
         '
         'TabPage8
@@ -2301,8 +2325,10 @@ Partial Class Form1
         Me.TabPage8.Controls.Add(Me.lblip)
         Me.TabPage8.Controls.Add(Me.Label15)
         Me.TabPage8.Controls.Add(Me.lbladdr)
+        Me.TabPage8.Location = New System.Drawing.Point(4, 22)
         Me.TabPage8.Name = "TabPage8"
         Me.TabPage8.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage8.Size = New System.Drawing.Size(818, 551)
         Me.TabPage8.TabIndex = 1
         Me.TabPage8.Text = "IP查询"
         '
@@ -2380,8 +2406,10 @@ Partial Class Form1
         Me.TabPage9.Controls.Add(Me.Button9)
         Me.TabPage9.Controls.Add(Me.Button10)
         Me.TabPage9.Controls.Add(Me.ListView4)
+        Me.TabPage9.Location = New System.Drawing.Point(4, 22)
         Me.TabPage9.Name = "TabPage9"
         Me.TabPage9.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage9.Size = New System.Drawing.Size(818, 551)
         Me.TabPage9.TabIndex = 2
         Me.TabPage9.Text = "Meta信息"
         '
@@ -2424,7 +2452,7 @@ Partial Class Form1
         Me.ListView4.HideSelection = False
         Me.ListView4.Location = New System.Drawing.Point(8, 36)
         Me.ListView4.Name = "ListView4"
-        Me.ListView4.Size = New System.Drawing.Size(700, 200)
+        Me.ListView4.Size = New System.Drawing.Size(802, 200)
         Me.ListView4.TabIndex = 4
         Me.ListView4.View = System.Windows.Forms.View.Details
         Me.ColumnHeader50.Text = "项目"
@@ -2442,8 +2470,10 @@ Partial Class Form1
         Me.TabPage10.Controls.Add(Me.TextBox13)
         Me.TabPage10.Controls.Add(Me.Button25)
         Me.TabPage10.Controls.Add(Me.ListView13)
+        Me.TabPage10.Location = New System.Drawing.Point(4, 22)
         Me.TabPage10.Name = "TabPage10"
         Me.TabPage10.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage10.Size = New System.Drawing.Size(818, 551)
         Me.TabPage10.TabIndex = 3
         Me.TabPage10.Text = "同IP网站"
         '
@@ -2478,7 +2508,7 @@ Partial Class Form1
         Me.ListView13.HideSelection = False
         Me.ListView13.Location = New System.Drawing.Point(8, 36)
         Me.ListView13.Name = "ListView13"
-        Me.ListView13.Size = New System.Drawing.Size(700, 400)
+        Me.ListView13.Size = New System.Drawing.Size(802, 507)
         Me.ListView13.TabIndex = 3
         Me.ListView13.View = System.Windows.Forms.View.Details
         Me.ColumnHeader83.Text = "网站"
@@ -2497,8 +2527,10 @@ Partial Class Form1
         Me.TabPage11.Controls.Add(Me.ListView8)
         Me.TabPage11.Controls.Add(Me.Button18)
         Me.TabPage11.Controls.Add(Me.Button7)
+        Me.TabPage11.Location = New System.Drawing.Point(4, 22)
         Me.TabPage11.Name = "TabPage11"
         Me.TabPage11.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage11.Size = New System.Drawing.Size(818, 551)
         Me.TabPage11.TabIndex = 4
         Me.TabPage11.Text = "关键词密度"
         '
@@ -2555,7 +2587,7 @@ Partial Class Form1
         Me.ListView8.HideSelection = False
         Me.ListView8.Location = New System.Drawing.Point(8, 58)
         Me.ListView8.Name = "ListView8"
-        Me.ListView8.Size = New System.Drawing.Size(700, 350)
+        Me.ListView8.Size = New System.Drawing.Size(802, 450)
         Me.ListView8.TabIndex = 6
         Me.ListView8.View = System.Windows.Forms.View.Details
         Me.ColumnHeader27.Text = "网址"
@@ -2572,7 +2604,7 @@ Partial Class Form1
         'Button18
         '
         Me.Button18.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.Button18.Location = New System.Drawing.Point(8, 414)
+        Me.Button18.Location = New System.Drawing.Point(8, 516)
         Me.Button18.Name = "Button18"
         Me.Button18.Size = New System.Drawing.Size(60, 23)
         Me.Button18.TabIndex = 7
@@ -2581,7 +2613,7 @@ Partial Class Form1
         'Button7
         '
         Me.Button7.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.Button7.Location = New System.Drawing.Point(74, 414)
+        Me.Button7.Location = New System.Drawing.Point(74, 516)
         Me.Button7.Name = "Button7"
         Me.Button7.Size = New System.Drawing.Size(60, 23)
         Me.Button7.TabIndex = 8
@@ -2596,8 +2628,10 @@ Partial Class Form1
         Me.TabPage12.Controls.Add(Me.ListView12)
         Me.TabPage12.Controls.Add(Me.Button31)
         Me.TabPage12.Controls.Add(Me.Button47)
+        Me.TabPage12.Location = New System.Drawing.Point(4, 22)
         Me.TabPage12.Name = "TabPage12"
         Me.TabPage12.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage12.Size = New System.Drawing.Size(818, 551)
         Me.TabPage12.TabIndex = 5
         Me.TabPage12.Text = "文字比例"
         '
@@ -2640,7 +2674,7 @@ Partial Class Form1
         Me.ListView12.HideSelection = False
         Me.ListView12.Location = New System.Drawing.Point(8, 58)
         Me.ListView12.Name = "ListView12"
-        Me.ListView12.Size = New System.Drawing.Size(700, 350)
+        Me.ListView12.Size = New System.Drawing.Size(802, 450)
         Me.ListView12.TabIndex = 4
         Me.ListView12.View = System.Windows.Forms.View.Details
         Me.ColumnHeader54.Text = "网址"
@@ -2655,7 +2689,7 @@ Partial Class Form1
         'Button31
         '
         Me.Button31.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.Button31.Location = New System.Drawing.Point(8, 414)
+        Me.Button31.Location = New System.Drawing.Point(8, 516)
         Me.Button31.Name = "Button31"
         Me.Button31.Size = New System.Drawing.Size(60, 23)
         Me.Button31.TabIndex = 5
@@ -2664,7 +2698,7 @@ Partial Class Form1
         'Button47
         '
         Me.Button47.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.Button47.Location = New System.Drawing.Point(74, 414)
+        Me.Button47.Location = New System.Drawing.Point(74, 516)
         Me.Button47.Name = "Button47"
         Me.Button47.Size = New System.Drawing.Size(60, 23)
         Me.Button47.TabIndex = 6
@@ -2679,8 +2713,10 @@ Partial Class Form1
         Me.TabPage13.Controls.Add(Me.Button16)
         Me.TabPage13.Controls.Add(Me.Button36)
         Me.TabPage13.Controls.Add(Me.ListView5)
+        Me.TabPage13.Location = New System.Drawing.Point(4, 22)
         Me.TabPage13.Name = "TabPage13"
         Me.TabPage13.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage13.Size = New System.Drawing.Size(818, 551)
         Me.TabPage13.TabIndex = 6
         Me.TabPage13.Text = "删除域名"
         '
@@ -2739,7 +2775,7 @@ Partial Class Form1
         Me.ListView5.HideSelection = False
         Me.ListView5.Location = New System.Drawing.Point(8, 36)
         Me.ListView5.Name = "ListView5"
-        Me.ListView5.Size = New System.Drawing.Size(700, 400)
+        Me.ListView5.Size = New System.Drawing.Size(802, 507)
         Me.ListView5.TabIndex = 6
         Me.ListView5.View = System.Windows.Forms.View.Details
         Me.ColumnHeader90.Text = "域名"
@@ -2773,8 +2809,10 @@ Partial Class Form1
         Me.TabPage14.Controls.Add(Me.TextBox6)
         Me.TabPage14.Controls.Add(Me.WebBrowser2)
         Me.TabPage14.Controls.Add(Me.WebBrowser3)
+        Me.TabPage14.Location = New System.Drawing.Point(4, 22)
         Me.TabPage14.Name = "TabPage14"
         Me.TabPage14.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage14.Size = New System.Drawing.Size(818, 551)
         Me.TabPage14.TabIndex = 7
         Me.TabPage14.Text = "编码转换"
         '
@@ -2792,7 +2830,7 @@ Partial Class Form1
         Me.TextBox5.Multiline = True
         Me.TextBox5.Name = "TextBox5"
         Me.TextBox5.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
-        Me.TextBox5.Size = New System.Drawing.Size(700, 150)
+        Me.TextBox5.Size = New System.Drawing.Size(802, 150)
         Me.TextBox5.TabIndex = 1
         '
         'Button23
@@ -2969,7 +3007,7 @@ Partial Class Form1
         Me.TextBox6.Multiline = True
         Me.TextBox6.Name = "TextBox6"
         Me.TextBox6.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
-        Me.TextBox6.Size = New System.Drawing.Size(700, 170)
+        Me.TextBox6.Size = New System.Drawing.Size(802, 281)
         Me.TextBox6.TabIndex = 23
         '
         'WebBrowser2
@@ -2997,15 +3035,17 @@ Partial Class Form1
         Me.TreeView2.HideSelection = False
         Me.TreeView2.Location = New System.Drawing.Point(3, 3)
         Me.TreeView2.Name = "TreeView2"
-        Me.TreeView2.Size = New System.Drawing.Size(160, 553)
+        Me.TreeView2.Size = New System.Drawing.Size(160, 577)
         Me.TreeView2.TabIndex = 1
         '
         'TabPage3
         '
         Me.TabPage3.Controls.Add(Me.TabControl4)
         Me.TabPage3.Controls.Add(Me.Panel3)
+        Me.TabPage3.Location = New System.Drawing.Point(4, 22)
         Me.TabPage3.Name = "TabPage3"
         Me.TabPage3.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage3.Size = New System.Drawing.Size(992, 583)
         Me.TabPage3.TabIndex = 3
         Me.TabPage3.Text = "网站体检"
         '
@@ -3017,7 +3057,7 @@ Partial Class Form1
         Me.TabControl4.Location = New System.Drawing.Point(183, 3)
         Me.TabControl4.Name = "TabControl4"
         Me.TabControl4.SelectedIndex = 0
-        Me.TabControl4.Size = New System.Drawing.Size(798, 553)
+        Me.TabControl4.Size = New System.Drawing.Size(806, 577)
         Me.TabControl4.TabIndex = 0
         '
         'TabPage4
@@ -3037,8 +3077,10 @@ Partial Class Form1
         Me.TabPage4.Controls.Add(Me.ListView15)
         Me.TabPage4.Controls.Add(Me.Label40)
         Me.TabPage4.Controls.Add(Me.ListView17)
+        Me.TabPage4.Location = New System.Drawing.Point(4, 22)
         Me.TabPage4.Name = "TabPage4"
         Me.TabPage4.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage4.Size = New System.Drawing.Size(798, 551)
         Me.TabPage4.TabIndex = 0
         Me.TabPage4.Text = "基本体检"
         '
@@ -3222,8 +3264,10 @@ Partial Class Form1
         Me.TabPage5.Controls.Add(Me.ListView10)
         Me.TabPage5.Controls.Add(Me.Label43)
         Me.TabPage5.Controls.Add(Me.ListView11)
+        Me.TabPage5.Location = New System.Drawing.Point(4, 22)
         Me.TabPage5.Name = "TabPage5"
         Me.TabPage5.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage5.Size = New System.Drawing.Size(798, 551)
         Me.TabPage5.TabIndex = 1
         Me.TabPage5.Text = "高级体检"
         '
@@ -3355,7 +3399,7 @@ Partial Class Form1
         Me.Panel3.Dock = System.Windows.Forms.DockStyle.Left
         Me.Panel3.Location = New System.Drawing.Point(3, 3)
         Me.Panel3.Name = "Panel3"
-        Me.Panel3.Size = New System.Drawing.Size(180, 553)
+        Me.Panel3.Size = New System.Drawing.Size(180, 577)
         Me.Panel3.TabIndex = 1
         '
         'TextBox28
