@@ -49,24 +49,27 @@ Public Class StartTests
         Public ReadOnly Dialogs As New List(Of String)
         Private ReadOnly web As Global.web.Server
         Private ReadOnly closer As New Timer With {.Interval = 50}
-        Private ReadOnly made As New List(Of String)
+        ' Files put into the program's folder, with what was there before (Nothing: no file).
+        Private ReadOnly before As New Dictionary(Of String, Byte())
+        Private ReadOnly madeDirs As New List(Of String)
 
         Public Sub New(setup As Action)
             Dim root = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
             web = Global.web.Server.Start(0, Path.Combine(root, "stubs", "web", "corpus"), Path.Combine(root, "stubs", "web", "static"))
             WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", web.Port)
             Dim here = AppDomain.CurrentDomain.BaseDirectory
-            If Path.GetFullPath(Application.StartupPath) <> Path.GetFullPath(here) Then
-                File.Copy(Path.Combine(here, "db.db.sql"), Path.Combine(Application.StartupPath, "db.db.sql"), True)
-                made.Add(Path.Combine(Application.StartupPath, "db.db.sql"))
-                If Not Directory.Exists(Path.Combine(Application.StartupPath, "loginweb")) Then
-                    For Each src In Directory.GetFiles(Path.Combine(here, "loginweb"), "*", SearchOption.AllDirectories)
-                        Dim dst = Path.Combine(Application.StartupPath, src.Substring(here.Length).TrimStart("/"c, "\"c))
-                        Directory.CreateDirectory(Path.GetDirectoryName(dst))
-                        File.Copy(src, dst, True)
-                    Next
-                    made.Add(Path.Combine(Application.StartupPath, "loginweb"))
-                End If
+            If Path.GetFullPath(Application.StartupPath).TrimEnd("/"c) <> Path.GetFullPath(here).TrimEnd("/"c) Then
+                For Each src In {Path.Combine(here, "db.db.sql")}.Concat(Directory.GetFiles(Path.Combine(here, "loginweb"), "*", SearchOption.AllDirectories))
+                    Dim dst = Path.Combine(Application.StartupPath, src.Substring(here.Length).TrimStart("/"c, "\"c))
+                    before(dst) = If(File.Exists(dst), File.ReadAllBytes(dst), Nothing)
+                    Dim d = Path.GetDirectoryName(dst)
+                    While Not Directory.Exists(d)
+                        madeDirs.Add(d)
+                        d = Path.GetDirectoryName(d)
+                    End While
+                    Directory.CreateDirectory(Path.GetDirectoryName(dst))
+                    File.Copy(src, dst, True)
+                Next
             End If
             File.Delete(Path.Combine(Application.StartupPath, "db.db"))
             Registry.CurrentUser.DeleteSubKeyTree("Software\SeoBuilder", False)
@@ -99,8 +102,11 @@ Public Class StartTests
             web.Stop()
             CType(BaseFun("myConn"), Object).Close()
             File.Delete(Path.Combine(Application.StartupPath, "db.db"))
-            For Each p In made
-                If Directory.Exists(p) Then Directory.Delete(p, True) Else File.Delete(p)
+            For Each kv In before
+                If kv.Value Is Nothing Then File.Delete(kv.Key) Else File.WriteAllBytes(kv.Key, kv.Value)
+            Next
+            For Each d In madeDirs.OrderByDescending(Function(x) x.Length)
+                Directory.Delete(d)
             Next
         End Sub
     End Class
