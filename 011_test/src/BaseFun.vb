@@ -112,12 +112,14 @@ Module BaseFun
         Dim easy As New StringBuilder
         Dim hard As New StringBuilder
         Dim rs As OleDb.OleDbDataReader = db_record("select kws1,kws2,stat from kws")
+        If rs Is Nothing Then Exit Sub
         While rs.Read()
             If rs(2) = 1 Then easy.Append(rs(0) & "#" & rs(1) & "|")
             hard.Append(rs(0) & "#" & rs(1) & "|")
         End While
         rs.Close()
         rs = db_record("select kws1,kws2 from mykws")
+        If rs Is Nothing Then Exit Sub
         While rs.Read()
             easy.Append(rs(0) & "#" & rs(1) & "|")
             hard.Append(rs(0) & "#" & rs(1) & "|")

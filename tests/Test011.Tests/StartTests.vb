@@ -32,6 +32,15 @@ Public Class StartTests
         End While
     End Sub
 
+    ' Runs a statement on db.db through the program's own Jet driver.
+    Private Shared Sub Exec(sql As String)
+        Dim conn As Object = Activator.CreateInstance(App.GetType("System.Data.OleDb.OleDbConnection"), "Provider = Microsoft.Jet.OLEDB.4.0; Data Source =" & Application.StartupPath & "\db.db")
+        conn.Open()
+        Dim cmd As Object = Activator.CreateInstance(App.GetType("System.Data.OleDb.OleDbCommand"), sql, conn)
+        cmd.ExecuteNonQuery()
+        conn.Close()
+    End Sub
+
     ' A message box's caption and text.
     Private Shared Function DialogText(o As Form) As String
         Dim s = o.Text
@@ -52,7 +61,7 @@ Public Class StartTests
         Private ReadOnly before As New Dictionary(Of String, Byte())
         Private ReadOnly madeDirs As New List(Of String)
 
-        Public Sub New()
+        Public Sub New(setup As Action)
             Dim root = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
             web = Global.web.Server.Start(0, Path.Combine(root, "stubs", "web", "corpus"), Path.Combine(root, "stubs", "web", "static"))
             WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", web.Port)
@@ -78,7 +87,8 @@ Public Class StartTests
                     File.Copy(src, dst, True)
                 Next
             End If
-            Registry.CurrentUser.DeleteSubKeyTree("Software\lormevio", False)
+            Registry.CurrentUser.DeleteSubKeyTree("Software\lormevio\Config", False)
+            setup()
             ' Message boxes are modal: the timer reads and closes them.
             AddHandler closer.Tick, Sub()
                                         For Each o As Form In Application.OpenForms.Cast(Of Form)().ToList()
@@ -108,14 +118,20 @@ Public Class StartTests
 
     <Fact>
     Public Sub MainFormStartsAndRefusesLogin()
-        Using p As New Program()
+        Using p As New Program(Sub()
+                                   Exec("insert into kws (kws1,kws2,stat) values ('美丽','漂亮',1)")
+                                   Exec("insert into kws (kws1,kws2,stat) values ('快速','迅速',0)")
+                                   Exec("insert into mykws (kws1,kws2,class) values ('文章','文档','默认词库')")
+                               End Sub)
             Dim f = p.Form
-            ' Load ran: settings and registry read, the local database as the default connection, the free edition
-            ' with its six tabs, and the login page filled in.
+            ' Load ran: settings and registry read, the local database as the default connection, the synonym strings
+            ' (the gentle mode takes the common words and the user's own, the strong mode all), the free edition with
+            ' its six tabs, and the login page filled in.
             Assert.Equal("1.2", CStr(Field("BaseFun", "ver")))
             Assert.Equal("10", CStr(Field("BaseFun", "setting_trytime")))
             Assert.Same(Field("BaseFun", "myConn"), Field("DbFun", "dbconn"))
-            Assert.Equal("", CStr(Field("BaseFun", "easystr")))
+            Assert.Equal("美丽#漂亮|文章#文档|", CStr(Field("BaseFun", "easystr")))
+            Assert.Equal("美丽#漂亮|快速#迅速|文章#文档|", CStr(Field("BaseFun", "hardstr")))
             Assert.Equal("免费版", Ctl(f, "lblver").Text)
             Assert.Equal(6, Ctl(f, "TabControl1").TabPages.Count)
             Dim doc As Object = Ctl(f, "WebBrowser4").Document
