@@ -47,6 +47,8 @@ Module BaseFun
     Public setting_autosavepath As String
     Public setting_autosavenum As String
 
+    Public SqlServer As String '==SQL Server 地址(app.config SqlServer)
+
     '初始化软件
     Public Sub InitSoft()
         ' A missing config key yields Nothing, which VB compares equal to "", so an absent SoftKey
@@ -56,6 +58,7 @@ Module BaseFun
         SoftName = System.Configuration.ConfigurationManager.AppSettings("SoftName")
         SoftUrl = System.Configuration.ConfigurationManager.AppSettings("SoftUrl")
         SoftVer = System.Configuration.ConfigurationManager.AppSettings("SoftVer")
+        SqlServer = System.Configuration.ConfigurationManager.AppSettings("SqlServer")
         If SoftKey <> "" Then
             If SoftName = "亿奇SEO工具" Then
                 SoftInfo = "是一款综合白帽SEO软件，它整合了本站开发的其他几款软件（百度关键词助手、外链建设者、伪原创软件等）的所有功能。一款软件，几乎囊括了所有的SEO应用，是广大站长进行SEO优化、网站推广的最佳选择..."

@@ -309,7 +309,7 @@ Partial Public Class Form1
         Dim mcmd As System.Data.SqlClient.SqlCommand
         Dim mContact As System.Data.SqlClient.SqlConnection
         If BaseFun.setting_loginmode = "1" Then
-            mContact = New System.Data.SqlClient.SqlConnection("Server=203.0.113.10;User ID=seo;Password=YOUR_DB_PASSWORD;Database=tmpkws")
+            mContact = New System.Data.SqlClient.SqlConnection("Server=" & SqlServer & ";User ID=seo;Password=YOUR_DB_PASSWORD;Database=tmpkws")
             status2.Text = "正在登陆二号服务器...请稍后"
         Else
             mContact = New System.Data.SqlClient.SqlConnection("Server=www.softvendor.example,13154;User ID=seo;Password=YOUR_DB_PASSWORD;Database=dalrenix")
@@ -568,7 +568,7 @@ Partial Public Class Form1
         mcmd.Parameters.AddWithValue("@user", lbluser.Text)
         mContact = New System.Data.SqlClient.SqlConnection
         If BaseFun.setting_loginmode = "0" Then
-            mContact = New System.Data.SqlClient.SqlConnection("Server=203.0.113.10;User ID=seo;Password=YOUR_DB_PASSWORD;Database=tmpkws")
+            mContact = New System.Data.SqlClient.SqlConnection("Server=" & SqlServer & ";User ID=seo;Password=YOUR_DB_PASSWORD;Database=tmpkws")
             mContact.Open()
             mcmd.CommandText = sql
             mcmd.Connection = mContact

@@ -86,7 +86,7 @@ Partial Public Class Form1
         sqlstr = "select checkcode from softuser where username=@username and   softtype =1 and Isdel>=0 "
         sqlco.Parameters.AddWithValue("@username", lbluser.Text)
         If ServerCode1 <> "" Then
-            sqlco0 = New SqlConnection("Server=203.0.113.10;User ID=seo;Password=YOUR_DB_PASSWORD;Database=tmpkws")
+            sqlco0 = New SqlConnection("Server=" & SqlServer & ";User ID=seo;Password=YOUR_DB_PASSWORD;Database=tmpkws")
             sqlco0.Open()
             If Err.Description <> "" Then
                 Err.Clear()

@@ -71,6 +71,8 @@ Module BaseFun
         dbconn = myConn
     End Sub
 
+    Public SqlServer As String '==SQL Server 地址(app.config SqlServer)
+
     Public Sub InitSoft()
         On Error Resume Next
         SoftInfo = "是目前网络上功能最强的长尾关键词分析工具。支持常规挖掘、批量挖掘、手工挖掘、多线程挖掘、云挖掘等多种长尾词挖掘方式，瞬间可挖掘成千上外的相关关键词，同时可显示关键词的百度指数、搜索量等。此外软件还提供强大的关键词辅助分析功能：关键词对比分析、关键词排名查询、关键词竞争度分析、百度热门关键词等。"
@@ -82,6 +84,7 @@ Module BaseFun
         IntroUrl = Global.System.Configuration.ConfigurationManager.AppSettings("IntroUrl") '介绍页面链接：用于在线帮助。加载用户密码
         BuyUrl = Global.System.Configuration.ConfigurationManager.AppSettings("BuyUrl") '购买页面链接
         Softqq = Global.System.Configuration.ConfigurationManager.AppSettings("Softqq") '客服qq
+        SqlServer = Global.System.Configuration.ConfigurationManager.AppSettings("SqlServer")
 
         If SoftUrl Is Nothing Or SoftUrl = "" Then SoftUrl = "http://www.softvendor.example"
         If IntroUrl = "" Then IntroUrl = SoftUrl
@@ -484,9 +487,9 @@ Module BaseFun
         Dim iconn As SqlConnection
 
         If setting_loginmode = "0" Then
-            iconn = New SqlConnection("Server=203.0.113.10,13154;User ID=seo;Password=YOUR_DB_PASSWORD;Database=keydb")
+            iconn = New SqlConnection("Server=" & SqlServer & ",13154;User ID=seo;Password=YOUR_DB_PASSWORD;Database=keydb")
         Else
-            iconn = New SqlConnection("Server=203.0.113.11,13154;User ID=seo;Password=YOUR_DB_PASSWORD;Database=keydb")
+            iconn = New SqlConnection("Server=" & SqlServer & ",13154;User ID=seo;Password=YOUR_DB_PASSWORD;Database=keydb")
         End If
         iconn.Open()
         iscmd = New SqlCommand

@@ -109,18 +109,18 @@ Partial Public Class MainForm
                     Dim indexSqlConn1 As String
                     ' Connections are opened only when still Nothing, so later runs reuse them.
                     If BaseFun.CheckConn1 Is Nothing Then
-                        baseSqlConn1 = "Server=203.0.113.10,13154;User ID=seo;Password=<password>;Database=tmpkws"
+                        baseSqlConn1 = "Server=" & BaseFun.SqlServer & ",13154;User ID=seo;Password=<password>;Database=tmpkws"
                         BaseFun.CheckConn1 = New SqlConnection(baseSqlConn1)
                         BaseFun.CheckConn1.Open()
                     End If
                     If BaseFun.CheckConn Is Nothing Then
-                        baseSqlConn = "Server=203.0.113.10,13154;User ID=seo;Password=<password>;Database=tmpkws"
+                        baseSqlConn = "Server=" & BaseFun.SqlServer & ",13154;User ID=seo;Password=<password>;Database=tmpkws"
                         BaseFun.CheckConn = New SqlConnection(baseSqlConn)
                         BaseFun.CheckConn.Open()
                     End If
 
                     If BaseFun.IndexConn1 Is Nothing Then
-                        indexSqlConn1 = "Server=203.0.113.10,13154;User ID=seo;Password=<password>;Database=fennera"
+                        indexSqlConn1 = "Server=" & BaseFun.SqlServer & ",13154;User ID=seo;Password=<password>;Database=fennera"
                         BaseFun.IndexConn1 = New SqlConnection(indexSqlConn1)
                         BaseFun.IndexConn1.Open()
                     End If

@@ -163,8 +163,16 @@ Partial Public Class MainForm
     End Sub
 
     ' The servers of the keyword tables, as Button15 names them.
-    Private Const TmpKwsConnStr As String = "Server=203.0.113.10,13154;User ID=seo;Password=<password>;Database=tmpkws"
-    Private Const IndexConnStr As String = "Server=203.0.113.10,13154;User ID=seo;Password=<password>;Database=fennera"
+    Private ReadOnly Property TmpKwsConnStr As String
+        Get
+            Return "Server=" & BaseFun.SqlServer & ",13154;User ID=seo;Password=<password>;Database=tmpkws"
+        End Get
+    End Property
+    Private ReadOnly Property IndexConnStr As String
+        Get
+            Return "Server=" & BaseFun.SqlServer & ",13154;User ID=seo;Password=<password>;Database=fennera"
+        End Get
+    End Property
 
 End Class
 End Namespace

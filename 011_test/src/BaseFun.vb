@@ -74,8 +74,8 @@ Module BaseFun
     Public CurrentVer As String = "1.2"
     ''验证url
     Public chkloginUrl As String = "http://www.ralvitro.example/lormevio_user.html"
-    ''验证数据库服务器(app.config LoginServer)
-    Public LoginServer As String = ""
+    ''验证数据库服务器(app.config SqlServer)
+    Public SqlServer As String = ""
     ''建立数据库连接
     Public Sub GetConnected()
         ''定义本地数据库
@@ -99,7 +99,7 @@ Module BaseFun
         SoftName = System.Configuration.ConfigurationManager.AppSettings("SoftName")
         SoftUrl = System.Configuration.ConfigurationManager.AppSettings("SoftUrl")
         SoftVer = System.Configuration.ConfigurationManager.AppSettings("SoftVer")
-        LoginServer = System.Configuration.ConfigurationManager.AppSettings("LoginServer")
+        SqlServer = System.Configuration.ConfigurationManager.AppSettings("SqlServer")
         ' Or evaluates both sides. In VB, comparing Nothing with "" is True, so either test alone
         ' would catch a missing key.
         If SoftUrl Is Nothing Or SoftUrl = "" Then

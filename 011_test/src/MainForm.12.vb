@@ -228,7 +228,7 @@ Partial Public Class MainForm
     Private Sub checksqllogin(ByVal u As String, ByVal p As String, ByVal m As String, ByVal issave As String, ByVal autologin As String)
         On Error Resume Next
         Dim usercheckok As String = ""
-        Dim sqlconn As New SqlConnection("Server=" & LoginServer & ";User ID=db_user;Password=db_password;Database=dalrenix")
+        Dim sqlconn As New SqlConnection("Server=" & SqlServer & ";User ID=db_user;Password=db_password;Database=dalrenix")
         sqlconn.Open()
         Dim sqlcmd As New SqlCommand
         Dim rs As SqlDataReader
