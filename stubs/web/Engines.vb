@@ -46,7 +46,7 @@ Public Class Engines
         sb.Append("<table id=""head""><tr><td><a href=""/""><img src=""http://www.baidu.com/img/baidu_sylogo1.gif"" width=""137"" height=""46"" border=""0""></a></td>")
         sb.Append("<td><form name=""f"" action=""/s""><input name=""wd"" id=""kw"" size=""42"" value=""" & Esc(q) & """><input type=""submit"" value=""百度一下""></form></td></tr></table>")
         If found.Count = 0 Then
-            sb.Append("<div id=""nors""><p>抱歉，没有找到与<font color=""#c60a00"">“" & Esc(q) & "”</font>相关的网页。</p>")
+            sb.Append("<div id=""nors""><p>抱歉，没有找到与<font color=""#c60a00"">" & Quoted(q) & "</font>相关的网页。</p>")
             sb.Append("<p>建议：请检查输入字词有无错误，或换用较常见的字词。</p></div>")
         Else
             sb.Append("<p id=""tool"">百度一下，找到相关网页约" & Num(found.Count) & "篇，用时0.001秒</p>")
@@ -100,7 +100,7 @@ Public Class Engines
         Dim sb As New StringBuilder(Head("gb2312", "百度新闻搜索_" & Esc(q)))
         sb.Append("<form name=""f"" action=""/ns""><input name=""word"" value=""" & Esc(q) & """><input type=""submit"" value=""百度一下""></form>")
         If found.Count = 0 Then
-            sb.Append("<div id=""noresult"">抱歉，没有找到与“" & Esc(q) & "”相关的新闻。</div>")
+            sb.Append("<div id=""noresult"">抱歉，没有找到与" & Quoted(q) & "相关的新闻。</div>")
         Else
             sb.Append("<div id=""header_top_bar"">找到相关新闻约" & Num(found.Count) & "篇</div>")
             For Each p In found.Skip(pn).Take(rn)
@@ -124,7 +124,7 @@ Public Class Engines
         Dim sb As New StringBuilder(Head("gb2312", "百度博客搜索_" & Esc(q)))
         sb.Append("<form name=""f"" action=""/s""><input name=""wd"" value=""" & Esc(q) & """><input type=""submit"" value=""百度一下""></form>")
         If found.Count = 0 Then
-            sb.Append("<div id=""noresult"">抱歉，没有找到与“" & Esc(q) & "”相关的博客文章。</div>")
+            sb.Append("<div id=""noresult"">抱歉，没有找到与" & Quoted(q) & "相关的博客文章。</div>")
         Else
             sb.Append("<div id=""tool"">找到相关博客文章约" & Num(found.Count) & "篇</div><ul id=""results"">")
             For Each p In found.Skip(pn).Take(rn)
@@ -148,7 +148,7 @@ Public Class Engines
         Dim sb As New StringBuilder(Head("gb2312", "百度知道搜索_" & Esc(q)))
         sb.Append("<form name=""f"" action=""/q""><input name=""word"" value=""" & Esc(q) & """><input type=""submit"" value=""搜索答案""></form>")
         If found.Count = 0 Then
-            sb.Append("<div id=""noresult"">抱歉，没有找到与“" & Esc(q) & "”相关的问题。</div>")
+            sb.Append("<div id=""noresult"">抱歉，没有找到与" & Quoted(q) & "相关的问题。</div>")
         Else
             sb.Append("<div id=""search-info"">共找到相关问题约" & Num(found.Count) & "个</div>")
             For Each p In found.Skip(pn).Take(10)
@@ -206,7 +206,7 @@ Public Class Engines
         Dim sb As New StringBuilder(Head("utf-8", Esc(q) & " - 雅虎搜索"))
         sb.Append("<form action=""/s""><input name=""p"" value=""" & Esc(q) & """><input type=""submit"" value=""搜 索""></form>")
         If found.Count = 0 Then
-            sb.Append("<div class=""no_result"">抱歉，没有找到与“" & Esc(q) & "”相关的网页。</div>")
+            sb.Append("<div class=""no_result"">抱歉，没有找到与" & Quoted(q) & "相关的网页。</div>")
         Else
             sb.Append("<div class=""s_info"">找到相关网页约" & Num(found.Count) & "条</div><ul>")
             Dim i = b
@@ -252,7 +252,7 @@ Public Class Engines
         Dim sb As New StringBuilder(Head("gb2312", Esc(q) & " - 搜狗搜索"))
         sb.Append("<form action=""/web""><input name=""query"" value=""" & Esc(q) & """><input type=""submit"" value=""搜狗搜索""></form>")
         If found.Count = 0 Then
-            sb.Append("<div class=""no-result"">对不起，没有找到与“" & Esc(q) & "”相关的网页。</div>")
+            sb.Append("<div class=""no-result"">对不起，没有找到与" & Quoted(q) & "相关的网页。</div>")
             Dim site = If(q.Length > 5, q.Substring(5).Trim(), "")
             If q.ToLowerInvariant().StartsWith("link:") AndAlso site <> "" Then
                 sb.Append("<p>您是不是想直接访问：<a href=""http://" & Esc(site) & """>" & Esc(site) & "</a></p>")
@@ -291,7 +291,7 @@ Public Class Engines
         Dim sb As New StringBuilder(Head("gb2312", "搜搜_" & Esc(q)))
         sb.Append("<form action=""/q""><input name=""w"" value=""" & Esc(q) & """><input type=""submit"" value=""搜搜""></form>")
         If found.Count = 0 Then
-            sb.Append("<div id=""noresult"">抱歉，找不到与“" & Esc(q) & "”相关的网页。</div>")
+            sb.Append("<div id=""noresult"">抱歉，找不到与" & Quoted(q) & "相关的网页。</div>")
         Else
             sb.Append("<div id=""sInfo"">搜索到约" & Num(found.Count) & "项结果</div><ol>")
             For Each p In found.Skip((page - 1) * 10).Take(10)
@@ -316,7 +316,7 @@ Public Class Engines
         Dim sb As New StringBuilder(Head("utf-8", Esc(q) & " - 有道搜索"))
         sb.Append("<form action=""/search""><input name=""q"" value=""" & Esc(q) & """><input type=""submit"" value=""有道一下""></form>")
         If found.Count = 0 Then
-            sb.Append("<div id=""noresult"">抱歉，没有找到与“" & Esc(q) & "”相关的网页。</div>")
+            sb.Append("<div id=""noresult"">抱歉，没有找到与" & Quoted(q) & "相关的网页。</div>")
         Else
             sb.Append("<div id=""resultStats"">共约" & Num(found.Count) & "条结果</div><ol id=""results"">")
             For Each p In found.Skip(start).Take(10)
@@ -433,6 +433,11 @@ Public Class Engines
     Private Shared Function Head(charset As String, title As String) As String
         Return "<html><head><meta http-equiv=""content-type"" content=""text/html;charset=" & charset & """><title>" & title &
             "</title><style type=""text/css"">" & Css & "</style></head><body>"
+    End Function
+
+    ''' <summary>The query in Chinese quotes, as no-result notices show it.</summary>
+    Private Shared Function Quoted(q As String) As String
+        Return ChrW(&H201C) & Esc(q) & ChrW(&H201D)
     End Function
 
     Private Shared Function Esc(s As String) As String

@@ -10,6 +10,7 @@ Imports System.Threading
 
 Public Class Request
     Public Method As String = "GET"
+    Public Version As String = "HTTP/1.0"
     Public Url As String = ""
     ''' <summary>The host in lower case, as named in the request (a literal IP stays an IP).</summary>
     Public Host As String = ""
@@ -41,6 +42,8 @@ Public Class Reply
     Public ContentType As String = "text/html"
     Public Body As Byte() = New Byte() {}
     Public Modified As DateTime = DateTime.MinValue
+    ''' <summary>Sent chunked (computed pages) rather than with a Content-Length (files).</summary>
+    Public Chunked As Boolean = True
 
     ''' <summary>An HTML (or other text) answer encoded in the charset the caller decodes with.</summary>
     Public Shared Function Text(s As String, charset As String, Optional type As String = "text/html") As Reply
@@ -125,26 +128,39 @@ Public Class Server
             Catch
                 Exit While
             End Try
-            ThreadPool.QueueUserWorkItem(Sub() Serve(c))
+            Dim t As New Thread(Sub() Serve(c)) With {.IsBackground = True}
+            t.Start()
         End While
     End Sub
 
+    ''' <summary>
+    ''' Answers the requests of one connection. It stays open (HTTP/1.1 keep-alive) until the client
+    ''' closes it or asks to: Mono's HttpWebRequest keeps its two connections to the proxy and reuses
+    ''' them, and stalls when the proxy closes them under it. An idle connection is dropped after
+    ''' longer than Mono keeps one (100 s).
+    ''' </summary>
     Private Sub Serve(c As TcpClient)
         Try
-            c.ReceiveTimeout = 15000
+            c.ReceiveTimeout = 120000
             c.SendTimeout = 15000
             Dim ns = c.GetStream()
-            Dim req = Read(ns)
-            If req Is Nothing Then Return
-            Dim rep As Reply
-            Try
-                rep = Answer(req)
-            Catch ex As Exception
-                rep = Reply.Text("<html><body><h1>500</h1><pre>" & ex.ToString() & "</pre></body></html>", "utf-8")
-                rep.Status = 500
-            End Try
-            Write(ns, req, rep)
-            If Log Then Console.WriteLine(req.Method & " " & req.Url & " -> " & rep.Status)
+            Do
+                Dim req = Read(ns)
+                If req Is Nothing Then Exit Do
+                Dim rep As Reply
+                Try
+                    rep = Answer(req)
+                Catch ex As Exception
+                    rep = Reply.Text("<html><body><h1>500</h1><pre>" & ex.ToString() & "</pre></body></html>", "utf-8")
+                    rep.Status = 500
+                End Try
+                Dim keep = KeepAlive(req)
+                Write(ns, req, rep, keep)
+                If Log Then Console.WriteLine(req.Method & " " & req.Url & " -> " & rep.Status)
+                If Not keep Then Exit Do
+            Loop
+        Catch ex As IOException
+            ' the client closed the connection, or it stayed idle
         Catch ex As Exception
             If Log Then Console.WriteLine("web: " & ex.Message)
         Finally
@@ -152,13 +168,23 @@ Public Class Server
         End Try
     End Sub
 
+    Private Shared Function KeepAlive(req As Request) As Boolean
+        If req.Method = "CONNECT" Then Return False
+        Dim h = ""
+        For Each name In {"Proxy-Connection", "Connection"}
+            If req.Headers.ContainsKey(name) Then h &= req.Headers(name).ToLowerInvariant() & ","
+        Next
+        If h.Contains("close") Then Return False
+        Return req.Version = "HTTP/1.1" OrElse h.Contains("keep-alive")
+    End Function
+
     Private Function Answer(req As Request) As Reply
         If req.Method = "CONNECT" Then Return New Reply With {.Status = 501}
         Dim f = StaticFile(req.Host, req.Path)
         If f <> "" Then
             Dim ext = System.IO.Path.GetExtension(f).ToLowerInvariant()
             Dim type = If(ext = ".htm" Or ext = ".html", "text/html", If(ext = ".txt", "text/plain", "application/octet-stream"))
-            Return New Reply With {.ContentType = type, .Body = File.ReadAllBytes(f), .Modified = File.GetLastWriteTime(f)}
+            Return New Reply With {.ContentType = type, .Body = File.ReadAllBytes(f), .Modified = File.GetLastWriteTime(f), .Chunked = False}
         End If
         Dim r = Engines.Answer(req, data)
         If r IsNot Nothing Then Return r
@@ -195,7 +221,7 @@ Public Class Server
         Dim lines = head.Split(New String() {vbCrLf}, StringSplitOptions.None)
         Dim first = lines(0).Split(" "c)
         If first.Length < 2 Then Return Nothing
-        Dim req As New Request With {.Method = first(0).ToUpperInvariant()}
+        Dim req As New Request With {.Method = first(0).ToUpperInvariant(), .Version = If(first.Length > 2, first(2).ToUpperInvariant(), "HTTP/1.0")}
         For i = 1 To lines.Length - 1
             Dim k = lines(i).IndexOf(":"c)
             If k > 0 Then req.Headers(lines(i).Substring(0, k).Trim()) = lines(i).Substring(k + 1).Trim()
@@ -301,19 +327,36 @@ Public Class Server
         Return Uri.IsHexDigit(s(i)) AndAlso Uri.IsHexDigit(s(i + 1))
     End Function
 
-    Private Shared Sub Write(ns As NetworkStream, req As Request, rep As Reply)
+    Private Shared Sub Write(ns As NetworkStream, req As Request, rep As Reply, keep As Boolean)
         Dim reason = If(rep.Status = 200, "OK", If(rep.Status = 404, "Not Found", If(rep.Status = 501, "Not Implemented", "Error")))
         Dim sb As New StringBuilder
         sb.Append("HTTP/1.1 " & rep.Status & " " & reason & vbCrLf)
         sb.Append("Date: " & DateTime.UtcNow.ToString("r") & vbCrLf)
         sb.Append("Server: web-standin" & vbCrLf)
         sb.Append("Content-Type: " & rep.ContentType & vbCrLf)
-        sb.Append("Content-Length: " & rep.Body.Length & vbCrLf)
+        ' Computed pages go out chunked: Mono 6.8 keeps a connection busy after a small answer with a
+        ' Content-Length whose response is read to the end but never closed (as the callers do), and
+        ' with two connections to the proxy the third request then stalls. Files keep their length
+        ' (008 shows it); HTTP/1.0 clients get it too.
+        Dim chunked = rep.Chunked AndAlso req.Version = "HTTP/1.1"
+        sb.Append(If(chunked, "Transfer-Encoding: chunked", "Content-Length: " & rep.Body.Length) & vbCrLf)
         If rep.Modified <> DateTime.MinValue Then sb.Append("Last-Modified: " & rep.Modified.ToUniversalTime().ToString("r") & vbCrLf)
-        sb.Append("Connection: close" & vbCrLf & vbCrLf)
+        ' Mono reads "Proxy-Connection" (not "Connection") on answers from a proxy.
+        Dim cnc = If(keep, "keep-alive", "close")
+        sb.Append("Connection: " & cnc & vbCrLf & "Proxy-Connection: " & cnc & vbCrLf & vbCrLf)
         Dim h = Encoding.ASCII.GetBytes(sb.ToString())
         ns.Write(h, 0, h.Length)
-        If req.Method <> "HEAD" Then ns.Write(rep.Body, 0, rep.Body.Length)
+        If req.Method <> "HEAD" Then
+            If chunked AndAlso rep.Body.Length > 0 Then
+                Dim size = Encoding.ASCII.GetBytes(rep.Body.Length.ToString("x") & vbCrLf)
+                ns.Write(size, 0, size.Length)
+                ns.Write(rep.Body, 0, rep.Body.Length)
+                ns.Write(Encoding.ASCII.GetBytes(vbCrLf), 0, 2)
+            ElseIf Not chunked Then
+                ns.Write(rep.Body, 0, rep.Body.Length)
+            End If
+            If chunked Then ns.Write(Encoding.ASCII.GetBytes("0" & vbCrLf & vbCrLf), 0, 5)
+        End If
         ns.Flush()
     End Sub
 End Class

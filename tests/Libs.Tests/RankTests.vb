@@ -1,15 +1,15 @@
 ''' <summary>L6: 010 KeyRank.KwsRnak against the seven engines of the web stand-in.</summary>
 <Collection("web")>
 Public Class RankTests
-    ' The site is 9th of the 12 pages that hold 网站优化 on every engine.
-    Private Shared Function Ranks(site As String, baiduMax As Integer, pages As Integer) As Integer()
-        Dim r As New KeyRank.KwsRnak With {.Url = site, .Keyword = "网站优化", .Maxnum = baiduMax}
+    Private Shared Function Ranks(site As String, keyword As String, baiduMax As Integer, pages As Integer) As Integer()
+        Dim r As New KeyRank.KwsRnak With {.Url = site, .Keyword = keyword, .Maxnum = baiduMax}
         Dim baidu = r.GetBaiduRank(0, 0)
         r.Maxnum = pages
         Return {baidu, r.GetGoogleRank(0, 0), r.GetYahooRank(0, 0), r.GetSogouRank(0, 0), r.GetSoSoRank(0, 0), r.GetYoudaoRank(0, 0), r.GetBingRank(0, 0)}
     End Function
 
-    ' L6: a site's rank on each of the seven engines, and the address found.
+    ' L6: a site's rank on each of the seven engines, and the address found: www.seo-tools.com.cn is
+    ' 9th of the 12 corpus pages that hold 网站优化.
     <Fact>
     Public Sub RankOfASiteOnSevenEngines()
         Dim r As New KeyRank.KwsRnak With {.Url = "www.seo-tools.com.cn", .Keyword = "网站优化", .Maxnum = 10}
@@ -26,9 +26,11 @@ Public Class RankTests
                      {r.GoogleUrlStr, r.YahooUrlStr, r.SogouUrlStr, r.SoSoUrlStr, r.YoudaoUrlStr, r.BingUrlStr})
     End Sub
 
+    ' A keyword no engine finds (their no-result pages) and a site missing from the results rank 0.
     <Fact>
     Public Sub SiteNotInTheResultsRanksZero()
-        Assert.Equal({0, 0, 0, 0, 0, 0, 0}, Ranks("www.chayuan.com.cn", 10, 1))
+        Assert.Equal({0, 0, 0, 0, 0, 0, 0}, Ranks("www.seo-lab.cn", "没有这个词", 10, 1))
+        Assert.Equal({0, 0, 0, 0, 0, 0, 0}, Ranks("www.chayuan.com.cn", "网站优化", 10, 1))
     End Sub
 
     ' Results past the first page: Baidu's 1000 mode reads pages of 100, Google and Yahoo count
