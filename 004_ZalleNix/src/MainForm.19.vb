@@ -1,5 +1,3 @@
-Imports System.Threading
-Imports System.Data.SqlClient
 
 Namespace ZalleNix
 Partial Public Class MainForm
@@ -30,7 +28,7 @@ Partial Public Class MainForm
         g1 = False : g2 = False : g3 = False
         g4 = False : g5 = False : g6 = False
         If chkbaidusindex Then
-            If BaseFun.CheckConn Is Nothing Then BaseFun.CheckConn = New SqlConnection(TmpKwsConnStr)
+            If BaseFun.CheckConn Is Nothing Then BaseFun.CheckConn = New SqlClient.SqlConnection(TmpKwsConnStr)
             tCheckIndex = New Thread(AddressOf Me.CheckIndex)
             tCheckIndex.Start(IIf(tab2 = 0, CStr(k), "multiThread"))
         End If
@@ -104,20 +102,20 @@ Partial Public Class MainForm
 
     ''' <summary>The checker threads scheck1-3 of a mining run, each on its own connections.</summary>
     Private Sub SearchCheck1(ByVal k As Object)
-        If BaseFun.IndexConn1 Is Nothing Then BaseFun.IndexConn1 = New SqlConnection(IndexConnStr)
-        If BaseFun.CheckConn1 Is Nothing Then BaseFun.CheckConn1 = New SqlConnection(TmpKwsConnStr)
+        If BaseFun.IndexConn1 Is Nothing Then BaseFun.IndexConn1 = New SqlClient.SqlConnection(IndexConnStr)
+        If BaseFun.CheckConn1 Is Nothing Then BaseFun.CheckConn1 = New SqlClient.SqlConnection(TmpKwsConnStr)
         CheckKwsInfo1(CStr(k))
     End Sub
 
     Private Sub SearchCheck2(ByVal k As Object)
-        If BaseFun.IndexConn2 Is Nothing Then BaseFun.IndexConn2 = New SqlConnection(IndexConnStr)
-        If BaseFun.CheckConn2 Is Nothing Then BaseFun.CheckConn2 = New SqlConnection(TmpKwsConnStr)
+        If BaseFun.IndexConn2 Is Nothing Then BaseFun.IndexConn2 = New SqlClient.SqlConnection(IndexConnStr)
+        If BaseFun.CheckConn2 Is Nothing Then BaseFun.CheckConn2 = New SqlClient.SqlConnection(TmpKwsConnStr)
         CheckKwsInfo2(CStr(k))
     End Sub
 
     Private Sub SearchCheck3(ByVal k As Object)
-        If BaseFun.IndexConn3 Is Nothing Then BaseFun.IndexConn3 = New SqlConnection(IndexConnStr)
-        If BaseFun.CheckConn3 Is Nothing Then BaseFun.CheckConn3 = New SqlConnection(TmpKwsConnStr)
+        If BaseFun.IndexConn3 Is Nothing Then BaseFun.IndexConn3 = New SqlClient.SqlConnection(IndexConnStr)
+        If BaseFun.CheckConn3 Is Nothing Then BaseFun.CheckConn3 = New SqlClient.SqlConnection(TmpKwsConnStr)
         CheckKwsInfo3(CStr(k))
     End Sub
 

@@ -1,6 +1,3 @@
-Imports System.Net
-Imports System.Text
-Imports System.Web
 
 Namespace baiduindex
     ''' <summary>

@@ -1,4 +1,3 @@
-Imports System.IO
 
 ''' <summary>
 ''' Page fetching and text cutting for KwsRnak, as the BaseFun modules of the programs do it.

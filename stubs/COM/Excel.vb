@@ -1,9 +1,7 @@
 ' Stand-in for Excel's COM server ("Excel.Application", created by CreateObject): writes a real .xls through NPOI.
 ' Usage: <Compile Include="..\..\stubs\COM\Excel.vb" Link="stubs\COM\Excel.vb" /> and <PackageReference Include="NPOI" Version="2.7.2" />.
+'   Import items it needs: System.Collections.Generic, NPOI.HSSF.UserModel, NPOI.SS.UserModel.
 ' Only what the programs call: Visible, Workbooks.Add, Sheets(i), Rows(i).Font.Size/.Bold, Cells(r, c) = v, Columns.AutoFit, SaveAs, Quit.
-Imports System.Collections.Generic
-Imports NPOI.HSSF.UserModel
-Imports NPOI.SS.UserModel
 
 Namespace Global.Excel
 

@@ -1,11 +1,9 @@
 ' Stand-in for the Jet database driver (System.Data.OleDb), which Mono lacks: a Jet file is an SQLite file, read and written through Mono.Data.Sqlite.
 ' Usage: in the program's .vbproj, <Compile Include="..\..\stubs\OleDb\*.vb" LinkBase="stubs\OleDb" /> and
 '   <Reference Include="Mono.Data.Sqlite"><HintPath>$(MonoLibDir)\Mono.Data.Sqlite.dll</HintPath></Reference> (MonoLibDir: Directory.Build.props).
+'   Import items it needs: System.Collections.Generic, System.Text.RegularExpressions, Mono.Data.Sqlite.
 ' A missing db file is made on first open from the schema text file "<db file>.sql" beside it (ship it with the program, copied to its output).
 ' Jet SQL is rewritten: select top N, delete * from, #date# literals, datediff('d',a,b), ? and @name parameters bound by position; dates are stored as text.
-Imports System.Collections.Generic
-Imports System.Text.RegularExpressions
-Imports Mono.Data.Sqlite
 
 Namespace Global.System.Data.OleDb
 

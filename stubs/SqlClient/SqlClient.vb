@@ -1,9 +1,7 @@
 ' Stand-in for SQL Server's client (System.Data.SqlClient): no SQL Server runs here, so a database is an SQLite file "<Database>.mdf" in the folder the appSetting "SqlDataDir" names (default: the program folder); it never connects anywhere and opens only files that exist.
 ' Usage: compile it with stubs/OleDb, whose SQLite wiring it uses: <Compile Include="..\..\stubs\SqlClient\*.vb" LinkBase="stubs\SqlClient" /> beside the OleDb lines, plus <Reference Include="System.Configuration" />.
+'   Import items it needs: those of stubs/OleDb.
 ' SQL Server's SQL as written: select top N, @name parameters bound by name; GetSchema("tables"/"columns") as SqlClient lays them out.
-Imports System.Collections.Generic
-Imports System.Text.RegularExpressions
-Imports Mono.Data.Sqlite
 
 Namespace Global.System.Data.SqlClient
 

@@ -1,4 +1,6 @@
 ' Use: <Compile Include="..\..\stubs\WebBrowser\*.vb" LinkBase="stubs\WebBrowser" /> plus <PackageReference Include="HtmlAgilityPack" Version="1.11.72" />.
+'   Import items it needs: System.Collections.Generic, System.ComponentModel, System.Drawing, System.IO, System.Net, System.Text,
+'   System.Text.RegularExpressions, System.Threading and the alias HAP = HtmlAgilityPack.
 ' Stand-in for System.Windows.Forms.WebBrowser and its document model (HtmlDocument, HtmlElement,
 ' HtmlElementCollection, HtmlWindow, HtmlWindowCollection and their event args). Mono's WebBrowser has no
 ' engine here, so this plain control fetches the page itself (http through HttpWebRequest, so the proxy that
@@ -6,15 +8,6 @@
 ' DocumentCompleted on the UI thread and shows the page's text. Elements read and write attributes and
 ' inner HTML; InvokeMember("click") raises the document's Click with that element active. It runs no script.
 ' The types sit in System.Windows.Forms in the program's own source, so they win over the framework's.
-Imports System.Collections.Generic
-Imports System.ComponentModel
-Imports System.Drawing
-Imports System.IO
-Imports System.Net
-Imports System.Text
-Imports System.Text.RegularExpressions
-Imports System.Threading
-Imports HAP = HtmlAgilityPack
 
 Namespace Global.System.Windows.Forms
 

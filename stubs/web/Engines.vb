@@ -4,8 +4,6 @@
 ' sites' own pages. Each page carries the markers and the charset that the callers' parsers read
 ' (shared/notes/hosts.md 1.2; the code is the authority). A host with its own service is one Case
 ' line in Answer and one function here.
-Imports System.Globalization
-Imports System.Text.RegularExpressions
 
 Public Class Engines
     Private Shared ReadOnly BaiduHosts As String() = {"www.baidu.com", "baidu.com", "202.108.22.5", "119.75.213.61", "119.75.218.45",

@@ -4,9 +4,6 @@
 ' file <static>/HOST/PATH, the pages computed for the search engines and other services
 ' (Engines.vb), the corpus sites' own pages (Corpus.vb); anything else is 404.
 '   mono web.exe [--port P] [--corpus DIR] [--static DIR]
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Threading
 
 Public Class Request
     Public Method As String = "GET"

@@ -1,4 +1,3 @@
-Imports AMF
 
 Public Class AmfTests
     ' L1: the README example: a header, a target/response pair and one body of each type.

@@ -1,6 +1,3 @@
-Imports System.IO
-Imports System.Net
-Imports System.Reflection
 
 ' 005_LinkBuilder's start: Form1 is shown as the program shows it, with the web stand-in as the proxy
 ' (its static folder serves the version page) and db.db made afresh from the shipped schema.

@@ -1,7 +1,3 @@
-Imports System.IO
-Imports System.Net
-Imports System.Reflection
-Imports Microsoft.Win32
 
 ' 011_test started as its users start it: MainForm shown and its Load run, the login page in WebBrowser4, and a
 ' login that the licence check refuses (no licence database exists here); the web stand-in is the HTTP proxy.

@@ -1,6 +1,3 @@
-Imports System.IO
-Imports System.Net
-Imports Microsoft.Win32
 
 ' U1 through Update.Form1: the version page and its files come from the web stand-in, which serves
 ' a static folder (static/ or static-nover/ beside this file) as update.dalrenix.example.

@@ -1,7 +1,3 @@
-Imports System.IO
-Imports System.Net
-Imports System.Reflection
-Imports Microsoft.Win32
 
 ' 004_ZalleNix started as its users start it: the main form (My.Forms.MainForm, the instance the code's modules
 ' address) shown and its Load run on a working db.db, with the web stand-in as the HTTP proxy.
