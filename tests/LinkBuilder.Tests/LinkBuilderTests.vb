@@ -4,58 +4,29 @@
 <Collection("LinkBuilder")>
 Public Class LinkBuilderTests
 
-    Private Shared Function Here(ByVal name As String) As String
-        Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name)
-    End Function
-
-    Private Shared Sub WaitFor(ByVal done As Func(Of Boolean))
-        Dim sw = Diagnostics.Stopwatch.StartNew()
-        While Not done() AndAlso sw.ElapsedMilliseconds < 20000
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
-    End Sub
-
-    Private Shared Function Find(Of T As Control)(ByVal f As Form, ByVal name As String) As T
-        Return CType(f.Controls.Find(name, True)(0), T)
-    End Function
-
     ' The files the program reads beside itself; in a test its folder is the test runner's, so what
     ' was there is put back afterwards.
-    Private Shared ReadOnly Shipped As String() = {"db.db.sql", Path.Combine("loginweb", "login.html"), "db.db"}
-    Private Shared Saved As New Dictionary(Of String, Byte())
-    Private Shared MadeDir As Boolean
+    Private Shared Files As RunnerFiles
 
     ' Starts the web stand-in and shows Form1 once its login and version pages have loaded; db.db
     ' is made afresh from the shipped schema.
     Private Shared Function StartForm(ByRef srv As web.Server) As Form
-        Dim dir = Path.Combine(Application.StartupPath, "loginweb")
-        MadeDir = Not Directory.Exists(dir)
-        Directory.CreateDirectory(dir)
-        Saved.Clear()
-        For Each n In Shipped
-            Dim dst = Path.Combine(Application.StartupPath, n)
-            Saved(dst) = If(File.Exists(dst), File.ReadAllBytes(dst), Nothing)
-            If n = "db.db" Then File.Delete(dst) Else File.Copy(Here(n), dst, True)
-        Next
-        Dim webDir = Path.Combine(Here(""), "..", "..", "..", "..", "stubs", "web")
-        srv = web.Server.Start(0, Path.Combine(webDir, "corpus"), Path.Combine(webDir, "static"))
-        WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", srv.Port)
+        Files = New RunnerFiles()
+        Files.Put("db.db.sql", Path.Combine("loginweb", "login.html"))
+        Files.Clear("db.db")
+        srv = StartWeb()
         Dim f As Form = New LinkBuilder.Form1()
         f.Show()
         Dim wb1 As Object = Find(Of Control)(f, "WebBrowser1"), wb2 As Object = Find(Of Control)(f, "WebBrowser2")
-        WaitFor(Function() wb1.Document IsNot Nothing AndAlso wb2.Document IsNot Nothing AndAlso
-                           wb1.Document.All("gotocheck").GetAttribute("value") <> "")
+        PumpUntil(Function() wb1.Document IsNot Nothing AndAlso wb2.Document IsNot Nothing AndAlso
+                             wb1.Document.All("gotocheck").GetAttribute("value") <> "")
         Return f
     End Function
 
     Private Shared Sub StopForm(ByVal f As Form, ByVal srv As web.Server)
         f.Dispose()
         srv.Stop()
-        For Each kv In Saved
-            If kv.Value Is Nothing Then File.Delete(kv.Key) Else File.WriteAllBytes(kv.Key, kv.Value)
-        Next
-        If MadeDir Then Directory.Delete(Path.Combine(Application.StartupPath, "loginweb"))
+        Files.Restore()
     End Sub
 
     ' Form1_Load: the tabs, the category tree from db.db, the resource categories, the login page
@@ -91,22 +62,8 @@ Public Class LinkBuilderTests
             Dim doc As Object = CType(Find(Of Control)(f, "WebBrowser1"), Object).Document
             doc.All("username").SetAttribute("value", "someone")
             doc.All("userpass").SetAttribute("value", "secret")
-            Dim said As String = Nothing
-            Dim closer As New Timer With {.Interval = 50}
-            AddHandler closer.Tick,
-                Sub()
-                    For Each box As Form In Application.OpenForms.Cast(Of Form).ToList()
-                        If box IsNot f AndAlso box.Modal Then
-                            said = CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
-                            closer.Stop()
-                            box.Close()
-                        End If
-                    Next
-                End Sub
-            closer.Start()
-            doc.All("login").InvokeMember("click")
-            WaitFor(Function() said IsNot Nothing)
-            closer.Dispose()
+            Dim said = AnswerBox(f, Sub() doc.All("login").InvokeMember("click"),
+                                 Function(box) CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
             Assert.Equal("用户名或密码错误，无法登录使用软件！", said)
             Assert.Equal("-", Find(Of Label)(f, "lbluser").Text)
             Assert.Equal("免费版", Find(Of Label)(f, "lblver").Text)

@@ -5,52 +5,18 @@
 Public Class UpdateTests
     Private Const RegPath As String = "Software\lormevio\Free"
 
-    Private Shared Function Here(ByVal name As String) As String
-        Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name)
-    End Function
-
-    Private Shared Function StartWeb(ByVal staticDir As String) As web.Server
-        Dim srv = web.Server.Start(0, Path.Combine(Here(""), "..", "..", "..", "..", "stubs", "web", "corpus"), Here(staticDir))
-        WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", srv.Port)
-        Return srv
-    End Function
-
-    Private Shared Sub WaitFor(ByVal done As Func(Of Boolean))
-        Dim sw = Diagnostics.Stopwatch.StartNew()
-        While Not done() AndAlso sw.ElapsedMilliseconds < 20000
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
-    End Sub
-
-    Private Shared Function Find(Of T As Control)(ByVal f As Form, ByVal name As String) As T
-        Return CType(f.Controls.Find(name, True)(0), T)
-    End Function
-
     ' Clicks a button of the form and answers the message box it opens; returns that box's title and
     ' the list rows (name, path, size, state) as they stand while the box is up.
     Private Shared Function ClickThroughMsgBox(ByVal f As Form, ByVal button As String, ByRef rows As List(Of String)) As String
-        Dim title As String = Nothing
         Dim seen As New List(Of String)
         Dim lv = Find(Of ListView)(f, "ListView1")
-        Dim closer As New Timer With {.Interval = 50}
-        AddHandler closer.Tick,
-            Sub()
-                For Each box As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If box IsNot f AndAlso box.Modal Then
-                        title = box.Text
-                        For Each it As ListViewItem In lv.Items
-                            seen.Add(String.Join("|", it.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text)))
-                        Next
-                        closer.Stop()
-                        box.Close()
-                    End If
-                Next
-            End Sub
-        closer.Start()
-        Find(Of Button)(f, button).PerformClick()
-        WaitFor(Function() title IsNot Nothing)
-        closer.Dispose()
+        Dim title = AnswerBox(f, Sub() Find(Of Button)(f, button).PerformClick(),
+                              Function(box)
+                                  For Each it As ListViewItem In lv.Items
+                                      seen.Add(String.Join("|", it.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text)))
+                                  Next
+                                  Return box.Text
+                              End Function)
         rows = seen
         Return title
     End Function
@@ -80,12 +46,12 @@ Public Class UpdateTests
             File.Delete(p)
         Next
         SetRegVer(Nothing)
-        Dim srv = StartWeb("static")
+        Dim srv = StartWeb(Here("static"))
         Try
             Dim f As New Update.Form1()
             f.Show()
             Dim lv = Find(Of ListView)(f, "ListView1")
-            WaitFor(Function() lv.Items.Count > 0)
+            PumpUntil(Function() lv.Items.Count > 0)
             Assert.Equal("可更新版本：2.0", Find(Of Label)(f, "lblver").Text)
             Assert.Equal("本地的版本：1.0", Find(Of Label)(f, "lblver1").Text)
             Assert.Equal({"lormevio-readme.txt|\", "lormevio-words.dat|\", "lormevio-outside.txt|\..\"},
@@ -116,12 +82,12 @@ Public Class UpdateTests
     Public Sub PageWithoutVersionRefusesTheUpdate()
         Dim oldVer = RegVer()
         SetRegVer("1.5")
-        Dim srv = StartWeb("static-nover")
+        Dim srv = StartWeb(Here("static-nover"))
         Try
             Dim f As New Update.Form1()
             f.Show()
             Dim lbl = Find(Of Label)(f, "lblver")
-            WaitFor(Function() lbl.Text <> "当前版本")
+            PumpUntil(Function() lbl.Text <> "当前版本")
             Assert.Equal("未获取远程版本", lbl.Text)
             Assert.Equal("无法启动在线更新", Find(Of Label)(f, "lblver1").Text)
             Assert.Equal(0, Find(Of ListView)(f, "ListView1").Items.Count)

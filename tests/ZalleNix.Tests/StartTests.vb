@@ -12,22 +12,8 @@ Public Class StartTests
     End Function
 
     Private Shared Function BaseFun(name As String) As Object
-        Return App.GetType("ZalleNix.BaseFun").GetField(name, BindingFlags.Public Or BindingFlags.Static).GetValue(Nothing)
+        Return Field(App, "ZalleNix.BaseFun", name)
     End Function
-
-    ' A form's default instance (My.Forms), as the program's modules reach it.
-    Private Shared Function DefaultForm(name As String) As Form
-        Dim forms = App.GetType("My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-        Return CType(forms.GetType().GetProperty(name).GetValue(forms), Form)
-    End Function
-
-    Private Shared Sub PumpUntil(done As Func(Of Boolean))
-        Dim until = DateTime.Now.AddSeconds(20)
-        While Not done() AndAlso DateTime.Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
-    End Sub
 
     ' Keywords kept in the kws table (stat 0), written through the program's own Jet driver.
     Private Shared Sub AddKeywords(db As String, ParamArray words() As String)
@@ -43,30 +29,11 @@ Public Class StartTests
 
     <Fact>
     Public Sub MainFormLoadsAndFindsNoNewerVersion()
-        Dim root = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
-        Dim web = Global.web.Server.Start(0, Path.Combine(root, "stubs", "web", "corpus"), Path.Combine(root, "stubs", "web", "static"))
-        WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", web.Port)
-        ' The program's folder is the test runner's, which other programs' tests use too: the schema is put
-        ' beside it for this test only, and db.db is made afresh.
-        Dim schema = Path.Combine(Application.StartupPath, "db.db.sql")
-        Dim before As Byte() = If(File.Exists(schema), File.ReadAllBytes(schema), Nothing)
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "db.db.sql"), schema, True)
-        File.Delete(Path.Combine(Application.StartupPath, "db.db"))
-        AddKeywords(Application.StartupPath & "\db.db", "seo", "long tail keyword")
-        Registry.CurrentUser.DeleteSubKeyTree("Software\BaiduKeywordsHelper", False)
-        Dim dialogs As New List(Of String)
-        Dim closer As New Timer With {.Interval = 50}
-        AddHandler closer.Tick, Sub()
-                                    For Each o As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                        If o.Modal Then dialogs.Add(o.Text) : o.Close()
-                                    Next
-                                End Sub
-        closer.Start()
-        Dim f = DefaultForm("MainForm")
-        Try
-            f.Show()
-            PumpUntil(Function() BaseFun("remotever") IsNot Nothing)
-
+        ' The schema is put beside the runner for this test only, and db.db is made afresh.
+        Using p As New StartedProgram(App, "My.MyProject", "MainForm", "ZalleNix.BaseFun", "Software\BaiduKeywordsHelper", {"db.db.sql"}, {"db.db"},
+                                      Sub() AddKeywords(Application.StartupPath & "\db.db", "seo", "long tail keyword"),
+                                      Function(f) BaseFun("remotever") IsNot Nothing)
+            Dim f = p.Form
             ' Load ran to its end: settings from App.config and the registry, the free edition's title.
             Assert.True(CBool(f.GetType().GetField("isload", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
             Assert.Equal("5.73", CStr(BaseFun("ver")))
@@ -83,24 +50,17 @@ Public Class StartTests
             Dim tree = Find(Of TreeView)(f, "TreeView3")
             Assert.Equal(11, tree.Nodes.Count)
             Assert.Equal("三星手机", tree.Nodes("node11").Nodes("node11-7").Text)
-            Assert.Equal(0, Find(Of ComboBox)(DefaultForm("FrmFilter2"), "ComboBox2").SelectedIndex)
+            Assert.Equal(0, Find(Of ComboBox)(DefaultForm(App, "My.MyProject", "FrmFilter2"), "ComboBox2").SelectedIndex)
             Assert.Equal({"seo", "long tail keyword"}, Find(Of ListView)(f, "ListView15").Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
             Assert.Equal(ConnectionState.Open, CType(BaseFun("myConn").State, ConnectionState))
 
             ' The update check read the version page at the web stand-in: no newer version, so no prompt.
             Assert.Equal("5.73", CStr(BaseFun("remotever")))
             Dim quiet = DateTime.Now.AddSeconds(2)
-            PumpUntil(Function() dialogs.Count > 0 OrElse DateTime.Now > quiet)
-            Assert.Empty(dialogs)
+            PumpUntil(Function() p.Dialogs.Count > 0 OrElse DateTime.Now > quiet)
+            Assert.Empty(p.Dialogs)
             Assert.True(f.Visible)
-        Finally
-            closer.Stop()
-            f.Dispose()
-            web.Stop()
-            CType(BaseFun("myConn"), Object).Close()
-            File.Delete(Path.Combine(Application.StartupPath, "db.db"))
-            If before Is Nothing Then File.Delete(schema) Else File.WriteAllBytes(schema, before)
-        End Try
+        End Using
     End Sub
 
 End Class
