@@ -305,7 +305,11 @@ Namespace Global.System.Data.OleDb
                     i += 1
                 End If
             End While
-            Dim s As String = DeleteStar.Replace(sb.ToString(), "delete from ")
+            Return LimitTop(DeleteStar.Replace(sb.ToString(), "delete from "))
+        End Function
+
+        ' "select [distinct] top N ..." becomes "select [distinct] ... limit N" (Jet and SQL Server write it alike).
+        Function LimitTop(ByVal s As String) As String
             Dim m As Match = TopN.Match(s)
             If m.Success Then
                 s = "select " & m.Groups(1).Value & s.Substring(m.Length).TrimEnd().TrimEnd(";"c) & " limit " & m.Groups(2).Value

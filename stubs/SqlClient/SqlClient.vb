@@ -149,8 +149,6 @@ Namespace Global.System.Data.SqlClient
     Public Class SqlCommand
         Implements IDisposable
 
-        Private Shared ReadOnly TopN As New Regex("^\s*select\s+(distinct\s+)?top\s+(\d+)\s+", RegexOptions.IgnoreCase)
-
         Public Property CommandText As String
         Public Property Connection As SqlConnection
         Public Property CommandTimeout As Integer = 30
@@ -198,11 +196,8 @@ Namespace Global.System.Data.SqlClient
         End Sub
 
         Friend Function Prepare() As SqliteCommand
-            Dim sql As String = CommandText
-            Dim m As Match = TopN.Match(sql)
-            If m.Success Then sql = "select " & m.Groups(1).Value & sql.Substring(m.Length).TrimEnd().TrimEnd(";"c) & " limit " & m.Groups(2).Value
             Dim cmd As SqliteCommand = Connection.Jet.Inner().CreateCommand()
-            cmd.CommandText = sql
+            cmd.CommandText = Global.System.Data.OleDb.JetSql.LimitTop(CommandText)
             cmd.CommandTimeout = CommandTimeout
             For i As Integer = 0 To Parameters.Count - 1
                 Dim n As String = Parameters(i).ParameterName
