@@ -59,7 +59,7 @@ Public Class AddKws
         cmd.Dispose()
         myConn.Close()
         cmd = Nothing
-        Me.Hide()
+        Me.Close()
     End Sub
 
     ''' <summary>

@@ -141,8 +141,8 @@ Public Class Addsite
             myCmd.Dispose()
             myConn.Close()
             myCmd = Nothing
-            ' The form is hidden, not closed, so the same instance can be shown again.
-            Me.Hide()
+            ' Closing a dialog does not dispose it, so the same instance can be shown again.
+            Me.Close()
 
 
         End If

@@ -52,7 +52,7 @@ Namespace ZalleNix
         End Sub
 
         Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-            Me.Hide()
+            Me.Close()
         End Sub
     End Class
 

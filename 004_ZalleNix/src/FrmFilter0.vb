@@ -79,7 +79,7 @@ Namespace ZalleNix
         End Sub
 
         Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-            Me.Hide()
+            Me.Close()
         End Sub
     End Class
 

@@ -111,7 +111,7 @@ Public Class KwsList
             myCmd1.Dispose()
             BaseFun.myConn.Close()
             myCmd1 = Nothing
-            Me.Hide()
+            Me.Close()
         End If
 
     End Sub

@@ -342,7 +342,7 @@ Public Class TestDb
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' Hides the form rather than closing it, so this form instance and its list are kept.
-        Me.Hide()
+        ' Closing a dialog does not dispose it, so this form instance and its list are kept.
+        Me.Close()
     End Sub
 End Class

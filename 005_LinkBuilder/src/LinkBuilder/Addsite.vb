@@ -123,7 +123,7 @@ Public Class Addsite
         mycm.Dispose()
         myConn.Close()
         mycm = Nothing
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub Addsite_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
