@@ -27,7 +27,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem9.Click
         On Error Resume Next
         ' A non-empty SoftKey selects the deep variant of the keyword helper; otherwise the basic
         ' one starts.
@@ -39,7 +39,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripMenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem10.Click
         On Error Resume Next
         Shell(Application.StartupPath & "\linkbuilder\外链建设者.exe " & setting_user & " " & setting_pass & " " & lblexp.Text, AppWinStyle.NormalFocus)
     End Sub
@@ -49,7 +49,7 @@ Partial Public Class Form1
         Shell(Application.StartupPath & "\wyc\伪原创.exe " & setting_user & " " & setting_pass & " " & lblexp.Text, AppWinStyle.NormalFocus)
     End Sub
 
-    Private Sub ToolStripMenuItem11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem11.Click
         If status1.Text = "进行中..." Then
             MsgBox("请选停止进行中的操作！", MsgBoxStyle.Information, "提示")
         Else
@@ -113,14 +113,14 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub Button98_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Button98_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Button98.MouseDown
         ' The list is recorded before the menu opens, and the export item then reads it. The menu
         ' appears at the click point relative to the button.
         lastexport = "listview20"
         ContextMenuStrip5.Show(Button98, e.Location)
     End Sub
 
-    Private Sub Button1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Button1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Button1.MouseDown
         lastexport = "listview21"
         ContextMenuStrip5.Show(Button1, e.Location)
     End Sub
@@ -139,7 +139,7 @@ Partial Public Class Form1
     ''' lastexport is set by the button MouseDown handlers and decides which list is written. Any
     ''' other value writes nothing.
     ''' </summary>
-    Private Sub mnu_ExportTxt1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnu_ExportTxt1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_ExportTxt1.Click
         On Error Resume Next
         SaveFileDialog1.Filter = "文本文档(*.txt)|*.txt"
         SaveFileDialog1.FileName = ""
@@ -171,7 +171,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub mnu_ExportHtm1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnu_ExportHtm1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_ExportHtm1.Click
         ' The free edition is detected only from the text of lblver.
         If lblver.Text = "免费版" Then
             MsgBox("免费版不支持此功能,请升级正式版！", MsgBoxStyle.Information, "提示")
@@ -202,7 +202,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub mnu_ExportExcel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnu_ExportExcel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_ExportExcel1.Click
         Dim Ok As Boolean
         If lblver.Text = "免费版" Then
             MsgBox("免费版不支持此功能,请升级正式版！", MsgBoxStyle.Information, "提示")
@@ -359,7 +359,7 @@ Partial Public Class Form1
 
 
 
-    Private Sub Timer4_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Timer4_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer4.Tick
         On Error Resume Next
         ' The outcome depends on which TabControl19 page is showing. Only pages 0 and 4 react; on
         ' any other page the tick does nothing.

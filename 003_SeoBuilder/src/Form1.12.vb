@@ -221,7 +221,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Same flow as the Escape handler, but it clicks the "HtmlDecode" button.
     ''' </summary>
-    Private Sub Button42_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button42_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button42.Click
         On Error Resume Next
         Dim myd As HtmlDocument
         Dim i As Integer
@@ -281,7 +281,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Same flow as the Escape handler, but it clicks the "base64decode" button.
     ''' </summary>
-    Private Sub Button43_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button43_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button43.Click
         On Error Resume Next
         Dim myd As HtmlDocument
         Dim i As Integer
@@ -343,7 +343,7 @@ Partial Public Class Form1
     ''' The input is matched by Id "Usource", and the result is read from "txt". The page must write
     ''' its HTML output there.
     ''' </summary>
-    Private Sub Button44_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button44_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button44.Click
         On Error Resume Next
         Dim myd As HtmlDocument
         Dim i As Integer
@@ -387,11 +387,11 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub GroupBox12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupBox12.Click
         TabControl1.SelectedIndex = 0
     End Sub
 
-    Private Sub GroupBox12_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub GroupBox12_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles GroupBox12.MouseMove
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Hand
     End Sub
 
@@ -545,7 +545,7 @@ Partial Public Class Form1
     End Sub
 
     '热门关键词对ListView进行排序关键词查询
-    Private Sub ListView19_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub ListView19_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListView19.ColumnClick
         On Error Resume Next
         ' Sorting is blocked while the status text shows an operation is running.
         If status1.Text = "进行中..." Then
@@ -584,7 +584,7 @@ Partial Public Class Form1
     End Sub
 
     '自定义采集规则对ListView进行排序
-    Private Sub ListView20_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub ListView20_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListView20.ColumnClick
         On Error Resume Next
         If status1.Text = "进行中..." Then
             MsgBox("请暂停后再进行排序！", MsgBoxStyle.Information, "提示")
@@ -609,7 +609,7 @@ Partial Public Class Form1
     End Sub
 
     '热门关键词对ListView进行排序关键词查询
-    Private Sub ListView21_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub ListView21_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListView21.ColumnClick
         On Error Resume Next
         If status1.Text = "进行中..." Then
             MsgBox("请暂停后再进行排序！", MsgBoxStyle.Information, "提示")

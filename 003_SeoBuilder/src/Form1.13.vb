@@ -402,7 +402,7 @@ RS:
     End Sub
 
 
-    Private Sub ListView19_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ListView19_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView19.SelectedIndexChanged
 
     End Sub
 

@@ -504,11 +504,11 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub seobaidu_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub seobaidu_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles seobaidu.CheckedChanged
         RestColumn()
     End Sub
 
-    Private Sub seogoogle_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub seogoogle_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles seogoogle.CheckedChanged
         RestColumn()
 
     End Sub

@@ -37,11 +37,11 @@ Partial Public Class Form1
         If isload Then SetReg()
 
     End Sub
-    Private Sub ComboBox23_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox23_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox23.SelectedIndexChanged
         If isload Then SetReg()
 
     End Sub
-    Private Sub NumericUpDown8_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NumericUpDown8_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown8.ValueChanged
         If isload Then SetReg()
     End Sub
     Private Sub chk_google_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk_google.CheckedChanged

@@ -417,7 +417,7 @@ Partial Public Class Form1
         End Select
     End Sub
 
-    Private Sub Button52_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button52_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button52.Click
         ListView20.ListViewItemSorter = Nothing
 
         SeoHis()
@@ -561,7 +561,7 @@ Partial Public Class Form1
         End While
     End Sub
 
-    Private Sub Button103_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Button103_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Button103.MouseDown
 
         ContextMenuStrip3.Show(Button103, e.Location)
 
@@ -653,7 +653,7 @@ Partial Public Class Form1
         Addsite.ShowDialog()
     End Sub
 
-    Private Sub Button104_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button104_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button104.Click
         Dim i As Integer
         Dim delok As Integer
         On Error Resume Next
@@ -739,7 +739,7 @@ Partial Public Class Form1
         Me.Close()
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         On Error Resume Next
         Dim i As Integer
 
@@ -759,7 +759,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub Button99_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button99_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button99.Click
         On Error Resume Next
         Dim i As Integer
         Dim delok As Integer
@@ -815,7 +815,7 @@ Partial Public Class Form1
         End While
     End Sub
 
-    Private Sub Button100_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button100_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button100.Click
 
         Dim i As Integer
 
@@ -839,7 +839,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' This removes rows from ListView21 only. Nothing is deleted from the database.
     ''' </summary>
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         On Error Resume Next
         Dim i As Integer
 

@@ -152,7 +152,7 @@ skipstart:
         MsgBox("导入完成！", vbInformation, "提示")
     End Sub
 
-    Private Sub Button102_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button102_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button102.Click
         On Error Resume Next
         ' This export is blocked in the free edition.
         If lblver.Text = "免费版" Then

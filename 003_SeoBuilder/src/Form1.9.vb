@@ -419,7 +419,7 @@ Partial Public Class Form1
         End While
     End Sub
 
-    Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button19.Click
         On Error Resume Next
         If ComboBox2.Text.Trim = "" Then
             MsgBox("请输入要体检的网址！", MsgBoxStyle.Information, "提示")
@@ -454,7 +454,7 @@ Partial Public Class Form1
     Dim tjok1, tjok2, tjok3 As Boolean
 
 
-    Private Sub Button22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button22.Click
         On Error Resume Next
         If ComboBox3.Text.Trim = "" Then
             MsgBox("必须要输入体检网站！", MsgBoxStyle.Information, "提示")
@@ -484,7 +484,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button20.Click
         On Error Resume Next
         ' A thread that was never started here is Nothing. On Error Resume Next lets the other
         ' aborts and the UI reset still run.
