@@ -19,6 +19,7 @@ port=${WEB_PORT:-8118}
 mono "$root/stubs/web/bin/Debug/web.exe" --port "$port" --corpus "$root/stubs/web/corpus" --static "${WEB_STATIC:-$root/stubs/web/static}" &
 web=$!
 trap 'kill $web 2>/dev/null' EXIT
-export http_proxy=http://127.0.0.1:$port MONO_IOMAP=all
+# The programs were written for a Chinese Windows (code page 936): run them in the zh_CN.GBK locale.
+export http_proxy=http://127.0.0.1:$port MONO_IOMAP=all LANG=zh_CN.GBK LC_ALL=zh_CN.GBK
 cd "$root/$(dirname "$proj")/bin/Debug"
 if [ -n "${DISPLAY:-}" ]; then mono "$exe"; else xvfb-run -a mono "$exe"; fi

@@ -2,7 +2,8 @@
 # Builds every part and runs every test project under Mono (with a virtual display where none is set).
 set -euo pipefail
 cd "$(dirname "$0")/.."
-export MONO_IOMAP=all
+# The programs were written for a Chinese Windows (code page 936): the tests run in the zh_CN.GBK locale.
+export MONO_IOMAP=all LANG=zh_CN.GBK LC_ALL=zh_CN.GBK
 dotnet build Tools.sln
 log=$(mktemp)
 status=0
