@@ -782,6 +782,11 @@ Module BaseFun
         End If
     End Function
 
+    'CSeo (joined from 005) posts with a referer argument
+    Function PostHttpPage(ByVal posturl As String, ByVal encode As String, ByVal postdata As String, ByVal ref As String, Optional ByVal trytime As Integer = 10) As String
+        Return PostHttpPage(posturl, encode, postdata, trytime)
+    End Function
+
     Function GetHttpPage1(ByVal url As String, ByVal encode As String, Optional ByVal trytime As Integer = 0) As String
         '== 例一:抓取远程网页。
         '== Paramae: url 是网页的地址。
