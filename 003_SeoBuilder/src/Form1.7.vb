@@ -92,7 +92,7 @@ skipstart:
         If MsgBox("是否真的要删除此分类？", 4, "提示") = vbYes Then
             sqlstr = "delete * from siteclass where id = " & CInt(TreeView7.SelectedNode.Name)
             db_do(sqlstr)
-            TreeView7.Nodes.Remove(TreeView7.SelectedNode)
+            TreeView7.SelectedNode.Remove()
         End If
     End Sub
 
@@ -219,15 +219,14 @@ skipstart:
                     ' Classes 1 and 2 are their own parent. Any other class takes its parentid
                     ' from siteclass.
                     If txtsiteclass.Text = "1" Or txtsiteclass.Text = "2" Then
-                        nname = "insert into website (url,title,classid,pclassid) values ('" & Replace(Replace(aarr(0).ToString.Trim.ToLower, "http://", ""), "'", "''") & "','" & Replace(narr(1).ToString.Trim, "'", "''") & "'," & Val(txtsiteclass.Text) & "," & Val(txtsiteclass.Text) & ")"
+                        nname = "insert into website (url,title,classid,pclassid) values ('" & Replace(Replace(aarr(0).ToString.Trim.ToLower, "http://", ""), "'", "''") & "','" & Replace(aarr(1).ToString.Trim, "'", "''") & "'," & Val(txtsiteclass.Text) & "," & Val(txtsiteclass.Text) & ")"
                     Else
                         nn = db_query("siteclass", "parentid", "id=" & Val(txtsiteclass.Text))
-                        nname = "insert into website (url,title,classid,pclassid) values ('" & Replace(Replace(aarr(0).ToString.Trim.ToLower, "http://", ""), "'", "''") & "','" & Replace(narr(1).ToString.Trim, "'", "''") & "'," & Val(txtsiteclass.Text) & "," & nn & ")"
+                        nname = "insert into website (url,title,classid,pclassid) values ('" & Replace(Replace(aarr(0).ToString.Trim.ToLower, "http://", ""), "'", "''") & "','" & Replace(aarr(1).ToString.Trim, "'", "''") & "'," & Val(txtsiteclass.Text) & "," & nn & ")"
                     End If
 
                     db_do(nname)
-                    ListView14.Items.Add(aarr(0))
-                    ListView14.Items(i).SubItems.Add(aarr(1))
+                    ListView14.Items.Add(aarr(0)).SubItems.Add(aarr(1))
                 End If
             End If
         Next

@@ -3,12 +3,12 @@ CREATE TABLE siteclass (id INTEGER PRIMARY KEY AUTOINCREMENT, title TEXT, parent
 INSERT INTO siteclass (id, title, parentid, classlevel) VALUES (1, '我的网站', 0, 0);
 INSERT INTO siteclass (id, title, parentid, classlevel) VALUES (2, '我关注的网站', 0, 0);
 CREATE TABLE website (id INTEGER PRIMARY KEY AUTOINCREMENT, url TEXT, title TEXT, classid INTEGER, pclassid INTEGER, lastlinktime TEXT);
-CREATE TABLE seohis (id INTEGER PRIMARY KEY AUTOINCREMENT, siteurl TEXT, addtime TEXT,
-  baidus TEXT, baidud TEXT, baidusnap TEXT, baiduzd7 TEXT, baiduzd30 TEXT, baiduzd365 TEXT,
-  googles TEXT, googled TEXT, googlezd7 TEXT, googlezd30 TEXT, googlezd365 TEXT,
-  yahoos TEXT, yahood TEXT, yahoosnap TEXT, sogous TEXT, sogoud TEXT, sogousnap TEXT,
-  sosos TEXT, sosod TEXT, sososnap TEXT, youdaos TEXT, youdaod TEXT, youdaosnap TEXT,
-  pr TEXT, alexa TEXT, sogourank TEXT, cnrank TEXT);
+CREATE TABLE seohis (id INTEGER PRIMARY KEY AUTOINCREMENT, siteurl TEXT DEFAULT '', addtime TEXT DEFAULT '',
+  baidus TEXT DEFAULT '', baidud TEXT DEFAULT '', baidusnap TEXT DEFAULT '', baiduzd7 TEXT DEFAULT '', baiduzd30 TEXT DEFAULT '', baiduzd365 TEXT DEFAULT '',
+  googles TEXT DEFAULT '', googled TEXT DEFAULT '', googlezd7 TEXT DEFAULT '', googlezd30 TEXT DEFAULT '', googlezd365 TEXT DEFAULT '',
+  yahoos TEXT DEFAULT '', yahood TEXT DEFAULT '', yahoosnap TEXT DEFAULT '', sogous TEXT DEFAULT '', sogoud TEXT DEFAULT '', sogousnap TEXT DEFAULT '',
+  sosos TEXT DEFAULT '', sosod TEXT DEFAULT '', sososnap TEXT DEFAULT '', youdaos TEXT DEFAULT '', youdaod TEXT DEFAULT '', youdaosnap TEXT DEFAULT '',
+  pr TEXT DEFAULT '', alexa TEXT DEFAULT '', sogourank TEXT DEFAULT '', cnrank TEXT DEFAULT '');
 CREATE TABLE links (id INTEGER PRIMARY KEY AUTOINCREMENT, website TEXT, linkurl TEXT, linktitle TEXT);
 CREATE TABLE linkcheck (id INTEGER PRIMARY KEY AUTOINCREMENT, website TEXT, checktime TEXT, checkstr TEXT);
 CREATE TABLE kws (id INTEGER PRIMARY KEY AUTOINCREMENT, txt TEXT, se TEXT);
