@@ -528,7 +528,7 @@ Partial Public Class MainForm
 
                         wycinfo = BaseFun.wyc(ComboBox5.Text.Trim, title, content_vcman)
 
-                        content_vcman_info = Split(wycinfo, "[=zswyc=]")
+                        content_vcman_info = Split(wycinfo, "[=lormevio=]")
                         title = content_vcman_info(0)
                         content_vcman = content_vcman_info(1)
                         BaseFun.SaveToFile(content_vcman, ListView6.Items(i).Tag)

@@ -39,7 +39,7 @@ Partial Public Class MainForm
                         ttl = ListView2.Items(i).Text.Trim
                         body = db_query("content", "content", "id=" & ListView2.Items(i).Tag)
                         s_tmp = wyc(ComboBox5.Text.Trim, ttl, body)
-                        strs = Split(s_tmp, "[=zswyc=]")
+                        strs = Split(s_tmp, "[=lormevio=]")
                         ttl = strs(0)
                         body = strs(1)
                         wstr_sql = "update content set content = '" & body.Replace("'", "’") & "',title = '" & ttl.Replace("'", "’") & "' where id = " & ListView2.Items(i).Tag
@@ -100,7 +100,7 @@ Partial Public Class MainForm
                         ttl = ListView3.Items(i).Text.Trim
                         b = ListView3.Items(i).SubItems(1).Text
                         s_tmp = wyc(ComboBox6.Text.Trim, ttl, b)
-                        strs = Split(s_tmp, "[=zswyc=]")
+                        strs = Split(s_tmp, "[=lormevio=]")
                         ttl = strs(0)
                         b = strs(1)
                         wstr_sql = "update " & ComboBox7.Text.Trim & " set " & ComboBox9.Text.Trim & " = '" & b.Replace("'", "’") & "'," & ComboBox8.Text.Trim & " = '" & ttl.Replace("'", "’") & "' where " & ComboBox68.Text.Trim & " = " & ListView3.Items(i).Tag
@@ -166,7 +166,7 @@ Partial Public Class MainForm
                         ttl = ListView10.Items(i).Text.Trim
                         b = ListView10.Items(i).SubItems(1).Text
                         s_tmp = wyc(ComboBox44.Text.Trim, ttl, b)
-                        strs = Split(s_tmp, "[=zswyc=]")
+                        strs = Split(s_tmp, "[=lormevio=]")
                         ttl = strs(0)
                         b = strs(1)
                         wstr_sql = "update " & ComboBox47.Text.Trim & " set " & ComboBox45.Text.Trim & " = '" & b.Replace("'", "’") & "'," & ComboBox46.Text.Trim & " = '" & ttl.Replace("'", "’") & "' where " & ComboBox52.Text.Trim & " = " & ListView10.Items(i).Tag
@@ -230,7 +230,7 @@ Partial Public Class MainForm
                         ttl = ListView11.Items(i).Text.Trim
                         b = ListView11.Items(i).SubItems(1).Text
                         s_tmp = wyc(ComboBox48.Text.Trim, ttl, b)
-                        strs = Split(s_tmp, "[=zswyc=]")
+                        strs = Split(s_tmp, "[=lormevio=]")
                         ttl = strs(0)
                         b = strs(1)
                         wstr_sql = "update " & ComboBox51.Text.Trim & " set " & ComboBox49.Text.Trim & " = '" & b.Replace("\", "\\").Replace("'", "’") & "'," & ComboBox50.Text.Trim & " = '" & ttl.Replace("\", "\\").Replace("'", "’") & "' where " & ComboBox53.Text.Trim & " = " & ListView11.Items(i).Tag

@@ -196,7 +196,7 @@ Partial Public Class MainForm
     Private Sub Button84_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Hands the toggle button and list to SelectAll, which checks or unchecks the rows in
         ' bulk.
-        SelectAll(Button19, ListView14)
+        SelectAll(Button84, ListView14)
     End Sub
 
     Private Sub Button83_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
