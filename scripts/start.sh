@@ -22,4 +22,6 @@ trap 'kill $web 2>/dev/null' EXIT
 # The programs were written for a Chinese Windows (code page 936): run them in the zh_CN.GBK locale.
 export http_proxy=http://127.0.0.1:$port MONO_IOMAP=all LANG=zh_CN.GBK LC_ALL=zh_CN.GBK
 cd "$root/$(dirname "$proj")/bin/Debug"
+# 005 reads its link index and link-resource library (SQL Server) from databases made beside it from the corpus.
+case "$1" in 005*) python3 "$root/scripts/linkdb.py" . ;; esac
 if [ -n "${DISPLAY:-}" ]; then mono "$exe"; else xvfb-run -a mono "$exe"; fi

@@ -1,7 +1,8 @@
 ' Stand-in for SQL Server's client (System.Data.SqlClient): no SQL Server runs here, so a database is an SQLite file "<Database>.mdf" in the folder the appSetting "SqlDataDir" names (default: the program folder); it never connects anywhere and opens only files that exist.
 ' Usage: compile it with stubs/OleDb, whose SQLite wiring it uses: <Compile Include="..\..\stubs\SqlClient\*.vb" LinkBase="stubs\SqlClient" /> beside the OleDb lines, plus <Reference Include="System.Configuration" />.
 '   Import items it needs: those of stubs/OleDb.
-' SQL Server's SQL as written: select top N, @name parameters bound by name; GetSchema("tables"/"columns") as SqlClient lays them out.
+' SQL Server's SQL as written: select top N, @name parameters bound by name, full-text CONTAINS(column, @p) as a plain
+' substring match; GetSchema("tables"/"columns") as SqlClient lays them out.
 
 Namespace Global.System.Data.SqlClient
 
@@ -197,7 +198,7 @@ Namespace Global.System.Data.SqlClient
 
         Friend Function Prepare() As SqliteCommand
             Dim cmd As SqliteCommand = Connection.Jet.Inner().CreateCommand()
-            cmd.CommandText = Global.System.Data.OleDb.JetSql.LimitTop(CommandText)
+            cmd.CommandText = Regex.Replace(Global.System.Data.OleDb.JetSql.LimitTop(CommandText), "CONTAINS\s*\(\s*(\w+)\s*,\s*(@\w+)\s*\)", "instr($1, $2) > 0", RegexOptions.IgnoreCase)
             cmd.CommandTimeout = CommandTimeout
             For i As Integer = 0 To Parameters.Count - 1
                 Dim n As String = Parameters(i).ParameterName

@@ -24,7 +24,7 @@ Public Class Addsite
         Dim articletype As Integer
         mysearch = Me.TextBox1.Text
         ss = mysearch
-        myarray = ss.Split(vbCrLf)
+        myarray = Split(ss.Replace(vbCrLf, vbLf), vbLf)
         Class_Id = ""
         Pclass_Id = ""
         mstr = ""

@@ -489,6 +489,33 @@ Partial Public Class Form1
         End If
     End Function
 
+    ' 开始检测: the pages of the link index (GetData25..32, tables link5..link12) that link to the site in ComboBox2;
+    ' Timer4 fetches their PR and ends the run. Searches 1..24 have no GetData here: they count as done.
+    Private Sub Button28_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button28.Click
+        If ComboBox2.Text.Trim = "" Then
+            MsgBox("必须要输入检测的网址！", MsgBoxStyle.Information, "提示")
+            Exit Sub
+        End If
+        baseurl = getbaseurl(ComboBox2.Text.Trim)
+        yunkws = ComboBox2.Text.Trim
+        ok1 = True : ok2 = True : ok3 = True : ok4 = True : ok5 = True : ok6 = True : ok7 = True : ok8 = True : ok9 = True : ok10 = True : ok11 = True : ok12 = True
+        ok13 = True : ok14 = True : ok15 = True : ok16 = True : ok17 = True : ok18 = True : ok19 = True : ok20 = True : ok21 = True : ok22 = True : ok23 = True : ok24 = True
+        yunok1 = True : yunok2 = True : yunok3 = True : yunok4 = True : yunok5 = True : yunok6 = True : yunok7 = True : yunok8 = True : yunok9 = True : yunok10 = True : yunok11 = True : yunok12 = True
+        yunok13 = True : yunok14 = True : yunok15 = True : yunok16 = True : yunok17 = True : yunok18 = True : yunok19 = True : yunok20 = True : yunok21 = True : yunok22 = True : yunok23 = True : yunok24 = True
+        ok25 = False : ok26 = False : ok27 = False : ok28 = False : ok29 = False : ok30 = False : ok31 = False : ok32 = False
+        yunok25 = False : yunok26 = False : yunok27 = False : yunok28 = False : yunok29 = False : yunok30 = False : yunok31 = False : yunok32 = False
+        ListView17.Items.Clear()
+        list.Clear()
+        listPr.Clear()
+        allyunstring = ""
+        status1.Text = "进行中..."
+        Button28.Enabled = False
+        For Each t As ParameterizedThreadStart In New ParameterizedThreadStart() {AddressOf GetData25, AddressOf GetData26, AddressOf GetData27, AddressOf GetData28, AddressOf GetData29, AddressOf GetData30, AddressOf GetData31, AddressOf GetData32}
+            Call New Thread(t).Start(0)
+        Next
+        Timer4.Enabled = True
+    End Sub
+
     Private Sub Timer4_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer4.Tick
         On Error Resume Next
         ' Button28 is re-enabled only once all 32 searches have set their ok flag; one search that

@@ -183,7 +183,7 @@ Partial Public Class Form1
 
 
     End Sub
-    Private Sub Button30_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button30_Click(sender As System.Object, e As System.EventArgs) Handles Button30.Click
         On Error Resume Next
         If NumericUpDown4.Value > 0 Then
             For a As Decimal = 1 To NumericUpDown1.Value
@@ -452,7 +452,7 @@ Partial Public Class Form1
 
         End If
     End Sub
-    Private Sub Timer2_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub Timer2_Tick(sender As System.Object, e As System.EventArgs) Handles Timer2.Tick
         On Error Resume Next
         Dim i As Integer = 0
         Dim tmppr As Integer
@@ -504,7 +504,7 @@ Partial Public Class Form1
 
         End If
     End Sub
-    Private Sub Timer3_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub Timer3_Tick(sender As System.Object, e As System.EventArgs) Handles Timer3.Tick
         On Error Resume Next
         Dim i As Integer = 0
         ' status3 holds "done/total". The run ends when both parts match, e.g. "12/12".

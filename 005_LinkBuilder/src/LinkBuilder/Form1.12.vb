@@ -12,7 +12,7 @@ Partial Public Class Form1
     ''' Starts, pauses or resumes the crawl. The button caption is the state flag: "开始检测" means idle
     ''' or paused, and any other caption means running.
     ''' </summary>
-    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
         On Error Resume Next
         If ComboBox8.Text.Trim = "" Then MsgBox("必须要输入检测的网址！", MsgBoxStyle.Information, "提示") : Exit Sub
         If Button16.Text = "开始检测" Then
@@ -276,7 +276,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Stops every worker and resets the controls for a new run.
     ''' </summary>
-    Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button18.Click
         On Error Resume Next
         For index As Decimal = 1 To NumericUpDown6.Value
             Select Case index
@@ -347,14 +347,14 @@ Partial Public Class Form1
         MsgBox("检测完毕!", MsgBoxStyle.Information, "提示")
     End Sub
 
-    Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button17.Click
 
     End Sub
 
     ''' <summary>
     ''' Opens the detail dialog for the selected link.
     ''' </summary>
-    Private Sub ListView5_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ListView5_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView5.DoubleClick
         On Error Resume Next
         '二合一版本　显示URL
         If ListView5.SelectedItems.Count = 0 Then Exit Sub
@@ -416,7 +416,7 @@ Partial Public Class Form1
     ''' Exports the checked rows of ListView14 to a text file, one line per row as text, "#", then
     ''' column 1. For example, text A with column 1 B gives "A#B".
     ''' </summary>
-    Private Sub Button60_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button60_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button60.Click
         On Error Resume Next
         If Not CheckLvSel(ListView14) Then MsgBox("请至少选择一个友情链接导出！", MsgBoxStyle.Information, "提示") : Exit Sub
         SaveFileDialog1.FileName = ""

@@ -37,7 +37,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem8.Click
         ' The caption reads "<site>的友情链接", so the part before that suffix is the site name, e.g.
         ' "example.com的友情链接" gives "example.com". A caption of "网站的友情链接" means no site is
         ' selected.
@@ -53,7 +53,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripMenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem7.Click
         On Error Resume Next
         Dim _sfile As String
         Dim webname As String = Split(GroupBox35.Text, "的友情链接")(0)
@@ -97,7 +97,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button102_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button102_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button102.Click
         On Error Resume Next
         If CheckLvSel(ListView25) = False Then MsgBox("请至少选择一个友情链接导出！", MsgBoxStyle.Information, "提示") : Exit Sub
         Dim filen As String
@@ -231,7 +231,7 @@ Partial Public Class Form1
         Button63.Top = ListView11.Height + 20
     End Sub
 
-    Private Sub ListView6_ItemChecked(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckedEventArgs)
+    Private Sub ListView6_ItemChecked(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckedEventArgs) Handles ListView6.ItemChecked
         Dim slv As Integer
         For i As Integer = 0 To ListView6.Items.Count - 1
             If ListView6.Items(i).Checked = True Then
@@ -247,7 +247,7 @@ Partial Public Class Form1
         Next
     End Sub
 
-    Private Sub ListView6_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ListView6_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView6.SelectedIndexChanged
         ' Clearing every check before checking the selected item lets a click move the single
         ' choice to any row, including one below the current check.
         For i As Integer = 0 To ListView6.Items.Count - 1
@@ -271,7 +271,7 @@ Partial Public Class Form1
             Case 3 '友链中心
         End Select
     End Sub
-    Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button19.Click
         On Error Resume Next
         Dim selindex As Integer = -1
 
@@ -324,6 +324,8 @@ Partial Public Class Form1
         command.CommandText = sql
         command.Connection = conn
         dr = command.ExecuteReader()
+        ' No database (or no answer): there is no reader to walk.
+        If dr Is Nothing Then Button19.Enabled = True : Exit Sub
         status1.Text = "正在获取数据..."
         Application.DoEvents()
 
@@ -342,7 +344,7 @@ Partial Public Class Form1
         status1.Text = "就绪"
         Button19.Enabled = True
     End Sub
-    Private Sub Button39_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button39_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button39.Click
         If lblver.Text = "免费版" Then
             MsgBox("免费版不支持此功能，请升级正式版！", MsgBoxStyle.Information, "提示")
             Exit Sub

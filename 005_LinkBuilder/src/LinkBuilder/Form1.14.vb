@@ -423,7 +423,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button34_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button34_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button34.Click
         If lblver.Text = "免费版" Then MsgBox("免费版不支持此功能，请升级正式版！", MsgBoxStyle.Information, "提示") : Exit Sub
         Dim fname, eb, eb1, eb2 As String, HWND As IntPtr
         SaveFileDialog1.Filter = "Microsoft Excel (*.xls)|*.xls"
@@ -443,7 +443,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub Button35_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button35_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button35.Click
         If lblver.Text = "免费版" Then MsgBox("免费版不支持此功能，请升级正式版！", MsgBoxStyle.Information, "提示") : Exit Sub
         Dim fname, eb, eb1, eb2 As String, HWND As IntPtr
         SaveFileDialog1.Filter = "HTML网页 (*.htm)|*.htm"
@@ -463,7 +463,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button36_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button36_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button36.Click
         If lblver.Text = "免费版" Then MsgBox("免费版不支持此功能，请升级正式版！", MsgBoxStyle.Information, "提示") : Exit Sub
         Dim fname, eb, eb1, eb2 As String, HWND As IntPtr
         SaveFileDialog1.Filter = "文本文档(*.txt)|*.txt"
@@ -516,6 +516,39 @@ Partial Public Class Form1
     End Sub
 
 
+    Private Sub Button65_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button65.Click
+        If lblver.Text = "免费版" Then MsgBox("免费版不支持此功能，请升级正式版！", MsgBoxStyle.Information, "提示") : Exit Sub
+        Dim fname As String, HWND As IntPtr
+        SaveFileDialog1.Filter = "HTML网页 (*.htm)|*.htm"
+        SaveFileDialog1.FileName = ""
+        SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.FileName = "" Then
+            Exit Sub
+        End If
+        fname = SaveFileDialog1.FileName
+        ListviewToHtml(ListView17, fname, False, 12)
+        If MessageBox.Show("导出成功，是否现在打开！", "系统提示", MessageBoxButtons.OKCancel, MessageBoxIcon.Information) = DialogResult.OK Then
+            HWND = Me.Handle
+            ShellExecute(HWND.ToInt32(), "Open", fname, "", "", 1)
+        End If
+    End Sub
+
+    Private Sub Button66_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button66.Click
+        If lblver.Text = "免费版" Then MsgBox("免费版不支持此功能，请升级正式版！", MsgBoxStyle.Information, "提示") : Exit Sub
+        Dim fname As String
+        SaveFileDialog1.Filter = "文本文档(*.txt)|*.txt"
+        SaveFileDialog1.FileName = ""
+        SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.FileName = "" Then
+            Exit Sub
+        End If
+        fname = SaveFileDialog1.FileName
+        ListviewToHtml(ListView17, fname, True, 12)
+        If MessageBox.Show("导出成功，是否现在打开！", "系统提示", MessageBoxButtons.OKCancel, MessageBoxIcon.Information) = DialogResult.OK Then
+            Shell("notepad """ & fname & """", AppWinStyle.NormalFocus)
+        End If
+    End Sub
+
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         If lblver.Text = "免费版" Then MsgBox("免费版不支持此功能，请升级正式版！", MsgBoxStyle.Information, "提示") : Exit Sub
         Dim fname, eb, eb1, eb2 As String, HWND As IntPtr
@@ -544,22 +577,22 @@ Partial Public Class Form1
         ContextMenuStrip5.Show(Button98, e.Location)
     End Sub
 
-    Private Sub Button1_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub Button1_MouseDown(sender As Object, e As MouseEventArgs) Handles Button1.MouseDown
         lastexport = "listview21"
         ContextMenuStrip5.Show(Button1, e.Location)
     End Sub
 
-    Private Sub Button4_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub Button4_MouseDown(sender As Object, e As MouseEventArgs) Handles Button4.MouseDown
         lastexport = "listview1"
         ContextMenuStrip5.Show(Button4, e.Location)
     End Sub
 
-    Private Sub Button57_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub Button57_MouseDown(sender As Object, e As MouseEventArgs) Handles Button57.MouseDown
         lastexport = "listview19"
         ContextMenuStrip5.Show(Button57, e.Location)
     End Sub
 
-    Private Sub Button58_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub Button58_MouseDown(sender As Object, e As MouseEventArgs) Handles Button58.MouseDown
         lastexport = "listview18"
         ContextMenuStrip5.Show(Button58, e.Location)
     End Sub

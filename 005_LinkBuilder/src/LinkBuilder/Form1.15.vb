@@ -341,7 +341,7 @@ Partial Public Class Form1
     Private Sub Button31_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button31.Click
     End Sub
 
-    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
         If lblver.Text = "免费版" Then
             MsgBox("免费版不支持此功能，请升级正式版！", MsgBoxStyle.Information, "提示")
             Exit Sub

@@ -147,7 +147,7 @@ Partial Public Class Form1
         ListView20.Sort()
     End Sub
 
-    Private Sub ListView21_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub ListView21_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListView21.ColumnClick
         On Error Resume Next
         If status1.Text = "进行中..." Then
             MsgBox("请暂停后再进行排序！", MsgBoxStyle.Information, "提示")
@@ -171,7 +171,7 @@ Partial Public Class Form1
         ListView21.Sort()
     End Sub
 
-    Private Sub ListView1_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub ListView1_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListView1.ColumnClick
         On Error Resume Next
 
         If status1.Text = "进行中..." Then
@@ -196,13 +196,59 @@ Partial Public Class Form1
         End If
         ListView1.Sort()
     End Sub
+    Private Sub ListView17_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListView17.ColumnClick
+        On Error Resume Next
+        If status1.Text = "进行中..." Then
+            MsgBox("请暂停后再进行排序！", MsgBoxStyle.Information, "提示")
+            Exit Sub
+        End If
+        ListView17.ListViewItemSorter = obj
+        Select Case e.Column
+            Case 0, 1
+                obj.Type = ListViewItemComparer.ComparedType.IsString
+            Case Else
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
+        End Select
+        obj.Column = e.Column
+        If obj.Sorting = System.Windows.Forms.SortOrder.Ascending Then
+            obj.Sorting = System.Windows.Forms.SortOrder.None
+        Else
+            obj.Sorting = System.Windows.Forms.SortOrder.Ascending
+        End If
+        ListView17.Sort()
+    End Sub
+
+    Private Sub ListView8_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListView8.ColumnClick
+        On Error Resume Next
+        If status1.Text = "进行中..." Then
+            MsgBox("请暂停后再进行排序！", MsgBoxStyle.Information, "提示")
+            Exit Sub
+        End If
+        ListView8.ListViewItemSorter = obj
+        Select Case e.Column
+            Case 0, 6, 7, 8
+                obj.Type = ListViewItemComparer.ComparedType.IsString
+            Case 3
+                obj.Type = ListViewItemComparer.ComparedType.IsDate
+            Case Else
+                obj.Type = ListViewItemComparer.ComparedType.IsNumeric
+        End Select
+        obj.Column = e.Column
+        If obj.Sorting = System.Windows.Forms.SortOrder.Ascending Then
+            obj.Sorting = System.Windows.Forms.SortOrder.None
+        Else
+            obj.Sorting = System.Windows.Forms.SortOrder.Ascending
+        End If
+        ListView8.Sort()
+    End Sub
+
 #End Region
 
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         BaseFun.SelectAll(Button8, ListView1)
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         On Error Resume Next
         ' The shared connection is opened only if it is closed, and it is left open afterwards for
         ' later calls.
@@ -261,7 +307,7 @@ HAHA_Click:
 
     End Sub
 
-    Private Sub CheckBox4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox4.CheckedChanged
         ' Panel14 is visible exactly while CheckBox4 is checked.
         If CheckBox4.Checked = True Then
             Panel14.Visible = True
@@ -270,7 +316,7 @@ HAHA_Click:
         End If
     End Sub
 
-    Private Sub CheckBox5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox5.CheckedChanged
         ' The warning appears only when the box is checked, not when it is cleared.
         If CheckBox5.Checked Then
             MsgBox("检测外链中是否包含主站链接将较为耗时！")

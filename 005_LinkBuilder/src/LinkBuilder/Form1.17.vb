@@ -54,6 +54,28 @@ Partial Public Class Form1
         End If
     End Sub
 
+    Private Sub ListView17_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView17.DoubleClick
+        If ListView17.SelectedItems.Count > 0 Then
+            ShellExecute(Me.Handle.ToInt32, "open", "http://" & ListView17.SelectedItems(0).Text.ToLower.ToString.Replace("http://", ""), String.Empty, String.Empty, 1)
+        End If
+    End Sub
+
+    Private Sub ListView17_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView17.SelectedIndexChanged
+
+    End Sub
+
+    Private Sub ListView8_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView8.SelectedIndexChanged
+
+    End Sub
+
+    Private Sub GroupBox12_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox12.Click
+
+    End Sub
+
+    Private Sub TabPage7_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabPage7.Click
+
+    End Sub
+
     Private Sub TabPage8_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabPage8.Click
 
     End Sub

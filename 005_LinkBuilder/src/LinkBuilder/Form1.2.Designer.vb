@@ -704,6 +704,7 @@ Partial Class Form1
         '
         'Button103
         '
+        Me.Button103.ContextMenuStrip = Me.ContextMenuStrip3
         Me.Button103.Location = New System.Drawing.Point(125, 353)
         Me.Button103.Name = "Button103"
         Me.Button103.Size = New System.Drawing.Size(67, 25)

@@ -567,7 +567,7 @@ Partial Public Class Form1
         Button65.Top = ListView17.Height + 50
     End Sub
 
-    Private Sub TabPage9_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TabPage9_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabPage9.Resize
         On Error Resume Next
         ListView5.Width = TabPage9.Width - 330
         ListView5.Height = TabPage9.Height - 120
@@ -586,7 +586,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub GroupBox32_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox32_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox32.Resize
         On Error Resume Next
 
         ' The two buttons are pinned 60 pixels above the group box bottom, independent of the

@@ -176,7 +176,7 @@ Partial Public Class Form1
         End If
 
     End Sub
-    Private Sub Panel13_Resize(sender As Object, e As EventArgs)
+    Private Sub Panel13_Resize(sender As Object, e As EventArgs) Handles Panel13.Resize
         On Error Resume Next
         ' The list fills the panel less 6 px wide and 40 px high, and the buttons sit 12 px below
         ' it. For example, a 400 px panel gives a 360 px list with buttons at 372.
@@ -186,7 +186,7 @@ Partial Public Class Form1
         Button2.Top = ListView21.Height + 12
         Button3.Top = ListView21.Height + 12
     End Sub
-    Private Sub GroupBox35_Resize(sender As Object, e As EventArgs)
+    Private Sub GroupBox35_Resize(sender As Object, e As EventArgs) Handles GroupBox35.Resize
         On Error Resume Next
         ListView25.Width = GroupBox35.Width - 12
         GroupBox34.Width = GroupBox35.Width - 12
@@ -199,11 +199,11 @@ Partial Public Class Form1
         Button105.Top = ListView25.Height + 28
     End Sub
 
-    Private Sub Button61_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub Button61_MouseDown(sender As Object, e As MouseEventArgs) Handles Button61.MouseDown
         ' The menu opens at the click point relative to the button.
         ContextMenuStrip2.Show(Button61, e.Location)
     End Sub
-    Private Sub ListView14_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub ListView14_DoubleClick(sender As Object, e As EventArgs) Handles ListView14.DoubleClick
         On Error Resume Next
         Dim tmptxt As String = InputBox("格式为：网站URL#网站名称" & Chr(13) & Chr(10) & "示例：www.sohu.com#搜狐", "修改网站url和名称", ListView14.SelectedItems(0).Text & "#" & ListView14.SelectedItems(0).SubItems(1).Text)
         If tmptxt <> "" Then
@@ -340,7 +340,7 @@ Partial Public Class Form1
         ComboBox21.SelectedIndex = GroupBox32Index
     End Sub
 
-    Private Sub Button62_Click(sender As Object, e As EventArgs)
+    Private Sub Button62_Click(sender As Object, e As EventArgs) Handles Button62.Click
         Dim flag1 As Integer
         Dim isok As Boolean
         On Error Resume Next
@@ -392,7 +392,7 @@ Partial Public Class Form1
             Exit Do
         Loop
     End Sub
-    Private Sub Button95_Click(sender As Object, e As EventArgs)
+    Private Sub Button95_Click(sender As Object, e As EventArgs) Handles Button95.Click
         Dim i As Integer
         ' The button caption doubles as the toggle state.
         If Button95.Text = "全选" Then
@@ -407,7 +407,7 @@ Partial Public Class Form1
             Button95.Text = "全选"
         End If
     End Sub
-    Private Sub Button96_Click(sender As Object, e As EventArgs)
+    Private Sub Button96_Click(sender As Object, e As EventArgs) Handles Button96.Click
         On Error Resume Next
         If BaseFun.myConn.State = 0 Then
             BaseFun.myConn.Open()

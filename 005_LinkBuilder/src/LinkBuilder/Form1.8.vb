@@ -3,7 +3,7 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub Button127_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button127_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button127.Click
         Dim i As Integer, b As Boolean
         On Error Resume Next
         Dim sPr$, sAlexa$, sSogou$, sCn$, sIndex$, sLink$, sSnap$, sZd$, domain$
@@ -335,7 +335,7 @@ L01:
         Button100.Top = ListView20.Height + 40
     End Sub
 
-    Private Sub ListView14_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ListView14_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView14.SelectedIndexChanged
         Dim i%, j%
         On Error Resume Next
 
@@ -421,11 +421,11 @@ L01:
         End Select
     End Sub
 
-    Private Sub Button52_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button52_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button52.Click
         SeoHis()
     End Sub
 
-    Private Sub Button128_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button128_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button128.Click
         Dim i%
         If Button127.Text = "开始查询SEO指数" Then
             Timer6.Enabled = False
@@ -477,7 +477,7 @@ L01:
         End If
     End Sub
 
-    Private Sub Button53_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button53_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button53.Click
         Dim i%
         If Button53.Text = "全选" Then
             For i = 0 To ListView19.Items.Count - 1
@@ -492,7 +492,7 @@ L01:
         End If
     End Sub
 
-    Private Sub Button55_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button55_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button55.Click
         Dim i As Integer, b As Boolean
         On Error Resume Next
 ' Each removal shifts the indices, so the scan restarts after every removal. b stays True, so the
@@ -516,7 +516,7 @@ L0:
         Loop
     End Sub
 
-    Private Sub Button54_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button54_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button54.Click
         Dim i%
         If Button54.Text = "全选" Then
             For i = 0 To ListView18.Items.Count - 1
@@ -531,7 +531,7 @@ L0:
         End If
     End Sub
 
-    Private Sub Button56_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button56_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button56.Click
         Dim i As Integer, b As Boolean
         On Error Resume Next
 L0:
@@ -553,12 +553,12 @@ L0:
         Loop
     End Sub
 
-    Private Sub Button103_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Button103_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Button103.MouseDown
         ' Opens the menu at the clicked point, relative to Button103.
         ContextMenuStrip3.Show(Button103, e.Location)
     End Sub
 
-    Private Sub ToolStripMenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem5.Click
         On Error Resume Next
         Dim sitename As String = Split(GroupBox35.Text, "的友情链接")(0)
         If sitename = "网站" Then
@@ -608,7 +608,7 @@ L0:
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem6.Click
         Dim sitename As String = Split(GroupBox35.Text, "的友情链接")(0)
         If sitename = "网站" Then
             MsgBox("请先在网站列表中选择一个网站", MsgBoxStyle.Information, "提示")

@@ -33,7 +33,7 @@ Partial Public Class Form1
     Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
     Friend WithEvents Button15 As System.Windows.Forms.Button
 
-    Private Sub Button104_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button104_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button104.Click
         On Error Resume Next
         If myConn.State = ConnectionState.Closed Then
             myConn.Open()
@@ -90,7 +90,7 @@ nextc1:
         End If
 
     End Sub
-    Private Sub Button105_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button105_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button105.Click
         Dim i1 As Integer
         ' The button caption is the only record of the toggle state, so it must read exactly "全选"
         ' for the select-all branch to run.
@@ -109,7 +109,7 @@ nextc1:
 
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim i1 As Integer
         If Button3.Text = "全选" Then
             For i1 = 0 To ListView21.Items.Count - 1
@@ -190,7 +190,7 @@ nextc1:
         End If
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
         Dim i As Integer
         Dim oks As Boolean
@@ -214,7 +214,7 @@ timflag:
         End If
     End Sub
 
-    Private Sub Panel1_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Panel1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel1.Resize
         On Error Resume Next
         ListView1.Width = Panel1.Width - 6
         ListView1.Height = Panel1.Height - 60
@@ -224,7 +224,7 @@ timflag:
     End Sub
 
 
-    Private Sub GroupBox1_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox1.Resize
         On Error Resume Next
 
         ListView3.Height = GroupBox1.Height - 380
@@ -232,20 +232,20 @@ timflag:
         ListView2.Width = GroupBox1.Width - 12
     End Sub
 
-    Private Sub ListView2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ListView2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView2.SelectedIndexChanged
         If ListView2.SelectedItems.Count > 0 Then
             lblcheckdate.Text = ListView2.SelectedItems(0).Text.Trim.ToLower
             BaseLink.GetLinkCheckHis()
         End If
     End Sub
-    Private Sub ListView3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ListView3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView3.SelectedIndexChanged
         If ListView3.SelectedItems.Count > 0 Then
             lblchecklink.Text = ListView3.SelectedItems(0).Text.Trim.ToLower
             BaseLink.GetLinkCheckHis()
         End If
     End Sub
 
-    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
         On Error Resume Next
         If BaseFun.myConn.State = ConnectionState.Closed Then
             BaseFun.myConn.Open()
@@ -412,25 +412,25 @@ nextc1:
     End Sub
 
 
-    Private Sub TreeView1_NodeMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs)
+    Private Sub TreeView1_NodeMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles TreeView1.NodeMouseClick
         MsgBox(e.Node.Tag)
 
     End Sub
-    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         On Error Resume Next
 
         TreeView1.Nodes(0).ExpandAll()
 
     End Sub
 
-    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         On Error Resume Next
         TreeView1.Nodes(0).Collapse()
     End Sub
     Private Sub TreeView1_NodeMouseClick1(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs)
         MsgBox(e.Node.Tag)
     End Sub
-    Private Sub TreeView6_NodeMouseClick1(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs)
+    Private Sub TreeView6_NodeMouseClick1(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles TreeView6.NodeMouseClick
         Dim i As Integer
         Dim vs As Object
         ' Tag holds entries joined by "$". Empty pieces are skipped, so "a$b$" adds "a" and "b".
@@ -444,13 +444,13 @@ nextc1:
         Next
         badlink.ShowDialog()
     End Sub
-    Private Sub Groupbox3_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Groupbox3_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Groupbox3.Resize
         TreeView1.Width = Groupbox3.Width - 10
         TreeView1.Height = Groupbox3.Height - 55
         Button15.Top = TreeView1.Height + 25
     End Sub
 
-    Private Sub Groupbox4_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Groupbox4_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Groupbox4.Resize
         TreeView6.Width = GroupBox4.Width - 10
         TreeView6.Height = GroupBox4.Height - 55
         ListView4.Width = GroupBox4.Width - 10
@@ -461,7 +461,7 @@ nextc1:
     End Sub
 
 
-    Private Sub ListView4_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ListView4_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView4.DoubleClick
         On Error Resume Next
         Dim aaur As String
         aaur = ListView4.SelectedItems(0).Text
@@ -509,7 +509,7 @@ nextc1:
         badlink.ShowDialog()
     End Sub
 
-    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
         On Error Resume Next
         If t1.IsAlive Then
             ' A suspended thread is resumed before Abort, because Abort raises
@@ -581,7 +581,7 @@ nextc1:
     End Sub
 
 
-    Private Sub TreeView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TreeView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TreeView1.DoubleClick
 
     End Sub
 
