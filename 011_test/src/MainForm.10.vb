@@ -137,7 +137,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub Button82_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button82_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button82.Click
         On Error Resume Next
         If CheckLvSel(ListView14) Then
             SaveFileDialog1.FileName = ""
@@ -163,7 +163,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub Button87_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button87_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button87.Click
         On Error Resume Next
         Me.OpenFileDialog1.FileName = ""
         Me.OpenFileDialog1.Title = "请选择要导入的Txt文件"
@@ -243,7 +243,7 @@ Partial Public Class MainForm
         Me.ComboBox33.Items.Clear()
     End Sub
 
-    Private Sub ComboBox27_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox27_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox27.SelectedIndexChanged
         Me.ComboBox28.Items.Clear()
         Me.ComboBox29.Items.Clear()
         Me.ComboBox30.Items.Clear()
@@ -252,7 +252,7 @@ Partial Public Class MainForm
         Me.ComboBox34.Items.Clear()
     End Sub
 
-    Private Sub ComboBox36_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox36_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox36.SelectedIndexChanged
         Me.ComboBox35.Items.Clear()
         Me.ComboBox37.Items.Clear()
         Me.ComboBox38.Items.Clear()
@@ -303,7 +303,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub Label220_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label220_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label220.Click
         ShellExecute(Me.Handle.ToInt32(), "Open", "http://faq.comsenz.com/viewnews-140", "", "", 1)
     End Sub
 

@@ -18,7 +18,7 @@ Partial Public Class MainForm
     ''' and inserts a spiderule row plus a list item only when no row already has that title; the
     ''' count of inserts is shown at the end.
     ''' </summary>
-    Private Sub Button27_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button27_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button27.Click
         ' With this in force, a statement that throws is skipped and the next one runs, so a
         ' failed parse step leaves its variable at the value it held before, possibly the value
         ' from the previous file.

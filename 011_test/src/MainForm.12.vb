@@ -32,7 +32,7 @@ Partial Public Class MainForm
     Friend WithEvents lbluser As System.Windows.Forms.Label
 
 
-    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
         On Error Resume Next
 
         Dim i, j As Integer

@@ -16,7 +16,7 @@ Partial Public Class MainForm
     ''' Switches to tab page 4 only when two guards pass; the handlers that select page 0 repeat the
     ''' same two guards.
     ''' </summary>
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click, ToolStripButton4.Click
         ' A non-empty keyword list means keyword article collection is running, so the switch is
         ' refused with an information box (style 64) and the current page stays.
         If listkws.Count > 0 Then
@@ -52,11 +52,11 @@ Partial Public Class MainForm
         About.ShowDialog()
     End Sub
 
-    Private Sub chkpr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkpr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkpr.Click
         About.ShowDialog()
     End Sub
 
-    Private Sub chkalexa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkalexa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkalexa.Click
 
 
         Close()
@@ -86,7 +86,7 @@ Partial Public Class MainForm
     ''' Imports replacement pairs from a text file, one "word|replacement" per CRLF-separated line,
     ''' into the badkws table and appends each new pair to ListView15.
     ''' </summary>
-    Private Sub Button95_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button95_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button95.Click
         On Error Resume Next
 
         Dim value, value1, file As String
@@ -142,7 +142,7 @@ Partial Public Class MainForm
     ''' Exports the checked rows of ListView15 to a text file in the same "word|replacement" line
     ''' format the import reads, then opens the file with its associated program.
     ''' </summary>
-    Private Sub Button93_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button93_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button93.Click
         On Error Resume Next
         Dim i As Integer
         Dim tmpstr As String
@@ -190,35 +190,35 @@ Partial Public Class MainForm
 
      
 
-    Private Sub ComboBox67_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox67_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox67.SelectedIndexChanged
 
     End Sub
     ''' <summary>
     ''' Removal of list entries for ListView11, 10, 12, 6 and 2 is handed to BaseFun.DelListDb, each
     ''' time with an empty second argument.
     ''' </summary>
-    Private Sub Button32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button32.Click
         BaseFun.DelListDb(ListView11, "")
     End Sub
 
-    Private Sub Button31_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button31_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button31.Click
         BaseFun.DelListDb(ListView10, "")
     End Sub
 
-    Private Sub Button30_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button30_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button30.Click
         BaseFun.DelListDb(ListView12, "")
     End Sub
 
-    Private Sub Button22_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button22_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button22.Click
         BaseFun.DelListDb(ListView6, "")
     End Sub
 
-    Private Sub Button21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button21.Click
         BaseFun.DelListDb(ListView2, "")
     End Sub
 
 
-    Private Sub Label221_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label221_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label221.Click
         ShellExecute(Me.Handle.ToInt32, "Open", "http://faq.comsenz.com/viewnews-140", "", "", 1)
     End Sub
 
@@ -257,7 +257,7 @@ Partial Public Class MainForm
     ''' <summary>
     ''' Applies the same two guards as the menu handlers above before selecting page 0.
     ''' </summary>
-    Private Sub GroupBox32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupBox32.Click
         If listkws.Count > 0 Then
             MsgBox("正在进行关键词文章采集，请先停止后再切换栏目！", 64, "提示")
             Return
@@ -270,15 +270,15 @@ Partial Public Class MainForm
         TabControl1.SelectedIndex = 0
     End Sub
 
-    Private Sub GroupBox32_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox32_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupBox32.Enter
 
     End Sub
 
-    Private Sub GroupBox32_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub GroupBox32_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles GroupBox32.MouseMove
         Cursor.Current = Cursors.Hand
     End Sub
 
-    Private Sub ListView15_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ListView15_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView15.SelectedIndexChanged
 
     End Sub
 

@@ -58,7 +58,7 @@ Partial Public Class MainForm
 
 
     '获取数据表
-    Private Sub Button56_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button56_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button56.Click
 
         ' The table list in ComboBox27 must already be filled. If it is empty, focus goes to
         ' Button57 and no schema query runs.
@@ -116,7 +116,7 @@ Partial Public Class MainForm
     End Sub
 
     '测试数据库发布
-    Private Sub Button55_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button55_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button55.Click
 
         ' Checks run in order: connection, table, title, content, title differs from content, then
         ' ID. The first one that fails shows its message and returns.
@@ -212,7 +212,7 @@ Partial Public Class MainForm
         CheckBox9.Top = GroupBox8.Height - 25
     End Sub
     '无用-图片搜索 -调整
-    Private Sub TabPage16_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TabPage16_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabPage16.Resize
 
         ' Uses the same margin scheme for TabPage16 and GroupBox20.
         GroupBox20.Width = TabPage16.Width - 350
@@ -220,7 +220,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub GroupBox20_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox20_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox20.Resize
         ListView9.Width = GroupBox20.Width - 20
         ListView9.Height = GroupBox20.Height - 90
 
@@ -310,7 +310,7 @@ Partial Public Class MainForm
     End Sub
 
     '获取MYSQL数据表
-    Private Sub Button58_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button58_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button58.Click
 
         ' A filled table list is checked first, and only then the live connection. Either gap
         ' returns without querying.

@@ -43,13 +43,13 @@ Partial Public Class MainForm
         End If
         Dim sql As String
         ' The row limit only takes effect when the trimmed text is numeric and not exactly "0".
-        ' For example, table T, order column C, limit "50" and index 0 build "select top 50 * from
-        ' T order by C desc". Both "0" and non-numeric text such as "abc" fetch every row.
+        ' For example, table T, order column C, limit "50" and index 0 build "select * from T order
+        ' by C desc limit 50". Both "0" and non-numeric text such as "abc" fetch every row.
         If IsNumeric(TextBox73.Text.Trim) Then
             If TextBox73.Text.Trim = "0" Then
                 sql = "select * from " & ComboBox51.Text.Trim & " order by " & ComboBox53.Text.Trim & sorts
             Else
-                sql = "select top " & TextBox73.Text.Trim & " * from " & ComboBox51.Text.Trim & " order by " & ComboBox53.Text.Trim & sorts
+                sql = "select * from " & ComboBox51.Text.Trim & " order by " & ComboBox53.Text.Trim & sorts & " limit " & CInt(TextBox73.Text.Trim)
             End If
         Else
             sql = "select * from " & ComboBox51.Text.Trim & " order by " & ComboBox53.Text.Trim & sorts
@@ -118,7 +118,7 @@ Partial Public Class MainForm
     ''' object to the TestDb dialog and shows it modally, so this method resumes only after the
     ''' dialog closes.
     ''' </summary>
-    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
         On Error Resume Next
         If mysqlConn Is Nothing Then
             MsgBox("请先选择并打开数据库！", MsgBoxStyle.Information, "提示")
@@ -426,6 +426,18 @@ Partial Public Class MainForm
                     My.Application.DoEvents()
                 Loop
                 rec.Close()
+                ' The content manager's category filter (with the "all" entry) and its
+                ' reclassify list get the categories of the collected articles.
+                rec = db_record("select distinct cls from content where cls <> ''")
+                ComboBox17.Items.Clear()
+                ComboBox1.Items.Clear()
+                ComboBox17.Items.Add("所有分类")
+                Do While rec.Read
+                    ComboBox17.Items.Add(rec(0))
+                    ComboBox1.Items.Add(rec(0))
+                Loop
+                rec.Close()
+                ComboBox17.SelectedIndex = 0
 
                 ComboBox2.Text = "所有时间"
                 txtDate.SelectedIndex = 4
@@ -539,7 +551,7 @@ Partial Public Class MainForm
         SelectAll(Button64, ListView10)
     End Sub
 
-    Private Sub Button62_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button62_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button62.Click
         SelectAll(Button62, ListView9)
     End Sub
 

@@ -40,16 +40,16 @@ Partial Public Class MainForm
     Private Sub Button52_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button52.Click
         BaseFun.DelListDb(ListView8, "")
     End Sub
-    Private Sub Button61_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button61_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button61.Click
         BaseFun.DelListDb(ListView9, "")
     End Sub
-    Private Sub Button54_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button54_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button54.Click
         Button54.Enabled = False
         BaseFun.GetContent1(ListView8, ComboBox26.Text, ComboBox25.Text)
         Button54.Enabled = True
     End Sub
 
-    Private Sub Button63_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button63_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button63.Click
         Button63.Enabled = False
         BaseFun.GetContent1(ListView9, ComboBox43.Text, ComboBox42.Text)
         Button63.Enabled = True
@@ -69,7 +69,7 @@ Partial Public Class MainForm
         Return "_gb2312 0x" & BitConverter.ToString(bytes).Replace("-", "")
     End Function
 
-    Private Sub Button60_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button60_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button60.Click
         On Error Resume Next
         If lblver.Text = "免费版" Then
             MsgBox("免费版不支持此功能，请升级正式版！", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "提示")
@@ -411,6 +411,7 @@ Partial Public Class MainForm
                 Dim check1 As Boolean
                 For j = 0 To ListView7.Items.Count - 1
                     If dbpost_isdoing = False Then
+                        DbFun.dbconn = BaseFun.myConn
                         status1.Text = "已暂停"
                         Button50.Text = "开始发布"
                         Exit Sub
@@ -471,7 +472,7 @@ Partial Public Class MainForm
                         My.Application.DoEvents()
                     End If
                 Next
-                DbFun.dbconn = BaseFun.accessConn
+                DbFun.dbconn = BaseFun.myConn
                 status1.Text = "就绪"
                 Button50.Text = "开始发布"
                 MsgBox("发布完成，本次共发布成功" & postnum & "条数据！", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "提示")
@@ -514,7 +515,7 @@ Partial Public Class MainForm
                 For i = 0 To ListView6.Items.Count - 1
                     If plwyc_isdoing = False Then
                         status1.Text = "已暂停"
-                        Button8.Text = "开始批量伪原创"
+                        Button44.Text = "开始批量伪原创"
                         Exit Sub
                     End If
 
@@ -526,7 +527,7 @@ Partial Public Class MainForm
                         title = ListView6.Items(i).Text.Trim
                         content_vcman = ListView6.Items(i).SubItems.Item(1).Text
 
-                        wycinfo = BaseFun.wyc(ComboBox5.Text.Trim, title, content_vcman)
+                        wycinfo = BaseFun.wyc(ComboBox22.Text.Trim, title, content_vcman)
 
                         content_vcman_info = Split(wycinfo, "[=lormevio=]")
                         title = content_vcman_info(0)

@@ -9,7 +9,7 @@ Partial Public Class MainForm
     ''' the button caption that ReadRule and Label132_Click switch between. With On Error Resume
     ''' Next, any failing statement is skipped and execution carries on with the next one.
     ''' </summary>
-    Private Sub Button75_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button75_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button75.Click
         On Error Resume Next
         Dim tihuan, i, xsds, pinlv, dldl, yjdl, fjzh, ffgjc, ljthpl, nrgjcxz, nrcrms, btgjcxz, btcrms As Integer
         Dim htmtag, ljth, nrcr, btcr, fjck As String
@@ -242,7 +242,7 @@ Partial Public Class MainForm
     ''' 1, the other combo boxes at 0, and only CheckBox13 ticked. Changing the caption is what
     ''' makes the next save an insert.
     ''' </summary>
-    Private Sub Label132_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label132_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label132.Click
         Label132.Visible = False
         Button75.Text = "确定添加"
         GroupBox24.Text = "添加伪原创规则"
@@ -449,7 +449,7 @@ Partial Public Class MainForm
     ''' <summary>
     ''' Toggles GroupBox27, whereas Button90_Click only hides it.
     ''' </summary>
-    Private Sub Button86_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button86_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button86.Click
         If GroupBox27.Visible = True Then
             GroupBox27.Visible = False
         Else
@@ -458,7 +458,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub Button90_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button90_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button90.Click
         GroupBox27.Visible = False
     End Sub
 
@@ -471,7 +471,7 @@ Partial Public Class MainForm
     ''' Follows the same pattern for the sensitive-word list. For a group 300 high, the list becomes
     ''' 220 and Panel31's top moves to 250.
     ''' </summary>
-    Private Sub GroupBox28_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox28_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupBox28.Resize
         ListView15.Height = GroupBox28.Height - 80
         Panel31.Top = ListView15.Height + 30
     End Sub

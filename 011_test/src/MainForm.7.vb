@@ -153,7 +153,7 @@ Partial Public Class MainForm
     ''' Moves every checked synonym row to the category in ComboBox64, with an empty value falling
     ''' back to the default category, then reloads the list.
     ''' </summary>
-    Private Sub Button89_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button89_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button89.Click
         On Error Resume Next
         Dim ifselect As Boolean
         Dim i As Integer
@@ -193,30 +193,30 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub Button84_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button84_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button84.Click
         ' Hands the toggle button and list to SelectAll, which checks or unchecks the rows in
         ' bulk.
         SelectAll(Button84, ListView14)
     End Sub
 
-    Private Sub Button83_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button83_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button83.Click
         ' DelListDb gets a delete prefix that ends in "id =", so the id of each row it removes is
         ' added to the end of this string.
         DelListDb(ListView14, "delete * from mykws where id =")
     End Sub
 
-    Private Sub Button97_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button97_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button97.Click
         SelectAll(Button97, ListView15)
     End Sub
 
-    Private Sub Button96_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button96_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button96.Click
         DelListDb(ListView15, "delete * from badkws where id =")
     End Sub
 
     ''' <summary>
     ''' Panel32 is enabled only while RadioButton5 is checked.
     ''' </summary>
-    Private Sub RadioButton5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton5.CheckedChanged
         If RadioButton5.Checked Then
             Panel32.Enabled = True
         Else
@@ -228,7 +228,7 @@ Partial Public Class MainForm
     ''' Adds or edits a banned word, with the add or edit mode read from Button91's caption in the
     ''' same way as the synonym form.
     ''' </summary>
-    Private Sub Button91_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button91_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button91.Click
         On Error Resume Next
         If TextBox64.Text = "" Then
             MsgBox("必须输入非法关键词！", MsgBoxStyle.Information, "提示")
@@ -285,7 +285,7 @@ Partial Public Class MainForm
     ''' Opens a banned word for editing. The stored word is copied both into the input and into
     ''' oldbadkws for the duplicate check on save.
     ''' </summary>
-    Private Sub ListView15_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ListView15_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView15.DoubleClick
         If ListView15.SelectedItems.Count = 0 Then Exit Sub
         Dim id As Integer = ListView15.SelectedItems(0).Tag
         txtbadkwsid.Text = id
@@ -317,7 +317,7 @@ Partial Public Class MainForm
     ''' <summary>
     ''' Returns the banned-word form to add mode, as Label154_Click does for synonyms.
     ''' </summary>
-    Private Sub Label157_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label157_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label157.Click
         Label157.Visible = False
         Button91.Text = "确定添加"
         GroupBox29.Text = "添加非法关键词替换"
@@ -508,7 +508,7 @@ Partial Public Class MainForm
 
         ' The duplicate check leaves out the old title held in olddoctitle, so saving an article
         ' under its own title is not counted as a clash.
-        Dim sqlstr As String = "select id from ctkws where kw='" & TextBox2.Text.Trim.Replace("'", "''") & "' and kw <>'" & Trim(olddoctitle.Text.Trim).Replace("'", "''") & "'"
+        Dim sqlstr As String = "select id from content where title='" & TextBox2.Text.Trim.Replace("'", "''") & "' and title <>'" & Trim(olddoctitle.Text.Trim).Replace("'", "''") & "'"
         Dim iff As Boolean = DbFun.db_check(sqlstr)
 
         If iff Then
@@ -526,14 +526,14 @@ Partial Public Class MainForm
             ' txtdocid.
             If ListView1.Items(i).Tag = txtdocid.Text.Trim Then
                 ListView1.Items(i).Text = TextBox2.Text.Trim
-                ' A ListView1 row is the title plus three subitems, so three removals leave only
-                ' the title, and the adds rebuild date, source and author in that order.
+                ' A ListView1 row ends in date, author and source (GetContent), so three removals
+                ' leave the title, category and collection time, and the adds rebuild those three.
                 ListView1.Items(i).SubItems.RemoveAt(ListView1.Items(i).SubItems.Count - 1)
                 ListView1.Items(i).SubItems.RemoveAt(ListView1.Items(i).SubItems.Count - 1)
                 ListView1.Items(i).SubItems.RemoveAt(ListView1.Items(i).SubItems.Count - 1)
                 ListView1.Items(i).SubItems.Add(TextBox24.Text.Trim)
-                ListView1.Items(i).SubItems.Add(TextBox14.Text.Trim)
                 ListView1.Items(i).SubItems.Add(TextBox23.Text.Trim)
+                ListView1.Items(i).SubItems.Add(TextBox14.Text.Trim)
             End If
         Next
 
