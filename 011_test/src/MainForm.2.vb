@@ -56,6 +56,99 @@ Partial Public Class MainForm
         TestDb.ShowDialog()
     End Sub
 
+    '打开ACCESS目标数据库 获取数据表
+    Private Sub Button45_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button45.Click
+        OpenAccess(TextBox38, CheckBox8, TextBox7, ComboBox11)
+    End Sub
+
+    Private Sub CheckBox8_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox8.CheckedChanged
+        TextBox7.Enabled = CheckBox8.Checked
+    End Sub
+
+    'ACCESS目标数据库 获取字段
+    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
+        On Error Resume Next
+        If ComboBox11.Items.Count = 0 Then
+            MsgBox("未获取数据表，请先打开数据库获取数据表。", MsgBoxStyle.Information, "提示")
+            Button45.Focus()
+            Exit Sub
+        End If
+        If accessConn Is Nothing = True Then
+            MsgBox("请先打开数据库获取数据表！", MsgBoxStyle.Information, "提示")
+            Exit Sub
+        End If
+        Dim da As DataTable = accessConn.GetSchema("columns", New String() {Nothing, Nothing, ComboBox11.Text})
+        Dim ror As DataRow
+        ComboBox12.Items.Clear()
+        ComboBox13.Items.Clear()
+        ComboBox14.Items.Clear()
+        ComboBox15.Items.Clear()
+        ComboBox16.Items.Clear()
+        ComboBox33.Items.Clear()
+        For Each ror In da.Rows
+            ComboBox12.Items.Add(ror(3).ToString)
+            ComboBox13.Items.Add(ror(3).ToString)
+            ComboBox14.Items.Add(ror(3).ToString)
+            ComboBox15.Items.Add(ror(3).ToString)
+            ComboBox16.Items.Add(ror(3).ToString)
+            ComboBox33.Items.Add(ror(3).ToString)
+        Next
+        ' Source, author and time may be left blank; title, content and ID start on the first column.
+        ComboBox12.Items.Add("")
+        ComboBox15.Items.Add("")
+        ComboBox16.Items.Add("")
+        If ComboBox14.Items.Count > 0 Then
+            ComboBox13.SelectedIndex = 0
+            ComboBox14.SelectedIndex = 0
+            ComboBox33.SelectedIndex = 0
+        End If
+    End Sub
+
+    '打开SQL SERVER目标数据库 获取数据表
+    Private Sub Button57_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button57.Click
+        On Error Resume Next
+        If TextBox40.Text = "" Then
+            MsgBox("必须设置数据库服务器地址!", MsgBoxStyle.Information, "提示")
+            TextBox40.Focus()
+            Exit Sub
+        End If
+        If TextBox39.Text = "" Then
+            MsgBox("必须设置数据库用户名!", MsgBoxStyle.Information, "提示")
+            TextBox39.Focus()
+            Exit Sub
+        End If
+        If TextBox41.Text = "" Then
+            MsgBox("必须设置数据库用户密码!", MsgBoxStyle.Information, "提示")
+            TextBox41.Focus()
+            Exit Sub
+        End If
+        If TextBox42.Text = "" Then
+            MsgBox("必须设置数据库名称!", MsgBoxStyle.Information, "提示")
+            TextBox42.Focus()
+            Exit Sub
+        End If
+        Button57.Text = "正在打开中，请稍后..."
+        My.Application.DoEvents()
+        sqlserverConn = New SqlClient.SqlConnection("Server=" + TextBox40.Text.Trim + ";User ID=" + TextBox39.Text.Trim + ";Password=" + TextBox41.Text.Trim + ";Database=" + TextBox42.Text.Trim)
+        sqlserverConn.Open()
+        Button57.Text = " 打开数据库   获取数据表"
+        If Err.Description <> "" Then
+            MsgBox("打开数据库失败，原因：" & vbCrLf & Err.Description)
+            Err.Description = ""
+            Exit Sub
+        End If
+        Dim dt As DataTable = sqlserverConn.GetSchema("tables")
+        ComboBox27.Items.Clear()
+        For Each row As DataRow In dt.Rows
+            ComboBox27.Items.Add(row(2).ToString)
+        Next
+        If ComboBox27.Items.Count > 0 Then
+            ComboBox27.SelectedIndex = 0
+        Else
+            MsgBox("未获取数据表信息！", MsgBoxStyle.Information, "提示")
+        End If
+    End Sub
+
 
     '获取数据表
     Private Sub Button56_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button56.Click

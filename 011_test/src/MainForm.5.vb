@@ -132,6 +132,138 @@ Partial Public Class MainForm
         End If
     End Sub
 
+    '本地数据库 获取数据
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
+        Button7.Enabled = False
+        BaseFun.GetContent(ListView2, ComboBox4.Text, ComboBox10.Text)
+        Button7.Enabled = True
+    End Sub
+
+    '文本文件所在的文件夹
+    Private Sub TextBox37_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox37.Click
+        FolderBrowserDialog1.Description = "选择文本文件所在的文件夹"
+        FolderBrowserDialog1.SelectedPath = TextBox37.Text.Trim
+        If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then TextBox37.Text = FolderBrowserDialog1.SelectedPath
+    End Sub
+
+    'Access数据库文件
+    Private Sub TextBox5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox5.Click, TextBox38.Click
+        OpenFileDialog1.FileName = ""
+        OpenFileDialog1.Title = "请选择Access数据库文件"
+        OpenFileDialog1.Filter = "Access数据库(*.mdb)|*.mdb|所有文件(*.*)|*.*"
+        If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then CType(sender, TextBox).Text = OpenFileDialog1.FileName
+    End Sub
+
+    '打开ACCESS数据库 获取数据表
+    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
+        OpenAccess(TextBox5, CheckBox7, TextBox36, ComboBox7)
+    End Sub
+
+    ''' <summary>
+    ''' Opens the Access file named in the path box (with the password when the box is ticked) as
+    ''' accessConn, shared by the batch and publish pages as mysqlConn is, and lists its tables.
+    ''' </summary>
+    Private Sub OpenAccess(ByVal path As TextBox, ByVal haspass As CheckBox, ByVal pass As TextBox, ByVal tables As ComboBox)
+        On Error Resume Next
+        If path.Text.Trim = "" Then
+            MsgBox("必须设置数据库文件路径!", MsgBoxStyle.Information, "提示")
+            path.Focus()
+            Exit Sub
+        End If
+        Dim connStr As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & path.Text.Trim
+        If haspass.Checked Then connStr = connStr & ";Jet OLEDB:Database Password=" & pass.Text
+        accessConn = New OleDbConnection(connStr)
+        accessConn.Open()
+        If Err.Description <> "" Then
+            MsgBox("打开数据库失败，原因：" & vbCrLf & Err.Description)
+            accessConn = Nothing
+            Err.Description = ""
+            Exit Sub
+        End If
+        Dim dt As DataTable = accessConn.GetSchema("tables")
+        tables.Items.Clear()
+        For Each row As DataRow In dt.Rows
+            If row("TABLE_TYPE").ToString = "TABLE" Then tables.Items.Add(row("TABLE_NAME").ToString)
+        Next
+        If tables.Items.Count > 0 Then
+            tables.SelectedIndex = 0
+        Else
+            MsgBox("未获取数据表信息！", MsgBoxStyle.Information, "提示")
+        End If
+    End Sub
+
+    'ACCESS 获取字段
+    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
+        On Error Resume Next
+        If ComboBox7.Items.Count = 0 Or accessConn Is Nothing Then
+            MsgBox("未获取数据表，请先打开数据库获取数据表。", MsgBoxStyle.Information, "提示")
+            Button10.Focus()
+            Exit Sub
+        End If
+        Dim da As DataTable = accessConn.GetSchema("columns", New String() {Nothing, Nothing, ComboBox7.Text})
+        ComboBox8.Items.Clear()
+        ComboBox9.Items.Clear()
+        ComboBox68.Items.Clear()
+        For Each ror As DataRow In da.Rows
+            ComboBox8.Items.Add(ror("COLUMN_NAME").ToString)
+            ComboBox9.Items.Add(ror("COLUMN_NAME").ToString)
+            ComboBox68.Items.Add(ror("COLUMN_NAME").ToString)
+        Next
+        If ComboBox8.Items.Count > 0 Then
+            ComboBox8.SelectedIndex = 0
+            ComboBox9.SelectedIndex = 0
+            ComboBox68.SelectedIndex = 0
+        End If
+    End Sub
+
+    'ACCESS 获取数据库数据
+    Private Sub Button39_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button39.Click
+        On Error Resume Next
+        If ComboBox7.Text = "" Then
+            MsgBox("请先选择数据表，然后再设置数据字段！", MsgBoxStyle.Information, "提示")
+            ComboBox7.Focus()
+            Exit Sub
+        End If
+        If ComboBox8.Text = "" Or ComboBox9.Text = "" Or ComboBox68.Text = "" Then
+            MsgBox("必须设置文章标题、内容和ID对应的字段！", MsgBoxStyle.Information, "提示")
+            Exit Sub
+        End If
+        If ComboBox8.Text = ComboBox9.Text Or ComboBox9.Text = ComboBox68.Text Or ComboBox8.Text = ComboBox68.Text Then
+            MsgBox("内容对应字段、标题对应字段、文章ID字段不能又相同！", MsgBoxStyle.Information, "提示")
+            Exit Sub
+        End If
+        If accessConn Is Nothing Then
+            MsgBox("请先打开数据库获取数据表！", MsgBoxStyle.Information, "提示")
+            Exit Sub
+        End If
+        Dim sql As String = "select * from " & ComboBox7.Text.Trim & " order by " & ComboBox68.Text.Trim & IIf(ComboBox71.SelectedIndex = 0, " desc", " asc")
+        If IsNumeric(TextBox72.Text.Trim) AndAlso TextBox72.Text.Trim <> "0" Then sql = "select top " & CInt(TextBox72.Text.Trim) & Mid(sql, 7)
+        Dim cmd As New OleDbCommand(sql, accessConn)
+        Dim dr As OleDbDataReader = cmd.ExecuteReader()
+        If Err.Description <> "" Then
+            MsgBox("获取数据失败，原因：" & vbCrLf & Err.Description)
+            Err.Description = ""
+            Exit Sub
+        End If
+        ListView3.Items.Clear()
+        Do While dr.Read
+            ListView3.Items.Add(IIf(IsDBNull(dr(ComboBox8.Text.Trim)), "", dr(ComboBox8.Text.Trim)))
+            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(IIf(IsDBNull(dr(ComboBox9.Text.Trim)), "", dr(ComboBox9.Text.Trim)))
+            ListView3.Items(ListView3.Items.Count - 1).Tag = dr(ComboBox68.Text.Trim)
+        Loop
+        dr.Close()
+        cmd.Dispose()
+        MsgBox("共获取 " & ListView3.Items.Count & " 条数据！")
+    End Sub
+
+    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
+        SelectAll(Button9, ListView3)
+    End Sub
+
+    Private Sub CheckBox7_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox7.CheckedChanged
+        TextBox36.Enabled = CheckBox7.Checked
+    End Sub
+
     Private Sub Button65_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button65.Click
         On Error Resume Next
         If lblver.Text = "免费版" Then MsgBox("免费版不支持此功能，请升级正式版！", MsgBoxStyle.Information, "提示") : Exit Sub

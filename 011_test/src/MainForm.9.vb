@@ -584,6 +584,81 @@ Partial Public Class MainForm
         End If
     End Sub
 
+    '内容管理 获取数据
+    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
+        Button14.Enabled = False
+        BaseFun.GetContent(ListView1, ComboBox17.Text, ComboBox2.Text)
+        Button14.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' Loads the double-clicked article (Tag is the content id) into the edit boxes and, through
+    ''' blankpage.htm, into WebBrowser1's HtmlEditor frame, which Button36 saves from.
+    ''' </summary>
+    Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.DoubleClick
+        On Error Resume Next
+        If ListView1.SelectedItems.Count > 0 Then
+            Dim dr As OleDbDataReader = DbFun.db_record("select * from content where id = " & ListView1.SelectedItems(0).Tag)
+            dr.Read()
+            txtdocid.Text = dr("id").ToString
+            TextBox2.Text = dr("title").ToString
+            olddoctitle.Text = TextBox2.Text
+            TextBox14.Text = dr("fromwhere").ToString
+            TextBox23.Text = dr("author").ToString
+            TextBox24.Text = dr("adddt").ToString
+            TextBox25.Text = dr("dt").ToString
+            Dim strh As String
+            strh = "<style> " & vbNewLine & _
+                "body{font-size:12px;padding-top:3px;padding-left:3px;padding-right:0px;margin:0px}" & vbNewLine & _
+                "p {margin:0;padding:0;}</style>" & vbNewLine & "<body>" & vbNewLine & dr("content").ToString.Replace("’", "'") & vbNewLine & "</body>"
+            dr.Close()
+            SaveToFile(strh, Application.StartupPath & "\HTMLedit\blankpage.htm")
+            WebBrowser1.Refresh()
+        End If
+    End Sub
+
+    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
+        GroupBox16.Visible = Not GroupBox16.Visible
+    End Sub
+
+    Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button18.Click
+        DelListDb(ListView1, "delete * from content where id =")
+    End Sub
+
+    Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button19.Click
+        SelectAll(Button19, ListView1)
+    End Sub
+
+    Private Sub Button37_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button37.Click
+        GroupBox16.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Moves every checked article to the category in ComboBox1 (empty: the default category), then
+    ''' reloads the list.
+    ''' </summary>
+    Private Sub Button38_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button38.Click
+        On Error Resume Next
+        If CheckLvSel(ListView1) = False Then
+            MsgBox("请至少选中一条记录进行操作！", MsgBoxStyle.Information, "提示")
+            Exit Sub
+        End If
+        If dbconn.State = ConnectionState.Closed Then dbconn.Open()
+        Dim cmd As New OleDbCommand("update content set cls = ? where id = ?", dbconn)
+        For i As Integer = 0 To ListView1.Items.Count - 1
+            If ListView1.Items(i).Checked = True Then
+                cmd.Parameters.Clear()
+                cmd.Parameters.AddWithValue("cls", IIf(ComboBox1.Text.Trim = "", "默认分类", ComboBox1.Text.Trim))
+                cmd.Parameters.AddWithValue("id", ListView1.Items(i).Tag)
+                cmd.ExecuteNonQuery()
+            End If
+        Next
+        cmd.Dispose()
+        BaseFun.GetContent(ListView1, ComboBox17.Text, ComboBox2.Text)
+        MsgBox("更改分类成功！", MsgBoxStyle.Information, "提示")
+        GroupBox16.Visible = False
+    End Sub
+
     ''' <summary>
     ''' Both paths are made absolute and given exactly one trailing separator, so a base of out
     ''' matches out\a but not output\a. The comparison ignores case, and the base itself counts as

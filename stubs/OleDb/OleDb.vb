@@ -81,6 +81,46 @@ Namespace Global.System.Data.OleDb
             If m_Conn Is Nothing Then Throw New InvalidOperationException("The connection is closed.")
             Return m_Conn
         End Function
+
+        ' The Jet provider's layout: "tables" TABLE_CATALOG, TABLE_SCHEMA, TABLE_NAME, TABLE_TYPE ("TABLE"); "columns"
+        ' TABLE_CATALOG, TABLE_SCHEMA, TABLE_NAME, COLUMN_NAME, ORDINAL_POSITION. Restriction 2 is the table name.
+        Public Function GetSchema(ByVal collectionName As String, Optional ByVal restrictionValues() As String = Nothing) As DataTable
+            Dim isTables As Boolean = collectionName.Equals("tables", StringComparison.OrdinalIgnoreCase)
+            If Not isTables AndAlso Not collectionName.Equals("columns", StringComparison.OrdinalIgnoreCase) Then Throw New ArgumentException("The requested collection (" & collectionName & ") is not defined.")
+            Dim table As String = Nothing
+            If restrictionValues IsNot Nothing AndAlso restrictionValues.Length > 2 Then table = restrictionValues(2)
+            Dim dt As New DataTable(collectionName)
+            For Each c As String In If(isTables, {"TABLE_CATALOG", "TABLE_SCHEMA", "TABLE_NAME", "TABLE_TYPE"}, {"TABLE_CATALOG", "TABLE_SCHEMA", "TABLE_NAME", "COLUMN_NAME"})
+                dt.Columns.Add(c)
+            Next
+            If Not isTables Then dt.Columns.Add("ORDINAL_POSITION", GetType(Integer))
+            Dim names As New List(Of String)
+            SyncLock SyncRoot
+                Using cmd As SqliteCommand = Inner().CreateCommand()
+                    cmd.CommandText = "select name from sqlite_master where type='table' and name not like 'sqlite_%' order by name"
+                    Using r As SqliteDataReader = cmd.ExecuteReader()
+                        While r.Read()
+                            If table Is Nothing OrElse r.GetString(0).Equals(table, StringComparison.OrdinalIgnoreCase) Then names.Add(r.GetString(0))
+                        End While
+                    End Using
+                End Using
+                For Each n As String In names
+                    If isTables Then
+                        dt.Rows.Add(DBNull.Value, DBNull.Value, n, "TABLE")
+                        Continue For
+                    End If
+                    Using cmd As SqliteCommand = Inner().CreateCommand()
+                        cmd.CommandText = "pragma table_info(""" & n.Replace("""", """""") & """)"
+                        Using r As SqliteDataReader = cmd.ExecuteReader()
+                            While r.Read()
+                                dt.Rows.Add(DBNull.Value, DBNull.Value, n, r("name"), CInt(r("cid")) + 1)
+                            End While
+                        End Using
+                    End Using
+                Next
+            End SyncLock
+            Return dt
+        End Function
     End Class
 
     Public Class OleDbParameter
