@@ -439,6 +439,9 @@ A:
                     Button4.Enabled = True
                     status1.Text = "已完成"
                     statuspg.Value = statuspg.Maximum
+                    ' The queue is put aside while ListView6 holds the rows to export, and put back.
+                    Dim queue(ListView6.Items.Count - 1) As ListViewItem
+                    ListView6.Items.CopyTo(queue, 0)
                     ListView6.Items.Clear()
                     ' ListView6 is rebuilt from the rows whose column 1 equals tcheckkws. Only
                     ' terms grown from the current seed are exported.
@@ -454,6 +457,8 @@ A:
                     Else
                         BaseFun.ListviewToHtml(ListView6, TextBox6.Text & "\" & tcheckkws & "." & BaseKws.CheckSaveType(ComboBox6.Text), True, 4, status2)
                     End If
+                    ListView6.Items.Clear()
+                    ListView6.Items.AddRange(queue)
                     BaseKws.SetKws()
                     NowKwsOk = False
                     If BaseKws.CheckKws() Then

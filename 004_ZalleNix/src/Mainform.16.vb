@@ -371,7 +371,7 @@ Partial Public Class MainForm
         On Error Resume Next
         If Button13.Text = "开始挖掘" Then
             ListView4.ListViewItemSorter = Nothing
-            Button95.Text = "暂停挖掘"
+            Button13.Text = "暂停挖掘"
             ListView3.Enabled = False
             Button9.Enabled = False
             ComboBox1.Enabled = False
@@ -406,6 +406,7 @@ Partial Public Class MainForm
                 exportsavepath = TextBox9.Text.Trim
                 Timer3.Enabled = True
                 ischeckinfo = False
+                lastkws = ""
             End If
 
         Else
@@ -451,6 +452,190 @@ Partial Public Class MainForm
         GroupBox6.Enabled = True
         MsgBox("查询已结束！", MsgBoxStyle.Information, "提示")
 
+    End Sub
+
+    ''' <summary>
+    ''' Driver of a TabPage4 run (Button13), as Timer8 is of TabPage3's: takes the next keyword of
+    ''' ListView3 into lastkws and lets tyoudao expand it into ListView4; once tyoudao is done, tsogou
+    ''' checks the figures when CheckBox9 is ticked (it tags the keyword's row "ok"), then the words
+    ''' are saved to TextBox9 in ComboBox1's type and the next keyword is taken. The run ends as
+    ''' Button97 ends it. busy keeps the DoEvents of the setters from running a tick within a tick.
+    ''' </summary>
+    Private Sub Timer3_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer3.Tick
+        On Error Resume Next
+        Static busy As Boolean
+        If busy Then Exit Sub
+        busy = True
+        If lastkws = "" Then
+            For i = 0 To ListView3.Items.Count - 1
+                If ListView3.Items(i).SubItems(1).Text = "" Then
+                    lastkws = ListView3.Items(i).Text
+                    ListView3.Items(i).Tag = ""
+                    tyoudao = New Thread(AddressOf SpiderCheckKws)
+                    tyoudao.Start()
+                    Setkwsinfo0(lastkws, "进行中", "")
+                    Exit For
+                End If
+            Next
+            If lastkws = "" Then Button97_Click(Button97, e)
+        ElseIf tyoudao.IsAlive Then
+        ElseIf CheckBox9.Checked And Not ischeckinfo Then
+            ischeckinfo = True
+            tsogou = New Thread(New ParameterizedThreadStart(AddressOf SpiderCheckKwsInfo))
+            tsogou.Start(lastkws)
+            Timer4.Enabled = True
+        ElseIf Not CheckBox9.Checked Or Setkwsok(lastkws) Then
+            ischeckinfo = False
+            Timer4.Enabled = False
+            tsogou.Abort()
+            If exporttype <> "不保存" Then BaseKws.SaveKwsTxt1(listcheck, listcheckinfo, lastkws, exportsavepath, exporttype)
+            Setkwsinfo0(lastkws, "已完成", "")
+            lastkws = ""
+            listcheck.Clear()
+            listcheckkws.Clear()
+            listcheckall.Clear()
+            listcheckallkws.Clear()
+            listcheckinfo.Clear()
+        End If
+        busy = False
+    End Sub
+
+    ''' <summary>True when tsogou has tagged the ListView3 row of keyword v0 "ok" (Setkwsinfo00).</summary>
+    Private Function Setkwsok(ByVal v0 As String) As Boolean
+        For i = 0 To ListView3.Items.Count - 1
+            If ListView3.Items(i).Text = v0 Then Return ListView3.Items(i).Tag = "ok"
+        Next
+    End Function
+
+    ''' <summary>Watchdog of tsogou, as Timer6 is of scheck1: a checker that died is started again.</summary>
+    Private Sub Timer4_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer4.Tick
+        On Error Resume Next
+        If ischeckinfo And Not tsogou.IsAlive Then
+            tsogou = New Thread(New ParameterizedThreadStart(AddressOf SpiderCheckKwsInfo))
+            tsogou.Start(lastkws)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' tyoudao: expands lastkws and then the words found from it, as SpiderBaiduList does, until
+    ''' nothing is left or maxkwsnum words are found.
+    ''' </summary>
+    Private Sub SpiderCheckKws()
+        On Error Resume Next
+        SpiderCheckKws1(lastkws)
+        Dim found As Boolean = True
+        While found And listcheck.Count < maxkwsnum
+            found = False
+            For i As Integer = 0 To listcheck.Count - 1
+                If listcheckkws(listcheck(i)) = "" Then
+                    found = True
+                    SpiderCheckKws1(listcheck(i))
+                    Thread.Sleep(Me.NumericUpDown4.Value * 1000)
+                End If
+            Next
+        End While
+    End Sub
+
+    ''' <summary>One keyword's related searches of Baidu, Youdao and Sogou, as SpiderBaiduKws reads them.</summary>
+    Private Sub SpiderCheckKws1(ByVal u As String)
+        On Error Resume Next
+        Dim p As String
+        listcheckkws(u) = "wait"
+        p = BaseFun.GetHttpPage("http://www.baidu.com/s?wd=" & HttpUtility.UrlEncode(u, System.Text.Encoding.GetEncoding("gb2312")), "gb2312", 0)
+        SetCheckKws(Split(BaseFun.GetMemo(p, "相关搜索</th><th>", "</th></tr></table>"), "<a "), u, 0)
+        p = BaseFun.GetHttpPage("http://www.youdao.com/search?q=" & HttpUtility.UrlEncode(u, System.Text.Encoding.GetEncoding("utf-8")), "utf-8", 0)
+        SetCheckKws(Split(BaseFun.GetMemo(p, "相关搜索：</th>", "</tbody>"), "<a onclick"), u, 0)
+        p = BaseFun.GetHttpPage("http://www.sogou.com/web?query=" & HttpUtility.UrlEncode(u, System.Text.Encoding.GetEncoding("gb2312")), "gb2312", 0)
+        SetCheckKws(Split(BaseFun.GetMemo(p, "<caption>相关搜索</caption>", "</table>"), "<td><a"), u, 0)
+        listcheckkws(u) = "baidu"
+    End Sub
+
+    ''' <summary>
+    ''' Adds the words of the chunks v0 (as SetSpiderKws reads them), found from v1, to ListView4 and
+    ''' its copy ListView5 and to the lists of the keyword in hand, up to maxkwsnum words.
+    ''' </summary>
+    Private Sub SetCheckKws(ByVal v0 As Object, ByVal v1 As Object, ByVal v2 As Object)
+        On Error Resume Next
+        If Me.InvokeRequired Then
+            Dim d As New SetTextDelegate0(AddressOf SetCheckKws)
+            Me.Invoke(d, New Object() {v0, v1, v2})
+        Else
+            For i As Integer = 1 To UBound(v0)
+                If i = 11 Or listcheck.Count >= maxkwsnum Then Exit Sub
+                Dim ii As String = BaseFun.GetMemo(v0(i), ">", "<").Trim.ToLower
+                If ii = "" Then Exit Sub
+                If ii <> lastkws And Not listcheck.Contains(ii) Then
+                    listcheck.Add(ii)
+                    listcheckkws(ii) = ""
+                    listcheckall.Add(ii)
+                    listcheckallkws(ii) = ""
+                    listcheckinfo(ii) = "-|-|-|-"
+                    ListView4.Items.Add(ii).SubItems.AddRange(New String() {v1, "-", "-", "-", "-"})
+                    ListView5.Items.Add(ii).SubItems.AddRange(New String() {"-", "-", "-", "-"})
+                    status2.Text = "当前获取关键词：" & ii
+                End If
+            Next
+        End If
+    End Sub
+
+    ''' <summary>删除关键词: the checked rows of ListView4 and the same rows of its copy ListView5, as Button81 does.</summary>
+    Private Sub Button94_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button94.Click
+        On Error Resume Next
+        Dim tr As Boolean
+        Do While 1 = 1
+            Dim i As Integer = 0
+            For i = 0 To ListView4.Items.Count - 1
+                If ListView4.Items(i).Checked = True Then
+                    tr = True
+                    Exit For
+                End If
+            Next
+            If tr = True Then
+                For i = 0 To ListView4.Items.Count - 1
+                    If ListView4.Items(i).Checked = True Then
+                        ListView4.Items.Remove(ListView4.Items(i))
+                        ListView5.Items.Remove(ListView5.Items(i))
+                        GoTo h1
+                    End If
+                Next
+            Else
+                MsgBox("请选择你要删除的关键词", MsgBoxStyle.Information, "提示")
+                Exit Sub
+            End If
+            Exit Do
+h1:
+        Loop
+    End Sub
+
+    ''' <summary>全选 / 全不选 on ListView4 and ListView5, as Button82 does.</summary>
+    Private Sub Button95_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button95.Click
+        On Error Resume Next
+        If Button95.Text = "全选" Then
+            For i = 0 To ListView4.Items.Count - 1
+                ListView4.Items(i).Checked = True
+                ListView5.Items(i).Checked = True
+            Next
+            Button95.Text = "全不选"
+        Else
+            For i = 0 To ListView4.Items.Count - 1
+                ListView4.Items(i).Checked = False
+                ListView5.Items(i).Checked = False
+            Next
+            Button95.Text = "全选"
+        End If
+    End Sub
+
+    ''' <summary>导出数据: ListView4 as text (the free edition's export), as mnu_exportTxt writes a list.</summary>
+    Private Sub Button96_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button96.Click
+        On Error Resume Next
+        SaveFileDialog1.Filter = "文本文档(*.txt)|*.txt"
+        SaveFileDialog1.FileName = ""
+        SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.FileName = "" Then Exit Sub
+        ListviewToHtml(ListView4, SaveFileDialog1.FileName, True, 10, status2)
+        If MessageBox.Show("导出成功，是否现在打开！", "系统提示", MessageBoxButtons.OKCancel, MessageBoxIcon.Information) = Windows.Forms.DialogResult.OK Then
+            Shell("notepad """ & SaveFileDialog1.FileName & """", AppWinStyle.NormalFocus)
+        End If
     End Sub
 
     Private Sub Setkwsinfo0(ByVal v0 As Object, ByVal v1 As Object, ByVal v2 As Object)
