@@ -195,7 +195,7 @@ Partial Public Class MainForm
                     sql = "select * from mykws where kws2 = '" & kw1.Replace("'", "’") & "' and kws1 = '" & kw2.Replace("'", "’") & "'"
                     kwexists2 = db_check(sql)
                     If Not kwexists And Not kwexists2 Then
-                        sql = "insert into mykws (kw,kws1,kws2,class) values ('" & kw1.Trim().Replace("'", "’") & "','" & kw2.Trim().Replace("'", "’") & "'," & num.Trim().Replace("'", "’") & "')"
+                        sql = "insert into mykws (kws1,kws2,class) values ('" & kw1.Trim().Replace("'", "’") & "','" & kw2.Trim().Replace("'", "’") & "','" & num.Trim().Replace("'", "’") & "')"
                         db_do(sql)
                         Me.ListView14.Items.Add(kw1)
                         Me.ListView14.Items(Me.ListView14.Items.Count - 1).SubItems.Add(kw2)

@@ -238,4 +238,234 @@ Partial Public Class MainForm
         End If
     End Sub
 
+    ''' <summary>
+    ''' The spiderule columns in the order of Button27_Click's insert, and the boxes of the rule pages (TabPage18-25)
+    ''' that hold them; Nothing where the value is not a box's text (timespan, the list pages, the time limit).
+    ''' </summary>
+    Private Const RuleCols As String = "title,charset1,charset2,timespan,saveclass,urllist,cturlbeginhtm,cturlendhtm,ctbeginhtm,ctendhtm,titlebeginhtm,titleendhtm,titlemustin,titlenotin,contentbeginhtm,contentendhtm,contentmustin,contentnotin,timebeginhtm,timeendhtm,timemustin,frombeginhtm,fromendhtm,frommustin,fromnotin,authorbeginhtm,authorendhtm,authormustin,authornotin"
+    Private Function RuleBoxes() As Control()
+        Return New Control() {TextBox8, ComboBox70, ComboBox18, Nothing, ComboBox21, Nothing, TextBox9, TextBox10, TextBox12, TextBox11, TextBox15, TextBox13, TextBox16, TextBox17, TextBox21, TextBox20, TextBox19, TextBox18, TextBox27, TextBox26, Nothing, TextBox31, TextBox30, TextBox29, TextBox28, TextBox35, TextBox34, TextBox33, TextBox32}
+    End Function
+
+    ''' <summary>
+    ''' Saves the rule on the form as a new spiderule row listed in ListView4 or, after ListView4_DoubleClick
+    ''' ("保存修改"), updates the row whose id is in txtruleid.
+    ''' </summary>
+    Private Sub Button29_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button29.Click
+        On Error Resume Next
+        If TextBox8.Text.Trim = "" Then
+            MsgBox("必须输入规则名称！", MsgBoxStyle.Information, "提示")
+            Exit Sub
+        End If
+        Dim cols = Split(RuleCols, ","), boxes = RuleBoxes(), urllist As String = ""
+        For Each it As ListViewItem In ListView5.Items
+            urllist = urllist & it.Text & vbCrLf
+        Next
+        If dbconn.State = ConnectionState.Closed Then dbconn.Open()
+        Dim cmd As New OleDb.OleDbCommand("", dbconn)
+        For i As Integer = 0 To UBound(cols)
+            cmd.Parameters.AddWithValue(cols(i), If(boxes(i) Is Nothing, "", boxes(i).Text.Trim))
+        Next
+        cmd.Parameters(3).Value = NumericUpDown1.Value
+        cmd.Parameters(5).Value = urllist
+        cmd.Parameters(20).Value = ComboBox19.SelectedIndex
+        If Button29.Text = "确定添加" Then
+            cmd.CommandText = "insert into spiderule (" & RuleCols & ") values (" & System.Text.RegularExpressions.Regex.Replace(RuleCols, "\w+", "?") & ")"
+            cmd.ExecuteNonQuery()
+            ListView4.Items.Insert(0, TextBox8.Text.Trim).SubItems.Add(ComboBox21.Text.Trim)
+            ListView4.Items(0).Tag = CInt(db_maxid("spiderule", "id"))
+            MsgBox("添加成功！", MsgBoxStyle.Information, "提示")
+        Else
+            cmd.CommandText = "update spiderule set " & System.Text.RegularExpressions.Regex.Replace(RuleCols, "\w+", "$0=?") & " where id = ?"
+            cmd.Parameters.AddWithValue("id", CInt(txtruleid.Text))
+            cmd.ExecuteNonQuery()
+            For Each it As ListViewItem In ListView4.Items
+                If CInt(it.Tag) = CInt(txtruleid.Text) Then
+                    it.Text = TextBox8.Text.Trim
+                    it.SubItems(1).Text = ComboBox21.Text.Trim
+                End If
+            Next
+            MsgBox("修改成功！", MsgBoxStyle.Information, "提示")
+        End If
+        cmd.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Loads the double-clicked rule into the rule pages and switches them to edit mode (Label53 goes back).
+    ''' </summary>
+    Private Sub ListView4_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView4.DoubleClick
+        On Error Resume Next
+        If ListView4.SelectedItems.Count = 0 Then Exit Sub
+        Dim rs As OleDb.OleDbDataReader = db_record("select * from spiderule where id = " & CInt(ListView4.SelectedItems(0).Tag))
+        If rs.Read() Then
+            Dim cols = Split(RuleCols, ","), boxes = RuleBoxes()
+            For i As Integer = 0 To UBound(cols)
+                If boxes(i) IsNot Nothing Then boxes(i).Text = rs(cols(i)) & ""
+            Next
+            NumericUpDown1.Value = Val(rs("timespan") & "")
+            ComboBox19.SelectedIndex = CInt(Val(rs("timemustin") & ""))
+            CheckBox4.Checked = TextBox12.Text <> "" Or TextBox11.Text <> ""
+            ListView5.Items.Clear()
+            For Each u As String In Split(rs("urllist") & "", vbCrLf)
+                If u <> "" Then ListView5.Items.Add(u).SubItems.Add(IIf(InStr(u, "[#]") > 0, "批量", "单个"))
+            Next
+            txtruleid.Text = rs("id")
+            Button29.Text = "保存修改"
+            Label53.Visible = True
+            GroupBox13.Text = "修改采集规则"
+        End If
+        rs.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Back to add mode: the name, the list pages and the loaded id are cleared.
+    ''' </summary>
+    Private Sub Label53_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label53.Click
+        Label53.Visible = False
+        Button29.Text = "确定添加"
+        GroupBox13.Text = "添加采集规则"
+        TextBox8.Text = ""
+        txtruleid.Text = ""
+        ListView5.Items.Clear()
+    End Sub
+
+    ''' <summary>
+    ''' Adds a list page address, or edits the selected one; a batch address has a [#] and its
+    ''' (x-start-end-mode-step-pad) part, as BackgroundProcessRule reads it.
+    ''' </summary>
+    Private Sub Button25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button25.Click
+        Dim it As ListViewItem = If(ListView5.SelectedItems.Count > 0, ListView5.SelectedItems(0), Nothing)
+        Dim u As String = InputBox("单个网址如：http://www.abc.com/list.html" & vbCrLf & "批量网址如：http://www.abc.com/list_[#].html(x-1-10-0-1-false)", "文章列表页网址", If(it Is Nothing, "http://", it.Text)).Trim
+        If u = "" Or u = "http://" Then Exit Sub
+        If it Is Nothing Then it = ListView5.Items.Add(u) : it.SubItems.Add("")
+        it.Text = u
+        it.SubItems(1).Text = IIf(InStr(u, "[#]") > 0, "批量", "单个")
+    End Sub
+
+    Private Sub ListView5_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView5.DoubleClick
+        Button25_Click(sender, e)
+    End Sub
+
+    Private Sub CheckBox4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox4.CheckedChanged
+        TextBox12.Enabled = CheckBox4.Checked
+        TextBox11.Enabled = CheckBox4.Checked
+    End Sub
+
+    ''' <summary>
+    ''' Tries the rule on the form without saving anything: the first list page, its first article link, and
+    ''' that article's title and body, logged in TextBox22 as the collection logs them.
+    ''' </summary>
+    Private Sub Button28_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button28.Click
+        On Error Resume Next
+        If ListView5.Items.Count = 0 Then
+            MsgBox("请先添加文章列表页网址！", MsgBoxStyle.Information, "提示")
+            Exit Sub
+        End If
+        Dim url As String = ListView5.Items(0).Text
+        If InStr(url, "(") <> 0 Then url = Split(url, "(")(0).Replace("[#]", Split(GetMemo(url, "(", ")"), "-")(1))
+        SetRuleTxt1(url, "")
+        Dim page As String = GetHttpPage(url, ComboBox70.Text.Trim, 10)
+        If TextBox12.Text <> "" And TextBox11.Text <> "" Then page = GetMemo(page, filterrule(TextBox12.Text.Trim), filterrule(TextBox11.Text.Trim))
+        Dim link As String = GetMemo(page, trimreg(filterrule(TextBox9.Text.Trim)), trimreg(filterrule(TextBox10.Text.Trim))).Trim("""", "'")
+        Dim title As String = "", body As String = ""
+        If link <> "" Then
+            link = New Uri(New Uri(url), link).ToString()
+            page = GetHttpPage(link, ComboBox18.Text.Trim, 10)
+            title = GetMemo(page, filterrule(TextBox15.Text.Trim), filterrule(TextBox13.Text.Trim))
+            body = GetMemo(page, filterrule(TextBox21.Text.Trim), filterrule(TextBox20.Text.Trim))
+        End If
+        If title = "" Or body = "" Then
+            SetRuleTxt2(IIf(link = "", url, link), TextBox8.Text.Trim, "内容或标题为空")
+        Else
+            SetRuleTxt(title & "（" & Len(ClearHtml(body)) & "字）", TextBox8.Text.Trim)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Stops rule collection: the rule side of Button99_Click and of Timer2_Tick's end of run.
+    ''' </summary>
+    Private Sub Button20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button20.Click
+        On Error Resume Next
+        Dim ts() As Threading.Thread = {t1, t2, t3, t4, t5, t6, t7, t8, t9, t10}
+        For i As Integer = 0 To Math.Min(Convert.ToInt32(NumericUpDown3.Value), 10) - 1
+            If status1.Text = "已暂停" Then ts(i).Resume()
+            ts(i).Abort()
+        Next
+        listrule.Clear()
+        listrulestat.Clear()
+        Timer2.Enabled = False
+        Button100.Text = "开始采集"
+        Button20.Enabled = False
+        status1.Text = "已完成"
+        MsgBox("采集完毕！", MsgBoxStyle.Information, "提示")
+    End Sub
+
+    Private Sub Button23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button23.Click
+        DelListDb(ListView4, "delete * from spiderule where id =")
+    End Sub
+
+    Private Sub Button24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button24.Click
+        SelectAll(Button24, ListView4)
+    End Sub
+
+    ''' <summary>
+    ''' The tabs fill the window below the tool strip and above the status strip; the user panel keeps to the
+    ''' right edge. The handlers below keep each page's lists and buttons inside it, with the designer's margins.
+    ''' </summary>
+    Private Sub MainForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+        On Error Resume Next
+        If Me.WindowState = FormWindowState.Minimized Then Exit Sub
+        TabControl1.Width = Me.ClientSize.Width
+        TabControl1.Height = Me.ClientSize.Height - TabControl1.Top - StatusStrip1.Height
+        GroupBox32.Left = Me.ClientSize.Width - GroupBox32.Width - 24
+    End Sub
+
+    Private Sub Panel18_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel18.Resize
+        GroupBox13.Width = Panel18.Width - 9
+        GroupBox31.Width = Panel18.Width - 9
+        GroupBox10.Width = Panel18.Width - 9
+        GroupBox10.Height = Math.Max(Panel18.Height - 436, 67)
+    End Sub
+
+    Private Sub Panel19_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel19.Resize
+        GroupBox14.Height = Math.Max(Panel19.Height - 83, 120)
+    End Sub
+
+    Private Sub GroupBox10_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox10.Resize
+        TextBox22.Width = GroupBox10.Width - 20
+        TextBox22.Height = GroupBox10.Height - 30
+    End Sub
+
+    Private Sub GroupBox13_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox13.Resize
+        TabControl6.Width = GroupBox13.Width - 12
+        TabControl6.Height = GroupBox13.Height - 59
+        Button28.Top = GroupBox13.Height - 34
+        Button29.Top = GroupBox13.Height - 34
+        Label53.Top = GroupBox13.Height - 18
+    End Sub
+
+    Private Sub GroupBox14_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox14.Resize
+        ListView4.Height = GroupBox14.Height - 62
+        For Each b As Button In New Button() {Button24, Button23, Button27, Button16, Button100, Button20}
+            b.Top = GroupBox14.Height - 36
+        Next
+    End Sub
+
+    Private Sub TabPage20_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabPage20.Resize
+        TabControl7.Width = TabPage20.Width - 12
+        TabControl7.Height = TabPage20.Height - 5
+    End Sub
+
+    Private Sub TabPage17_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabPage17.Resize
+        ListView10.Width = TabPage17.Width - 84
+        ListView10.Height = Math.Max(TabPage17.Height - 292, 60)
+        Panel23.Top = ListView10.Bottom + 11
+    End Sub
+
+    Private Sub TabPage26_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabPage26.Resize
+        ListView11.Width = TabPage26.Width - 84
+        ListView11.Height = Math.Max(TabPage26.Height - 292, 60)
+        Panel24.Top = ListView11.Bottom + 11
+    End Sub
+
 End Class

@@ -10,6 +10,7 @@ Partial Class MainForm
         Dim TreeNode31 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("伪原创规则", 0, 1)
         Dim TreeNode32 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("伪原创测试", 0, 1)
         Dim TreeNode33 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("自定义非法关键词")
+        Dim TreeNode34 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("自定义伪原创词库")
         Button85.Size = New System.Drawing.Size(64, 23)
         Button85.TabIndex = 36
         Button85.Text = "确定"
@@ -381,9 +382,11 @@ Partial Class MainForm
         TreeNode32.Text = "伪原创测试"
         TreeNode33.Name = "节点0"
         TreeNode33.Text = "自定义非法关键词"
-        TreeView1.Nodes.AddRange(New System.Windows.Forms.TreeNode() {TreeNode31, TreeNode32, TreeNode33})
+        TreeNode34.Name = "节点1"
+        TreeNode34.Text = "自定义伪原创词库"
+        TreeView1.Nodes.AddRange(New System.Windows.Forms.TreeNode() {TreeNode31, TreeNode32, TreeNode33, TreeNode34})
         TreeView1.SelectedImageIndex = 0
-        TreeView1.Size = New System.Drawing.Size(198, 93)
+        TreeView1.Size = New System.Drawing.Size(198, 105)
         TreeView1.TabIndex = 0
         TabPage3.Controls.Add(Me.TabControl3)
         TabPage3.Controls.Add(Me.Splitter2)

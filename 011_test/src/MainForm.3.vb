@@ -328,6 +328,102 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
+    ''' Adds the keyword of GroupBox3 as a ctkws row listed in ListView22 (Tag = id) or, after
+    ''' ListView22_DoubleClick ("保存修改"), saves it into the row whose id is in txtkwsid.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        On Error Resume Next
+        If txtkw.Text.Trim = "" Then
+            MsgBox("必须输入采集关键词！", MsgBoxStyle.Information, "提示")
+            Exit Sub
+        End If
+        Dim v() As String = {txtkw.Text.Trim, IIf(source2.Checked, "博客", IIf(source3.Checked, "问答", "新闻")), IIf(IsNumeric(txtmaxnum.Text), CInt(Val(txtmaxnum.Text)), 10), txtDate.Text, IIf(txtclass.Text.Trim = "", "默认分类", txtclass.Text.Trim)}
+        If dbconn.State = ConnectionState.Closed Then dbconn.Open()
+        Dim cmd As New OleDb.OleDbCommand("insert into ctkws (kw,source,maxnum,dts,class) values (?,?,?,?,?)", dbconn)
+        For i As Integer = 0 To 4
+            cmd.Parameters.AddWithValue("v" & i, v(i))
+        Next
+        Dim it As ListViewItem = Nothing
+        If Button1.Text = "确定添加" Then
+            cmd.ExecuteNonQuery()
+            it = ListView22.Items.Insert(0, v(0))
+            it.SubItems.AddRange(New String() {v(1), v(2), v(3), v(4)})
+            it.Tag = CInt(db_maxid("ctkws", "id"))
+        Else
+            cmd.CommandText = "update ctkws set kw = ?,source = ?,maxnum = ?,dts = ?,class = ? where id = ?"
+            cmd.Parameters.AddWithValue("id", CInt(txtkwsid.Text))
+            cmd.ExecuteNonQuery()
+            For Each it In ListView22.Items
+                If CInt(it.Tag) = CInt(txtkwsid.Text) Then
+                    it.Text = v(0)
+                    For i As Integer = 1 To 4
+                        it.SubItems(i).Text = v(i)
+                    Next
+                End If
+            Next
+        End If
+        cmd.Dispose()
+        MsgBox(IIf(Button1.Text = "确定添加", "添加成功！", "修改成功！"), MsgBoxStyle.Information, "提示")
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        SelectAll(Button2, ListView22)
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        DelListDb(ListView22, "delete * from ctkws where id =")
+    End Sub
+
+    ''' <summary>
+    ''' Starts, pauses and resumes keyword collection, as Button100_Click does for the rules: the ticked
+    ''' ListView22 rows go into listkws, listkwsstat and listkwsinfo (source, count, time, class), the
+    ''' GroupBox4 settings into the check flags, and NumericUpDown2 threads run BackgroundProcessKws
+    ''' until Timer1 sees every keyword done or Button99 stops them.
+    ''' </summary>
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
+        On Error Resume Next
+        Dim ts() As Threading.Thread = {t1, t2, t3, t4, t5, t6, t7, t8, t9, t10}
+        Dim gd As Integer = Math.Min(Convert.ToInt32(NumericUpDown2.Value), 10)
+        If Button6.Text = "开始采集" Then
+            If listkws.Count = 0 Then
+                If CheckLvSel(ListView22) = False Then
+                    MsgBox("请至少选中一个要采集的关键词！", MsgBoxStyle.Information, "提示")
+                    Exit Sub
+                End If
+                chkkwsmustin = CheckBox1.Checked
+                chkkwsmustover = CheckBox2.Checked
+                chkkwsmustoversize = Val(TextBox3.Text)
+                For Each it As ListViewItem In ListView22.Items
+                    If it.Checked Then
+                        listkwsstat.Add(it.Text.Trim, 0)
+                        listkwsinfo.Add(it.Text.Trim, New List(Of String)(New String() {it.SubItems(1).Text, it.SubItems(2).Text, it.SubItems(3).Text, it.SubItems(4).Text}))
+                        listkws.Add(it.Text.Trim)
+                    End If
+                Next
+                For i As Integer = 0 To gd - 1
+                    ts(i) = New Threading.Thread(AddressOf BackgroundProcessKws)
+                    ts(i).Start()
+                Next
+                t1 = ts(0) : t2 = ts(1) : t3 = ts(2) : t4 = ts(3) : t5 = ts(4) : t6 = ts(5) : t7 = ts(6) : t8 = ts(7) : t9 = ts(8) : t10 = ts(9)
+                Timer1.Enabled = True
+            Else
+                For i As Integer = 0 To gd - 1
+                    ts(i).Resume()
+                Next
+            End If
+            Button99.Enabled = True
+            status1.Text = "进行中..."
+            Button6.Text = "暂停采集"
+        Else
+            For i As Integer = 0 To gd - 1
+                ts(i).Suspend()
+            Next
+            status1.Text = "已暂停"
+            Button6.Text = "开始采集"
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Runs on every tab change. It first refills six title lists from wyc, newest id first, then
     ''' does per-tab setup chosen by the new index. On Error Resume Next lets the method carry on
     ''' past a failing SelectedIndex assignment.
@@ -424,6 +520,14 @@ Partial Public Class MainForm
                     ' uses it as the id in its where clause.
                     ListView22.Items(ListView22.Items.Count - 1).Tag = rec(0)
                     My.Application.DoEvents()
+                Loop
+                rec.Close()
+                ' The rules list of the rule collection page: name, save class, Tag = id.
+                rec = db_record("select id,title,saveclass from spiderule order by id desc")
+                ListView4.Items.Clear()
+                Do While rec.Read
+                    ListView4.Items.Add(rec("title")).SubItems.Add(rec("saveclass") & "")
+                    ListView4.Items(ListView4.Items.Count - 1).Tag = rec("id")
                 Loop
                 rec.Close()
                 ' The content manager's category filter (with the "all" entry) and its

@@ -391,7 +391,8 @@ Partial Public Class MainForm
                             count = kwsarr(1)
                             For i = 1 To 100
                                 ' Each page index i is passed to the search, so up to 100 result
-                                ' pages are requested for one keyword.
+                                ' pages are requested for one keyword, until the quota is saved.
+                                If currentpage >= count Then Exit For
                                 htm = kws.GetBaiduZhidaoContent(kwsstr,i)
                                 Dim zhidaoarr = kws.GetBaiduZhidaoSp(htm)
                                 For v = 1 To UBound(zhidaoarr)
@@ -403,21 +404,26 @@ Partial Public Class MainForm
                                         If ff Then
                                             cls = kwsarr(3)
                                             SQL = "select * from content where  title = '" & SqlText(title) & "'"
-                                            If CheckBox1.Checked Then
+                                            If chkkwsmustin Then
                                                 If db_check(sql) = False Then
-                                                    chkexist = False
-                                                Else
                                                     chkexist = True
+                                                Else
+                                                    chkexist = False
                                                 End If
                                             Else
-                                                chkexist = False
+                                                chkexist = True
                                             End If
                                             If chkexist Then
                                                 content = kws.GetZhidaoContent(htmurl)
+                                                Dim cmd As New OleDb.OleDbCommand("insert into content (content,title,dt,adddt,htmurl,cls) values (?,?,?,?,?,?)", dbconn)
+                                                For Each p In New Object() {content.Trim.Replace("'", "’"), title.Trim.Replace("'", "’"), CStr(Now), dt.Trim, htmurl.Trim, cls.Trim}
+                                                    cmd.Parameters.AddWithValue("p" & cmd.Parameters.Count, p)
+                                                Next
+                                                cmd.ExecuteNonQuery()
                                                 SetKwsTxt(title,kwsstr)
-                                                If listkwsstat(kwsstr) = 2 Then
-                                                    currentpage += 1
-                                                End If
+                                                currentpage += 1
+                                            Else
+                                                SetKwsTxt2(title,kwsstr,"同名文章已存在")
                                             End If
                                         End If
                                     Else
@@ -425,6 +431,8 @@ Partial Public Class MainForm
                                     End If
                                 Next
                            Next
+                            listkwsstat(kwsstr) = 2
+                            currentpage = 0
                     End Select
                 End If
             Next
