@@ -1,12 +1,14 @@
-' Use: <Compile Include="..\..\stubs\WebBrowser\*.vb" LinkBase="stubs\WebBrowser" /> plus <PackageReference Include="HtmlAgilityPack" Version="1.11.72" />.
+' Use: <Compile Include="..\..\stubs\WebBrowser\*.vb" LinkBase="stubs\WebBrowser" /> plus <PackageReference Include="HtmlAgilityPack" Version="1.11.72" />
+'   and <PackageReference Include="Jint" Version="4.18.0" />.
 '   Import items it needs: System.Collections.Generic, System.ComponentModel, System.Drawing, System.IO, System.Net, System.Text,
 '   System.Text.RegularExpressions, System.Threading and the alias HAP = HtmlAgilityPack.
 ' Stand-in for System.Windows.Forms.WebBrowser and its document model (HtmlDocument, HtmlElement,
 ' HtmlElementCollection, HtmlWindow, HtmlWindowCollection and their event args). Mono's WebBrowser has no
 ' engine here, so this plain control fetches the page itself (http through HttpWebRequest, so the proxy that
 ' the program runs behind answers; local files from disk), parses it with HtmlAgilityPack, raises
-' DocumentCompleted on the UI thread and shows the page's text. Elements read and write attributes and
-' inner HTML; InvokeMember("click") raises the document's Click with that element active. It runs no script.
+' DocumentCompleted on the UI thread and shows the page's text, with its boxes and buttons as controls (PageView.vb).
+' Elements read and write attributes and inner HTML; InvokeMember("click") runs the element's onclick through the
+' page's own script (PageScript.vb) and raises the document's Click with that element active.
 ' The types sit in System.Windows.Forms in the program's own source, so they win over the framework's.
 
 Namespace Global.System.Windows.Forms
@@ -48,6 +50,7 @@ Namespace Global.System.Windows.Forms
         Private ReadOnly _poll As New Timer()
         Private _pending As LoadResult
         Private _raise As Boolean
+        Private _view As PageView
 
         Public Event DocumentCompleted As WebBrowserDocumentCompletedEventHandler
         Public Event NewWindow As CancelEventHandler
@@ -115,9 +118,9 @@ Namespace Global.System.Windows.Forms
             If result.Doc Is Nothing Then Return
             _poll.Stop()
             _pending = Nothing
-            result.Doc.Owner = Me
+            result.Doc.SetOwner(Me)
             _doc = result.Doc
-            Invalidate()
+            ShowPage()
             If _raise Then RaiseEvent DocumentCompleted(Me, New WebBrowserDocumentCompletedEventArgs(result.Url))
         End Sub
 
@@ -138,13 +141,49 @@ Namespace Global.System.Windows.Forms
 
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             MyBase.OnPaint(e)
-            If _doc Is Nothing OrElse _doc.Body Is Nothing Then Return
+            If _doc Is Nothing OrElse _doc.Body Is Nothing OrElse _view IsNot Nothing Then Return
             TextRenderer.DrawText(e.Graphics, _doc.Body.VisibleText(), Font, New Rectangle(4, 4, Width - 8, Height - 8), ForeColor, TextFormatFlags.WordBreak Or TextFormatFlags.NoPrefix)
         End Sub
 
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
             If disposing Then _poll.Dispose()
             MyBase.Dispose(disposing)
+        End Sub
+
+        ' A page with boxes or buttons is shown as controls (PageView); any other is painted as text.
+        Private Sub ShowPage()
+            If _view IsNot Nothing Then
+                Controls.Remove(_view)
+                _view.Dispose()
+                _view = Nothing
+            End If
+            If _doc IsNot Nothing AndAlso PageView.HasControls(_doc) Then
+                _view = New PageView(_doc, Math.Max(Width, 400))
+                Controls.Add(_view)
+            End If
+            Invalidate()
+        End Sub
+
+        ' A page's element changed from code: the shown values follow; a changed structure (inner HTML, style) is
+        ' shown anew once the code that changed it has returned.
+        Private _reshow As Boolean
+        Friend Sub DocChanged(ByVal whole As Boolean)
+            If _view Is Nothing Then
+                If whole AndAlso _doc IsNot Nothing AndAlso PageView.HasControls(_doc) Then Reshow() Else Invalidate()
+            ElseIf whole Then
+                Reshow()
+            Else
+                _view.Sync()
+            End If
+        End Sub
+
+        Private Sub Reshow()
+            If _reshow OrElse Not IsHandleCreated Then Return
+            _reshow = True
+            BeginInvoke(New MethodInvoker(Sub()
+                                              _reshow = False
+                                              ShowPage()
+                                          End Sub))
         End Sub
 
         Private Class LoadResult
@@ -159,6 +198,7 @@ Namespace Global.System.Windows.Forms
         Private ReadOnly _window As HtmlWindow
         Private _active As HtmlElement
         Friend Owner As WebBrowser
+        Private _script As PageScript
 
         Public Event Click As HtmlElementEventHandler
 
@@ -292,8 +332,21 @@ Namespace Global.System.Windows.Forms
             RaiseEvent Click(Me, New HtmlElementEventArgs("click"))
         End Sub
 
-        Friend Sub Changed()
-            If Owner IsNot Nothing Then Owner.Invalidate()
+        Friend Sub Changed(Optional ByVal whole As Boolean = False)
+            If Owner IsNot Nothing Then Owner.DocChanged(whole)
+        End Sub
+
+        Friend Sub SetOwner(ByVal browser As WebBrowser)
+            Owner = browser
+            For Each w As HtmlWindow In _window.Frames
+                w.Document.SetOwner(browser)
+            Next
+        End Sub
+
+        ' Runs a piece of the page's script (an onclick), the page's own scripts loaded first.
+        Friend Sub RunScript(ByVal code As String)
+            If _script Is Nothing Then _script = New PageScript(Me)
+            _script.Run(code)
         End Sub
     End Class
 
@@ -343,7 +396,7 @@ Namespace Global.System.Windows.Forms
             End Get
             Set(ByVal value As String)
                 _node.InnerHtml = value
-                _doc.Changed()
+                _doc.Changed(True)
             End Set
         End Property
 
@@ -353,7 +406,7 @@ Namespace Global.System.Windows.Forms
             End Get
             Set(ByVal value As String)
                 _node.SetAttributeValue("style", value)
-                _doc.Changed()
+                _doc.Changed(True)
             End Set
         End Property
 
@@ -368,6 +421,13 @@ Namespace Global.System.Windows.Forms
         End Function
 
         Public Sub SetAttribute(ByVal attributeName As String, ByVal value As String)
+            Store(attributeName, value)
+            _doc.Changed(attributeName.Equals("style", StringComparison.OrdinalIgnoreCase))
+        End Sub
+
+        ' Writes an attribute without telling the browser (a shown control writing back what the user typed). The
+        ' text is stored as markup, every &, <, > and quote escaped, so that GetAttribute gives back what was stored.
+        Friend Sub Store(ByVal attributeName As String, ByVal value As String)
             Dim a As String = attributeName.ToLowerInvariant()
             If Array.IndexOf(BoolAttrs, a) >= 0 Then
                 If value Is Nothing OrElse value = "" OrElse value.Equals("false", StringComparison.OrdinalIgnoreCase) Then
@@ -376,18 +436,28 @@ Namespace Global.System.Windows.Forms
                     _node.SetAttributeValue(a, a)
                 End If
             ElseIf a = "value" AndAlso _node.Name = "textarea" Then
-                _node.InnerHtml = HAP.HtmlDocument.HtmlEncode(value)
+                _node.InnerHtml = Escape(value)
             Else
-                _node.SetAttributeValue(a, HAP.HtmlDocument.HtmlEncode(value))
+                _node.SetAttributeValue(a, Escape(value))
             End If
-            _doc.Changed()
         End Sub
+
+        Private Shared Function Escape(ByVal value As String) As String
+            Return If(value, "").Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;").Replace("""", "&quot;")
+        End Function
+
+        Friend ReadOnly Property Node() As HAP.HtmlNode
+            Get
+                Return _node
+            End Get
+        End Property
 
         Public Sub Focus()
             _doc.SetActive(Me)
         End Sub
 
-        ' "click" makes the element active, ticks a checkbox or radio button, and raises the document's Click.
+        ' "click" makes the element active, ticks a checkbox or radio button, runs the element's onclick and raises
+        ' the document's Click.
         Public Function InvokeMember(ByVal methodName As String, ByVal ParamArray parameter() As Object) As Object
             Select Case methodName.ToLowerInvariant()
                 Case "click"
@@ -398,6 +468,8 @@ Namespace Global.System.Windows.Forms
                     ElseIf _node.Name = "input" AndAlso t = "radio" Then
                         SetAttribute("checked", "checked")
                     End If
+                    Dim onclick As String = _node.GetAttributeValue("onclick", "")
+                    If onclick <> "" Then _doc.RunScript(HAP.HtmlEntity.DeEntitize(onclick))
                     _doc.RaiseClick()
                 Case "focus"
                     Focus()

@@ -1,6 +1,7 @@
 
 ' 011_test started as its users start it: MainForm shown and its Load run, the login page in WebBrowser4, and a
 ' login that the licence check refuses (no licence database exists here); the web stand-in is the HTTP proxy.
+<Collection("MainForm")>
 Public Class StartTests
 
     Private Shared ReadOnly App As [Assembly] = GetType(test.MainForm).Assembly
