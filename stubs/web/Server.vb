@@ -1,8 +1,8 @@
 ' Stand-in for the web (stubs/web): a small HTTP server on 127.0.0.1 that the programs use as their
 ' HTTP proxy (http_proxy, or WebRequest.DefaultWebProxy in tests). It reads absolute-URI requests
 ' (GET, HEAD and POST; hosts by name or literal IP) and answers each from, in this order: a static
-' file <static>/HOST/PATH, the pages computed for the search engines and other services
-' (Engines.vb), the corpus sites' own pages (Corpus.vb); anything else is 404.
+' file <static>/HOST/PATH, the pages computed for the search engines (Engines.vb) and the other
+' services (Services.vb), the corpus sites' own pages (Corpus.vb); anything else is 404.
 '   mono web.exe [--port P] [--corpus DIR] [--static DIR]
 
 Public Class Request
@@ -80,6 +80,10 @@ Public Class Server
     Public Shared Function Start(port As Integer, corpusDir As String, staticDir As String) As Server
         Dim s As New Server(corpusDir, staticDir)
         s.listener = New TcpListener(IPAddress.Loopback, port)
+        ' A restart binds the port again at once: the connections the last run left (closed by a killed
+        ' server, so in TIME_WAIT on its port for a minute) made the bind fail, and the program then ran
+        ' with no proxy and got empty pages (such as its version page).
+        s.listener.Server.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, True)
         s.listener.Start()
         s.vPort = CType(s.listener.LocalEndpoint, IPEndPoint).Port
         s.running = True
@@ -183,7 +187,7 @@ Public Class Server
             Dim type = If(ext = ".htm" Or ext = ".html", "text/html", If(ext = ".txt", "text/plain", "application/octet-stream"))
             Return New Reply With {.ContentType = type, .Body = File.ReadAllBytes(f), .Modified = File.GetLastWriteTime(f), .Chunked = False}
         End If
-        Dim r = Engines.Answer(req, data)
+        Dim r = If(Engines.Answer(req, data), Services.Answer(req, data))
         If r IsNot Nothing Then Return r
         Dim p = data.Find(req.Host, req.Path)
         If p IsNot Nothing Then
