@@ -66,6 +66,24 @@ Public Class LicensedProgram
         File.Delete(dbFile & ".sql")
     End Sub
 
+    ' Runs statements on the MariaDB that scripts/mariadb.sh starts on loopback (started here when it is not up), as
+    ' root through the program's MySQL driver; returns the first column of the last statement's first row.
+    Public Shared Function Maria(ParamArray sqls() As String) As Object
+        Dim root = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
+        Process.Start("bash", """" & Path.Combine(root, "scripts", "mariadb.sh") & """").WaitForExit()
+        Dim conn As New MySQLDriverCS.MySQLConnection(New MySQLDriverCS.MySQLConnectionString("127.0.0.1", "mysql", "root", "", 3306).AsString)
+        conn.Open()
+        Dim result As Object = Nothing
+        For Each statement As String In sqls
+            Dim cmd As New MySQLDriverCS.MySQLCommand With {.Connection = conn, .CommandText = statement}
+            Dim r = cmd.ExecuteReader()
+            result = If(r.Read(), r(0), Nothing)
+            r.Close()
+        Next
+        conn.Close()
+        Return result
+    End Function
+
     ' Seeds the rewrite rules and the synonym the jobs use: 改写 swaps 美丽 for 漂亮, 追加 does too and appends a line.
     Public Shared Sub SeedRules()
         Exec(App, "insert into kws (kws1,kws2,stat) values ('美丽','漂亮',1)")
