@@ -11,6 +11,10 @@
 '   link      URL | anchor text [| nofollow]   (one line per outbound link)
 '   text      a paragraph (one line per paragraph)
 '   answer    the best answer of a question page
+' Any other name is a fact about the site, kept by name (a name may repeat), and read by the site
+' tools (Services.vb) on the site's home page record: ip, place, registrar, registrant, email,
+' created, expires, dns, deleted (the day the domain was dropped, with the list it is on: a record
+' of kind "deleted" is a dropped domain and has no pages), market (a link-market listing).
 Public Class Page
     Public Url As String
     Public Host As String
@@ -24,6 +28,12 @@ Public Class Page
     Public Links As New List(Of PageLink)
     Public Paras As New List(Of String)
     Public Answer As String = ""
+    Public Facts As New Dictionary(Of String, List(Of String))
+
+    ''' <summary>The first value of a fact, "" when the record has none.</summary>
+    Public Function Fact(name As String) As String
+        Return If(Facts.ContainsKey(name), Facts(name)(0), "")
+    End Function
 
     Public ReadOnly Property Text As String
         Get
@@ -79,6 +89,9 @@ Public Class Corpus
                         p.Links.Add(l)
                     Case "text" : p.Paras.Add(value)
                     Case "answer" : p.Answer = value
+                    Case Else
+                        If Not p.Facts.ContainsKey(name) Then p.Facts(name) = New List(Of String)
+                        p.Facts(name).Add(value)
                 End Select
             Next
         Next
@@ -103,7 +116,7 @@ Public Class Corpus
     Public Function Find(host As String, path As String) As Page
         Dim want = Trim(path)
         For Each p In Pages
-            If p.Host = host AndAlso String.Equals(Trim(p.Path), want, StringComparison.OrdinalIgnoreCase) Then Return p
+            If p.Kind <> "deleted" AndAlso p.Host = host AndAlso String.Equals(Trim(p.Path), want, StringComparison.OrdinalIgnoreCase) Then Return p
         Next
         Return Nothing
     End Function

@@ -1,8 +1,8 @@
 ' Stand-in for the web (stubs/web): a small HTTP server on 127.0.0.1 that the programs use as their
 ' HTTP proxy (http_proxy, or WebRequest.DefaultWebProxy in tests). It reads absolute-URI requests
 ' (GET, HEAD and POST; hosts by name or literal IP) and answers each from, in this order: a static
-' file <static>/HOST/PATH, the pages computed for the search engines (Engines.vb) and the other
-' services (Services.vb), the corpus sites' own pages (Corpus.vb); anything else is 404.
+' file <static>/HOST/PATH, the pages computed for the other services (Services.vb: ranks, site
+' tools, ...) and the search engines (Engines.vb), the corpus sites' own pages (Corpus.vb); anything else is 404.
 '   mono web.exe [--port P] [--corpus DIR] [--static DIR]
 
 Public Class Request
@@ -187,7 +187,7 @@ Public Class Server
             Dim type = If(ext = ".htm" Or ext = ".html", "text/html", If(ext = ".txt", "text/plain", "application/octet-stream"))
             Return New Reply With {.ContentType = type, .Body = File.ReadAllBytes(f), .Modified = File.GetLastWriteTime(f), .Chunked = False}
         End If
-        Dim r = If(Engines.Answer(req, data), Services.Answer(req, data))
+        Dim r = If(Services.Answer(req, data), Engines.Answer(req, data))
         If r IsNot Nothing Then Return r
         Dim p = data.Find(req.Host, req.Path)
         If p IsNot Nothing Then
