@@ -4,6 +4,8 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 # The programs were written for a Chinese Windows (code page 936): the tests run in the zh_CN.GBK locale.
 export MONO_IOMAP=all LANG=zh_CN.GBK LC_ALL=zh_CN.GBK
+# dotnet's own messages stay in English: the summary below reads them.
+export DOTNET_CLI_UI_LANGUAGE=en
 dotnet build Tools.sln
 log=$(mktemp)
 status=0
