@@ -1,7 +1,8 @@
 ' Stand-in for the web (stubs/web): the services other than search that the programs ask, each page
 ' computed from the corpus and the request (nothing canned), in the markup and charset that its
 ' caller's parser reads (shared/notes/hosts.md 1.2; the code is the authority): the vendor's licence
-' checks (which always refuse) and the rank services (PageRank, Alexa, Sogou rank, chinarank). A
+' checks (which always refuse), the rank services (PageRank, Alexa, Sogou rank, chinarank) and the
+' Baidu index. A
 ' service is one Case line in Answer and one function here.
 
 Public Class Services
@@ -18,9 +19,69 @@ Public Class Services
             Case h = "data.alexa.com" AndAlso p.StartsWith("/data") : Return AlexaData(req, c)
             Case h = "rank.ie.sogou.com" AndAlso p = "/sogourank.php" : Return SogouRank(req, c)
             Case h = "www.chinarank.org.cn" AndAlso p = "/overview/info.do" : Return ChinaRank(req, c)
+            Case h = "index.baidu.com" AndAlso p = "/main/word.php" : Return BaiduIndex(req, c)
         End Select
         Return Nothing
     End Function
+
+#Region "Baidu index"
+    Private Shared ReadOnly AgeGroups As String() = {"19岁及以下", "20-29岁", "30-39岁", "40-49岁", "50岁及以上"}
+    Private Shared ReadOnly JobGroups As String() = {"IT", "学生", "教育", "服务业", "制造业", "其他"}
+    Private Shared ReadOnly EduGroups As String() = {"高中及以下", "大专", "本科", "硕士及以上"}
+
+    ' index.baidu.com/main/word.php?word=W (gb2312). The index of a word is computed from its mentions in
+    ' the corpus (titles, text, keywords): 月平均值 is 100 a mention, 昨日 adds 100 a mention on pages
+    ' dated yesterday or today; each page mentioning it puts its mentions into one age, job and
+    ' education group (by its address), shown as the bars' widths. 004 reads "月平均值：N<", "昨日：N<"
+    ' (baiduindex.GetIndex), ".swf" (a word with an index, MainForm.12.vb) and per group ">年龄分布"/
+    ' ">职业分布"/">学历分布" ... "</table>" with rows td class="no", <td>name<, tdkey">name<, "width:N%"
+    ' (MainForm.18.vb). A word without mentions gets the page without figures.
+    Private Shared Function BaiduIndex(req As Request, c As Corpus) As Reply
+        Dim w = req.Param("word").Trim()
+        Dim sb As New StringBuilder(Head("gb2312", Esc(w) & "_百度指数"))
+        sb.Append("<form action=""/main/word.php""><input name=""word"" value=""" & Esc(w) & """><input type=""submit"" value=""查看指数""></form>")
+        Dim hits = If(w = "", New List(Of KeyValuePair(Of Page, Integer)), Mentions(w, c))
+        Dim total = hits.Sum(Function(x) x.Value)
+        If total = 0 Then
+            sb.Append("<div class=""noresult"">抱歉，没有找到与""" & Esc(w) & """相关的指数数据。</div></body></html>")
+            Return Reply.Text(sb.ToString(), "gb2312")
+        End If
+        Dim recent = hits.Where(Function(x) x.Key.Date >= DateTime.Today.AddDays(-1)).Sum(Function(x) x.Value)
+        sb.Append("<div id=""flashbox""><embed src=""http://index.baidu.com/static/swf/trend.swf?word=" & Uri.EscapeDataString(w) & """ width=""900"" height=""300""></div>")
+        sb.Append("<div class=""info""><span>月平均值：" & (100 * total).ToString("#,0", CultureInfo.InvariantCulture) & "</span> <span>昨日：" &
+                  (100 * (total + recent)).ToString("#,0", CultureInfo.InvariantCulture) & "</span></div>")
+        For Each g In {New With {.Name = "年龄分布", .Groups = AgeGroups}, New With {.Name = "职业分布", .Groups = JobGroups}, New With {.Name = "学历分布", .Groups = EduGroups}}
+            Dim parts(g.Groups.Length - 1) As Integer
+            For Each hp In hits
+                parts(hp.Key.Url.Sum(Function(ch) AscW(ch)) Mod g.Groups.Length) += hp.Value
+            Next
+            sb.Append("<div class=""box""><h3>" & g.Name & "</h3><table class=""dist"">")
+            For i = 0 To g.Groups.Length - 1
+                sb.Append("<tr><td class=""no"">" & (i + 1) & "</td><td>" & g.Groups(i) & "</td><td class=""tdkey"">" & g.Groups(i) &
+                          "</td><td><div class=""bar"" style=""width:" & (100 * parts(i) \ total) & "%""></div></td></tr>")
+            Next
+            sb.Append("</table></div>")
+        Next
+        sb.Append("</body></html>")
+        Return Reply.Text(sb.ToString(), "gb2312")
+    End Function
+
+    ''' <summary>The corpus pages that mention a word (title, text, keywords; no case), with how often.</summary>
+    Private Shared Function Mentions(w As String, c As Corpus) As List(Of KeyValuePair(Of Page, Integer))
+        Dim lw = w.ToLowerInvariant()
+        Dim list As New List(Of KeyValuePair(Of Page, Integer))
+        For Each p In c.Pages.Where(Function(x) x.Kind <> "deleted")
+            Dim s = (p.Title & " " & p.Text & " " & String.Join(",", p.Keywords)).ToLowerInvariant()
+            Dim n = 0, i = s.IndexOf(lw)
+            While i >= 0
+                n += 1
+                i = s.IndexOf(lw, i + lw.Length)
+            End While
+            If n > 0 Then list.Add(New KeyValuePair(Of Page, Integer)(p, n))
+        Next
+        Return list
+    End Function
+#End Region
 
 #Region "Ranks"
     ' The figures come from the corpus' links: a page's PageRank is the number of pages of other sites
