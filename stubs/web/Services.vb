@@ -20,9 +20,119 @@ Public Class Services
             Case h = "rank.ie.sogou.com" AndAlso p = "/sogourank.php" : Return SogouRank(req, c)
             Case h = "www.chinarank.org.cn" AndAlso p = "/overview/info.do" : Return ChinaRank(req, c)
             Case h = "index.baidu.com" AndAlso p = "/main/word.php" : Return BaiduIndex(req, c)
+            Case h = "www.ip138.com" AndAlso p = "/ips.asp" : Return Ip138(req, c)
+            Case h = "tool.114la.com" AndAlso p.StartsWith("/whois/") : Return Whois(req.Path.Substring(7).Trim("/"c), c)
+            Case h = "www.114best.com" AndAlso p = "/ip/114.aspx" : Return SameIp(req, c)
+            Case h = "tool.zbole.com" AndAlso p.StartsWith("/baidu/") : Return Zbole(req.Path.Substring(7).Trim("/"c), c)
+            Case h = "www.cnnic.cn" AndAlso p.StartsWith("/download/registar_list/") AndAlso p.EndsWith("todaydel.txt") : Return Deleted(p, c)
         End Select
         Return Nothing
     End Function
+
+#Region "Site tools"
+    ' The site tools read the facts on a site's home page record (ip, place, registrar, registrant,
+    ' email, created, expires, dns; see Corpus.vb) and the corpus' pages and links.
+
+    ' www.ip138.com/ips.asp?ip=SITE-OR-IP&action=2, gb2312: "<font color="blue">SITE >> IP</font>" and
+    ' "<li>本站主数据：PLACE</li>" (003 Form1.8.vb Button15, Form1.9.vb BackgroundProcessCheck1). An IP
+    ' is placed by the sites on it; an unknown site or IP gets the page without them.
+    Private Shared Function Ip138(req As Request, c As Corpus) As Reply
+        Dim q = Corpus.Bare(req.Param("ip")).Split("/"c)(0)
+        Dim home = HomeOf(q, c)
+        If home Is Nothing Then home = Homes(c).FirstOrDefault(Function(x) x.Fact("ip") = q)
+        Dim sb As New StringBuilder(Head("gb2312", "IP查询(搜索IP地址的地理位置)"))
+        sb.Append("<form action=""ips.asp""><input name=""ip"" value=""" & Esc(q) & """><input type=""hidden"" name=""action"" value=""2""><input type=""submit"" value=""查询""></form>")
+        If home Is Nothing OrElse home.Fact("ip") = "" Then
+            sb.Append("<h1><font color=""blue"">" & Esc(q) & "</font></h1><ul class=""ul1""><li>查询结果：无法解析此域名或IP地址</li></ul>")
+        Else
+            sb.Append("<h1><font color=""blue"">" & Esc(q) & " >> " & home.Fact("ip") & "</font></h1>")
+            sb.Append("<ul class=""ul1""><li>本站主数据：" & Esc(home.Fact("place")) & "</li><li>参考数据一：" & Esc(home.Fact("place")) & "</li></ul>")
+        End If
+        sb.Append("</body></html>")
+        Return Reply.Text(sb.ToString(), "gb2312")
+    End Function
+
+    ' tool.114la.com/whois/DOMAIN, utf-8: the record in <pre>...</pre> (003 Form1.8.vb Button14).
+    Private Shared Function Whois(q As String, c As Corpus) As Reply
+        Dim home = HomeOf(q, c)
+        Dim domain = Corpus.Bare(q).Split("/"c)(0)
+        If domain.StartsWith("www.") Then domain = domain.Substring(4)
+        Dim sb As New StringBuilder(Head("utf-8", Esc(domain) & " whois查询"))
+        sb.Append("<div class=""whois""><pre>")
+        If home Is Nothing OrElse home.Fact("registrar") = "" Then
+            sb.Append("No matching record.")
+        Else
+            sb.Append("Domain Name: " & domain & vbLf & "Registrant: " & Esc(home.Fact("registrant")) & vbLf &
+                      "Registrant Contact Email: " & Esc(home.Fact("email")) & vbLf & "Sponsoring Registrar: " & Esc(home.Fact("registrar")) & vbLf)
+            For Each ns In home.Fact("dns").Split(","c)
+                If ns.Trim() <> "" Then sb.Append("Name Server: " & ns.Trim() & vbLf)
+            Next
+            sb.Append("Registration Date: " & home.Fact("created") & vbLf & "Expiration Date: " & home.Fact("expires"))
+        End If
+        sb.Append("</pre></div></body></html>")
+        Return Reply.Text(sb.ToString(), "utf-8")
+    End Function
+
+    ' www.114best.com/ip/114.aspx?w=SITE-OR-IP, utf-8: the sites on the same IP in <div id="rl">, each
+    ' "<span><a ...>SITE</a><br>PLACE<br></span>" (003 Form1.8.vb Button25, Form1.9.vb SetAdvTj4).
+    Private Shared Function SameIp(req As Request, c As Corpus) As Reply
+        Dim q = Corpus.Bare(req.Param("w")).Split("/"c)(0)
+        Dim home = HomeOf(q, c)
+        Dim ip = If(home IsNot Nothing, home.Fact("ip"), q)
+        Dim sb As New StringBuilder(Head("utf-8", "同IP站点查询 - " & Esc(q)))
+        Dim same = If(ip = "", New List(Of Page), Homes(c).Where(Function(x) x.Fact("ip") = ip).ToList())
+        sb.Append("<p class=""info"">" & Esc(q) & " 的IP：" & Esc(ip) & "，共有 " & same.Count & " 个站点</p><div id=""rl"">")
+        For Each s In same
+            sb.Append("<span><a href=""http://" & s.Host & "/"" target=""_blank"">" & s.Host & "</a><br>" & Esc(s.Fact("place")) & "<br></span>")
+        Next
+        sb.Append("</div></body></html>")
+        Return Reply.Text(sb.ToString(), "utf-8")
+    End Function
+
+    ' tool.zbole.com/baidu/SITE/, utf-8: the words the site ranks for on Baidu (its pages' keywords,
+    ' ranked by the Baidu stand-in's search, the first 50 results), between '<li class="l4b">网页标题</li>'
+    ' and "<!--翻页-->", a row each: l1 the word (in a link), l3 its Baidu index, l4 the ranking page,
+    ' l5 the rank (003 Form1.9.vb BackgroundProcessCheck4/SetAdvTj1).
+    Private Shared Function Zbole(q As String, c As Corpus) As Reply
+        Dim home = HomeOf(q, c)
+        Dim sb As New StringBuilder(Head("utf-8", Esc(q) & "百度关键词排名"))
+        sb.Append("<div class=""tit""><ul><li class=""l1b"">关键词</li><li class=""l3b"">百度指数</li><li class=""l4b"">网页标题</li><li class=""l5b"">排名</li></ul>")
+        If home IsNot Nothing Then
+            Dim words = c.Pages.Where(Function(x) x.Host = home.Host).SelectMany(Function(x) x.Keywords).Distinct(StringComparer.OrdinalIgnoreCase).ToList()
+            Dim rows As New List(Of String)
+            For Each w In words
+                Dim found = c.Search(w, {"page", "news", "blog", "question"}).Take(50).ToList()
+                Dim i = found.FindIndex(Function(x) x.Host = home.Host)
+                If i < 0 Then Continue For
+                Dim index = 100 * Mentions(w, c).Sum(Function(x) x.Value)
+                rows.Add("<ul><li class=""l1""><a href=""http://www.baidu.com/s?wd=" & Uri.EscapeDataString(w) & """ target=""_blank"">" & Esc(w) & "</a></li><li class=""l3"">" & index &
+                         "</li><li class=""l4"">" & Esc(found(i).Title) & "</li><li class=""l5"">" & (i + 1) & "</li></ul>")
+            Next
+            sb.Append(String.Concat(rows))
+        End If
+        sb.Append("</div><!--翻页--><div class=""page"">共1页</div></body></html>")
+        Return Reply.Text(sb.ToString(), "utf-8")
+    End Function
+
+    ' www.cnnic.cn/download/registar_list/{1,2,3,future1,future2}todayDel.txt, gb2312: the corpus'
+    ' dropped domains on that list, each "[domain]" (003 Form1.8.vb Button16).
+    Private Shared Function Deleted(p As String, c As Corpus) As Reply
+        Dim list = p.Substring(p.LastIndexOf("/"c) + 1).Replace("todaydel.txt", "")
+        Dim names = c.Pages.Where(Function(x) x.Kind = "deleted" AndAlso x.Fact("deleted").ToLowerInvariant() = list).
+            Select(Function(x) "[" & If(x.Host.StartsWith("www."), x.Host.Substring(4), x.Host) & "]")
+        Return Reply.Text(String.Concat(names), "gb2312", "text/plain")
+    End Function
+
+    ''' <summary>The home page record of a corpus site named by an address or domain, Nothing when none.</summary>
+    Private Shared Function HomeOf(q As String, c As Corpus) As Page
+        Dim host = SiteOf(q, c)
+        Return If(host = "", Nothing, c.Find(host, "/"))
+    End Function
+
+    Private Shared Function Homes(c As Corpus) As List(Of Page)
+        Return Sites(c).Select(Function(x) c.Find(x, "/")).Where(Function(x) x IsNot Nothing).ToList()
+    End Function
+#End Region
 
 #Region "Baidu index"
     Private Shared ReadOnly AgeGroups As String() = {"19岁及以下", "20-29岁", "30-39岁", "40-49岁", "50岁及以上"}
