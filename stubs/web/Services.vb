@@ -25,9 +25,170 @@ Public Class Services
             Case h = "www.114best.com" AndAlso p = "/ip/114.aspx" : Return SameIp(req, c)
             Case h = "tool.zbole.com" AndAlso p.StartsWith("/baidu/") : Return Zbole(req.Path.Substring(7).Trim("/"c), c)
             Case h = "www.cnnic.cn" AndAlso p.StartsWith("/download/registar_list/") AndAlso p.EndsWith("todaydel.txt") : Return Deleted(p, c)
+            Case h = "www.384.cc" AndAlso {"/jiaohuan.asp", "/chushou.asp", "/goumai.asp"}.Contains(p) : Return Market384(req, c)
+            Case h = "www.zzzhu.net" AndAlso {"/exchange.php", "/sell.php", "/buy.php"}.Contains(p) : Return MarketZzzhu(req, c)
+            Case h = "jy.chinaz.com" AndAlso p = "/" AndAlso req.Param("o") = "list" : Return MarketChinaz(req, c)
+            Case h = "www.ruuhu.com" AndAlso {"/exchange.asp", "/sell.asp", "/buy.asp"}.Contains(p) : Return MarketRuuhu(req, c)
+            Case h = "top.baidu.com" AndAlso p.StartsWith("/buzz/") AndAlso p.EndsWith(".html") : Return Buzz(p.Substring(6, p.Length - 11), c)
         End Select
         Return Nothing
     End Function
+
+#Region "Link markets"
+    ' The four link markets list the corpus sites whose home record carries "market: HOST TYPE | QQ"
+    ' (TYPE exchange, sell or buy), PerPage a page in corpus order; a page past the last lists none
+    ' (005's scrapers read every page up to their fixed last page number, Form1.14.vb Button23). The
+    ' figures of a listing are the site's: PR and Alexa as above, Baidu's and Google's count of its
+    ' pages (site: search of the corpus), the date of its newest page as the snapshot date.
+    Private Const PerPage As Integer = 2
+
+    Private Class Listing
+        Public Home As Page
+        Public Name, Qq, Snap As String
+        Public Pr, Alexa, Count As Integer
+    End Class
+
+    Private Shared Function Listings(market As String, type As String, page As Integer, c As Corpus) As List(Of Listing)
+        Dim all As New List(Of Listing)
+        For Each home In Homes(c)
+            For Each m In If(home.Facts.ContainsKey("market"), home.Facts("market"), New List(Of String))
+                Dim parts = m.Split("|"c), what = parts(0).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+                If what.Length < 2 OrElse what(0).ToLowerInvariant() <> market OrElse what(1).ToLowerInvariant() <> type Then Continue For
+                Dim pages = c.Search("site:" & home.Host, {"page", "news", "blog", "question"})
+                all.Add(New Listing With {.Home = home, .Name = home.Title.Split(New String() {" - "}, StringSplitOptions.None)(0).Trim(),
+                    .Qq = If(parts.Length > 1, parts(1).Trim(), ""), .Pr = LinkCount(Corpus.Bare(home.Url), c), .Alexa = Alexa(home.Host, c),
+                    .Count = pages.Count, .Snap = pages.Max(Function(x) x.Date).ToString("yyyy-M-d", CultureInfo.InvariantCulture)})
+            Next
+        Next
+        Return all.Skip((Math.Max(1, page) - 1) * PerPage).Take(PerPage).ToList()
+    End Function
+
+    Private Shared Function MarketType(name As String) As String
+        Select Case name
+            Case "jiaohuan", "exchange" : Return "exchange"
+            Case "chushou", "sell" : Return "sell"
+            Case Else : Return "buy"
+        End Select
+    End Function
+
+    Private Shared Function PageName(req As Request) As String
+        Dim f = req.Path.ToLowerInvariant().TrimStart("/"c)
+        Return f.Substring(0, f.IndexOf("."c))
+    End Function
+
+    ' www.384.cc/{jiaohuan,chushou,goumai}.asp?p=N, gb2312: rows from '<td width="140"><a' with title=,
+    ' /jh/HOST.html, images/pagerankN.gif, class="green" cells (Baidu, Google), the 4th td the snapshot,
+    ' the 7th the Alexa rank, &uin=QQ& (GetGo9Go).
+    Private Shared Function Market384(req As Request, c As Corpus) As Reply
+        Dim sb As New StringBuilder(Head("gb2312", "友情链接交易 - 384.cc"))
+        sb.Append("<table class=""list""><tr><th>网站</th><th>PR</th><th>百度</th><th>谷歌</th><th>快照</th><th>网址</th><th>类型</th><th>Alexa</th><th>联系</th></tr>")
+        Dim type = MarketType(PageName(req))
+        For Each l In Listings("www.384.cc", type, req.Num("p", 1), c)
+            sb.Append("<tr><td width=""140""><a href=""/jh/" & l.Home.Host & ".html"" title=""" & Esc(l.Name) & """ target=""_blank"">" & Esc(l.Name) & "</a></td>" &
+                      "<td><img src=""images/pagerank" & l.Pr & ".gif""></td><td class=""green"">" & l.Count & "</td><td class=""green"">" & l.Count & "</td>" &
+                      "<td>" & l.Snap & "</td><td>" & l.Home.Host & "</td><td>" & type & "</td><td>" & l.Alexa & "</td>" &
+                      "<td><a href=""tencent://message/?Menu=yes&uin=" & l.Qq & "&Site=384.cc"">QQ交谈</a></td></tr>")
+        Next
+        sb.Append("</table></body></html>")
+        Return Reply.Text(sb.ToString(), "gb2312")
+    End Function
+
+    ' www.zzzhu.net/{exchange,sell,buy}.php?p=N, gb2312: rows from "display.php?id=" with title=,
+    ' go('URL'), pagerankN.gif, greenalexa">, 百度详细收录" class="green">, GOOGLE详细收录"  class="green">,
+    ' 百度快照" class="green">, uin=QQ& (GetZzZhu).
+    Private Shared Function MarketZzzhu(req As Request, c As Corpus) As Reply
+        Dim sb As New StringBuilder(Head("gb2312", "站长之家链接交易 - zzzhu.net"))
+        sb.Append("<table class=""list"">")
+        Dim page = req.Num("p", 1), i = (Math.Max(1, page) - 1) * PerPage
+        For Each l In Listings("www.zzzhu.net", MarketType(PageName(req)), page, c)
+            i += 1
+            sb.Append("<tr><td><a href=""display.php?id=" & i & """ title=""" & Esc(l.Name) & """ target=""_blank"">" & Esc(l.Name) & "</a> " &
+                      "<a href=""javascript:void(0)"" onclick=""go('" & l.Home.Url & "')"">" & l.Home.Host & "</a></td>" &
+                      "<td><img src=""images/pagerank" & l.Pr & ".gif""></td><td><span class=""greenalexa"">" & l.Alexa & "</span></td>" &
+                      "<td><a href=""http://www.baidu.com/s?wd=site:" & l.Home.Host & """ title=""百度详细收录"" class=""green"">" & l.Count & "</a></td>" &
+                      "<td><a href=""http://www.google.com/search?q=site:" & l.Home.Host & """ title=""GOOGLE详细收录""  class=""green"">" & l.Count & "</a></td>" &
+                      "<td><a href=""http://cache.baidu.com/c?url=" & l.Home.Host & """ title=""百度快照"" class=""green"">" & l.Snap & "</a></td>" &
+                      "<td><a href=""tencent://message/?uin=" & l.Qq & "&Site=zzzhu.net"">QQ</a></td></tr>")
+        Next
+        sb.Append("</table></body></html>")
+        Return Reply.Text(sb.ToString(), "gb2312")
+    End Function
+
+    ' jy.chinaz.com/?o=list&type=link&module={exchange,sell,buy}&page=N, utf-8: rows from 'width="140">'
+    ' with title=, /?wd=HOST", images/pr0N.gif, class="lan">BAIDU<, Google收录：N<, td>Alexa排名：N<,
+    ' lan" title="SNAPSHOT" (GetChinaZ).
+    Private Shared Function MarketChinaz(req As Request, c As Corpus) As Reply
+        Dim sb As New StringBuilder(Head("utf-8", "链接交易 - 站长之家"))
+        sb.Append("<table class=""list"">")
+        For Each l In Listings("jy.chinaz.com", MarketType(req.Param("module").ToLowerInvariant()), req.Num("page", 1), c)
+            sb.Append("<tr><td width=""140""><a href=""" & l.Home.Url & """ title=""" & Esc(l.Name) & """ target=""_blank"">" & Esc(l.Name) & "</a></td>" &
+                      "<td><a href=""http://seo.chinaz.com/?wd=" & l.Home.Host & """ target=""_blank"">" & l.Home.Host & "</a></td>" &
+                      "<td><img src=""images/pr0" & l.Pr & ".gif""></td><td>百度收录：<a class=""lan"">" & l.Count & "</a></td>" &
+                      "<td>Google收录：" & l.Count & "</td><td>Alexa排名：" & l.Alexa & "</td><td><span class=""lan"" title=""" & l.Snap & """>快照</span></td></tr>")
+        Next
+        sb.Append("</table></body></html>")
+        Return Reply.Text(sb.ToString(), "utf-8")
+    End Function
+
+    ' www.ruuhu.com/{exchange,sell,buy}.asp?p=N, gb2312: rows from '<tr class="tr1" id="tr1' with title=,
+    ' green"  >HOST<, /pagerankN.gif, then three class="green" cells (Baidu, Google, Alexa), alt="QQ:N"
+    ' (GetIpLink).
+    Private Shared Function MarketRuuhu(req As Request, c As Corpus) As Reply
+        Dim sb As New StringBuilder(Head("gb2312", "链接交换 - ruuhu.com"))
+        sb.Append("<table class=""list"">")
+        Dim page = req.Num("p", 1), i = (Math.Max(1, page) - 1) * PerPage
+        For Each l In Listings("www.ruuhu.com", MarketType(PageName(req)), page, c)
+            i += 1
+            sb.Append("<tr class=""tr1"" id=""tr1" & i & """><td><a href=""" & l.Home.Url & """ title=""" & Esc(l.Name) & """ target=""_blank"">" & Esc(l.Name) & "</a></td>" &
+                      "<td class=""green""  >" & l.Home.Host & "</td><td><img src=""images/pagerank" & l.Pr & ".gif""></td>" &
+                      "<td class=""green"">" & l.Count & "</td><td class=""green"">" & l.Count & "</td><td class=""green"">" & l.Alexa & "</td>" &
+                      "<td><img src=""images/qq.gif"" alt=""QQ:" & l.Qq & """></td></tr>")
+        Next
+        sb.Append("</table></body></html>")
+        Return Reply.Text(sb.ToString(), "gb2312")
+    End Function
+#End Region
+
+#Region "Baidu buzz"
+    ' top.baidu.com/buzz/NAME.html, gb2312: a category's words, most searched first. The time lists
+    ' take the corpus pages' keywords by date (top10: a day, weekhotspot and shijian: 7 days,
+    ' shijian_lastweek: 7-14 days ago, shijian_lastmonth: 14-31 days ago, shishuoxinchi: words on no
+    ' page older than 7 days, top_keyword: all); any other name takes the keywords of the pages whose
+    ' home record says "buzz: NAME". 今日搜索 is 100 a mention in the corpus, 七日累计 seven times that
+    ' plus 100 a mention on pages of the last 7 days. 004 reads the word after '<td class="key">' and
+    ' the figures between "></a></td>" and "<td><a" (MainForm.7.vb Button50).
+    Private Shared Function Buzz(name As String, c As Corpus) As Reply
+        Dim today = DateTime.Today
+        Dim pages = c.Pages.Where(Function(x) x.Kind <> "deleted" AndAlso x.Kind <> "ad").ToList()
+        Dim within = Function(lo As Integer, hi As Integer) pages.Where(Function(x) x.Date >= today.AddDays(-hi) AndAlso x.Date < today.AddDays(1 - lo)).ToList()
+        Dim chosen As List(Of Page)
+        Select Case name
+            Case "top10" : chosen = within(0, 1)
+            Case "weekhotspot", "shijian" : chosen = within(0, 7)
+            Case "shijian_lastweek" : chosen = within(8, 14)
+            Case "shijian_lastmonth" : chosen = within(15, 31)
+            Case "top_keyword", "shishuoxinchi" : chosen = pages
+            Case Else
+                chosen = pages.Where(Function(x) Homes(c).Any(Function(hp) hp.Host = x.Host AndAlso If(hp.Facts.ContainsKey("buzz"), hp.Facts("buzz"), New List(Of String)).Contains(name))).ToList()
+        End Select
+        Dim words = chosen.SelectMany(Function(x) x.Keywords).Distinct(StringComparer.OrdinalIgnoreCase).ToList()
+        If name = "shishuoxinchi" Then words = words.Where(Function(w) Not pages.Any(Function(x) x.Date < today.AddDays(-7) AndAlso x.Keywords.Contains(w))).ToList()
+        Dim rows = words.Select(Function(w) New With {.Word = w, .Day = 100 * Mentions(w, c).Sum(Function(x) x.Value),
+            .Week = 700 * Mentions(w, c).Sum(Function(x) x.Value) + 100 * Mentions(w, c).Where(Function(x) x.Key.Date >= today.AddDays(-7)).Sum(Function(x) x.Value)}).
+            OrderByDescending(Function(x) x.Day).ThenBy(Function(x) x.Word, StringComparer.Ordinal).ToList()
+        Dim sb As New StringBuilder(Head("gb2312", "百度风云榜 - " & Esc(name)))
+        sb.Append("<table class=""list""><tr><th>排名</th><th>关键词</th><th>趋势</th><th>今日搜索</th><th>最近七日</th><th>相关链接</th></tr>")
+        For i = 0 To rows.Count - 1
+            Dim w = Uri.EscapeDataString(rows(i).Word)
+            sb.Append("<tr><td class=""first"">" & (i + 1) & "</td><td class=""key""><a href=""http://www.baidu.com/s?wd=" & w & """ target=""_blank"">" & Esc(rows(i).Word) & "</a> " &
+                      "<a href=""http://news.baidu.com/ns?word=" & w & """ target=""_blank""><img src=""http://top.baidu.com/img/news.gif""></a></td>" &
+                      "<td class=""icon""><img src=""http://top.baidu.com/img/up.gif""></td><td>" & rows(i).Day & "</td><td>" & rows(i).Week & "</td>" &
+                      "<td><a href=""http://news.baidu.com/ns?word=" & w & """>新闻</a></td></tr>")
+        Next
+        sb.Append("</table></body></html>")
+        Return Reply.Text(sb.ToString(), "gb2312")
+    End Function
+#End Region
 
 #Region "Site tools"
     ' The site tools read the facts on a site's home page record (ip, place, registrar, registrant,
@@ -206,8 +367,7 @@ Public Class Services
         If q.ToLowerInvariant().StartsWith("info:") Then q = q.Substring(5)
         Dim target = Corpus.Bare(q)
         If target = "" OrElse Not c.Pages.Any(Function(x) x.Kind <> "deleted" AndAlso (Corpus.Bare(x.Url) = target Or x.Host = target)) Then Return Reply.Text("", "us-ascii", "text/plain")
-        Dim host = target.Split("/"c)(0)
-        Dim n = Math.Min(10, c.Pages.Where(Function(x) x.Kind <> "ad" AndAlso x.Host <> host AndAlso x.Links.Any(Function(l) Not l.Nofollow AndAlso Corpus.Bare(l.Url) = target)).Count())
+        Dim n = LinkCount(target, c)
         Return Reply.Text("Rank_1:" & n.ToString().Length & ":" & n & vbLf, "us-ascii", "text/plain")
     End Function
 
@@ -248,6 +408,12 @@ Public Class Services
         End If
         sb.Append("</body></html>")
         Return Reply.Text(sb.ToString(), "gb2312")
+    End Function
+
+    ''' <summary>A page's PageRank: the pages of other sites linking to it (nofollow left out), at most 10.</summary>
+    Private Shared Function LinkCount(target As String, c As Corpus) As Integer
+        Dim host = target.Split("/"c)(0)
+        Return Math.Min(10, c.Pages.Where(Function(x) x.Kind <> "ad" AndAlso x.Host <> host AndAlso x.Links.Any(Function(l) Not l.Nofollow AndAlso Corpus.Bare(l.Url) = target)).Count())
     End Function
 
     Private Shared Function Alexa(host As String, c As Corpus) As Integer
