@@ -10,7 +10,7 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Worker loop that never exits. It fetches each queued URL with an empty status, records the
+    ''' Worker loop that runs until its thread is stopped. It fetches each queued URL with an empty status, records the
     ''' result, and queues the links it finds. On Error Resume Next continues at the next statement
     ''' after any failure.
     ''' </summary>
@@ -18,6 +18,8 @@ Partial Public Class Form1
         On Error Resume Next
         Dim i As Integer
         While 1
+            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
+            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
             ' The For bound is evaluated once, so URLs appended to list during this pass are
             ' picked up on the next pass of the outer While loop.
             For i = 0 To list.Count - 1
@@ -182,6 +184,8 @@ Partial Public Class Form1
         Dim i As Integer
 
         Do
+            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
+            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
             For i = 0 To list.Count - 1
                 Dim key As String
                 key = list.Item(i)
@@ -320,6 +324,8 @@ Partial Public Class Form1
         Dim i As Integer
 
         Do
+            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
+            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
             For i = 0 To list.Count - 1
                 Dim key As String
                 key = list.Item(i)

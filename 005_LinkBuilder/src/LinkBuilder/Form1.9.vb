@@ -592,8 +592,10 @@ nextc1:
         Dim prr As String
         Dim ipr As New PR
 nextw:
-        ' This loop never ends by itself. It rescans list forever, fetching a rank only for sites
-        ' still marked "-", and stops only when the thread is aborted.
+        ' This loop never ends by itself. It rescans list, fetching a rank only for sites still
+        ' marked "-", and stops only when the thread is aborted (under Mono the Abort is swallowed by
+        ' On Error Resume Next, so the thread ends itself here).
+        If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
         For i = 0 To list.Count - 1
             osite = list(i)
             If listPr(osite) = "-" Then

@@ -32,6 +32,8 @@ Partial Public Class Form1
         Dim localcheckpr As New PR
         Dim c As Integer
         While True
+            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
+            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
@@ -103,6 +105,8 @@ Partial Public Class Form1
         Dim localcheckpr As New PR
         Dim c As Integer
         While True
+            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
+            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
@@ -158,6 +162,8 @@ Partial Public Class Form1
         Dim localcheckpr As New PR
         Dim c As Integer
         While True
+            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
+            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
@@ -213,6 +219,8 @@ Partial Public Class Form1
         Dim localcheckpr As New PR
         Dim c As Integer
         While True
+            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
+            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
@@ -268,6 +276,8 @@ Partial Public Class Form1
         Dim localcheckpr As New PR
         Dim c As Integer
         While True
+            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
+            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
@@ -323,6 +333,8 @@ Partial Public Class Form1
         Dim localcheckpr As New PR
         Dim c As Integer
         While True
+            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
+            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
@@ -378,6 +390,8 @@ Partial Public Class Form1
         Dim localcheckpr As New PR
         Dim c As Integer
         While True
+            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
+            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
@@ -433,6 +447,8 @@ Partial Public Class Form1
         Dim localcheckpr As New PR
         Dim c As Integer
         While True
+            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
+            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 

@@ -1,0 +1,182 @@
+' 005_LinkBuilder's jobs K3-K14, each through Form1's own handlers, behind the licence: the program is started as
+' its users start it, then given the state checksqllogin sets after a successful login (BaseFun.vb, the end of
+' checksqllogin). The link index and the link-resource library are made from the corpus (scripts/linkdb.py) where
+' the SqlClient stand-in looks for them, beside the test assembly, as the start command makes them beside the program.
+<Collection("LinkBuilder")>
+Public Class JobTests
+
+    Private Shared ReadOnly App As [Assembly] = GetType(LinkBuilder.Form1).Assembly
+
+    Private Shared Function Start() As StartedProgram
+        Dim p As New StartedProgram(App, "My.MyProject", "Form1", "LinkBuilder.BaseFun", "Software\LinkBuilder",
+                                    {"db.db.sql", Path.Combine("loginweb", "login.html")}, {"db.db"},
+                                    AddressOf MakeDatabases,
+                                    Function(fm) CType(Ctl(fm, "WebBrowser1"), Object).Document IsNot Nothing AndAlso CType(Ctl(fm, "WebBrowser2"), Object).Document IsNot Nothing)
+        Dim f = p.Form
+        For Each name In {"ToolStrip1", "TabControl1"}
+            CType(Ctl(f, name), Control).Enabled = True
+        Next
+        CType(Ctl(f, "GroupBox12"), Control).Visible = True
+        CType(Ctl(f, "lbluser"), Label).Text = "tester"
+        CType(Ctl(f, "lblver"), Label).Text = "正式版"
+        CType(Ctl(f, "lblexp"), Label).Text = Date.Today.AddYears(1).ToShortDateString()
+        CType(Ctl(f, "文件FToolStripMenuItem"), ToolStripItem).Visible = True
+        CType(Ctl(f, "AutoUpdate"), ToolStripItem).Visible = True
+        SetBase("setting_user", "tester")
+        SetBase("expdate", Date.Today.AddYears(1).ToShortDateString())
+        Return p
+    End Function
+
+    Private Shared Sub MakeDatabases()
+        Dim root = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
+        Using pr = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("python3", """" & Path.Combine(root, "scripts", "linkdb.py") & """ """ & AppDomain.CurrentDomain.BaseDirectory & """") With {.UseShellExecute = False})
+            pr.WaitForExit()
+        End Using
+    End Sub
+
+    Private Shared Sub SetBase(name As String, value As Object)
+        App.GetType("LinkBuilder.BaseFun").GetField(name).SetValue(Nothing, value)
+    End Sub
+
+    ' Raises a control's event as the user's action would (On<Event> of the control or menu item).
+    Private Shared Sub Raise(target As Object, onEvent As String, Optional args As EventArgs = Nothing)
+        Dim m = target.GetType().GetMethods(BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).First(Function(x) x.Name = onEvent AndAlso x.GetParameters().Length = 1)
+        m.Invoke(target, {If(args, EventArgs.Empty)})
+    End Sub
+
+    Private Shared Sub Click(f As Form, name As String)
+        Raise(Ctl(f, name), "OnClick")
+    End Sub
+
+    Private Shared Function Texts(lv As ListView, Optional col As Integer = 0) As String()
+        Return lv.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(col).Text).ToArray()
+    End Function
+
+    Private Shared Function Query(sql As String) As List(Of String)
+        Dim rows As New List(Of String)
+        Dim conn As Object = Activator.CreateInstance(App.GetType("System.Data.OleDb.OleDbConnection"), "Provider = Microsoft.Jet.OLEDB.4.0; Data Source =" & Application.StartupPath & "\db.db")
+        conn.Open()
+        Dim r As Object = CType(Activator.CreateInstance(App.GetType("System.Data.OleDb.OleDbCommand"), sql, conn), Object).ExecuteReader()
+        While r.Read()
+            Dim cells As New List(Of String)
+            For i = 0 To r.FieldCount - 1
+                cells.Add(CStr(r(i).ToString()))
+            Next
+            rows.Add(String.Join("|", cells))
+        End While
+        r.Close()
+        conn.Close()
+        Return rows
+    End Function
+
+    ' K9: Button28 lists the index's pages that link to the site, its own pages left out, with their PR; the
+    ' list sorts by a column; an empty address is refused.
+    <Fact>
+    Public Sub K9BacklinksFromTheLinkIndex()
+        Using p = Start()
+            Dim f = p.Form
+            Dim lv = Find(Of ListView)(f, "ListView17")
+            Find(Of ComboBox)(f, "ComboBox2").Text = ""
+            Click(f, "Button28")
+            Assert.Contains("必须要输入检测的网址！", p.Dialogs.Last())
+            Find(Of ComboBox)(f, "ComboBox2").Text = "www.webdir.net"
+            Click(f, "Button28")
+            PumpUntil(Function() Not CType(Ctl(f, "Timer4"), Timer).Enabled, 30)
+            Assert.Contains("查询结束，共查询到" & lv.Items.Count & "个外链！", p.Dialogs.Last())
+            ' The corpus pages off the site with a link to it, as "host/path".
+            Dim root = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
+            Dim linking = Global.web.Corpus.Load(Path.Combine(root, "stubs", "web", "corpus")).Pages.
+                Where(Function(pg) pg.Host <> "www.webdir.net" AndAlso pg.Links.Any(Function(l) l.Url.StartsWith("http://www.webdir.net"))).
+                Select(Function(pg) pg.Url.Substring(7)).OrderBy(Function(x) x, StringComparer.Ordinal).ToArray()
+            Assert.NotEmpty(linking)
+            Assert.Equal(linking, Texts(lv).OrderBy(Function(x) x, StringComparer.Ordinal).ToArray())
+            Assert.Equal("网址导航", lv.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "www.chayuan.com.cn/").SubItems(1).Text)
+            Raise(lv, "OnColumnClick", New ColumnClickEventArgs(0))
+            Assert.Equal(linking, Texts(lv))
+        End Using
+    End Sub
+
+    ' K12: the ticked resource category's sites from the link-resource library fill ListView7.
+    <Fact>
+    Public Sub K12ResourceCategoryFillsList()
+        Using p = Start()
+            Dim f = p.Form
+            Dim lv6 = Find(Of ListView)(f, "ListView6")
+            lv6.Items(1).Checked = True
+            Click(f, "Button19")
+            Assert.Equal({"站长工具箱|http://www.seo-tools.com.cn/|站长论坛"}, Find(Of ListView)(f, "ListView7").Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))).ToArray())
+        End Using
+    End Sub
+
+    ' K12 without the library (no linkresdb database): the click ends and the button is usable again.
+    <Fact>
+    Public Sub K12WithoutLibraryEnds()
+        Using p = Start()
+            Dim f = p.Form
+            File.Delete(Here("linkresdb.mdf"))
+            Find(Of ListView)(f, "ListView6").Items(0).Checked = True
+            Click(f, "Button19")
+            Assert.True(Find(Of Button)(f, "Button19").Enabled)
+            Assert.Empty(Find(Of ListView)(f, "ListView7").Items)
+        End Using
+    End Sub
+
+    ' K3: sites batch-added through Addsite under 我的网站, one per line: each row is its own address (no line feed
+    ' kept from the line break) in ListView14 and the website table.
+    <Fact>
+    Public Sub K3BatchAddSplitsLines()
+        Using p = Start()
+            Dim f = p.Form
+            CType(Ctl(f, "txtsiteclass"), TextBox).Text = "1"
+            Dim add = DefaultForm(App, "My.MyProject", "Addsite")
+            CType(Ctl(add, "TextBox1"), TextBox).Text = "www.seo-lab.cn#网站优化实验室" & vbCrLf & "www.lvcha.org#绿茶网"
+            CType(Ctl(add, "TextBox2"), TextBox).Text = "1"
+            Click(add, "Button1")
+            Assert.Equal({"www.seo-lab.cn", "www.lvcha.org"}, Texts(Find(Of ListView)(f, "ListView14")))
+            Assert.Equal({"www.seo-lab.cn|网站优化实验室|1", "www.lvcha.org|绿茶网|1"}, Query("select url, title, classid from website order by id").ToArray())
+            add.Dispose()
+        End Using
+    End Sub
+    ' Whether Form1's worker threads have all ended (CheckThread, which every tab switch of the menus asks).
+    Private Shared Function NoThreadLeft(f As Form) As Boolean
+        Return CBool(f.GetType().GetMethod("CheckThread", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing))
+    End Function
+
+    ' K10: the whole-site dead-link check of a site with a dead page ends by itself: its dead link in ListView12,
+    ' 检测完毕, no worker left, so a later tab switch is allowed.
+    <Fact>
+    Public Sub K10DeadLinksRunEnds()
+        Using p = Start()
+            Dim f = p.Form
+            Find(Of ComboBox)(f, "ComboBox8").Text = "www.chayuan.com.cn"
+            Find(Of NumericUpDown)(f, "NumericUpDown1").Value = 2
+            Click(f, "Button16")
+            PumpUntil(Function() Not CType(Ctl(f, "Timer3"), Timer).Enabled, 60)
+            Assert.Contains("检测完毕！", p.Dialogs.Last())
+            Assert.Contains("http://www.chayuan.com.cn/oldpage.html", Texts(Find(Of ListView)(f, "ListView12")))
+            PumpUntil(Function() NoThreadLeft(f), 5)
+            Assert.True(NoThreadLeft(f), "a worker is left")
+        End Using
+    End Sub
+
+    ' K11: the link map of a site fills TreeView1 and ends with no worker left; Button9/10 expand and collapse it,
+    ' Button15 writes the sitemap file.
+    <Fact>
+    Public Sub K11LinkMapAndSitemap()
+        Using p = Start()
+            Dim f = p.Form
+            Find(Of ComboBox)(f, "ComboBox9").Text = "www.seo-lab.cn"
+            Find(Of NumericUpDown)(f, "NumericUpDown5").Value = 1
+            Click(f, "Button38")
+            PumpUntil(Function() Find(Of Button)(f, "Button38").Text = "开始检测", 60)
+            Dim tree = Find(Of TreeView)(f, "TreeView1")
+            Assert.NotEmpty(tree.Nodes)
+            Click(f, "Button9")
+            Assert.True(tree.Nodes(0).IsExpanded, "expanded")
+            Click(f, "Button10")
+            Assert.False(tree.Nodes(0).IsExpanded)
+            PumpUntil(Function() NoThreadLeft(f), 5)
+            Assert.True(NoThreadLeft(f), "a worker is left")
+        End Using
+    End Sub
+End Class
