@@ -177,6 +177,80 @@ Public Class JobTests
             Assert.False(tree.Nodes(0).IsExpanded)
             PumpUntil(Function() NoThreadLeft(f), 5)
             Assert.True(NoThreadLeft(f), "a worker is left")
+            Dim map = Here("sitemap.htm")
+            File.Delete(map)
+            SaveAs(CType(Ctl(f, "SaveFileDialog1"), SaveFileDialog), map, Sub() Click(f, "Button15"))
+            Assert.Contains("<a href = http://" & tree.Nodes(0).Text & " target=_blank>", File.ReadAllText(map, Text.Encoding.GetEncoding("gb2312")))
+            File.Delete(map)
+        End Using
+    End Sub
+
+    ' Runs act, which opens the save dialog: the dialog is answered with the file name.
+    Private Shared Sub SaveAs(dlg As SaveFileDialog, name As String, act As Action)
+        Dim answer As New Timer With {.Interval = 1}
+        AddHandler answer.Tick, Sub()
+                                    For Each o In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                        dlg.FileName = name
+                                        o.DialogResult = DialogResult.OK
+                                    Next
+                                End Sub
+        answer.Start()
+        act()
+        answer.Dispose()
+    End Sub
+
+    ' K13: a link market's run, stopped with Button49, leaves no thread running, so the tabs can be switched.
+    <Fact>
+    Public Sub K13MarketStopEndsThread()
+        Using p = Start()
+            Dim f = p.Form
+            Click(f, "ToolStripButton3")
+            Dim tv4 = Find(Of TreeView)(f, "TreeView4")
+            Raise(tv4, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(tv4.Nodes(1), MouseButtons.Left, 1, 0, 0))
+            Dim lv9 = Find(Of ListView)(f, "ListView9")
+            PumpUntil(Function() lv9.Visible, 5)
+            lv9.Items(0).Selected = True
+            Click(f, "Button23")
+            Assert.False(NoThreadLeft(f), String.Join(";", p.Dialogs) & " " & lv9.Items.Count)
+            p.Dialogs.Clear()
+            Click(f, "Button49")
+            PumpUntil(Function() NoThreadLeft(f), 10)
+            Click(f, "ToolStripButton1")
+            Assert.Equal(1, Find(Of TabControl)(f, "TabControl1").SelectedIndex)
+        End Using
+    End Sub
+
+    ' K14: the toolbar switches tabs, the tool tree its pages, the menus open About and the settings.
+    <Fact>
+    Public Sub K14NavigationAndMenus()
+        Using p = Start()
+            Dim f = p.Form
+            Dim tabs = Find(Of TabControl)(f, "TabControl1")
+            Click(f, "ToolStripButton2")
+            Assert.Equal(2, tabs.SelectedIndex)
+            Click(f, "ToolStripButton3")
+            Assert.Equal(3, tabs.SelectedIndex)
+            Dim tv2 = Find(Of TreeView)(f, "TreeView2")
+            Raise(tv2, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(tv2.Nodes(0), MouseButtons.Left, 1, 0, 0))
+            Assert.Equal(0, Find(Of TabControl)(f, "TabControl3").SelectedIndex)
+            p.Dialogs.Clear()
+            CType(Ctl(f, "ToolStripMenuItem10"), ToolStripItem).PerformClick()
+            PumpUntil(Function() p.Dialogs.Count > 0, 5)
+            CType(Ctl(f, "软件基本设置ToolStripMenuItem"), ToolStripItem).PerformClick()
+            PumpUntil(Function() p.Dialogs.Count > 1, 5)
+            Assert.Equal(2, p.Dialogs.Count)
+        End Using
+    End Sub
+
+    ' K6: Button103 opens the link menu (ContextMenuStrip3) as Button61 opens the site menu.
+    <Fact>
+    Public Sub K6LinkMenuOpens()
+        Using p = Start()
+            Dim f = p.Form
+            Assert.Same(Ctl(f, "ContextMenuStrip3"), Find(Of Button)(f, "Button103").ContextMenuStrip)
+            Raise(Find(Of Button)(f, "Button103"), "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+            Assert.True(CType(Ctl(f, "ContextMenuStrip3"), ContextMenuStrip).Visible)
+            CType(Ctl(f, "ContextMenuStrip3"), ContextMenuStrip).Close()
         End Using
     End Sub
 End Class
