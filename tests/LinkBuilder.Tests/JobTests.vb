@@ -75,7 +75,11 @@ Public Class JobTests
     Public Sub K9BacklinksFromTheLinkIndex()
         Using p = Start()
             Dim f = p.Form
+            Click(f, "ToolStripButton2")
+            Dim tv2 = Find(Of TreeView)(f, "TreeView2")
+            Raise(tv2, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(tv2.Nodes(1), MouseButtons.Left, 1, 0, 0))
             Dim lv = Find(Of ListView)(f, "ListView17")
+            PumpUntil(Function() lv.Visible, 5)
             Find(Of ComboBox)(f, "ComboBox2").Text = ""
             Click(f, "Button28")
             Assert.Contains("必须要输入检测的网址！", p.Dialogs.Last())
