@@ -21,6 +21,27 @@ Public Class JobTests
         m.Invoke(o, {If(e, EventArgs.Empty)})
     End Sub
 
+    ' Answers the file dialog d that act opens as a user does: types the name and presses its 保存/打开 button. The
+    ' program's dialog closer pauses meanwhile.
+    Private Shared Sub AnswerFile(p As StartedProgram, d As FileDialog, name As String, act As Action)
+        Dim closer = CType(GetType(StartedProgram).GetField("closer", Inst).GetValue(p), Timer)
+        closer.Stop()
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               Dim box = CType(GetType(FileDialog).GetField("fileNameComboBox", Inst).GetValue(d), ComboBox)
+                               If box IsNot Nothing AndAlso box.Visible Then
+                                   t.Stop()
+                                   box.Text = name
+                                   CType(GetType(FileDialog).GetField("openSaveButton", Inst).GetValue(d), Button).PerformClick()
+                                   closer.Start()
+                               End If
+                           End Sub
+        t.Start()
+        act()
+        t.Dispose()
+        closer.Start()
+    End Sub
+
     Private Shared Function Lv(f As Form, name As String) As ListView
         Return CType(Ctl(f, name), ListView)
     End Function
@@ -77,6 +98,48 @@ Public Class JobTests
             Assert.Equal({"关键词排名", "关键词排名查询"}, rows.Keys.ToArray())
             Assert.True(CInt(rows("关键词排名")) > CInt(rows("关键词排名查询")) AndAlso CInt(rows("关键词排名查询")) > 0, String.Join(",", rows.Values))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub Z2_ImportedWordsAreMinedSavedDeletedAndExported()
+        Dim dir = Folder()
+        Using p = Start()
+            Dim f = p.Form
+            CType(Ctl(f, "TabControl2"), TabControl).SelectedIndex = 1
+            ' Three words as Button10 imports them into ListView3.
+            For Each w In {"关键词排名", "网站优化技巧", "网站优化教程"}
+                Lv(f, "ListView3").Items.Add(w)
+            Next
+            CType(Ctl(f, "TextBox9"), TextBox).Text = dir
+            CType(Ctl(f, "ComboBox1"), ComboBox).SelectedIndex = 0
+            Raise(Ctl(f, "Button13"), "Click")
+            Assert.Equal("暂停挖掘", CType(Ctl(f, "Button13"), Button).Text)
+            Assert.Equal("全选", CType(Ctl(f, "Button95"), Button).Text)
+            PumpUntil(Function() p.Dialogs.Count > 0, 120)
+            Assert.Contains("查询已结束！", p.Dialogs.Single())
+            Assert.Equal({"关键词排名|已完成", "网站优化技巧|已完成", "网站优化教程|已完成"}, Rows(Lv(f, "ListView3")))
+            ' CheckBox9 (ticked by default) asks for the figures: result count and index of each word.
+            Assert.True(CType(Ctl(f, "CheckBox9"), CheckBox).Checked)
+            Dim first = Lv(f, "ListView4").Items(0)
+            Assert.Equal({"关键词排名查询", "关键词排名"}, {first.Text, first.SubItems(1).Text})
+            Assert.True(CInt(first.SubItems(2).Text) > 0 AndAlso first.SubItems.Count = 6, Rows(Lv(f, "ListView4"))(0))
+            Assert.Equal(Rows(Lv(f, "ListView4")).Length, Lv(f, "ListView5").Items.Count)
+            ' One file per word, in ComboBox1's type (Txt).
+            Assert.Equal({"关键词排名.txt", "网站优化技巧.txt", "网站优化教程.txt"}, Directory.GetFiles(dir).Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x).ToArray())
+            Assert.Contains("关键词排名查询", File.ReadAllText(Path.Combine(dir, "关键词排名.txt"), Text.Encoding.Default))
+
+            ' 导出数据 writes ListView4 as text; 全选 ticks every row and 删除关键词 deletes the ticked rows.
+            Dim export = Path.Combine(dir, "export.txt")
+            AnswerFile(p, CType(Ctl(f, "SaveFileDialog1"), FileDialog), export, Sub() Raise(Ctl(f, "Button96"), "Click"))
+            Assert.Contains("关键词排名查询", File.ReadAllText(export, Text.Encoding.Default))
+            Raise(Ctl(f, "Button95"), "Click")
+            Assert.True(Lv(f, "ListView4").Items.Cast(Of ListViewItem).All(Function(i) i.Checked))
+            Assert.Equal("全不选", CType(Ctl(f, "Button95"), Button).Text)
+            Raise(Ctl(f, "Button94"), "Click")
+            Assert.Empty(Lv(f, "ListView4").Items)
+            Assert.Empty(Lv(f, "ListView5").Items)
+        End Using
+        Directory.Delete(dir, True)
     End Sub
 
 End Class
