@@ -143,6 +143,10 @@ Public Class Server
     Private Sub Serve(c As TcpClient)
         Try
             c.ReceiveTimeout = 120000
+            ' An answer goes out in several writes (head, chunk size, body, end): without NoDelay each
+            ' waited for the client's delayed ACK (40 ms), so the link-market scrapers' hundreds of
+            ' pages took minutes.
+            c.NoDelay = True
             c.SendTimeout = 15000
             Dim ns = c.GetStream()
             Do
