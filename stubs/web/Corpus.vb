@@ -14,7 +14,8 @@
 ' Any other name is a fact about the site, kept by name (a name may repeat), and read by the site
 ' tools (Services.vb) on the site's home page record: ip, place, registrar, registrant, email,
 ' created, expires, dns, deleted (the day the domain was dropped, with the list it is on: a record
-' of kind "deleted" is a dropped domain and has no pages), market (a link-market listing).
+' of kind "deleted" is a dropped domain and has no pages), market (a link-market listing: "HOST TYPE
+' | QQ"), buzz (the Baidu buzz category its pages' keywords are listed in).
 Public Class Page
     Public Url As String
     Public Host As String
