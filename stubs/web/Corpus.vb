@@ -3,8 +3,9 @@
 ' starts at its "url:" line, "#" starts a comment. Names:
 '   url       the page's address (http://host/path)
 '   title     its title
-'   date      yyyy-MM-dd [HH:mm], or "today" / "today-N" [HH:mm] (days before the server started)
-'   kind      page (default), news, blog, question (a Zhidao question) or ad (shown only as a Baidu ad)
+'   date      yyyy-MM-dd [HH:mm], or "today" / "today-N" / "today+N" [HH:mm] (days from the server's start)
+'   kind      page (default), news, blog, question (a Zhidao question), ad (shown only as a Baidu ad)
+'             or deleted (a dropped domain: no pages)
 '   source    the news source shown by news search
 '   charset   the page's own charset (default gb2312)
 '   keywords  comma-separated; meta keywords of the page and the words related searches draw on
@@ -13,9 +14,9 @@
 '   answer    the best answer of a question page
 ' Any other name is a fact about the site, kept by name (a name may repeat), and read by the site
 ' tools (Services.vb) on the site's home page record: ip, place, registrar, registrant, email,
-' created, expires, dns, deleted (the day the domain was dropped, with the list it is on: a record
-' of kind "deleted" is a dropped domain and has no pages), market (a link-market listing: "HOST TYPE
-' | QQ"), buzz (the Baidu buzz category its pages' keywords are listed in).
+' created, expires, dns, market (a link-market listing: "HOST TYPE | QQ"), buzz (the Baidu buzz
+' category its pages' keywords are listed in); and on a dropped domain's record, deleted (the CNNIC
+' list it is on: 1, 2, 3, future1 or future2).
 Public Class Page
     Public Url As String
     Public Host As String
