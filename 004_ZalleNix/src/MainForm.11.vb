@@ -129,7 +129,34 @@ Partial Public Class MainForm
     Private Sub TreeView1_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
 
     End Sub
-    Private Sub CheckBox25_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox31.CheckedChanged
+    ''' <summary>The free edition takes neither figure on TabPage15 (its help says so): both boxes answer as CheckBox19 does.</summary>
+    Private Sub CheckBox25_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox25.CheckedChanged
+        If isload = True Then
+            If CheckBox25.Checked = True Then
+                MsgBox("免费版不支持此功能，请升级正式版！", MsgBoxStyle.Information, "提示")
+                CheckBox25.Checked = False
+            End If
+        End If
+    End Sub
+
+    Private Sub CheckBox31_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox31.CheckedChanged
+        If isload = True Then
+            If CheckBox31.Checked = True Then
+                MsgBox("免费版不支持此功能，请升级正式版！", MsgBoxStyle.Information, "提示")
+                CheckBox31.Checked = False
+            End If
+        End If
+    End Sub
+
+    Private Sub ListView33_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView33.SelectedIndexChanged
+        If status1.Text = "进行中..." Then
+            Exit Sub
+        End If
+        lastlistview = "listview33"
+        lastexport = "listview33"
+    End Sub
+
+    Private Sub TabPage15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabPage15.Click
 
     End Sub
     Private Sub Button80_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button80.Click

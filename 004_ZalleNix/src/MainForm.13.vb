@@ -122,7 +122,8 @@ Partial Public Class MainForm
                     Me.ListView26.Items(indexInt).SubItems.Add(ss)
                     Dim searchnum, PVal As String
                     searchnum = ss
-                    If searchnum <> "0" And searchnum <> "-1" And (v1 <> "0" And v1 <> "-1") Then
+                    ' A missing figure ("", "0", "-1") gives the score "0", so the row keeps its columns.
+                    If Val(searchnum) > 0 And Val(v1) > 0 Then
                         PVal = CLng(searchnum) / CLng(v1) * 10000
                         Dim zs As Decimal = GetSeoZs(PVal)
 

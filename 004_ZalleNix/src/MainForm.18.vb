@@ -42,7 +42,7 @@ Partial Public Class MainForm
                 scheck1.Resume()
                 tCheckIndex.Resume()
 
-                Button3.Text = "暂停查询"
+                Button15.Text = "暂停查询"
 
                 status1.Text = "进行中..."
             Else
@@ -151,6 +151,34 @@ Partial Public Class MainForm
             status1.Text = "已暂停"
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' Follows the index query (Button15), as Timer8 follows a mining run: progress in status4, and
+    ''' once every word is checked the query stops and Button15 and Button25 are given back.
+    ''' </summary>
+    Private Sub Timer5_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer5.Tick
+        On Error Resume Next
+        Dim pgok As Integer
+        For i As Integer = 0 To list.Count - 1
+            If listkwsinfo1(list(i)) = "ok" Then pgok += 1
+        Next
+        statuspg.Maximum = list.Count
+        statuspg.Value = pgok
+        status4.Text = CStr(statuspg.Value) & "/" & CStr(statuspg.Maximum)
+        ' (While Button15 still reads 请稍后... the words are being queued.)
+        If pgok = list.Count And Button15.Text <> "请稍后..." Then
+            Timer5.Enabled = False
+            NowKwsZt = False
+            scheck1.Abort()
+            tCheckIndex.Abort()
+            Button15.Enabled = True
+            Button15.Text = "开始查询"
+            Button24.Enabled = False
+            Button25.Enabled = True
+            status1.Text = "已完成"
+            MsgBox("查询完毕！", MsgBoxStyle.Information, "提示")
+        End If
     End Sub
 
     Private Sub ListView8_ColumnClick1(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListView8.ColumnClick
@@ -274,8 +302,8 @@ Partial Public Class MainForm
             scheck1.Abort()
             tCheckIndex.Abort()
 
-            Button3.Enabled = True
-            Button3.Text = "开始查询"
+            Button15.Enabled = True
+            Button15.Text = "开始查询"
             Button24.Enabled = False
             status1.Text = "就绪"
             Button25.Enabled = True

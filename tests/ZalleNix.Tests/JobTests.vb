@@ -142,4 +142,59 @@ Public Class JobTests
         Directory.Delete(dir, True)
     End Sub
 
+    <Fact>
+    Public Sub Z3_MultiThreadMiningAndTheFreeEditionsFigureBoxes()
+        Using p = Start()
+            Dim f = p.Form
+            CType(Ctl(f, "TabControl2"), TabControl).SelectedIndex = 2
+            ' Neither figure is taken by the free edition: each box answers with its message and unticks.
+            For Each box In {"CheckBox25", "CheckBox31"}
+                CType(Ctl(f, box), CheckBox).Checked = True
+                PumpUntil(Function() p.Dialogs.Count > 0)
+                Assert.Contains("免费版不支持此功能", p.Dialogs.Single())
+                Assert.False(CType(Ctl(f, box), CheckBox).Checked)
+                p.Dialogs.Clear()
+            Next
+            CType(Ctl(f, "TextBox14"), TextBox).Text = "关键词排名"
+            Raise(Ctl(f, "Button75"), "Click")
+            PumpUntil(Function() p.Dialogs.Count > 0, 120)
+            Assert.Contains("查询完毕！", p.Dialogs.Single())
+            Assert.Equal({"关键词排名", "关键词排名查询"}, Rows(Lv(f, "ListView33")))
+            ' Selecting a row makes ListView33 the list the menus act on.
+            Lv(f, "ListView33").Items(1).Selected = True
+            Raise(Lv(f, "ListView33"), "SelectedIndexChanged")
+            Assert.Equal("listview33", f.GetType().GetField("lastlistview", Inst).GetValue(f))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Z5_IndexQueryOfThreeWordsEndsAndGivesTheButtonsBack()
+        Using p = Start()
+            Dim f = p.Form
+            CType(Ctl(f, "TabControl1"), TabControl).SelectedIndex = 2
+            CType(Ctl(f, "TextBox15"), TextBox).Text = "关键词排名#网站优化#外链建设"
+            Raise(Ctl(f, "Button15"), "Click")
+            Assert.False(CType(Ctl(f, "Button25"), Button).Enabled)
+            PumpUntil(Function() p.Dialogs.Count > 0, 120)
+            Assert.Contains("查询完毕！", p.Dialogs.Single())
+            Assert.Equal("开始查询", CType(Ctl(f, "Button15"), Button).Text)
+            Assert.True(CType(Ctl(f, "Button25"), Button).Enabled)
+            ' The result counts are the corpus'; the search volume comes from the vendor's index tables, absent here (0).
+            Dim l8 = Lv(f, "ListView8")
+            Assert.Equal({"关键词排名", "网站优化", "外链建设"}, l8.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+            Assert.True(l8.Items.Cast(Of ListViewItem).All(Function(i) i.SubItems.Count = 4 AndAlso CInt(i.SubItems(1).Text) > 0), String.Join(";", Rows(l8)))
+            ' A word without a volume answers so on a double-click; given one, the double-click splits it by age,
+            ' job and education from the index page.
+            l8.Items(1).Selected = True
+            Raise(l8, "DoubleClick")
+            Assert.Contains("该关键词没有指数信息！", p.Dialogs.Last())
+            l8.Items(1).SubItems(2).Text = "1000"
+            Raise(l8, "DoubleClick")
+            For Each name In {"ListView10", "ListView11", "ListView12"}
+                Dim parts = Lv(f, name).Items.Cast(Of ListViewItem).ToList()
+                Assert.True(parts.Count > 1 AndAlso parts.All(Function(i) i.Text <> "" AndAlso i.SubItems(2).Text.EndsWith("%")), name & ": " & String.Join(";", Rows(Lv(f, name))))
+            Next
+        End Using
+    End Sub
+
 End Class
