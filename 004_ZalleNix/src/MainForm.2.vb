@@ -507,7 +507,7 @@ WhileLoop:
         Button58.Top = ListView14.Height + 45
     End Sub
 
-    Private Sub Button28_Click()
+    Private Sub Button28_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button28.Click
 
         showjzd()
     End Sub

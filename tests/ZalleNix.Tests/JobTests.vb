@@ -94,9 +94,9 @@ Public Class JobTests
             PumpUntil(Function() p.Dialogs.Count > 0, 120)
             ' The free edition saves nothing when figures are asked for; the rows keep the result counts.
             Assert.Contains("免费版不支持自动保存功能", p.Dialogs.Single())
-            Dim rows = Lv(f, "ListView1").Items.Cast(Of ListViewItem).ToDictionary(Function(i) i.Text, Function(i) i.SubItems(2).Text)
-            Assert.Equal({"关键词排名", "关键词排名查询"}, rows.Keys.ToArray())
-            Assert.True(CInt(rows("关键词排名")) > CInt(rows("关键词排名查询")) AndAlso CInt(rows("关键词排名查询")) > 0, String.Join(",", rows.Values))
+            Dim found = Lv(f, "ListView1").Items.Cast(Of ListViewItem).ToDictionary(Function(i) i.Text, Function(i) i.SubItems(2).Text)
+            Assert.Equal({"关键词排名", "关键词排名查询"}, found.Keys.ToArray())
+            Assert.True(CInt(found("关键词排名")) > CInt(found("关键词排名查询")) AndAlso CInt(found("关键词排名查询")) > 0, String.Join(",", found.Values))
         End Using
     End Sub
 
@@ -194,6 +194,35 @@ Public Class JobTests
                 Dim parts = Lv(f, name).Items.Cast(Of ListViewItem).ToList()
                 Assert.True(parts.Count > 1 AndAlso parts.All(Function(i) i.Text <> "" AndAlso i.SubItems(2).Text.EndsWith("%")), name & ": " & String.Join(";", Rows(Lv(f, name))))
             Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Z6_StartAnalysisReportsWhatListView14Holds()
+        Using p = Start()
+            Dim f = p.Form
+            ' (The free edition fetches no competitors: the list holds what the user has.) One ordinary row: a home
+            ' page, PR 5, a snapshot of today.
+            Lv(f, "ListView14").Items.Add("http://www.seo-lab.cn").SubItems.AddRange({Date.Today.ToString("yyyy-MM-dd"), "5", "1"})
+            Raise(Ctl(f, "Button28"), "Click")
+            Assert.Contains("关键词竞争度分析报告", p.Dialogs.Single())
+            Dim report = DefaultForm(App, "My.MyProject", "KwsReport")
+            Assert.Equal({"1", "0", "0", "1", "1", "1", "1", "3", "非常难"}, {"lblnum", "lblad", "lblld", "lblcg", "lblpr", "lblkz", "lbldm", "lbljzd", "lblnandu"}.Select(Function(n) CType(Ctl(report, n), Label).Text))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Z8_CompareGivesEachWordItsCountsAndScore()
+        Using p = Start()
+            Dim f = p.Form
+            CType(Ctl(f, "TextBox17"), TextBox).Text = "关键词排名#网站优化"
+            Raise(Ctl(f, "Button46"), "Click")
+            Assert.Equal("开始分析", CType(Ctl(f, "Button46"), Button).Text)
+            Dim found = Lv(f, "ListView19").Items.Cast(Of ListViewItem).ToList()
+            Assert.Equal({"关键词排名", "网站优化"}, found.Select(Function(i) i.Text))
+            ' 百度收录 is the corpus' result count; every column is filled.
+            Assert.True(found.All(Function(i) i.SubItems.Count = 7 AndAlso CInt(i.SubItems(1).Text) > 0), String.Join(";", Rows(Lv(f, "ListView19"))))
+            Assert.True(CInt(found(1).SubItems(1).Text) > CInt(found(0).SubItems(1).Text))
         End Using
     End Sub
 
