@@ -168,6 +168,10 @@ Namespace Global.System.Windows.Forms
         ' shown anew once the code that changed it has returned.
         Private _reshow As Boolean
         Friend Sub DocChanged(ByVal whole As Boolean)
+            If InvokeRequired Then
+                BeginInvoke(New MethodInvoker(Sub() DocChanged(whole)))
+                Return
+            End If
             If _view Is Nothing Then
                 If whole AndAlso _doc IsNot Nothing AndAlso PageView.HasControls(_doc) Then Reshow() Else Invalidate()
             ElseIf whole Then
