@@ -77,7 +77,7 @@ Public Class Addsite
 
                                     ' The list shows the address and title as typed, not the
                                     ' lowercased stored form.
-                                    Form1.ListView14.Items.Add(siteurl)
+                                    Form1.ListView14.Items.Add(siteurl.Trim)
                                     Form1.ListView14.Items(Form1.ListView14.Items.Count - 1).SubItems.Add(sitetitle)
                                     ' The row's Tag holds the id returned right after the insert.
                                     Dim theid As Integer = GetMaxSiteId()
@@ -117,7 +117,7 @@ Public Class Addsite
                                     myCmd.CommandText = sqlstr
                                     myCmd.ExecuteNonQuery()
                                     insertcount = insertcount + 1
-                                    Form1.ListView25.Items.Add(siteurl)
+                                    Form1.ListView25.Items.Add(siteurl.Trim)
                                     Form1.ListView25.Items(Form1.ListView25.Items.Count - 1).SubItems.Add(sitetitle)
 
                                     Dim theid As Integer = GetMaxLinkId()

@@ -226,7 +226,10 @@ skipstart:
                     End If
 
                     db_do(nname)
-                    ListView14.Items.Add(aarr(0)).SubItems.Add(aarr(1))
+                    With ListView14.Items.Add(aarr(0))
+                        .SubItems.Add(aarr(1))
+                        .Tag = BaseLink.GetMaxSiteId()
+                    End With
                 End If
             End If
         Next

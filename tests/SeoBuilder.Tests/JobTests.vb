@@ -1,0 +1,221 @@
+
+' 003_SeoBuilder's jobs (JOBS.md S1-S16, S13 aside), each through Form1's own handlers as a user clicks them, from
+' the state the licence check (checkhtmlogin) sets on a successful login; the web stand-in answers the hosts.
+Public Class JobTests
+
+    Private Shared ReadOnly App As [Assembly] = GetType(SeoBuilder.Form1).Assembly
+
+    Private Class Program
+        Inherits StartedProgram
+        Public Sub New(Optional setup As Action = Nothing)
+            MyBase.New(App, "SeoBuilder.My.MyProject", "Form1", "SeoBuilder.BaseFun", "Software\SeoBuilder", {"db.db.sql", "loginweb"}, {"db.db"},
+                       If(setup, Sub()
+                                 End Sub),
+                       Function(f) CBool(f.GetType().GetField("isload", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)) _
+                           AndAlso Field(App, "SeoBuilder.BaseFun", "remotever") IsNot Nothing AndAlso Ctl(f, "msdoc") IsNot Nothing)
+        End Sub
+    End Class
+
+    ' The state checkhtmlogin (Form1.10.vb) sets when the licence server accepts a login.
+    Private Shared Sub LoggedIn(f As Form)
+        Dim bf = App.GetType("SeoBuilder.BaseFun")
+        bf.GetField("setting_user").SetValue(Nothing, "tester")
+        bf.GetField("setting_pass").SetValue(Nothing, "secret")
+        bf.GetField("expdate").SetValue(Nothing, "2099-1-1")
+        CType(Ctl(f, "GroupBox12"), Control).Visible = True
+        CType(Ctl(f, "lbluser"), Control).Text = "tester"
+        CType(Ctl(f, "lblver"), Control).Text = "正式版"
+        CType(Ctl(f, "lblexp"), Control).Text = "2099-1-1"
+        CType(Ctl(f, "ToolStrip1"), ToolStrip).Enabled = True
+        CType(Ctl(f, "文件FToolStripMenuItem"), ToolStripMenuItem).Visible = True
+        f.Text = f.Text.Split("_"c)(0) & "_正式版"
+    End Sub
+
+    ' The tab pages a user opens: TabControl1's page, then a page of the site page (TabControl19), the tools
+    ' (TabControl3) or the checks (TabControl4).
+    Private Shared Sub Page(f As Form, main As Integer, Optional inner As Integer = -1)
+        CType(Ctl(f, "TabControl1"), TabControl).SelectedIndex = main
+        If inner >= 0 Then CType(Ctl(f, {"", "TabControl19", "TabControl3", "TabControl4"}(main)), TabControl).SelectedIndex = inner
+        Application.DoEvents()
+    End Sub
+
+    ' Raises a control's event as a click or keypress would (its protected On<Event>), so the form's Handles run.
+    Private Shared Sub Raise(c As Object, ev As String, Optional args As EventArgs = Nothing)
+        c.GetType().GetMethod("On" & ev, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing,
+                              {If(args, EventArgs.Empty).GetType()}, Nothing).Invoke(c, {If(args, EventArgs.Empty)})
+    End Sub
+
+    Private Shared Sub Click(f As Form, name As String)
+        Raise(Ctl(f, name), "Click")
+    End Sub
+
+    Private Shared Sub MouseDown(f As Form, name As String)
+        Raise(Ctl(f, name), "MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0))
+    End Sub
+
+    ' Text typed into an input box, then OK.
+    Private Shared Function Typed(s As String) As Action(Of Form)
+        Return Sub(box)
+                   box.Controls.OfType(Of TextBox)().First().Text = s
+                   box.DialogResult = DialogResult.OK
+               End Sub
+    End Function
+
+    Private Shared Function Pressed(r As DialogResult) As Action(Of Form)
+        Return Sub(box) box.DialogResult = r
+    End Function
+
+    ' Runs act while the boxes it opens are answered in turn (the text of each is added to p.Dialogs); boxes beyond
+    ' the answers are closed. StartedProgram's own closer waits meanwhile.
+    Private Shared Sub Answering(p As StartedProgram, act As Action, ParamArray answers() As Action(Of Form))
+        Dim closer = CType(GetType(StartedProgram).GetField("closer", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(p), Timer)
+        closer.Stop()
+        Dim seen As New HashSet(Of Form)
+        Dim n = 0
+        Dim t As New Timer With {.Interval = 30}
+        AddHandler t.Tick, Sub()
+                               Dim box = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(o) o.Modal)
+                               If box Is Nothing OrElse seen.Contains(box) OrElse Not box.Visible Then Return
+                               seen.Add(box)
+                               p.Dialogs.Add(DialogText(box))
+                               If n < answers.Length Then
+                                   n += 1
+                                   Dim answer = answers(n - 1)
+                                   box.BeginInvoke(Sub() answer(box))
+                               Else
+                                   box.Close()
+                               End If
+                           End Sub
+        t.Start()
+        Try
+            act()
+        Finally
+            t.Dispose()
+            closer.Start()
+        End Try
+    End Sub
+
+    Private Shared Function Query(sql As String) As List(Of String)
+        Dim rows As New List(Of String)
+        Dim conn As Object = Activator.CreateInstance(App.GetType("System.Data.OleDb.OleDbConnection"), "Provider = Microsoft.Jet.OLEDB.4.0; Data Source =" & Application.StartupPath & "\db.db")
+        conn.Open()
+        Dim r As Object = Activator.CreateInstance(App.GetType("System.Data.OleDb.OleDbCommand"), sql, conn).ExecuteReader()
+        While r.Read()
+            Dim vals As New List(Of String)
+            For i = 0 To r.FieldCount - 1
+                vals.Add(If(IsDBNull(r(i)), "NULL", CStr(r(i))))
+            Next
+            rows.Add(String.Join("|", vals))
+        End While
+        r.Close()
+        conn.Close()
+        Return rows
+    End Function
+
+    Private Shared Function Items(lv As Object) As List(Of String)
+        Return CType(lv, ListView).Items.Cast(Of ListViewItem)().Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text))).ToList()
+    End Function
+
+    Private Shared Sub ClickNode(f As Form, node As TreeNode)
+        Dim tree = CType(Ctl(f, "TreeView7"), TreeView)
+        tree.SelectedNode = node
+        Raise(tree, "NodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, 0, 0))
+    End Sub
+
+    ' S2: a category added under a root, renamed and deleted, in the tree and in siteclass.
+    <Fact>
+    Public Sub S2_CategoriesAreAddedRenamedAndDeleted()
+        Using p As New Program()
+            Dim f = p.Form
+            LoggedIn(f)
+            Dim tree = CType(Ctl(f, "TreeView7"), TreeView)
+            tree.SelectedNode = tree.Nodes("1")
+            Answering(p, Sub() Click(f, "mnuAddNode"), Typed("博客"))
+            Dim blog = tree.Nodes("1").Nodes.Cast(Of TreeNode)().Single()
+            Assert.Equal("博客", blog.Text)
+            Assert.Equal({blog.Name & "|博客|1|1"}, Query("select id,title,parentid,classlevel from siteclass where title='博客'"))
+
+            tree.SelectedNode = blog
+            Answering(p, Sub() Click(f, "mnuEditNode"), Typed("新闻"))
+            Assert.Equal("新闻", blog.Text)
+            Assert.Equal({"新闻"}, Query("select title from siteclass where id=" & blog.Name))
+
+            ' A child category leaves the tree, not only the root collection.
+            tree.SelectedNode = blog
+            Answering(p, Sub() Click(f, "mnuDelNode"), Pressed(DialogResult.Yes))
+            Assert.Empty(tree.Nodes("1").Nodes)
+            Assert.Empty(Query("select id from siteclass where id=" & blog.Name))
+        End Using
+    End Sub
+
+    ' S3: sites added one by one, in a batch and from a txt file (each with its own title), edited, moved to another
+    ' category, exported and deleted.
+    <Fact>
+    Public Sub S3_SitesAreAddedImportedEditedMovedExportedAndDeleted()
+        Dim txt = Path.Combine(Path.GetTempPath(), "seob_sites.txt")
+        Dim out = Path.Combine(Path.GetTempPath(), "seob_export.txt")
+        File.WriteAllText(txt, "www.a.example|甲站" & vbCrLf & "http://www.b.example|乙站" & vbCrLf, Text.Encoding.Default)
+        Using p As New Program(Sub() Exec(App, "insert into siteclass (title,parentid,classlevel) values ('博客',1,1)"))
+            Dim f = p.Form
+            LoggedIn(f)
+            Page(f, 1)
+            Dim tree = CType(Ctl(f, "TreeView7"), TreeView)
+            Dim lv = CType(Ctl(f, "ListView14"), ListView)
+            ClickNode(f, tree.Nodes("1"))
+            Answering(p, Sub() Click(f, "ToolStripMenuItem1"), Typed("www.one.example#一号"))
+            Answering(p, Sub() Click(f, "ToolStripMenuItem3"),
+                      Sub(box)
+                          box.Controls.Find("TextBox1", True)(0).Text = "www.two.example#二号" & vbCrLf & "www.three.example#三号"
+                          Raise(box.Controls.Find("Button1", True)(0), "Click")
+                      End Sub)
+            Answering(p, Sub() Click(f, "ToolStripMenuItem4"),
+                      Sub(box)
+                          CType(Ctl(f, "OpenFileDialog1"), OpenFileDialog).FileName = txt
+                          box.DialogResult = DialogResult.OK
+                      End Sub)
+            Dim sites = {"www.one.example|一号", "www.two.example|二号", "www.three.example|三号", "www.a.example|甲站", "http://www.b.example|乙站"}
+            Assert.Equal(sites, Items(lv))
+            Assert.Equal({"www.one.example|一号|1|1", "www.two.example|二号|1|1", "www.three.example|三号|1|1", "www.a.example|甲站|1|1", "www.b.example|乙站|1|1"},
+                         Query("select url,title,classid,pclassid from website order by id"))
+            Assert.Contains(p.Dialogs, Function(d) d.Contains("成功加入2个网站"))
+
+            ' The first edited; the first two ticked, moved to 博客 and exported.
+            lv.Items(0).Selected = True
+            Answering(p, Sub() Raise(lv, "DoubleClick"), Typed("www.uno.example#第一"))
+            Assert.Equal("www.uno.example|第一", Items(lv)(0))
+            Assert.Equal({"www.uno.example|第一"}, Query("select url,title from website where id=" & CStr(lv.Items(0).Tag)))
+
+            For i = 0 To 4
+                lv.Items(i).Checked = i < 2
+            Next
+            Dim classes = CType(Ctl(f, "ComboBox21"), ComboBox)
+            classes.SelectedIndex = classes.Items.IndexOf("|-- 博客(3)")
+            Answering(p, Sub() Click(f, "Button96"))
+            Assert.Equal({"www.uno.example|3|1", "www.two.example|3|1"}, Query("select url,classid,pclassid from website where classid=3 order by id"))
+
+            File.Delete(out)
+            Shelled(Sub() Answering(p, Sub() Click(f, "Button60"),
+                                    Sub(box)
+                                        CType(Ctl(f, "SaveFileDialog1"), SaveFileDialog).FileName = out
+                                        box.DialogResult = DialogResult.OK
+                                    End Sub))
+            Assert.Equal("www.uno.example#第一" & vbCrLf & "www.two.example#二号" & vbCrLf, File.ReadAllText(out, Text.Encoding.Default))
+
+            ' All ticked (全选), then deleted, the imported ones too.
+            Click(f, "Button95")
+            Answering(p, Sub() Click(f, "Button62"), Pressed(DialogResult.Yes))
+            Assert.Empty(lv.Items)
+            Assert.Empty(Query("select id from website"))
+        End Using
+    End Sub
+
+    ' Runs a job whose last step opens its file or URL in another program through the Windows shell, which this
+    ' system lacks: that step alone fails.
+    Private Shared Sub Shelled(act As Action)
+        Try
+            act()
+        Catch ex As TargetInvocationException When TypeOf ex.InnerException Is DllNotFoundException OrElse TypeOf ex.InnerException Is EntryPointNotFoundException
+        End Try
+    End Sub
+
+End Class
