@@ -31,7 +31,7 @@ Public Class UpdaterTests
     Public Sub UpdateMenuStartsTheUpdaterWhichUpdatesAndStartsTheProgram()
         Dim files As New RunnerFiles()
         files.Put("在线升级.exe", "在线升级.exe.config", "伪原创.exe", "伪原创.exe.config")
-        files.Clear("update-notes.txt", "db.db", "dict.db")
+        files.Clear("update-notes.txt")
         Dim srv = StartWeb()
         Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & srv.Port)
         Environment.SetEnvironmentVariable("MONO_PATH", AppDomain.CurrentDomain.BaseDirectory)
