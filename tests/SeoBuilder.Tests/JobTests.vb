@@ -209,6 +209,54 @@ Public Class JobTests
         End Using
     End Sub
 
+    ' S4: the ticked sites get their counts, PR and Alexa in ListView19 and today's seohis row, and the run ends
+    ' (Timer4) with 检测完毕, ready for the next.
+    <Fact>
+    Public Sub S4_TickedSitesGetTheirSeoFigures()
+        Using p As New Program(Sub() Exec(App, "insert into website (url,title,classid,pclassid) values ('www.seo-lab.cn','实验室',1,1)"))
+            Dim f = p.Form
+            LoggedIn(f)
+            Page(f, 1, 0)
+            ClickNode(f, CType(Ctl(f, "TreeView7"), TreeView).Nodes("1"))
+            CType(Ctl(f, "seosogourank"), CheckBox).Checked = True
+            CType(Ctl(f, "NumericUpDown2"), NumericUpDown).Value = 0
+            Click(f, "Button127")
+            PumpUntil(Function() p.Dialogs.Count > 0, 60)
+
+            Assert.Equal({"提示|检测完毕!"}, p.Dialogs)
+            Assert.Equal("开始查询SEO指数", CType(Ctl(f, "Button127"), Button).Text)
+            Assert.True(CType(Ctl(f, "Button127"), Button).Enabled)
+            Assert.Equal("就绪", CType(Ctl(f, "status1"), Object).Text)
+            Dim row = Items(Ctl(f, "ListView19")).Single().Split("|"c)
+            Assert.Equal(8, row.Length)
+            Assert.Equal("www.seo-lab.cn", row(0))
+            Assert.All(row.Skip(1), Sub(v) Assert.Matches("^[0-9,]+$", v))
+            Dim his = Query("select baidus,googles,baidud,googled,pr,alexa,sogourank from seohis where siteurl='www.seo-lab.cn'").Single()
+            Assert.Equal(String.Join("|", row.Skip(1)), his)
+        End Using
+    End Sub
+
+    ' S5: a site's history, each figure in its own column though a run left other figures out; then all ticked and
+    ' deleted.
+    <Fact>
+    Public Sub S5_HistoryKeepsItsColumnsAndIsDeleted()
+        Using p As New Program(Sub() Exec(App, "insert into seohis (siteurl,addtime,baidus,pr,alexa) values ('www.seo-lab.cn','" & Date.Today & "','120','3','4567')"))
+            Dim f = p.Form
+            LoggedIn(f)
+            Page(f, 1, 1)
+            CType(Ctl(f, "lblsite"), Label).Text = "www.seo-lab.cn"
+            Click(f, "Button52")
+            Dim row = Items(Ctl(f, "ListView20")).Single().Split("|"c)
+            Assert.Equal(26, row.Length)
+            Assert.Equal({CStr(Date.Today), "120", "", "3", "4567", "", "www.seo-lab.cn"}, {row(0), row(1), row(2), row(22), row(23), row(24), row(25)})
+
+            Click(f, "Button100")
+            Answering(p, Sub() Click(f, "Button99"), Pressed(DialogResult.Yes))
+            Assert.Empty(CType(Ctl(f, "ListView20"), ListView).Items)
+            Assert.Empty(Query("select id from seohis"))
+        End Using
+    End Sub
+
     ' Runs a job whose last step opens its file or URL in another program through the Windows shell, which this
     ' system lacks: that step alone fails.
     Private Shared Sub Shelled(act As Action)
