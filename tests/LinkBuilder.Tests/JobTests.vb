@@ -97,6 +97,14 @@ Public Class JobTests
             Assert.Equal("网址导航", lv.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "www.chayuan.com.cn/").SubItems(1).Text)
             Raise(lv, "OnColumnClick", New ColumnClickEventArgs(0))
             Assert.Equal(linking, Texts(lv))
+            ' Button65/66 export the list as a page and as text.
+            For Each export In {"Button65|backlinks.htm", "Button66|backlinks.txt"}
+                Dim file1 = Here(export.Split("|"c)(1))
+                File.Delete(file1)
+                SaveAs(p, file1, Sub() Click(f, export.Split("|"c)(0)))
+                Assert.Contains("www.chayuan.com.cn/", File.ReadAllText(file1, Text.Encoding.GetEncoding("gb2312")))
+                File.Delete(file1)
+            Next
         End Using
     End Sub
 
@@ -183,24 +191,106 @@ Public Class JobTests
             Assert.True(NoThreadLeft(f), "a worker is left")
             Dim map = Here("sitemap.htm")
             File.Delete(map)
-            SaveAs(CType(Ctl(f, "SaveFileDialog1"), SaveFileDialog), map, Sub() Click(f, "Button15"))
+            SaveAs(p, map, Sub() Click(f, "Button15"))
             Assert.Contains("<a href = http://" & tree.Nodes(0).Text & " target=_blank>", File.ReadAllText(map, Text.Encoding.GetEncoding("gb2312")))
             File.Delete(map)
         End Using
     End Sub
 
-    ' Runs act, which opens the save dialog: the dialog is answered with the file name.
-    Private Shared Sub SaveAs(dlg As SaveFileDialog, name As String, act As Action)
-        Dim answer As New Timer With {.Interval = 1}
+    ' A site filed under 我的网站, listed in ListView14 by a click on the category.
+    Private Shared Function ShowMySite(f As Form, url As String) As ListView
+        Exec(App, "insert into website (url, title, classid, pclassid) values ('" & url & "', 'site', 1, 1)")
+        Dim tv7 = Find(Of TreeView)(f, "TreeView7")
+        Click(f, "ToolStripButton1")
+        Raise(tv7, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(tv7.Nodes(0), MouseButtons.Left, 1, 0, 0))
+        Dim lv14 = Find(Of ListView)(f, "ListView14")
+        PumpUntil(Function() lv14.Visible, 5)
+        Return lv14
+    End Function
+
+    ' K4/K5: the ticked site's engine counts fill ListView19 and a seohis row; its history shows in ListView20.
+    <Fact>
+    Public Sub K4SeoFiguresAndHistory()
+        Using p = Start()
+            Dim f = p.Form
+            Dim lv14 = ShowMySite(f, "www.seo-lab.cn")
+            Assert.Equal({"www.seo-lab.cn"}, Texts(lv14))
+            Click(f, "Button127")
+            PumpUntil(Function() Not CType(Ctl(f, "Timer6"), Timer).Enabled, 60)
+            Assert.Contains("检测完毕!", p.Dialogs.Last())
+            Dim lv19 = Find(Of ListView)(f, "ListView19")
+            Assert.NotEmpty(lv19.Items)
+            Assert.Equal(1, Query("select siteurl from seohis").Count)
+            lv14.Items(0).Selected = True
+            Find(Of TabControl)(f, "TabControl19").SelectedIndex = 1
+            Assert.Equal("www.seo-lab.cn", Find(Of Label)(f, "lblsite").Text)
+            Click(f, "Button52")
+            Assert.Single(Find(Of ListView)(f, "ListView20").Items)
+        End Using
+    End Sub
+
+    ' K6/K7: the site's friend links are checked (one links back, one is dead) into ListView21 and linkcheck; the
+    ' history lists the check.
+    <Fact>
+    Public Sub K6FriendLinksCheckedAndKept()
+        Using p = Start()
+            Dim f = p.Form
+            Dim lv14 = ShowMySite(f, "www.seo-lab.cn")
+            Exec(App, "insert into links (website, linktitle, linkurl) values ('www.seo-lab.cn', '中国茶园网', 'www.chayuan.com.cn')")
+            Exec(App, "insert into links (website, linktitle, linkurl) values ('www.seo-lab.cn', 'closed', 'www.closed-site.com')")
+            lv14.Items(0).Selected = True
+            Dim tabs = Find(Of TabControl)(f, "TabControl19")
+            tabs.SelectedIndex = 2
+            Assert.Equal("www.seo-lab.cn的友情链接", Find(Of GroupBox)(f, "GroupBox35").Text)
+            Assert.Equal(2, Find(Of ListView)(f, "ListView25").Items.Count)
+            Click(f, "Button127")
+            PumpUntil(Function() Not CType(Ctl(f, "Timer5"), Timer).Enabled, 60)
+            Assert.Contains("检测完毕!", p.Dialogs.Last())
+            Dim lv21 = Find(Of ListView)(f, "ListView21")
+            Assert.Equal(2, lv21.Items.Count)
+            Assert.Single(Query("select website from linkcheck"))
+            tabs.SelectedIndex = 3
+            Assert.NotEmpty(Find(Of ListView)(f, "ListView1").Items)
+        End Using
+    End Sub
+
+    ' K8: a URL's friend links fill ListView8 and the run ends with 检测完毕.
+    <Fact>
+    Public Sub K8FriendLinkAnalysis()
+        Using p = Start()
+            Dim f = p.Form
+            Find(Of ComboBox)(f, "ComboBox1").Text = "www.seo-lab.cn"
+            Click(f, "Button25")
+            PumpUntil(Function() Not CType(Ctl(f, "Timer2"), Timer).Enabled AndAlso p.Dialogs.Any(Function(d) d.Contains("检测完毕")), 60)
+            Assert.Contains("检测完毕!", p.Dialogs.Last())
+            Dim lv8 = Find(Of ListView)(f, "ListView8")
+            Assert.Equal({"www.chayuan.com.cn", "www.webdir.net"}, Texts(lv8).OrderBy(Function(x) x).ToArray())
+            PumpUntil(Function() NoThreadLeft(f), 5)
+            Assert.True(NoThreadLeft(f), "a worker is left")
+        End Using
+    End Sub
+
+    ' Runs act, which opens the save dialog: the dialog is answered with the file name, the message after it closed
+    ' (the program's own box closer rests meanwhile, so it does not cancel the dialog first).
+    Private Shared Sub SaveAs(p As StartedProgram, name As String, act As Action)
+        Dim closer = CType(GetType(StartedProgram).GetField("closer", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(p), Timer)
+        Dim dlg = CType(Ctl(p.Form, "SaveFileDialog1"), SaveFileDialog)
+        Dim answer As New Timer With {.Interval = 20}
         AddHandler answer.Tick, Sub()
                                     For Each o In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
-                                        dlg.FileName = name
-                                        o.DialogResult = DialogResult.OK
+                                        If o.GetType().Name.StartsWith("MessageBox") Then
+                                            o.Close()
+                                        Else
+                                            dlg.FileName = name
+                                            o.DialogResult = DialogResult.OK
+                                        End If
                                     Next
                                 End Sub
+        closer.Stop()
         answer.Start()
         act()
         answer.Dispose()
+        closer.Start()
     End Sub
 
     ' K13: a link market's run, stopped with Button49, leaves no thread running, so the tabs can be switched.
