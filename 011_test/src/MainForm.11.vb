@@ -59,7 +59,7 @@ Partial Public Class MainForm
                 timespan = listArr(1)
                 classname = listArr(2)
 
-                Dim urllist As String = BaseFun.GetMemo(content, "[列表页]", "[/列表页]")
+                Dim urllist As String = BaseFun.GetMemo(content, "[列表页]" & vbCrLf, "[/列表页]")
 
 
                 zhengze2 = BaseFun.GetMemo(content, "[内容页网址规则-", "//*//]")

@@ -87,7 +87,7 @@ Partial Public Class MainForm
                 ruletxt = ruletxt & "[/文章内容-" & rsr("contentnotin") & "//*//]" & vbCrLf
 
                 ruletxt = ruletxt & "[文章时间-" & rsr("timemustin") & "]" & vbCrLf
-                ruletxt = ruletxt & rsr("contentbeginhtm") & "//*//" & rsr("contentendhtm") & vbCrLf
+                ruletxt = ruletxt & rsr("timebeginhtm") & "//*//" & rsr("timeendhtm") & vbCrLf
                 ruletxt = ruletxt & "[/文章时间]" & vbCrLf
 
                 ruletxt = ruletxt & "[文章来源-" & rsr("frommustin") & "//*//]" & vbCrLf

@@ -51,8 +51,8 @@ Partial Public Class MainForm
 
 #Region "关键词采集历遍"
     ''' <summary>
-    ''' Never returns on its own, because the While loop rescans the keyword list forever; the
-    ''' thread ends only when a timer aborts it. With On Error Resume Next, a failed fetch, parse or
+    ''' Rescans the keyword list until Timer1 or Button99 clears it (or aborts the thread), then
+    ''' returns; a keyword no longer in the status map is not taken. With On Error Resume Next, a failed fetch, parse or
     ''' database call skips that statement and runs the next one, so variables keep whatever values
     ''' they held before.
     ''' </summary>
@@ -66,13 +66,17 @@ Partial Public Class MainForm
         Dim htm As String,title As String,htmurl As String,content As String,kwsstr As String,dt As String,header As String,sql As String,cls As String,chkstr As String,httpcontent As String
         Dim count As Integer,currentpage As Integer
         Dim nextpage As Boolean
-        While 1 = 1
+        While listkws.Count > 0
             For u = 0 To listkws.Count - 1
                 kwsstr = listkws(u)
                 ' Only waiting keywords are taken. Setting the status to 1 before any network work
                 ' means the next pass over the list skips this keyword even while it is still
                 ' being processed.
-                If listkwsstat(kwsstr) = 0 Then
+                ' Read apart from the If: a keyword the timer has just cleared raises here and leaves
+                ' waiting False, where an error inside the If condition would resume into its body.
+                Dim waiting As Boolean = False
+                waiting = listkwsstat(kwsstr) = 0
+                If waiting Then
                     listkwsstat(kwsstr) = 1
                     Dim kwsarr As List(Of String)
                     kwsarr = listkwsinfo(kwsstr)
