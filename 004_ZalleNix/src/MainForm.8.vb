@@ -254,6 +254,19 @@ Partial Public Class MainForm
         book = Nothing
     End Sub
 
+    ''' <summary>清空数据库: empties table keywords and its lists ListView22/23 after the user confirms, as Button67 deletes the checked keywords.</summary>
+    Private Sub Button98_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button98.Click
+        On Error Resume Next
+        If MessageBox.Show("是否真的要清空关键词数据库！", "系统提示", MessageBoxButtons.OKCancel, MessageBoxIcon.Information) = DialogResult.OK Then
+            If myConn.State = ConnectionState.Closed Then myConn.Open()
+            Dim cmd As New OleDb.OleDbCommand("delete * from keywords", myConn)
+            cmd.ExecuteNonQuery()
+            cmd.Dispose()
+            ListView22.Items.Clear()
+            ListView23.Items.Clear()
+        End If
+    End Sub
+
     ''' <summary>
     ''' This deletes every checked keyword in ListView22 from the database and from the list, after
     ''' the user confirms.
@@ -296,7 +309,7 @@ jumps:
                     cmd.Parameters.AddWithValue("@keys", Trim(ListView22.Items(ixi).Text))
                     cmd.ExecuteNonQuery()
                     ListView22.Items.Remove(ListView22.Items(ixi))
-                    ListView22.Items.Remove(ListView23.Items(ixi))
+                    ListView23.Items.Remove(ListView23.Items(ixi))
                     GoTo jumps
                 End If
             Next

@@ -42,6 +42,26 @@ Public Class JobTests
         closer.Start()
     End Sub
 
+    ' Runs act, which asks the user to confirm, and answers 确定 (the program's dialog closer pauses meanwhile).
+    Private Shared Sub Confirm(p As StartedProgram, act As Action)
+        Dim closer = CType(GetType(StartedProgram).GetField("closer", Inst).GetValue(p), Timer)
+        closer.Stop()
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each box In Application.OpenForms.Cast(Of Form).ToList()
+                                   If box.Modal Then
+                                       t.Stop()
+                                       p.Dialogs.Add(DialogText(box))
+                                       box.DialogResult = DialogResult.OK
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        act()
+        t.Dispose()
+        closer.Start()
+    End Sub
+
     Private Shared Function Lv(f As Form, name As String) As ListView
         Return CType(Ctl(f, name), ListView)
     End Function
@@ -223,6 +243,49 @@ Public Class JobTests
             ' 百度收录 is the corpus' result count; every column is filled.
             Assert.True(found.All(Function(i) i.SubItems.Count = 7 AndAlso CInt(i.SubItems(1).Text) > 0), String.Join(";", Rows(Lv(f, "ListView19"))))
             Assert.True(CInt(found(1).SubItems(1).Text) > CInt(found(0).SubItems(1).Text))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Z9_ACategoryFillsTheHotWords()
+        Using p = Start()
+            Dim f = p.Form
+            Dim tree = CType(Ctl(f, "TreeView3"), TreeView)
+            Dim node = tree.Nodes.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(n.Nodes.Cast(Of TreeNode))).First(Function(n) n.Text = "热门搜索")
+            tree.SelectedNode = node
+            Raise(tree, "NodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, 0, 0))
+            Raise(Ctl(f, "Button50"), "Click")
+            Assert.Equal("开始查询", CType(Ctl(f, "Button50"), Button).Text)
+            ' Every corpus word, most searched first, with its figures of today and of the last seven days.
+            Dim words = Lv(f, "ListView20").Items.Cast(Of ListViewItem).ToList()
+            Assert.True(words.Count > 10 AndAlso words.All(Function(i) CInt(i.SubItems(1).Text) > 0 AndAlso CInt(i.SubItems(2).Text) >= CInt(i.SubItems(1).Text)), String.Join(";", Rows(Lv(f, "ListView20"))))
+            Assert.Contains("网站优化", words.Select(Function(i) i.Text))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Z10_TheDatabaseShowsDeletesAndEmpties()
+        Using p = Start(Sub()
+                            For Each w In {"网站优化", "关键词排名", "外链建设"}
+                                Exec(App, "insert into keywords (keys,parentkeys,baidunum,monthrank,adddate) values ('" & w & "','','12','400','2011-03-15')")
+                            Next
+                        End Sub)
+            Dim f = p.Form
+            Dim tree = CType(Ctl(f, "TreeView4"), TreeView)
+            Raise(tree, "NodeMouseClick", New TreeNodeMouseClickEventArgs(tree.Nodes(0), MouseButtons.Left, 1, 0, 0))
+            Assert.Equal({"网站优化", "关键词排名", "外链建设"}, Lv(f, "ListView22").Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+            ' 删除 takes the ticked keyword out of the table, the list and the list's copy.
+            Lv(f, "ListView22").Items(1).Checked = True
+            Confirm(p, Sub() Raise(Ctl(f, "Button67"), "Click"))
+            Assert.Equal({"网站优化", "外链建设"}, Lv(f, "ListView22").Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+            Assert.Equal({"网站优化", "外链建设"}, Lv(f, "ListView23").Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+            ' 清空数据库 asks, then empties the table and the lists.
+            Confirm(p, Sub() Raise(Ctl(f, "Button98"), "Click"))
+            Assert.Contains("是否真的要清空关键词数据库", p.Dialogs.Last())
+            Assert.Empty(Lv(f, "ListView22").Items)
+            Assert.Empty(Lv(f, "ListView23").Items)
+            Raise(tree, "NodeMouseClick", New TreeNodeMouseClickEventArgs(tree.Nodes(0), MouseButtons.Left, 1, 0, 0))
+            Assert.Empty(Lv(f, "ListView22").Items)
         End Using
     End Sub
 
