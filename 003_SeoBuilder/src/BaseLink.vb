@@ -724,7 +724,7 @@ Module BaseLink
                 Dim linkvalue As String, chkvalue
                 ' Each stored line is one link. Its fields are then split on "||" in the order
                 ' CheckLinks wrote them.
-                linkarr = chkstr.Split(vbCrLf)
+                linkarr = Split(chkstr, vbCrLf)
                 For i = 0 To UBound(linkarr)
                     If linkarr(i) <> "" Then
                         linkvalue = linkarr(i)

@@ -336,8 +336,8 @@ Partial Public Class Form1
                 sql = "update linkcheck set checkstr = '" & Replace(alltags, "'", "''") & "' where id =" & dtr(0)
                 db_do(sql)
                 dtr.Close()
-                alltags = ""
             End If
+            alltags = ""
             ' The site's lastlinktime is stamped in both branches. It must match the url column
             ' exactly.
             sql = "update website set lastlinktime = '" & Now & "' where url ='" & Replace(website, "'", "''") & "'"

@@ -351,9 +351,9 @@ Partial Public Class Form1
         Else
             For ii As Integer = 0 To ListView21.Items.Count - 1
                 If ListView21.Items(ii).Text.ToString.Trim = v0 Then
-                    ' This needs the three columns from SetCheck0 to be there already. If
-                    ' SetCheck0 has not run for this host, the row is left as it is.
-                    If ListView21.Items(ii).SubItems.Count >= 3 Then
+                    ' This needs the three columns from SetCheck0 to be there already, and not
+                    ' yet these (two workers may check the same host). Otherwise the row is left as it is.
+                    If ListView21.Items(ii).SubItems.Count = 4 Then
                         ListView21.Items(ii).SubItems.Add(v1)
                         ListView21.Items(ii).SubItems.Add(v2)
                         ' The raw v3 sets the colour and icon before v3 is replaced for display
@@ -366,6 +366,8 @@ Partial Public Class Form1
                         End If
                         If v3 = "" Or v3 = "error" Then v3 = "对方网站无法打开"
                         ListView21.Items(ii).SubItems.Add(v3)
+                        ' The row's seven fields, as the stored check (linkcheck.checkstr) holds them.
+                        alltags = alltags & IIf(alltags = "", "", vbCrLf) & v0 & "||" & ListView21.Items(ii).SubItems(1).Text & "||" & ListView21.Items(ii).SubItems(2).Text & "||" & ListView21.Items(ii).SubItems(3).Text & "||" & v1 & "||" & v2 & "||" & v3
                     End If
                     Exit For
                 End If

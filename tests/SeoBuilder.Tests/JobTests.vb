@@ -257,6 +257,83 @@ Public Class JobTests
         End Using
     End Sub
 
+    ' Opens a page of the site page (TabControl19) with the site picked in the site list, as a user clicks it.
+    Private Shared Sub PickSite(f As Form, inner As Integer, site As Integer)
+        Page(f, 1, inner)
+        Dim lv = CType(Ctl(f, "ListView14"), ListView)
+        lv.SelectedItems.Clear()
+        lv.Items(site).Selected = True
+        Application.DoEvents()
+    End Sub
+
+    ' S6: a site's friend links added (one, a batch, a file), exported and deleted; then checked, each partner page
+    ' looked at for a link back, the check stored; S7: that check is in the site's link-check history.
+    <Fact>
+    Public Sub S6_S7_FriendLinksAreKeptCheckedAndTheirHistoryListed()
+        Dim txt = Path.Combine(Path.GetTempPath(), "seob_links.txt")
+        Dim out = Path.Combine(Path.GetTempPath(), "seob_links_out.txt")
+        File.WriteAllText(txt, "www.webdir.net|网址导航" & vbCrLf, Text.Encoding.Default)
+        Using p As New Program(Sub() Exec(App, "insert into website (url,title,classid,pclassid) values ('www.chayuan.com.cn','茶园',1,1)"))
+            Dim f = p.Form
+            LoggedIn(f)
+            Page(f, 1)
+            ClickNode(f, CType(Ctl(f, "TreeView7"), TreeView).Nodes("1"))
+            PickSite(f, 2, 0)
+            Assert.Equal("www.chayuan.com.cn的友情链接", CType(Ctl(f, "GroupBox35"), Control).Text)
+            Dim lv = CType(Ctl(f, "ListView25"), ListView)
+            Answering(p, Sub() Click(f, "ToolStripMenuItem5"), Typed("www.seo-lab.cn#网站优化实验室"))
+            Answering(p, Sub() Click(f, "ToolStripMenuItem6"),
+                      Sub(box)
+                          box.Controls.Find("TextBox1", True)(0).Text = "www.youhua123.com#优化"
+                          Raise(box.Controls.Find("Button1", True)(0), "Click")
+                      End Sub)
+            Answering(p, Sub() Click(f, "ToolStripMenuItem7"),
+                      Sub(box)
+                          CType(Ctl(f, "OpenFileDialog1"), OpenFileDialog).FileName = txt
+                          box.DialogResult = DialogResult.OK
+                      End Sub)
+            Assert.Equal({"www.seo-lab.cn|网站优化实验室", "www.youhua123.com|优化", "www.webdir.net|网址导航"}, Items(lv))
+            Assert.Equal({"www.chayuan.com.cn|www.seo-lab.cn|网站优化实验室", "www.chayuan.com.cn|www.youhua123.com|优化", "www.chayuan.com.cn|www.webdir.net|网址导航"},
+                         Query("select website,linkurl,linktitle from links order by id"))
+
+            Click(f, "Button105")
+            File.Delete(out)
+            Shelled(Sub() Answering(p, Sub() Click(f, "Button102"),
+                                    Sub(box)
+                                        CType(Ctl(f, "SaveFileDialog1"), SaveFileDialog).FileName = out
+                                        box.DialogResult = DialogResult.OK
+                                    End Sub))
+            Assert.Equal("www.seo-lab.cn|网站优化实验室" & vbCrLf & "www.youhua123.com|优化" & vbCrLf & "www.webdir.net|网址导航", File.ReadAllText(out, Text.Encoding.Default))
+
+            lv.Items(0).Checked = False
+            lv.Items(1).Checked = False
+            Answering(p, Sub() Click(f, "Button104"), Pressed(DialogResult.Yes))
+            Assert.Equal(2, lv.Items.Count)
+            Assert.Equal(2, Query("select id from links").Count)
+
+            ' The check: www.seo-lab.cn's home page links to the site, www.youhua123.com's does not.
+            For Each i As ListViewItem In lv.Items
+                i.Checked = True
+            Next
+            Click(f, "Button127")
+            PumpUntil(Function() p.Dialogs.Any(Function(d) d.Contains("检测完毕")), 60)
+            Assert.Contains("提示|检测完毕!", p.Dialogs)
+            Dim checked = CType(Ctl(f, "ListView21"), ListView).Items.Cast(Of ListViewItem)().ToList()
+            Assert.Equal({"www.seo-lab.cn", "www.youhua123.com"}, checked.Select(Function(i) i.Text))
+            Assert.Equal({"ok", "no"}, checked.Select(Function(i) i.ImageKey))
+            Assert.All(checked, Sub(i) Assert.Equal(7, i.SubItems.Count))
+            Assert.Equal({"www.chayuan.com.cn"}, Query("select website from linkcheck"))
+            Dim stored = Query("select checkstr from linkcheck").Single().Split({vbCrLf}, StringSplitOptions.None)
+            Assert.Equal(checked.Select(Function(i) String.Join("||", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text))).OrderBy(Function(s) s), stored.OrderBy(Function(s) s))
+            Assert.NotEqual("", CType(Query("select lastlinktime from website").Single(), String))
+
+            ' S7: the history of the site lists the checked links with their results.
+            PickSite(f, 3, 0)
+            Dim his = CType(Ctl(f, "ListView1"), ListView).Items.Cast(Of ListViewItem)().ToList()
+            Assert.Equal(checked.Select(Function(i) i.Text & "|" & i.SubItems(6).Text).OrderBy(Function(s) s), his.Select(Function(i) i.Text & "|" & i.SubItems(6).Text).OrderBy(Function(s) s))
+        End Using
+    End Sub
+
     ' Runs a job whose last step opens its file or URL in another program through the Windows shell, which this
     ' system lacks: that step alone fails.
     Private Shared Sub Shelled(act As Action)
