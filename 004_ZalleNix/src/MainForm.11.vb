@@ -43,7 +43,7 @@ Partial Public Class MainForm
 
     Friend WithEvents TabControl2 As System.Windows.Forms.TabControl
 
-    Private Sub 数据库查询ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 数据库查询ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 数据库查询ToolStripMenuItem.Click
         If status1.Text = "进行中..." Then
             MsgBox("请先暂停进行中的操作！", MsgBoxStyle.Information, "提示")
             Exit Sub

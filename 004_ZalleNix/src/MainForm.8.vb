@@ -346,7 +346,7 @@ jumps:
         listviewsort(3) = True
     End Sub
 
-    Private Sub ListView22_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ListView22_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView22.MouseDown
         ' While a task runs, clicks do not change lastlistview. The context menu commands keep
         ' acting on the earlier list.
         If status1.Text = "进行中..." Then Exit Sub

@@ -378,7 +378,7 @@ Partial Public Class MainForm
         Exit Sub
     End Sub
 
-    Private Sub Button72_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button72_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button72.Click
         MsgBox("免费版不支持此功能！", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "提示")
         Exit Sub
     End Sub
