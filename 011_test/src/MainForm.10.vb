@@ -200,6 +200,7 @@ Partial Public Class MainForm
                         Me.ListView14.Items.Add(kw1)
                         Me.ListView14.Items(Me.ListView14.Items.Count - 1).SubItems.Add(kw2)
                         Me.ListView14.Items(Me.ListView14.Items.Count - 1).SubItems.Add(num)
+                        Me.ListView14.Items(Me.ListView14.Items.Count - 1).Tag = db_maxid("mykws", "id")
                     End If
                 End If
             Next

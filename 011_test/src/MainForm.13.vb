@@ -127,6 +127,7 @@ Partial Public Class MainForm
                     ' the first subitem.
                     ListView15.Items.Add(kws)
                     ListView15.Items(ListView15.Items.Count - 1).SubItems.Add(rpkws)
+                    ListView15.Items(ListView15.Items.Count - 1).Tag = DbFun.db_maxid("badkws", "id")
                 End If
             End If
         Next
