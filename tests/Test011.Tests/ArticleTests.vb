@@ -75,4 +75,29 @@ Public Class ArticleTests
         End Using
     End Sub
 
+    ' 导出 writes the ticked articles as <folder>\<category>\<title>.txt; 导入 reads such a folder back into content.
+    <Fact>
+    Public Sub ExportedArticlesImportBack()
+        Dim dir = Path.Combine(Path.GetTempPath(), "t011-export")
+        If Directory.Exists(dir) Then Directory.Delete(dir, True)
+        Directory.CreateDirectory(dir)
+        Try
+            Using p As New LicensedProgram(AddressOf Seed)
+                p.Tab(2)
+                p.Click("Button14")
+                p.Click("Button19")
+                p.ClickChoosing("Button35", "FolderBrowserDialog1", dir)
+                Assert.Equal("<p>花开了</p>", File.ReadAllText(Path.Combine(dir, "新闻", "春天.txt"), Text.Encoding.Default))
+                Assert.Equal("<p>雨来了</p>", File.ReadAllText(Path.Combine(dir, "博客", "夏天.txt"), Text.Encoding.Default))
+                p.Click("Button18")
+                Assert.Null(LicensedProgram.Query("select id from content"))
+                p.ClickChoosing("Button17", "FolderBrowserDialog1", dir)
+                Assert.Equal("<p>花开了</p>|新闻", LicensedProgram.Query("select content||'|'||cls from content where title='春天'"))
+                Assert.Equal("<p>雨来了</p>|博客", LicensedProgram.Query("select content||'|'||cls from content where title='夏天'"))
+            End Using
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
 End Class

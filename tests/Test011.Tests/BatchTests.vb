@@ -43,7 +43,8 @@ Public Class BatchTests
                 Pick(p, "ComboBox22", "改写")
                 p.Click("Button42")
                 Assert.Contains(p.Dialogs, Function(m) m.Contains("请先设置文本文件所在的文件夹路径"))
-                p.C("TextBox37").Text = dir
+                p.ClickChoosing("TextBox37", "FolderBrowserDialog1", dir)
+                Assert.Equal(dir, p.C("TextBox37").Text)
                 p.Click("Button42")
                 p.TickAll("ListView6")
                 p.Click("Button44")
@@ -65,7 +66,8 @@ Public Class BatchTests
                 p.Tab(3)
                 p.Click("Button10")
                 Assert.Contains(p.Dialogs, Function(m) m.Contains("必须设置数据库文件路径"))
-                p.C("TextBox5").Text = mdb
+                p.ClickChoosing("TextBox5", "OpenFileDialog1", mdb)
+                Assert.Equal(mdb, p.C("TextBox5").Text)
                 p.C("CheckBox7").Checked = True
                 Assert.True(p.C("TextBox36").Enabled)
                 p.C("TextBox36").Text = "secret"

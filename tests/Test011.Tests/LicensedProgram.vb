@@ -27,6 +27,35 @@ Public Class LicensedProgram
         GetType(Control).GetMethod("On" & eventName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(C(name), {EventArgs.Empty})
     End Sub
 
+    ' Clicks a control whose handler opens the form's folder or file dialog, which is answered with the path and OK.
+    Public Sub ClickChoosing(name As String, dialog As String, chosen As String)
+        Dim closer = CType(GetType(StartedProgram).GetField("closer", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Me), Timer)
+        closer.Stop()
+        Dim t As New Timer With {.Interval = 30}
+        AddHandler t.Tick, Sub()
+                               Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.Modal AndAlso o.Visible)
+                               If box Is Nothing Then Return
+                               t.Stop()
+                               closer.Start()
+                               Dim d = C(dialog)
+                               If TypeOf d Is FolderBrowserDialog Then
+                                   d.SelectedPath = chosen
+                                   box.DialogResult = DialogResult.OK
+                               Else
+                                   ' A file dialog takes the name typed into its file name box, then Open.
+                                   box.Controls.OfType(Of ComboBox)().First(Function(cb) cb.DropDownStyle <> ComboBoxStyle.DropDownList).Text = chosen
+                                   box.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
+                               End If
+                           End Sub
+        t.Start()
+        Try
+            Click(name)
+        Finally
+            t.Dispose()
+            closer.Start()
+        End Try
+    End Sub
+
     Public Sub Tab(index As Integer)
         C("TabControl1").SelectedIndex = index
     End Sub

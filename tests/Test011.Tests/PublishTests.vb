@@ -33,7 +33,8 @@ Public Class PublishTests
         Try
             Using p As New LicensedProgram(AddressOf Seed)
                 ListAll(p, "Button47", "ComboBox23", "Button48")
-                p.C("TextBox38").Text = mdb
+                p.ClickChoosing("TextBox38", "OpenFileDialog1", mdb)
+                Assert.Equal(mdb, p.C("TextBox38").Text)
                 p.C("CheckBox8").Checked = True
                 Assert.True(p.C("TextBox7").Enabled)
                 p.Click("Button45")
