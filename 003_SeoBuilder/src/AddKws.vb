@@ -43,10 +43,10 @@ Public Class AddKws
                     cmd.CommandText = sql
                     cmd.ExecuteNonQuery()
                     a += 1
-                    Form1.ListView27.Items.Add(kws)
+                    Form1.ListView27.Items.Add(kws.Trim)
                     With Form1.ListView27
                         .Items(.Items.Count - 1).Checked = True
-                        .Items(.Items.Count - 1).Tag = m
+                        .Items(.Items.Count - 1).Tag = GetMaxKwsId()
                     End With
                 Else
                     dr.Close()

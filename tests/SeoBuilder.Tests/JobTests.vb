@@ -334,6 +334,62 @@ Public Class JobTests
         End Using
     End Sub
 
+    ' S8: keywords added to a site (one, a batch), ranked on the ticked engines, the run ends and each rank is stored;
+    ' S9: the site's rank history lists them, and they are deleted. A keyword is deleted.
+    <Fact>
+    Public Sub S8_S9_KeywordsAreRankedAndTheirHistoryListed()
+        Using p As New Program(Sub() Exec(App, "insert into website (url,title,classid,pclassid) values ('www.seo-lab.cn','实验室',1,1)"))
+            Dim f = p.Form
+            LoggedIn(f)
+            Page(f, 1)
+            ClickNode(f, CType(Ctl(f, "TreeView7"), TreeView).Nodes("1"))
+            PickSite(f, 4, 0)
+            Assert.Equal("www.seo-lab.cn的关键词列表", CType(Ctl(f, "GroupBox13"), Control).Text)
+            Answering(p, Sub() Click(f, "ToolStripMenuItem13"), Typed("网站优化"))
+            Answering(p, Sub() Click(f, "ToolStripMenuItem14"),
+                      Sub(box)
+                          box.Controls.Find("TextBox1", True)(0).Text = "关键词排名" & vbCrLf & "茶叶"
+                          Raise(box.Controls.Find("Button1", True)(0), "Click")
+                      End Sub)
+            Dim kws = CType(Ctl(f, "ListView27"), ListView)
+            Assert.Equal({"网站优化", "关键词排名", "茶叶"}, Items(kws))
+            Assert.Equal({"网站优化|www.seo-lab.cn", "关键词排名|www.seo-lab.cn", "茶叶|www.seo-lab.cn"}, Query("select txt,se from kws order by id"))
+
+            ' The last one deleted (its row id came with it from the batch).
+            For Each i As ListViewItem In kws.Items
+                i.Checked = i.Text = "茶叶"
+            Next
+            Answering(p, Sub() Click(f, "Button59"), Pressed(DialogResult.Yes))
+            Assert.Equal({"网站优化", "关键词排名"}, Items(kws))
+            Assert.Equal(2, Query("select id from kws").Count)
+
+            CType(Ctl(f, "NumericUpDown1"), NumericUpDown).Value = 0
+            CType(Ctl(f, "chk_google"), CheckBox).Checked = True  ' the settings tick only the first engine they name
+            Assert.Equal("开始查询关键词排名", CType(Ctl(f, "Button127"), Button).Text)
+            Click(f, "Button127")
+            PumpUntil(Function() p.Dialogs.Any(Function(d) d.Contains("检测完毕")), 60)
+            Assert.Contains("提示|检测完毕!", p.Dialogs)
+            Assert.True(CType(Ctl(f, "Button127"), Button).Enabled)
+            Dim ranks = Items(Ctl(f, "ListView26"))
+            Assert.Equal({"百度|www.seo-lab.cn|网站优化", "谷歌|www.seo-lab.cn|网站优化", "百度|www.seo-lab.cn|关键词排名", "谷歌|www.seo-lab.cn|关键词排名"},
+                         ranks.Select(Function(r) String.Join("|", r.Split("|"c).Take(3))))
+            Assert.Contains(ranks, Function(r) r.Split("|"c)(3) <> "0")
+            Dim stored = Query("select dayrank,keys,monthrank,baidunum from keywords order by id")
+            Assert.Equal(ranks.Select(Function(r) String.Join("|", r.Split("|"c).Take(4))), stored)
+
+            ' S9: the history of the site, all keywords and dates.
+            PickSite(f, 5, 0)
+            CType(Ctl(f, "ComboBox4"), ComboBox).SelectedIndex = 0
+            Dim his = Items(Ctl(f, "ListView28"))
+            Assert.Equal(4, his.Count)
+            Assert.Equal(stored.Select(Function(r) r.Split("|"c)(2)).OrderBy(Function(s) s), his.Select(Function(r) r.Split("|"c).First(Function(c) c = "网站优化" OrElse c = "关键词排名")).OrderBy(Function(s) s))
+            Click(f, "Button66")
+            Answering(p, Sub() Click(f, "Button65"), Pressed(DialogResult.Yes))
+            Assert.Empty(CType(Ctl(f, "ListView28"), ListView).Items)
+            Assert.Empty(Query("select id from keywords"))
+        End Using
+    End Sub
+
     ' Runs a job whose last step opens its file or URL in another program through the Windows shell, which this
     ' system lacks: that step alone fails.
     Private Shared Sub Shelled(act As Action)
