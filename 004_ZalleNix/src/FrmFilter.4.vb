@@ -58,7 +58,7 @@ Partial Public Class FrmFilter
 
     '#######################################################################################
 
-    Private Sub FrmFilter_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FrmFilter_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The form opens in the busy state. Sorting and export are refused and the tabs stay
         ' disabled until a stop button is pressed.
         status1.Text = "进行中..."
@@ -216,7 +216,7 @@ Partial Public Class FrmFilter
     End Sub
 
     ''''========Form1_Resize=======
-    Private Sub FrmFilter1_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub FrmFilter1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' The tab control keeps a margin of 40 px in width and 90 px in height inside the form.
         ' For example, an 800×600 form gives a 760×510 tab control.
         TabControl1.Width = Me.Width - 40
@@ -292,7 +292,7 @@ Partial Public Class FrmFilter
         BaseFun.DelListDb(ListView1, "")
     End Sub
 
-    Private Sub TabPage4_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TabPage4_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabPage4.Resize
         ListView5.Width = TabPage4.Width - 15
         ListView5.Height = TabPage4.Height - 45
 
@@ -306,15 +306,15 @@ Partial Public Class FrmFilter
     End Sub
 
 
-    Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button17.Click
         BaseFun.SelectAll(Button17, ListView5)
     End Sub
 
-    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
         BaseFun.DelListDb(ListView5, "")
     End Sub
 
-    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
         ' This sets the stop flags and turns off the timer. It then changes the status away from
         ' "进行中...", which re-enables sorting and export. The tabs are enabled again because
         ' loading disabled them.
@@ -326,7 +326,7 @@ Partial Public Class FrmFilter
         TabControl1.Enabled = True
     End Sub
 
-    Private Sub ListView5_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub ListView5_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListView5.ColumnClick
         ' Any error raised while sorting is swallowed here, so a failed sort leaves the list in
         ' its old order with no message.
         On Error Resume Next
@@ -360,7 +360,7 @@ Partial Public Class FrmFilter
         ListView5.Sort()
     End Sub
 
-    Private Sub Button15_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Button15_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Button15.MouseDown
 
         ' Exporting is blocked while filtering is still running, the same rule as for sorting.
         If status1.Text = "进行中..." Then
@@ -603,7 +603,7 @@ Partial Public Class FrmFilter
     End Sub
 
 
-    Private Sub ListView4_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub ListView4_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListView4.ColumnClick
         On Error Resume Next
         If status1.Text = "进行中..." Then
             MsgBox("请等待过滤结束后再进行排序！", MsgBoxStyle.Information, "提示")
@@ -640,7 +640,7 @@ Partial Public Class FrmFilter
         TabControl1.Enabled = True
     End Sub
 
-    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         ' Same stop sequence as the other tabs.
         isexit = True
         '过滤完停止作业
@@ -650,10 +650,10 @@ Partial Public Class FrmFilter
         TabControl1.Enabled = True
     End Sub
 
-    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
         BaseFun.SelectAll(Button13, ListView4)
     End Sub
-    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
         BaseFun.DelListDb(ListView4, "")
     End Sub
     Private Sub Button7_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Button7.MouseDown
@@ -665,7 +665,7 @@ Partial Public Class FrmFilter
         ContextMenuStrip3.Show(Button7, e.Location)
     End Sub
 
-    Private Sub Button11_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Button11_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Button11.MouseDown
         If status1.Text = "进行中..." Then
             Exit Sub
         End If

@@ -273,6 +273,303 @@ Status0:
         Next
     End Sub
 
+    ''' <summary>开始过滤 on ListView3 (手工挖掘过滤), as Button27 filters ListView4: the text condition, then
+    ''' 百度收录, 月均搜索量, 昨日搜索量 and 百度优化指数 (ListView3's columns 1-4).</summary>
+    Private Sub Button24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button24.Click
+        On Error Resume Next
+        Dim i%, tmp$
+        tmp = ""
+
+        For i = 0 To Me.ListView3.Items.Count - 1
+            Me.ListView3.Items(i).Checked = False
+        Next
+
+        If Me.TextBox15.Text <> "" Then
+            Select Case Me.ComboBox15.SelectedIndex
+                Case 0
+                    For i = 0 To Me.ListView3.Items.Count - 1
+                        Dim t As Object = Me.TextBox15.Text.Trim.ToLower.Split(New [Char]() {"#"c})
+                        For j = 0 To UBound(t)
+                            If InStr(Me.ListView3.Items(i).Text, t(j)) Then
+                                tmp = tmp & "," & i
+                            End If
+                        Next
+                    Next
+
+                    Dim tmp2
+                    tmp2 = Split(tmp, ",")
+
+                    For i = 1 To UBound(tmp2)
+                        Me.ListView3.Items(CInt(tmp2(i))).Checked = True
+                    Next
+
+
+Status1:
+                    i = 0
+                    For i = 0 To Me.ListView3.Items.Count - 1
+                        If Me.ListView3.Items(i).Checked = False Then
+                            Me.ListView3.Items.Remove(Me.ListView3.Items(i))
+                            GoTo Status1
+                        End If
+                    Next
+
+                    For i = 0 To Me.ListView3.Items.Count - 1
+                        Me.ListView3.Items(i).Checked = False
+                    Next
+
+
+                Case 1
+                    For i = 0 To Me.ListView3.Items.Count - 1
+                        Dim t As Object = Me.TextBox15.Text.Trim.ToLower.Split(New [Char]() {"#"c})
+                        For j = 0 To UBound(t)
+                            If InStr(Me.ListView3.Items(i).Text, t(j)) > 0 Then
+                                tmp = tmp & "," & i
+                                Exit For
+                            End If
+                        Next
+                    Next
+
+                    Dim tmp2
+                    tmp2 = Split(tmp, ",")
+
+                    For i = 1 To UBound(tmp2)
+                        Me.ListView3.Items.Remove(Me.ListView3.Items(CInt(tmp2(i)) - i + 1))
+                    Next
+
+
+            End Select
+        End If
+
+        tmp = ""
+
+        If Me.TextBox14.Text <> "" And IsNumeric(Me.TextBox14.Text) Then
+            Select Case Me.ComboBox14.SelectedIndex
+                Case 2
+                    For i = 0 To Me.ListView3.Items.Count - 1
+                        If Me.ListView3.Items(i).SubItems(1).Text <> "-" And Me.ListView3.Items(i).SubItems(1).Text <> "" Then
+                            If CLng(Replace(Me.ListView3.Items(i).SubItems(1).Text, ",", "")) <> CInt(Me.TextBox14.Text) Then
+                                tmp = tmp & "," & i
+                            End If
+                        End If
+
+                    Next
+
+                Case 0
+                    For i = 0 To Me.ListView3.Items.Count - 1
+                        If Me.ListView3.Items(i).SubItems(1).Text <> "-" And Me.ListView3.Items(i).SubItems(1).Text <> "" Then
+                            If CLng(Replace(Me.ListView3.Items(i).SubItems(1).Text, ",", "")) <= CInt(Me.TextBox14.Text) Then
+                                tmp = tmp & "," & i
+                            End If
+                        End If
+
+                    Next
+
+                Case 1
+                    For i = 0 To Me.ListView3.Items.Count - 1
+                        If Me.ListView3.Items(i).SubItems(1).Text <> "-" And Me.ListView3.Items(i).SubItems(1).Text <> "" Then
+                            If CLng(Replace(Me.ListView3.Items(i).SubItems(1).Text, ",", "")) >= CLng(Me.TextBox14.Text) Then
+                                tmp = tmp & "," & i
+                            End If
+                        End If
+
+                    Next
+
+            End Select
+        End If
+
+        Dim tmp3
+        tmp3 = Split(tmp, ",")
+
+        For i = 1 To UBound(tmp3)
+            Me.ListView3.Items.Remove(Me.ListView3.Items(CInt(tmp3(i)) - i + 1))
+        Next
+
+        tmp = ""
+
+        If Me.TextBox13.Text <> "" And IsNumeric(Me.TextBox13.Text) Then
+            Select Case Me.ComboBox13.SelectedIndex
+                Case 2
+                    For i = 0 To Me.ListView3.Items.Count - 1
+                        If Me.ListView3.Items(i).SubItems(2).Text <> "-" And Me.ListView3.Items(i).SubItems(2).Text <> "" Then
+                            If CLng(Replace(Me.ListView3.Items(i).SubItems(2).Text, ",", "")) <> CLng(Me.TextBox13.Text) Then
+                                tmp = tmp & "," & i
+                            End If
+                        End If
+
+                    Next
+
+                Case 0
+                    For i = 0 To Me.ListView3.Items.Count - 1
+                        If Me.ListView3.Items(i).SubItems(2).Text <> "-" And Me.ListView3.Items(i).SubItems(2).Text <> "" Then
+                            If CLng(Replace(Me.ListView3.Items(i).SubItems(2).Text, ",", "")) <= CLng(Me.TextBox13.Text) Then
+                                tmp = tmp & "," & i
+                            End If
+                        End If
+
+                    Next
+
+                Case 1
+                    For i = 0 To Me.ListView3.Items.Count - 1
+                        If Me.ListView3.Items(i).SubItems(2).Text <> "-" And Me.ListView3.Items(i).SubItems(2).Text <> "" Then
+                            If CLng(Replace(Me.ListView3.Items(i).SubItems(2).Text, ",", "")) >= CLng(Me.TextBox13.Text) Then
+                                tmp = tmp & "," & i
+                            End If
+                        End If
+
+                    Next
+
+            End Select
+        End If
+
+        tmp3 = Split(tmp, ",")
+
+        For i = 1 To UBound(tmp3)
+            Me.ListView3.Items.Remove(Me.ListView3.Items(CInt(tmp3(i)) - i + 1))
+        Next
+
+        tmp = ""
+
+        If Me.TextBox12.Text <> "" And IsNumeric(Me.TextBox12.Text) Then
+            Select Case Me.ComboBox12.SelectedIndex
+                Case 2
+                    For i = 0 To Me.ListView3.Items.Count - 1
+                        If Me.ListView3.Items(i).SubItems(3).Text <> "-" And Me.ListView3.Items(i).SubItems(3).Text <> "" Then
+                            If CLng(Replace(Me.ListView3.Items(i).SubItems(3).Text, ",", "")) <> CLng(Me.TextBox12.Text) Then
+                                tmp = tmp & "," & i
+                            End If
+                        End If
+
+                    Next
+
+                Case 0
+                    For i = 0 To Me.ListView3.Items.Count - 1
+                        If Me.ListView3.Items(i).SubItems(3).Text <> "-" And Me.ListView3.Items(i).SubItems(3).Text <> "" Then
+                            If CLng(Replace(Me.ListView3.Items(i).SubItems(3).Text, ",", "")) <= CLng(Me.TextBox12.Text) Then
+                                tmp = tmp & "," & i
+                            End If
+                        End If
+
+                    Next
+
+                Case 1
+                    For i = 0 To Me.ListView3.Items.Count - 1
+                        If Me.ListView3.Items(i).SubItems(3).Text <> "-" And Me.ListView3.Items(i).SubItems(3).Text <> "" Then
+                            If CLng(Replace(Me.ListView3.Items(i).SubItems(3).Text, ",", "")) >= CLng(Me.TextBox12.Text) Then
+                                tmp = tmp & "," & i
+                            End If
+                        End If
+
+                    Next
+
+            End Select
+        End If
+
+        tmp3 = Split(tmp, ",")
+
+        For i = 1 To UBound(tmp3)
+            Me.ListView3.Items.Remove(Me.ListView3.Items(CInt(tmp3(i)) - i + 1))
+        Next
+
+        tmp = ""
+
+        If Me.TextBox11.Text <> "" And IsNumeric(Me.TextBox11.Text) Then
+            Select Case Me.ComboBox11.SelectedIndex
+                Case 2
+                    For i = 0 To Me.ListView3.Items.Count - 1
+                        If Me.ListView3.Items(i).SubItems(4).Text <> "-" And Me.ListView3.Items(i).SubItems(4).Text <> "" Then
+                            If CDbl(Replace(Me.ListView3.Items(i).SubItems(4).Text, ",", "")) <> CDbl(Me.TextBox11.Text) Then
+                                tmp = tmp & "," & i
+                            End If
+                        End If
+
+                    Next
+
+                Case 0
+                    For i = 0 To Me.ListView3.Items.Count - 1
+                        If Me.ListView3.Items(i).SubItems(4).Text <> "-" And Me.ListView3.Items(i).SubItems(4).Text <> "" Then
+                            If CDbl(Replace(Me.ListView3.Items(i).SubItems(4).Text, ",", "")) <= CDbl(Me.TextBox11.Text) Then
+                                tmp = tmp & "," & i
+                            End If
+                        End If
+
+                    Next
+
+                Case 1
+                    For i = 0 To Me.ListView3.Items.Count - 1
+                        If Me.ListView3.Items(i).SubItems(4).Text <> "-" And Me.ListView3.Items(i).SubItems(4).Text <> "" Then
+                            If CDbl(Replace(Me.ListView3.Items(i).SubItems(4).Text, ",", "")) >= CDbl(Me.TextBox11.Text) Then
+                                tmp = tmp & "," & i
+                            End If
+                        End If
+
+                    Next
+
+            End Select
+        End If
+
+        tmp3 = Split(tmp, ",")
+
+        For i = 1 To UBound(tmp3)
+            Me.ListView3.Items.Remove(Me.ListView3.Items(CInt(tmp3(i)) - i + 1))
+        Next
+    End Sub
+
+    Private Sub Button25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button25.Click
+        ' 还原: ListView3 as it was filled, from its copy ListView13.
+        ListView3.Items.Clear()
+        For i = 0 To ListView13.Items.Count - 1
+            ListView3.Items.Add(ListView13.Items(i).Clone)
+        Next
+    End Sub
+
+    Private Sub Button28_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button28.Click
+        ' 还原: ListView4 as it was filled, from its copy ListView14.
+        ListView4.Items.Clear()
+        For i = 0 To ListView14.Items.Count - 1
+            ListView4.Items.Add(ListView14.Items(i).Clone)
+        Next
+    End Sub
+
+    Private Sub Button26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button26.Click
+        If Me.Button26.Text = "显示再过滤窗口" Then
+            Me.Button26.Text = "隐藏再过滤窗口"
+            Me.GroupBox2.Visible = True
+        Else
+            Me.Button26.Text = "显示再过滤窗口"
+            Me.GroupBox2.Visible = False
+        End If
+    End Sub
+
+    Private Sub Button29_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button29.Click
+        If Me.Button29.Text = "显示再过滤窗口" Then
+            Me.Button29.Text = "隐藏再过滤窗口"
+            Me.GroupBox3.Visible = True
+        Else
+            Me.Button29.Text = "显示再过滤窗口"
+            Me.GroupBox3.Visible = False
+        End If
+    End Sub
+
+    Private Sub TabPage2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabPage2.Click
+
+    End Sub
+
+    ''' <summary>
+    ''' Runs from the dialog's opening (Timer1 is enabled in the designer and by the callers): fills the
+    ''' selected tab's list from MainForm's list through its filter, which switches the timer off.
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        If isdo Then Exit Sub
+        Select Case TabControl1.SelectedIndex
+            Case 1
+                Filter2()
+            Case 3
+                Filter4()
+            Case 4
+                Filter5()
+        End Select
+    End Sub
+
     Private Sub Button32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button32.Click
         ' The caption doubles as the panel's on/off state. This literal must stay identical to the
         ' caption set in the Else branch, or the panel can never be shown again.

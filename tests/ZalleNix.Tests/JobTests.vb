@@ -289,4 +289,43 @@ Public Class JobTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Z13_TheFilterDialogFillsFiltersAndRestores()
+        Using p = Start(Sub()
+                            For Each w In {"网站优化", "网站优化价格", "网站优化教程", "外链建设"}
+                                Exec(App, "insert into keywords (keys,parentkeys,baidunum,monthrank,adddate) values ('" & w & "','','12','400','2011-03-15')")
+                            Next
+                        End Sub)
+            Dim f = p.Form
+            ' The free edition's own buttons answer with its message.
+            Raise(Ctl(f, "Button102"), "Click")
+            Assert.Contains("免费版不支持此功能", p.Dialogs.Single())
+            ' Past it: the database list, a condition, and the dialog opened on its database tab as MainForm opens it.
+            Dim tree = CType(Ctl(f, "TreeView4"), TreeView)
+            Raise(tree, "NodeMouseClick", New TreeNodeMouseClickEventArgs(tree.Nodes(0), MouseButtons.Left, 1, 0, 0))
+            CType(Ctl(f, "TextBox27"), TextBox).Text = "网站优化"
+            CType(Ctl(f, "ComboBox16"), ComboBox).SelectedIndex = 0
+            Dim d = DefaultForm(App, "My.MyProject", "FrmFilter")
+            CType(Ctl(d, "TabControl1"), TabControl).SelectedIndex = 3
+            CType(Ctl(d, "Timer1"), Timer).Enabled = True
+            d.Show()
+            Try
+                PumpUntil(Function() CType(Ctl(d, "status1"), ToolStripItem).Text = "已完成")
+                Dim words = Function() Lv(d, "ListView4").Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
+                Assert.Equal({"网站优化", "网站优化价格", "网站优化教程"}, words())
+                Assert.Equal(3, Lv(d, "ListView14").Items.Count)
+                ' 显示再过滤窗口, a condition, 开始过滤; 还原 brings the list back.
+                Raise(Ctl(d, "Button29"), "Click")
+                Assert.True(CType(Ctl(d, "GroupBox3"), GroupBox).Visible)
+                CType(Ctl(d, "TextBox20"), TextBox).Text = "教程"
+                Raise(Ctl(d, "Button27"), "Click")
+                Assert.Equal({"网站优化教程"}, words())
+                Raise(Ctl(d, "Button28"), "Click")
+                Assert.Equal({"网站优化", "网站优化价格", "网站优化教程"}, words())
+            Finally
+                d.Close()
+            End Try
+        End Using
+    End Sub
+
 End Class
