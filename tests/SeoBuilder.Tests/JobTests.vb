@@ -390,6 +390,41 @@ Public Class JobTests
         End Using
     End Sub
 
+    ' S10: 开始体检 fills the basic check (IP and place, meta, figures, links) and ends; S11: the advanced check fills
+    ' the site's Baidu pages, its links with their figures, the sites on its IP, and ends.
+    <Fact>
+    Public Sub S10_S11_SiteChecksFillTheirLists()
+        Using p As New Program()
+            Dim f = p.Form
+            LoggedIn(f)
+            Page(f, 3, 0)
+            CType(Ctl(f, "ComboBox2"), ComboBox).Text = "www.seo-lab.cn"
+            Click(f, "Button19")
+            PumpUntil(Function() p.Dialogs.Count > 0, 60)
+            Assert.Equal({"提示|基本体检完成！"}, p.Dialogs)
+            Dim ip = Items(Ctl(f, "ListView6"))
+            Assert.Contains("198.51.100.21", ip(0))
+            Assert.Contains("浙江省杭州市", ip(1))
+            Assert.Contains("网站优化实验室", Items(Ctl(f, "ListView7"))(0))
+            For Each lv In {"ListView15", "ListView16", "ListView17"}
+                Assert.NotEmpty(Items(Ctl(f, lv)))
+            Next
+
+            p.Dialogs.Clear()
+            Page(f, 3, 1)
+            CType(Ctl(f, "ComboBox3"), ComboBox).Text = "www.seo-lab.cn"
+            Click(f, "Button22")
+            PumpUntil(Function() p.Dialogs.Count > 0, 90)
+            Assert.Equal({"提示|高级体检完成！"}, p.Dialogs)
+            Assert.NotEmpty(Items(Ctl(f, "ListView9")))
+            Dim links = Items(Ctl(f, "ListView10"))
+            Assert.Contains(links, Function(l) l.StartsWith("www.chayuan.com.cn"))
+            Dim sameIp = Items(Ctl(f, "ListView11"))
+            Assert.Contains(sameIp, Function(l) l.StartsWith("www.seo-tools.com.cn"))
+            Assert.All(sameIp, Sub(l) Assert.True(l.Split("|"c).Length >= 4, l))
+        End Using
+    End Sub
+
     ' Runs a job whose last step opens its file or URL in another program through the Windows shell, which this
     ' system lacks: that step alone fails.
     Private Shared Sub Shelled(act As Action)
