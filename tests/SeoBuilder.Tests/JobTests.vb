@@ -425,6 +425,45 @@ Public Class JobTests
         End Using
     End Sub
 
+    ' S12: the web tools: whois, IP and place, sites on the same IP, meta, keyword density, text ratio and the
+    ' domains deleted today.
+    <Fact>
+    Public Sub S12_WebToolsFillTheirFields()
+        Using p As New Program()
+            Dim f = p.Form
+            LoggedIn(f)
+            Page(f, 2)
+            Dim text = Sub(name As String, v As String) CType(Ctl(f, name), Control).Text = v
+            text("TextBox10", "seo-lab.cn")
+            Click(f, "Button14")
+            Assert.Contains("北京新网数码信息技术有限公司", CType(Ctl(f, "TextBox11"), Control).Text)
+            text("TextBox12", "www.seo-lab.cn")
+            Click(f, "Button15")
+            Assert.Equal({"www.seo-lab.cn", "198.51.100.21", "浙江省杭州市 电信"}, {"lbldomain", "lblip", "lbladdr"}.Select(Function(n) CType(Ctl(f, n), Control).Text))
+            text("TextBox13", "www.seo-lab.cn")
+            Click(f, "Button25")
+            Assert.Contains("www.seo-tools.com.cn|浙江省杭州市 电信", Items(Ctl(f, "ListView13")))
+            text("TextBox8", "www.seo-lab.cn")
+            Click(f, "Button9")
+            Assert.StartsWith("网站优化实验室 - 网站优化技巧与关键词排名|", Items(Ctl(f, "ListView4"))(0).Split({"|"c}, 2)(1))
+            text("TextBox2", "www.seo-lab.cn")
+            text("TextBox3", "网站优化#茶叶")
+            Click(f, "Button6")
+            Dim density = Items(Ctl(f, "ListView8")).Select(Function(r) r.Split("|"c)).ToList()
+            Assert.Equal({"网站优化", "茶叶"}, density.Select(Function(r) r(1)))
+            Assert.True(CInt(density(0)(2)) > 0 AndAlso density(1)(2) = "0")
+            text("TextBox4", "www.seo-lab.cn")
+            Click(f, "Button17")
+            Dim ratio = Items(Ctl(f, "ListView12")).Single().Split("|"c)
+            Assert.Equal("www.seo-lab.cn", ratio(0))
+            Assert.Matches("^[0-9.]+%$", ratio(3))
+            CType(Ctl(f, "ComboBox1"), ComboBox).SelectedIndex = 2
+            text("TextBox1", "")
+            Click(f, "Button16")
+            Assert.Contains("closed-site.com", Items(Ctl(f, "ListView5")))
+        End Using
+    End Sub
+
     ' Runs a job whose last step opens its file or URL in another program through the Windows shell, which this
     ' system lacks: that step alone fails.
     Private Shared Sub Shelled(act As Action)
