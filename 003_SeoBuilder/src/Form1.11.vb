@@ -215,17 +215,17 @@ Partial Public Class Form1
         Dim filename As String = SaveFileDialog1.FileName
         Select Case lastexport
             Case "listview1"
-                ListviewToExcel(ListView1, filename)
+                Ok = ListviewToExcel(ListView1, filename)
             Case "listview21"
-                ListviewToExcel(ListView21, filename)
+                Ok = ListviewToExcel(ListView21, filename)
             Case "listview20"
-                ListviewToExcel(ListView20, filename)
+                Ok = ListviewToExcel(ListView20, filename)
             Case "listview19"
-                ListviewToExcel(ListView19, filename)
+                Ok = ListviewToExcel(ListView19, filename)
             Case "listview26"
-                ListviewToExcel(ListView26, filename)
+                Ok = ListviewToExcel(ListView26, filename)
             Case "listview28"
-                ListviewToExcel(ListView28, filename)
+                Ok = ListviewToExcel(ListView28, filename)
         End Select
         If Ok Then
             If MessageBox.Show("导出成功，是否现在打开！", "系统提示", MessageBoxButtons.OKCancel, MessageBoxIcon.Information) = DialogResult.OK Then

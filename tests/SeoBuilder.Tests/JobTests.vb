@@ -464,6 +464,56 @@ Public Class JobTests
         End Using
     End Sub
 
+    ' S15: a list written as txt, htm and xls from its export menu; each list's export button hands its own list to
+    ' the menu.
+    <Fact>
+    Public Sub S15_ListsAreExportedAsTxtHtmAndXls()
+        Dim out = Path.Combine(Path.GetTempPath(), "seob_list")
+        Using p As New Program(Sub() Exec(App, "insert into seohis (siteurl,addtime,baidus,pr,alexa) values ('www.seo-lab.cn','" & Date.Today & "','120','3','4567')"))
+            Dim f = p.Form
+            Dim saveAs = Function(name As String) As Action(Of Form)
+                             Return Sub(box)
+                                        CType(Ctl(f, "SaveFileDialog1"), SaveFileDialog).FileName = out & name
+                                        box.DialogResult = DialogResult.OK
+                                    End Sub
+                         End Function
+            LoggedIn(f)
+            Page(f, 1, 1)
+            CType(Ctl(f, "lblsite"), Label).Text = "www.seo-lab.cn"
+            Click(f, "Button52")
+            For Each ext In {".txt", ".htm", ".xls"}
+                File.Delete(out & ext)
+            Next
+            MouseDown(f, "Button98")
+            Answering(p, Sub() Click(f, "mnu_ExportTxt1"), saveAs(".txt"), Pressed(DialogResult.Cancel))
+            MouseDown(f, "Button98")
+            Answering(p, Sub() Click(f, "mnu_ExportHtm1"), saveAs(".htm"), Pressed(DialogResult.Cancel))
+            MouseDown(f, "Button98")
+            Answering(p, Sub() Click(f, "mnu_ExportExcel1"), saveAs(".xls"), Pressed(DialogResult.Cancel))
+            Assert.Equal(3, p.Dialogs.Where(Function(d) d.Contains("导出成功")).Count)
+
+            Dim txt = File.ReadAllText(out & ".txt", Text.Encoding.Default)
+            Assert.Contains("查询日期 百度收录", txt)
+            Assert.Contains(CStr(Date.Today) & "    120     ", txt)
+            Dim htm = File.ReadAllText(out & ".htm", Text.Encoding.Default)
+            Assert.Contains("<td>4567</td>", htm)
+            Using xls = File.OpenRead(out & ".xls")
+                Dim sheet = New NPOI.HSSF.UserModel.HSSFWorkbook(xls).GetSheetAt(0)
+                Assert.Equal(CStr(Date.Today), sheet.GetRow(1).GetCell(0).ToString())
+                Assert.Equal(120.0, sheet.GetRow(1).GetCell(1).NumericCellValue)
+                Assert.Equal("www.seo-lab.cn", sheet.GetRow(1).GetCell(25).ToString())
+            End Using
+
+            ' The other lists' buttons: each txt carries that list's own header.
+            For Each b In {"Button4|友情链接                PR   Alexa", "Button1|友情链接                PR   百度收录", "Button57|  查询网站", "Button46| 搜索引擎", "Button64| 搜索引擎"}
+                File.Delete(out & ".txt")
+                MouseDown(f, b.Split("|"c)(0))
+                Answering(p, Sub() Click(f, "mnu_ExportTxt1"), saveAs(".txt"), Pressed(DialogResult.Cancel))
+                Assert.Contains(b.Split("|"c)(1), File.ReadAllText(out & ".txt", Text.Encoding.Default))
+            Next
+        End Using
+    End Sub
+
     ' Runs a job whose last step opens its file or URL in another program through the Windows shell, which this
     ' system lacks: that step alone fails.
     Private Shared Sub Shelled(act As Action)
