@@ -514,6 +514,42 @@ Public Class JobTests
         End Using
     End Sub
 
+    ' S16: About from the help menu and the tray menu, the settings dialog, the tray's 软件桌面, and 退出 asking first
+    ' (declined here: a confirmed exit ends the process).
+    <Fact>
+    Public Sub S16_AboutSettingsTrayAndExit()
+        Using p As New Program()
+            Dim f = p.Form
+            LoggedIn(f)
+            Dim about As String = Nothing
+            Dim readAbout As Action(Of Form) = Sub(box)
+                                                   about = box.Controls.Find("Label1", True)(0).Text
+                                                   Raise(box.Controls.Find("Button1", True)(0), "Click")
+                                               End Sub
+            Answering(p, Sub() Click(f, "重复RToolStripMenuItem"), readAbout)
+            Assert.Equal("SEO建设者 V3.45", about)
+            about = Nothing
+            Answering(p, Sub() Click(f, "chkpr"), readAbout)
+            Assert.Equal("SEO建设者 V3.45", about)
+            Dim shown As String = Nothing
+            Answering(p, Sub() Click(f, "软件基本设置ToolStripMenuItem"), Sub(box)
+                                                                          shown = box.GetType().Name
+                                                                          box.Close()
+                                                                      End Sub)
+            Assert.Equal("BaseSetting", shown)
+            Page(f, 2)
+            Click(f, "软件桌面ToolStripMenuItem")
+            Assert.Equal(0, CType(Ctl(f, "TabControl1"), TabControl).SelectedIndex)
+
+            p.Dialogs.Clear()
+            Answering(p, Sub() Click(f, "chkalexa"), Pressed(DialogResult.Cancel))
+            CType(Ctl(f, "status1"), Object).Text = "进行中..."
+            Answering(p, Sub() Click(f, "帮助HToolStripMenuItem"), Pressed(DialogResult.OK))
+            Assert.Equal({"系统提示|您确定要退出系统吗！", "系统提示|您确定要退出系统吗！", "提示|请选停止进行中的操作！"}, p.Dialogs)
+            Assert.True(f.Visible)
+        End Using
+    End Sub
+
     ' Runs a job whose last step opens its file or URL in another program through the Windows shell, which this
     ' system lacks: that step alone fails.
     Private Shared Sub Shelled(act As Action)
