@@ -598,7 +598,10 @@ Partial Public Class MainForm
     Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.DoubleClick
         On Error Resume Next
         If ListView1.SelectedItems.Count > 0 Then
-            Dim dr As OleDbDataReader = DbFun.db_record("select * from content where id = " & ListView1.SelectedItems(0).Tag)
+            If dbconn.State = ConnectionState.Closed Then dbconn.Open()
+            Dim cmd As New OleDbCommand("select * from content where id = ?", dbconn)
+            cmd.Parameters.AddWithValue("id", ListView1.SelectedItems(0).Tag)
+            Dim dr As OleDbDataReader = cmd.ExecuteReader()
             dr.Read()
             txtdocid.Text = dr("id").ToString
             TextBox2.Text = dr("title").ToString
