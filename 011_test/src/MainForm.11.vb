@@ -410,9 +410,10 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' The tabs fill the window below the tool strip and above the status strip; the user panel keeps to the
-    ''' right edge. The handlers below keep each page's lists and buttons inside it, with the designer's margins.
+    ''' right edge (also once shown, after the form has scaled its controls to the screen's font). The handlers
+    ''' below keep each page's lists and buttons inside it, with the designer's margins.
     ''' </summary>
-    Private Sub MainForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub MainForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize, Me.Shown
         On Error Resume Next
         If Me.WindowState = FormWindowState.Minimized Then Exit Sub
         TabControl1.Width = Me.ClientSize.Width

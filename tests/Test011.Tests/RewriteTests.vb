@@ -159,6 +159,8 @@ Public Class RewriteTests
     Public Sub TreesPickTheirPagesAndTheWindowResizesTheTabs()
         Using p As New LicensedProgram(Sub()
                                        End Sub)
+            ' Once shown, the tabs are as wide as the window.
+            Assert.Equal(p.Form.ClientSize.Width, p.C("TabControl1").Width)
             p.Tab(2)
             ClickNode(p, "TreeView2", 1)
             Assert.Equal(1, p.C("TabControl3").SelectedIndex)
