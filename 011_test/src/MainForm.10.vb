@@ -214,7 +214,7 @@ Partial Public Class MainForm
             TabControl2.SelectedIndex = 1
             Me.TextBox62.Text = Me.ListView3.SelectedItems(0).Text.Trim()
             dbconn = accessConn
-            Dim str As String = db_query(Me.ComboBox7.Text.Trim(), Me.ComboBox9.Text.Trim(), "id=" & Me.ListView3.SelectedItems(0).Tag)
+            Dim str As String = db_query(Me.ComboBox7.Text.Trim(), Me.ComboBox9.Text.Trim(), Me.ComboBox68.Text.Trim() & "=" & Me.ListView3.SelectedItems(0).Tag)
             dbconn = myConn
             Dim str3 As String = "<style> " & vbNewLine & "body{font-size:12px;padding-top:3px;padding-left:3px;padding-right:0px;margin:0px}" & vbNewLine & "p {margin:0;padding:0;}</style>" & vbNewLine & "<body>" & vbNewLine & str.Replace("’", "'") & vbNewLine & "</body>"
             SaveToFile(str3, Application.StartupPath & "\HTMLedit\blankpage.htm")
@@ -228,7 +228,7 @@ Partial Public Class MainForm
             TabControl2.SelectedIndex = 1
             Me.TextBox62.Text = Me.ListView10.SelectedItems(0).Text.Trim()
             sqldbconn = sqlserverConn
-            Dim str As String = sqldb_query(Me.ComboBox47.Text.Trim(), Me.ComboBox45.Text.Trim(), "id=" & Me.ListView10.SelectedItems(0).Tag)
+            Dim str As String = sqldb_query(Me.ComboBox47.Text.Trim(), Me.ComboBox45.Text.Trim(), Me.ComboBox52.Text.Trim() & "=" & Me.ListView10.SelectedItems(0).Tag)
             Dim str3 As String = "<style> " & vbNewLine & "body{font-size:12px;padding-top:3px;padding-left:3px;padding-right:0px;margin:0px}" & vbNewLine & "p {margin:0;padding:0;}</style>" & vbNewLine & "<body>" & vbNewLine & str.Replace("’", "'") & vbNewLine & "</body>"
             SaveToFile(str3, Application.StartupPath & "\HTMLedit\blankpage.htm")
             WebBrowser3.Refresh()

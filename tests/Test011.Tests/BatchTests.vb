@@ -85,6 +85,15 @@ Public Class BatchTests
                 p.C("TextBox72").Text = "0"
                 p.Click("Button39")
                 Assert.Equal(2, lv.Items.Count)
+                ' A double click opens the row (by the chosen ID field) on the rewrite test page; db.db stays the connection.
+                p.C("TabControl4").SelectedIndex = 2
+                PumpUntil(Function() lv.IsHandleCreated)
+                lv.Items(1).Selected = True
+                p.Click("ListView3", "DoubleClick")
+                Assert.Equal("花园", p.C("TextBox62").Text)
+                Assert.Contains("美丽的花园", File.ReadAllText(Path.Combine(Application.StartupPath, "HTMLedit", "blankpage.htm"), Text.Encoding.Default))
+                Assert.Same(p.Var("BaseFun", "myConn"), p.Var("DbFun", "dbconn"))
+                p.Tab(3)
                 p.Click("Button9")
                 lv.Items(0).Checked = False
                 p.Click("Button41")
@@ -117,7 +126,14 @@ Public Class BatchTests
                 Pick(p, "ComboBox52", "nid")
                 p.C("TextBox69").Text = "0"
                 p.Click("Button66")
-                Assert.Equal(1, CType(p.C("ListView10"), ListView).Items.Count)
+                Dim lv As ListView = p.C("ListView10")
+                Assert.Equal(1, lv.Items.Count)
+                p.C("TabControl4").SelectedIndex = 3
+                PumpUntil(Function() lv.IsHandleCreated)
+                lv.Items(0).Selected = True
+                p.Click("ListView10", "DoubleClick")
+                Assert.Contains("美丽的花园", File.ReadAllText(Path.Combine(Application.StartupPath, "HTMLedit", "blankpage.htm"), Text.Encoding.Default))
+                p.Tab(3)
                 p.Click("Button64")
                 p.Click("Button65")
                 Assert.Equal("漂亮的花园", LicensedProgram.Query("select content from news", mdf))
