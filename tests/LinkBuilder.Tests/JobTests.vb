@@ -221,6 +221,8 @@ Public Class JobTests
             Dim lv19 = Find(Of ListView)(f, "ListView19")
             Assert.NotEmpty(lv19.Items)
             Assert.Equal(1, Query("select siteurl from seohis").Count)
+            PumpUntil(Function() NoThreadLeft(f), 5)
+            Assert.True(NoThreadLeft(f), "a worker is left")
             lv14.Items(0).Selected = True
             Find(Of TabControl)(f, "TabControl19").SelectedIndex = 1
             Assert.Equal("www.seo-lab.cn", Find(Of Label)(f, "lblsite").Text)
@@ -249,6 +251,8 @@ Public Class JobTests
             Dim lv21 = Find(Of ListView)(f, "ListView21")
             Assert.Equal(2, lv21.Items.Count)
             Assert.Single(Query("select website from linkcheck"))
+            PumpUntil(Function() NoThreadLeft(f), 5)
+            Assert.True(NoThreadLeft(f), "a worker is left")
             tabs.SelectedIndex = 3
             Assert.NotEmpty(Find(Of ListView)(f, "ListView1").Items)
         End Using

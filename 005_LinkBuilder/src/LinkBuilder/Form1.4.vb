@@ -460,6 +460,7 @@ Partial Public Class Form1
             ' The For bound is read once per pass. URLs added to list meanwhile are picked up on
             ' the next pass of the outer loop, which ends only when the thread is stopped.
             For j = 0 To (list.Count - 1)
+                If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
 
                 s = list(j)
                 ' While waiting is set, every iteration checks that URL. Once its text is stored,

@@ -23,6 +23,7 @@ Partial Public Class Form1
             ' The For bound is evaluated once, so URLs appended to list during this pass are
             ' picked up on the next pass of the outer While loop.
             For i = 0 To list.Count - 1
+                If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
                 Dim key As String
                 Dim keyvalue As Dictionary(Of String, String)
                 key = list.Item(i)

@@ -620,6 +620,8 @@ nextw:
         iseo = New CSeo
         Dim ipr As New PR
 checknext1:
+        ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
+        If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
         For i = 0 To list.Count - 1
             osite = list(i)
             ' listCheck uses "" for pending, "do" for in progress and "ok" for done. The site is
@@ -673,6 +675,8 @@ checknext1:
         iseo = New CSeo
         Dim ipr As New PR
 checknext2:
+        ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
+        If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
         For i = 0 To list.Count - 1
             osite = list(i)
             ' Shares listCheck and the same "" / "do" / "ok" states with BackgroundProcessCheck1.
