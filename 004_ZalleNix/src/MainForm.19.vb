@@ -21,8 +21,8 @@ Partial Public Class MainForm
     ''' <summary>
     ''' First thread of a mining run (t10, started by Button1 and Button75 with the seed): clears
     ''' the stop flags, starts the index poller when the index is asked for, expands the seed's
-    ''' related searches, starts the first checker when figures are asked for and then hands the
-    ''' list to the spider threads t1-t3.
+    ''' related searches, gives the start/stop buttons back (SetButtoninfo), starts the first
+    ''' checker when figures are asked for and then hands the list to the spider threads t1-t3.
     ''' </summary>
     Private Sub BackgroundProcessBaidu(ByVal k As Object)
         On Error Resume Next
@@ -34,6 +34,7 @@ Partial Public Class MainForm
             tCheckIndex.Start(IIf(tab2 = 0, CStr(k), "multiThread"))
         End If
         If listkws(CStr(k)) = "" Then SpiderBaiduKws(CStr(k))
+        SetButtoninfo()
         ' The first checker starts here (the timers start the others once it has checked a word).
         If chkbaidus Or chkbaidusindex Then
             s1 = True : s2 = False : s3 = False

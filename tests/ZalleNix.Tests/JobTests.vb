@@ -92,6 +92,10 @@ Public Class JobTests
             CType(Ctl(f, "TextBox6"), TextBox).Text = dir
             CType(Ctl(f, "TextBox3"), TextBox).Text = "5"
             Raise(Ctl(f, "Button1"), "Click")
+            ' Once the seed is expanded the run can be paused.
+            PumpUntil(Function() CType(Ctl(f, "Button1"), Button).Text <> "请稍后...")
+            Assert.Equal("暂停挖掘", CType(Ctl(f, "Button1"), Button).Text)
+            Assert.True(CType(Ctl(f, "Button14"), Button).Enabled)
             PumpUntil(Function() p.Dialogs.Count > 0, 120)
             Assert.Contains("所有关键词查询完毕，并已经自动保存！", p.Dialogs.Single())
             ' Both seeds were mined, each into its own file, and the queue is still there.
@@ -325,6 +329,95 @@ Public Class JobTests
             Finally
                 d.Close()
             End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Z4_CloudMiningAnswersWithTheFreeEditionsMessage()
+        Using p = Start()
+            Dim tree = CType(Ctl(p.Form, "TreeView1"), TreeView)
+            Raise(tree, "NodeMouseClick", New TreeNodeMouseClickEventArgs(tree.Nodes(2), MouseButtons.Left, 1, 0, 0))
+            Assert.Contains("免费版不支持此功能", p.Dialogs.Single())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Z7_RankOfASiteForAKeywordIsFoundAndKept()
+        Using p = Start(Sub()
+                            Exec(App, "insert into kws (txt,stat) values ('www.seo-lab.cn',0)")
+                            Exec(App, "insert into kws (txt,stat) values ('网站优化',1)")
+                        End Sub)
+            Dim f = p.Form
+            ' The sites are listed at the start; the keywords once 一关键词针对多网站 (RadioButton2) is chosen.
+            Raise(Ctl(f, "RadioButton2"), "Click")
+            Lv(f, "ListView15").Items(0).Checked = True
+            Lv(f, "ListView16").Items(0).Checked = True
+            For Each i As ListViewItem In Lv(f, "ListView17").Items
+                i.Checked = i.Text = "百度"
+            Next
+            Raise(Ctl(f, "Button45"), "Click")
+            Dim baidu = Lv(f, "ListView18").Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "百度")
+            Assert.True(CInt(baidu.SubItems(1).Text) > 0, String.Join(";", Rows(Lv(f, "ListView18"))))
+            Assert.Contains("seo-lab.cn", baidu.SubItems(2).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Z11_AListIsExportedAsTextAndTheOtherTypesAreRefused()
+        Dim dir = Folder()
+        Using p = Start()
+            Dim f = p.Form
+            Lv(f, "ListView19").Items.Add("网站优化").SubItems.AddRange({"12", "400", "0", "3", "1", "0.5"})
+            Raise(Ctl(f, "Button49"), "MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+            CType(Ctl(f, "ContextMenuStrip3"), ToolStripDropDown).Close()
+            Dim target = Path.Combine(dir, "list.txt")
+            AnswerFile(p, CType(Ctl(f, "SaveFileDialog1"), FileDialog), target, Sub() Raise(Ctl(f, "mnu_exportTxt"), "Click"))
+            Assert.Contains("网站优化", IO.File.ReadAllText(target, Text.Encoding.Default))
+            Assert.Contains("导出成功", p.Dialogs.Last())
+            Raise(Ctl(f, "mnu_exportExcel"), "Click")
+            Assert.Contains("免费版", p.Dialogs.Last())
+        End Using
+        Directory.Delete(dir, True)
+    End Sub
+
+    <Fact>
+    Public Sub Z12_ReCheckGivesTheRowTheCorpusFiguresAndKeepsItsColumns()
+        Using p = Start()
+            Dim f = p.Form
+            CType(Ctl(f, "TabControl1"), TabControl).SelectedIndex = 1
+            CType(Ctl(f, "TabControl2"), TabControl).SelectedIndex = 0
+            Dim l1 = Lv(f, "ListView1")
+            ' A row of a run (the run puts it into ListView1 and its copy ListView24).
+            l1.Items.Add("网站优化").SubItems.AddRange({"网站优化", "0", "0", "0"})
+            Lv(f, "ListView24").Items.Add("网站优化").SubItems.AddRange({"网站优化", "0", "0", "0"})
+            ' A right click on the row makes ListView1 the menu's list; 重新查询 fetches the row's figures again.
+            Raise(l1, "MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+            l1.Items(0).Selected = True
+            Raise(Ctl(f, "mnu_recha1"), "Click")
+            PumpUntil(Function() l1.Items(0).SubItems.Count = 5 AndAlso l1.Items(0).SubItems(2).Text <> "-1" AndAlso l1.Items(0).SubItems(3).Text <> "-1")
+            Dim row = l1.Items(0)
+            Assert.Equal(5, row.SubItems.Count)
+            Assert.Equal("网站优化", row.SubItems(1).Text)
+            Assert.True(CInt(row.SubItems(2).Text) > 0 AndAlso CInt(row.SubItems(3).Text) > 0, String.Join(";", Rows(l1)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Z14_MenusReachTheirActions()
+        Using p = Start()
+            Dim f = p.Form
+            Raise(Ctl(f, "mnuAbout"), "Click")
+            Raise(Ctl(f, "软件基本设置ToolStripMenuItem"), "Click")
+            Assert.Equal(2, p.Dialogs.Count)
+            Assert.Contains(DefaultForm(App, "My.MyProject", "BaseSetting").Text, p.Dialogs(1))
+            ' 在线帮助 and 意见和建议 hand their addresses to the Windows shell (ShellExecute), which this system lacks.
+            For Each item In {"自定义CToolStripMenuItem", "选项OToolStripMenuItem"}
+                Dim ex = Assert.ThrowsAny(Of TargetInvocationException)(Sub() Raise(Ctl(f, item), "Click"))
+                Assert.True(TypeOf ex.InnerException Is DllNotFoundException OrElse TypeOf ex.InnerException Is EntryPointNotFoundException, item & ": " & ex.InnerException.ToString())
+            Next
+            ' The page menus switch to their page.
+            Raise(Ctl(f, "百度热门关键词ToolStripMenuItem"), "Click")
+            Assert.Equal(2, CType(Ctl(f, "TabControl1"), TabControl).SelectedIndex)
         End Using
     End Sub
 
