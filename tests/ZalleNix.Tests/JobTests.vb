@@ -421,4 +421,29 @@ Public Class JobTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub EmptyFieldsAreAnsweredAndNothingRuns()
+        Using p = Start()
+            Dim f = p.Form
+            ' Z1 with an empty queue, Z3 without a seed, Z8 without words, Z9 without a category.
+            For Each b In {"Button1", "Button75", "Button46", "Button50"}
+                Raise(Ctl(f, b), "Click")
+            Next
+            Assert.Equal(4, p.Dialogs.Count)
+            Assert.Contains("必须输入要查询的关键词！", p.Dialogs(0))
+            Assert.Contains("必须输入要查询的关键词！", p.Dialogs(1))
+            Assert.Contains("请输入要分析的关键词", p.Dialogs(2))
+            Assert.Contains("请选择一个关键词分类！", p.Dialogs(3))
+            ' Z2 with no imported word ends at once; Z5 with no word gives its buttons back.
+            Raise(Ctl(f, "Button13"), "Click")
+            PumpUntil(Function() p.Dialogs.Count > 4)
+            Assert.Contains("查询已结束！", p.Dialogs(4))
+            Raise(Ctl(f, "Button15"), "Click")
+            PumpUntil(Function() p.Dialogs.Count > 5)
+            Assert.Equal("开始查询", CType(Ctl(f, "Button15"), Button).Text)
+            Assert.True(CType(Ctl(f, "Button25"), Button).Enabled)
+            Assert.Empty(Lv(f, "ListView8").Items)
+        End Using
+    End Sub
+
 End Class
