@@ -302,6 +302,8 @@ Partial Public Class Form1
         oleCmd.Parameters.AddWithValue("@pid", pid)
 
         oleReader = oleCmd.ExecuteReader()
+        ' db.db can't be read: a While on a Nothing reader under Resume Next never ends.
+        If oleReader Is Nothing Then Exit Sub
 
         While oleReader.Read
 
