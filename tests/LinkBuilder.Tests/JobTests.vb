@@ -84,6 +84,7 @@ Public Class JobTests
             Click(f, "Button28")
             Assert.Contains("必须要输入检测的网址！", p.Dialogs.Last())
             Find(Of ComboBox)(f, "ComboBox2").Text = "www.webdir.net"
+            Find(Of CheckBox)(f, "CheckBox20").Checked = True
             Click(f, "Button28")
             PumpUntil(Function() Not CType(Ctl(f, "Timer4"), Timer).Enabled, 30)
             Assert.Contains("查询结束，共查询到" & lv.Items.Count & "个外链！", p.Dialogs.Last())
@@ -95,6 +96,8 @@ Public Class JobTests
             Assert.NotEmpty(linking)
             Assert.Equal(linking, Texts(lv).OrderBy(Function(x) x, StringComparer.Ordinal).ToArray())
             Assert.Equal("网址导航", lv.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "www.chayuan.com.cn/").SubItems(1).Text)
+            ' Each page's PR (CheckPr through Timer4), from the web stand-in's rank service.
+            Assert.All(lv.Items.Cast(Of ListViewItem), Sub(i) Assert.Matches("^\d+$", i.SubItems(2).Text))
             Raise(lv, "OnColumnClick", New ColumnClickEventArgs(0))
             Assert.Equal(linking, Texts(lv))
             ' Button65/66 export the list as a page and as text.
@@ -160,7 +163,7 @@ Public Class JobTests
     Public Sub K10DeadLinksRunEnds()
         Using p = Start()
             Dim f = p.Form
-            Find(Of ComboBox)(f, "ComboBox8").Text = "www.chayuan.com.cn"
+            Find(Of ComboBox)(f, "ComboBox8").Text = "www.chayuan.com.cn/gongxiao.html"
             Find(Of NumericUpDown)(f, "NumericUpDown1").Value = 2
             Click(f, "Button16")
             PumpUntil(Function() Not CType(Ctl(f, "Timer3"), Timer).Enabled, 60)
