@@ -321,6 +321,29 @@ Public Class JobTests
         End Using
     End Sub
 
+    ' K13: each of the four link markets fills ListView11 with its sell listings (the web stand-in's market pages).
+    <Fact>
+    Public Sub K13EachMarketFillsList()
+        Using p = Start()
+            Dim f = p.Form
+            Click(f, "ToolStripButton3")
+            Dim tv4 = Find(Of TreeView)(f, "TreeView4")
+            Raise(tv4, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(tv4.Nodes(1), MouseButtons.Left, 1, 0, 0))
+            Dim lv9 = Find(Of ListView)(f, "ListView9"), lv11 = Find(Of ListView)(f, "ListView11")
+            PumpUntil(Function() lv9.Visible, 5)
+            For m = 0 To 3
+                lv9.SelectedItems.Clear()
+                lv9.Items(m).Selected = True
+                Find(Of ComboBox)(f, "ComboBox13").SelectedIndex = 1
+                Click(f, "Button23")
+                PumpUntil(Function() Find(Of Button)(f, "Button23").Enabled, 60)
+                Assert.True(lv11.Items.Count > 0, lv9.Items(m).Text)
+                Assert.All(lv11.Items.Cast(Of ListViewItem), Sub(i) Assert.NotEqual("", i.Text))
+                Click(f, "Button49")
+            Next
+        End Using
+    End Sub
+
     ' K14: the toolbar switches tabs, the tool tree its pages, the menus open About and the settings.
     <Fact>
     Public Sub K14NavigationAndMenus()
