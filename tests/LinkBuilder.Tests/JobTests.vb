@@ -366,15 +366,34 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' K6: Button103 opens the link menu (ContextMenuStrip3) as Button61 opens the site menu.
+    ' K6: Button103 opens the link menu (ContextMenuStrip3) as Button61 opens the site menu; its 添加 item adds the link
+    ' typed into the input box to the selected site (ListView25 and the links table).
     <Fact>
-    Public Sub K6LinkMenuOpens()
+    Public Sub K6LinkMenuAddsLink()
         Using p = Start()
             Dim f = p.Form
-            Assert.Same(Ctl(f, "ContextMenuStrip3"), Find(Of Button)(f, "Button103").ContextMenuStrip)
+            Dim lv14 = ShowMySite(f, "www.seo-lab.cn")
+            lv14.Items(0).Selected = True
+            Find(Of TabControl)(f, "TabControl19").SelectedIndex = 2
+            Dim menu = CType(Ctl(f, "ContextMenuStrip3"), ContextMenuStrip)
+            Assert.Same(menu, Find(Of Button)(f, "Button103").ContextMenuStrip)
             Raise(Find(Of Button)(f, "Button103"), "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
-            Assert.True(CType(Ctl(f, "ContextMenuStrip3"), ContextMenuStrip).Visible)
-            CType(Ctl(f, "ContextMenuStrip3"), ContextMenuStrip).Close()
+            Assert.True(menu.Visible)
+            Dim closer = CType(GetType(StartedProgram).GetField("closer", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(p), Timer)
+            Dim answer As New Timer With {.Interval = 20}
+            AddHandler answer.Tick, Sub()
+                                        For Each o In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                            o.Controls.OfType(Of TextBox)().First().Text = "www.lvcha.org#绿茶网"
+                                            o.AcceptButton.PerformClick()
+                                        Next
+                                    End Sub
+            closer.Stop()
+            answer.Start()
+            CType(Ctl(f, "ToolStripMenuItem5"), ToolStripItem).PerformClick()
+            answer.Dispose()
+            closer.Start()
+            Assert.Equal({"www.lvcha.org"}, Texts(Find(Of ListView)(f, "ListView25")))
+            Assert.Equal({"www.seo-lab.cn|www.lvcha.org|绿茶网"}, Query("select website, linkurl, linktitle from links").ToArray())
         End Using
     End Sub
 End Class
