@@ -1,4 +1,7 @@
 
+' The programs' tests share one Form1 (My.Forms), its folder and its settings: they run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ' 003_SeoBuilder's jobs (JOBS.md S1-S16, S13 aside), each through Form1's own handlers as a user clicks them, from
 ' the state the licence check (checkhtmlogin) sets on a successful login; the web stand-in answers the hosts.
 Public Class JobTests
@@ -70,13 +73,13 @@ Public Class JobTests
     Private Shared Sub Answering(p As StartedProgram, act As Action, ParamArray answers() As Action(Of Form))
         Dim closer = CType(GetType(StartedProgram).GetField("closer", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(p), Timer)
         closer.Stop()
-        Dim seen As New HashSet(Of Form)
+        Dim last As Form = Nothing
         Dim n = 0
         Dim t As New Timer With {.Interval = 30}
         AddHandler t.Tick, Sub()
                                Dim box = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(o) o.Modal)
-                               If box Is Nothing OrElse seen.Contains(box) OrElse Not box.Visible Then Return
-                               seen.Add(box)
+                               If box Is Nothing OrElse box Is last OrElse Not box.Visible Then Return
+                               last = box
                                p.Dialogs.Add(DialogText(box))
                                If n < answers.Length Then
                                    n += 1
@@ -120,6 +123,30 @@ Public Class JobTests
         Dim tree = CType(Ctl(f, "TreeView7"), TreeView)
         tree.SelectedNode = node
         Raise(tree, "NodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, 0, 0))
+    End Sub
+
+    ' S1: 修改密码 shows its boxes; an empty or unrepeated new password is refused there, and a change reaches for
+    ' the login server, which is out of reach here (the code's connection-failure message).
+    <Fact>
+    Public Sub S1_ModifyPwdRefuses()
+        Using p As New Program()
+            Dim f = p.Form
+            LoggedIn(f)
+            Dim fill = Function(old As String, [new] As String, again As String) As Action(Of Form)
+                           Return Sub(box)
+                                      box.Controls.Find("TextBox1", True)(0).Text = old
+                                      box.Controls.Find("TextBox2", True)(0).Text = [new]
+                                      box.Controls.Find("TextBox3", True)(0).Text = again
+                                      Raise(box.Controls.Find("Button1", True)(0), "Click")
+                                  End Sub
+                       End Function
+            For Each t In {({"secret", "", ""}), ({"secret", "abc123", "abc124"}), ({"secret", "abc123", "abc123"})}
+                Answering(p, Sub() Click(f, "ToolStripMenuItem16"), fill(t(0), t(1), t(2)), Sub(box) box.Close(), Sub(box) box.Close())
+            Next
+            Assert.Equal({"修改密码", "提示|请输入新密码！", "提示|两次输入的新密码不一致！", "提示|无法连接服务器，有可能是本地网络故障或服务器故障，请联系软件客服解决！"},
+                         p.Dialogs.Where(Function(d) d.StartsWith("提示")).Prepend(p.Dialogs(0)))
+            Assert.Equal("secret", CStr(Field(App, "SeoBuilder.BaseFun", "setting_pass")))
+        End Using
     End Sub
 
     ' S2: a category added under a root, renamed and deleted, in the tree and in siteclass.

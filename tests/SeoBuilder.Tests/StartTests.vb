@@ -67,10 +67,10 @@ Public Class StartTests
     End Sub
 
     ' A login through the page: the SQL Server check (no licence database here) and the web check (the vendor
-    ' endpoint answers nothing the code accepts) both refuse it, and the free, locked state stays.
+    ' endpoint answers the refusal, no) both refuse it, and the free, locked state stays.
     <Theory>
     <InlineData(False, "无法连接服务器")>
-    <InlineData(True, "(404)")>
+    <InlineData(True, "用户名或密码错误，无法登录使用软件！")>
     Public Sub ALoginIsRefused(webLogin As Boolean, message As String)
         Using p As New Program(Sub()
                                End Sub)
