@@ -27,7 +27,7 @@ cd "$root/$(dirname "$proj")/bin/Debug"
 export MONO_PATH=$PWD
 for sub in baidukey linkbuilder wyc; do if [ -d "$sub" ]; then MONO_PATH=$MONO_PATH:$PWD/$sub; fi; done
 # 005 reads its link index and link-resource library (SQL Server) from databases made beside it from the corpus.
-case "$1" in 005*) python3 "$root/scripts/linkdb.py" . ;; esac
+case "$1" in 005*) mono "$root/stubs/web/bin/Debug/web.exe" --corpus "$root/stubs/web/corpus" --linkdb . ;; esac
 status=0
 if [ -n "${DISPLAY:-}" ]; then mono "$exe" || status=$?; else xvfb-run -a mono "$exe" || status=$?; fi
 # The updater and the programs a program starts (Shell) outlive it: the web stand-in stays until they have ended too.

@@ -1,5 +1,5 @@
 -- The link-resource library (database linkresdb, table linkres) that Button19 reads through the SqlClient stand-in;
--- scripts/linkdb.py makes linkresdb.mdf from it. Columns by position: id, name, url, cid (the category: ListView6's
+-- the web stand-in (web.exe --linkdb) makes linkresdb.mdf from it. Columns by position: id, name, url, cid (the category: ListView6's
 -- rows 0-8 are cid 1, 10, 11, 3, 9, 5, 6, 7, 8), remark. The sites are those of the web stand-in's corpus.
 CREATE TABLE linkres (id INTEGER PRIMARY KEY, name TEXT, url TEXT, cid INTEGER, remark TEXT);
 INSERT INTO linkres VALUES (1, '网站优化实验室', 'http://www.seo-lab.cn/', 1, '博客，可留言带链接');

@@ -4,6 +4,7 @@
 ' file <static>/HOST/PATH, the pages computed for the other services (Services.vb: ranks, site
 ' tools, ...) and the search engines (Engines.vb), the corpus sites' own pages (Corpus.vb); anything else is 404.
 '   mono web.exe [--port P] [--corpus DIR] [--static DIR]
+'   mono web.exe [--corpus DIR] --linkdb FOLDER   (writes 005's databases into FOLDER and exits: LinkDb.vb)
 
 Public Class Request
     Public Method As String = "GET"
@@ -100,14 +101,19 @@ Public Class Server
     Public Shared Sub Main(args As String())
         Dim here = AppDomain.CurrentDomain.BaseDirectory
         Dim port = 8118
-        Dim corpusDir = Beside(here, "corpus"), staticDir = Beside(here, "static")
+        Dim corpusDir = Beside(here, "corpus"), staticDir = Beside(here, "static"), linkDir = ""
         For i = 0 To args.Length - 2
             Select Case args(i)
                 Case "--port" : port = CInt(args(i + 1))
                 Case "--corpus" : corpusDir = args(i + 1)
                 Case "--static" : staticDir = args(i + 1)
+                Case "--linkdb" : linkDir = args(i + 1)
             End Select
         Next
+        If linkDir <> "" Then
+            LinkDb.Make(corpusDir, System.IO.Path.Combine(here, "..", "..", "..", "..", "005_LinkBuilder", "src", "linkresdb.sql"), linkDir)
+            Return
+        End If
         Log = True
         Dim s = Start(port, corpusDir, staticDir)
         Console.WriteLine("web: proxy on 127.0.0.1:" & s.Port & ", " & s.data.Pages.Count & " corpus pages from " & corpusDir)

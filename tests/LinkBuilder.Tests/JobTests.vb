@@ -1,6 +1,6 @@
 ' 005_LinkBuilder's jobs K3-K14, each through Form1's own handlers, behind the licence: the program is started as
 ' its users start it, then given the state checksqllogin sets after a successful login (BaseFun.vb, the end of
-' checksqllogin). The link index and the link-resource library are made from the corpus (scripts/linkdb.py) where
+' checksqllogin). The link index and the link-resource library are made from the corpus (web.LinkDb) where
 ' the SqlClient stand-in looks for them, beside the test assembly, as the start command makes them beside the program.
 <Collection("LinkBuilder")>
 Public Class JobTests
@@ -29,9 +29,7 @@ Public Class JobTests
 
     Private Shared Sub MakeDatabases()
         Dim root = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
-        Using pr = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("python3", """" & Path.Combine(root, "scripts", "linkdb.py") & """ """ & AppDomain.CurrentDomain.BaseDirectory & """") With {.UseShellExecute = False})
-            pr.WaitForExit()
-        End Using
+        Global.web.LinkDb.Make(Path.Combine(root, "stubs", "web", "corpus"), Path.Combine(root, "005_LinkBuilder", "src", "linkresdb.sql"), AppDomain.CurrentDomain.BaseDirectory)
     End Sub
 
     Private Shared Sub SetBase(name As String, value As Object)
