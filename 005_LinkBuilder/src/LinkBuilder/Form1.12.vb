@@ -409,7 +409,18 @@ Partial Public Class Form1
     End Sub
 
     Private Sub mnuEditNode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEditNode.Click
-
+        On Error Resume Next
+        If TreeView7.SelectedNode Is Nothing Then Exit Sub
+        Dim ndtxt As String = InputBox("输入新的分类名称", "提示", TreeView7.SelectedNode.Text)
+        If ndtxt <> "" Then
+            If BaseFun.myConn.State = 0 Then
+                BaseFun.myConn.Open()
+            End If
+            Dim myCommand As New OleDbCommand("update siteclass set title = ? where id = " & CInt(TreeView7.SelectedNode.Name), BaseFun.myConn)
+            myCommand.Parameters.AddWithValue("?", ndtxt)
+            myCommand.ExecuteNonQuery()
+            TreeView7.SelectedNode.Text = ndtxt
+        End If
     End Sub
 
     ''' <summary>

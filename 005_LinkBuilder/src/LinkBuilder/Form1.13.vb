@@ -33,7 +33,7 @@ Partial Public Class Form1
             ' removed from the tree.
             Dim sql As String = "delete * from siteclass where id = " & CInt(TreeView7.SelectedNode.Name)
             db_do(sql)
-            TreeView7.Nodes.Remove(TreeView7.SelectedNode)
+            TreeView7.SelectedNode.Remove()
         End If
     End Sub
 
@@ -170,6 +170,7 @@ Partial Public Class Form1
                     db_do(sql)
                     ListView14.Items.Add(bb(0))
                     ListView14.Items(ListView14.Items.Count - 1).SubItems.Add(bb(1))
+                    ListView14.Items(ListView14.Items.Count - 1).Tag = BaseLink.GetMaxSiteId()
                 End If
 
             End If

@@ -1,0 +1,159 @@
+' 005_LinkBuilder's K3 (sites and categories) through Form1's own handlers, behind the licence: the program is
+' started as its users start it, then given the state checksqllogin sets after a successful login (BaseFun.vb, the
+' end of checksqllogin), as JobTests does. Input boxes, questions and file dialogs are answered as a user would.
+<Collection("LinkBuilder")>
+Public Class SiteTests
+
+    Private Shared ReadOnly App As [Assembly] = GetType(LinkBuilder.Form1).Assembly
+
+    Private Shared Function Start() As StartedProgram
+        Dim p As New StartedProgram(App, "My.MyProject", "Form1", "LinkBuilder.BaseFun", "Software\LinkBuilder",
+                                    {"db.db.sql", Path.Combine("loginweb", "login.html")}, {"db.db"}, Sub()
+                                                                                                      End Sub,
+                                    Function(fm) CType(Ctl(fm, "WebBrowser1"), Object).Document IsNot Nothing AndAlso CType(Ctl(fm, "WebBrowser2"), Object).Document IsNot Nothing)
+        Dim f = p.Form
+        For Each name In {"ToolStrip1", "TabControl1"}
+            CType(Ctl(f, name), Control).Enabled = True
+        Next
+        CType(Ctl(f, "GroupBox12"), Control).Visible = True
+        CType(Ctl(f, "lbluser"), Label).Text = "tester"
+        CType(Ctl(f, "lblver"), Label).Text = "正式版"
+        CType(Ctl(f, "lblexp"), Label).Text = Date.Today.AddYears(1).ToShortDateString()
+        CType(Ctl(f, "文件FToolStripMenuItem"), ToolStripItem).Visible = True
+        CType(Ctl(f, "AutoUpdate"), ToolStripItem).Visible = True
+        App.GetType("LinkBuilder.BaseFun").GetField("setting_user").SetValue(Nothing, "tester")
+        App.GetType("LinkBuilder.BaseFun").GetField("expdate").SetValue(Nothing, Date.Today.AddYears(1).ToShortDateString())
+        Click(f, "ToolStripButton1")
+        Return p
+    End Function
+
+    Private Shared Sub Click(f As Form, name As String)
+        Dim target = Ctl(f, name)
+        If TypeOf target Is ToolStripItem Then CType(target, ToolStripItem).PerformClick() : Return
+        target.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty})
+    End Sub
+
+    ' A click on a category of TreeView7, as the user's mouse gives it.
+    Private Shared Sub ClickNode(f As Form, node As TreeNode)
+        node.TreeView.SelectedNode = node
+        GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(node.TreeView, {New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, 0, 0)})
+    End Sub
+
+    ' Runs act; each window it opens is answered in turn: a message box with Yes (its text kept in Dialogs), an input
+    ' box or a file dialog with the next of answers.
+    Private Shared Sub Answer(p As StartedProgram, act As Action, ParamArray answers() As String)
+        Dim closer = CType(GetType(StartedProgram).GetField("closer", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(p), Timer)
+        Dim left As New Queue(Of String)(answers)
+        Dim answerer As New Timer With {.Interval = 20}
+        AddHandler answerer.Tick,
+            Sub()
+                For Each o In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                    If o.GetType().Name.StartsWith("MessageBox") Then
+                        p.Dialogs.Add(DialogText(o))
+                        o.DialogResult = DialogResult.Yes
+                    ElseIf o.AcceptButton IsNot Nothing AndAlso o.Controls.OfType(Of TextBox)().Any() Then
+                        o.Controls.OfType(Of TextBox)().First().Text = left.Dequeue()
+                        o.AcceptButton.PerformClick()
+                    Else
+                        For Each dlg In {"SaveFileDialog1", "OpenFileDialog1"}
+                            CType(Ctl(p.Form, dlg), FileDialog).FileName = left.Peek()
+                        Next
+                        left.Dequeue()
+                        o.DialogResult = DialogResult.OK
+                    End If
+                Next
+            End Sub
+        closer.Stop()
+        answerer.Start()
+        act()
+        answerer.Dispose()
+        closer.Start()
+    End Sub
+
+    Private Shared Function Rows(lv As ListView) As String()
+        Return lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(1).Text).ToArray()
+    End Function
+
+    Private Shared Function Query(sql As String) As String()
+        Dim rows As New List(Of String)
+        Dim conn As Object = Activator.CreateInstance(App.GetType("System.Data.OleDb.OleDbConnection"), "Provider = Microsoft.Jet.OLEDB.4.0; Data Source =" & Application.StartupPath & "\db.db")
+        conn.Open()
+        Dim r As Object = CType(Activator.CreateInstance(App.GetType("System.Data.OleDb.OleDbCommand"), sql, conn), Object).ExecuteReader()
+        While r.Read()
+            Dim cells As New List(Of String)
+            For i = 0 To r.FieldCount - 1
+                cells.Add(CStr(r(i).ToString()))
+            Next
+            rows.Add(String.Join("|", cells))
+        End While
+        r.Close()
+        conn.Close()
+        Return rows.ToArray()
+    End Function
+
+    ' K3: a category added under 我的网站 and renamed; a site added to it, edited, moved to 我关注的网站, exported and
+    ' deleted; the category deleted. Each step in TreeView7/ListView14 and in siteclass/website.
+    <Fact>
+    Public Sub K3CategoryAndSiteLifecycle()
+        Using p = Start()
+            Dim f = p.Form
+            Dim tv7 = Find(Of TreeView)(f, "TreeView7"), lv14 = Find(Of ListView)(f, "ListView14")
+            tv7.SelectedNode = tv7.Nodes(0)
+            Answer(p, Sub() Click(f, "mnuAddNode"), "友情站点")
+            Dim cat = tv7.Nodes(0).Nodes.Cast(Of TreeNode).Single()
+            Assert.Equal({cat.Name & "|友情站点|1|1"}, Query("select id, title, parentid, classlevel from siteclass where id > 2"))
+            tv7.SelectedNode = cat
+            Answer(p, Sub() Click(f, "mnuEditNode"), "合作站点")
+            Assert.Equal("合作站点", cat.Text)
+            Assert.Equal({"合作站点"}, Query("select title from siteclass where id = " & cat.Name))
+            ClickNode(f, cat)
+            Answer(p, Sub() Click(f, "ToolStripMenuItem1"), "www.seo-lab.cn#网站优化实验室")
+            Assert.Equal({"www.seo-lab.cn|网站优化实验室"}, Rows(lv14))
+            Assert.Equal({"www.seo-lab.cn|网站优化实验室|" & cat.Name & "|1"}, Query("select url, title, classid, pclassid from website"))
+            lv14.Items(0).Selected = True
+            Answer(p, Sub() GetType(ListView).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lv14, {EventArgs.Empty}), "www.lvcha.org#绿茶网")
+            Assert.Equal({"www.lvcha.org|绿茶网"}, Rows(lv14))
+            Assert.Equal({"www.lvcha.org|绿茶网"}, Query("select url, title from website"))
+            Dim combo = Find(Of ComboBox)(f, "ComboBox21")
+            combo.SelectedItem = "我关注的网站(2)"
+            Click(f, "Button95")
+            Answer(p, Sub() Click(f, "Button96"))
+            Assert.Equal({"2|2"}, Query("select classid, pclassid from website"))
+            ClickNode(f, tv7.Nodes(1))
+            Assert.Equal({"www.lvcha.org|绿茶网"}, Rows(lv14))
+            Dim saved = Here("sites.txt")
+            File.Delete(saved)
+            Answer(p, Sub() Click(f, "Button60"), saved)
+            Assert.Equal("www.lvcha.org#绿茶网" & vbCrLf, File.ReadAllText(saved, Text.Encoding.GetEncoding("gb2312")))
+            File.Delete(saved)
+            Answer(p, Sub() Click(f, "Button62"))
+            Assert.Empty(lv14.Items)
+            Assert.Empty(Query("select id from website"))
+            tv7.SelectedNode = cat
+            Answer(p, Sub() Click(f, "mnuDelNode"))
+            Assert.Empty(tv7.Nodes(0).Nodes)
+            Assert.Empty(Query("select id from siteclass where id > 2"))
+        End Using
+    End Sub
+
+    ' K3: a site list in GB2312 ("url|title" lines) imported under 我的网站 reads right in ListView14 and website; the
+    ' imported rows can be deleted at once (each keeps its row id).
+    <Fact>
+    Public Sub K3ImportGb2312ListThenDelete()
+        Using p = Start()
+            Dim f = p.Form
+            Dim tv7 = Find(Of TreeView)(f, "TreeView7"), lv14 = Find(Of ListView)(f, "ListView14")
+            Dim list = Here("sitelist.txt")
+            File.WriteAllText(list, "www.seo-lab.cn|网站优化实验室" & vbCrLf & "www.lvcha.org|绿茶网" & vbCrLf, Text.Encoding.GetEncoding("gb2312"))
+            ClickNode(f, tv7.Nodes(0))
+            Answer(p, Sub() Click(f, "ToolStripMenuItem4"), list)
+            File.Delete(list)
+            Assert.Equal({"www.seo-lab.cn|网站优化实验室", "www.lvcha.org|绿茶网"}, Rows(lv14))
+            Assert.Equal({"www.seo-lab.cn|网站优化实验室|1|1", "www.lvcha.org|绿茶网|1|1"}, Query("select url, title, classid, pclassid from website order by id"))
+            Click(f, "Button95")
+            Answer(p, Sub() Click(f, "Button62"))
+            Assert.Empty(lv14.Items)
+            Assert.Empty(Query("select id from website"))
+        End Using
+    End Sub
+End Class
