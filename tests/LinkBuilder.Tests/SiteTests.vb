@@ -91,13 +91,16 @@ Public Class SiteTests
         Return rows.ToArray()
     End Function
 
-    ' K3: a category added under 我的网站 and renamed; a site added to it, edited, moved to 我关注的网站, exported and
-    ' deleted; the category deleted. Each step in TreeView7/ListView14 and in siteclass/website.
+    ' K3: no site added before a category is chosen; a category added under 我的网站 and renamed; a site added to
+    ' it, edited, moved to 我关注的网站, exported and deleted; the category deleted. Each step in TreeView7/ListView14
+    ' and in siteclass/website.
     <Fact>
     Public Sub K3CategoryAndSiteLifecycle()
         Using p = Start()
             Dim f = p.Form
             Dim tv7 = Find(Of TreeView)(f, "TreeView7"), lv14 = Find(Of ListView)(f, "ListView14")
+            Answer(p, Sub() Click(f, "ToolStripMenuItem1"))
+            Assert.Contains("请首先选择一个网站分类", p.Dialogs.Last())
             tv7.SelectedNode = tv7.Nodes(0)
             Answer(p, Sub() Click(f, "mnuAddNode"), "友情站点")
             Dim cat = tv7.Nodes(0).Nodes.Cast(Of TreeNode).Single()
