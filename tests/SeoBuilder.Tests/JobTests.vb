@@ -577,6 +577,39 @@ Public Class JobTests
         End Using
     End Sub
 
+    ' S14: the rewriter starts from its toolbar button, from wyc\ below the program's folder (where 003's build puts
+    ' it), with the user, password and expiry of the login. (Here the program's folder is the test runner's, whose own
+    ' framework dlls the started program would load: that it starts is the job's result, not that it runs on.)
+    <Fact>
+    Public Sub S14_CompanionProgramStartsFromItsButton()
+        Dim src = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "003_SeoBuilder", "src", "bin", "Debug", "wyc")
+        Dim dst = Path.Combine(Application.StartupPath, "wyc")
+        Dim made = Not Directory.Exists(dst)
+        For Each fl In Directory.GetFiles(src, "*.*", SearchOption.AllDirectories).Where(Function(x) Not x.EndsWith(".db"))
+            Dim target = Path.Combine(dst, fl.Substring(src.Length + 1))
+            Directory.CreateDirectory(Path.GetDirectoryName(target))
+            File.Copy(fl, target, True)
+        Next
+        Dim before As New HashSet(Of Integer)(Diagnostics.Process.GetProcesses().Select(Function(x) x.Id))
+        Dim started As Diagnostics.Process = Nothing
+        Try
+            Using p As New Program()
+                LoggedIn(p.Form)
+                Click(p.Form, "ToolStripButton5")
+                PumpUntil(Function()
+                              started = Diagnostics.Process.GetProcesses().FirstOrDefault(
+                                  Function(x) Not before.Contains(x.Id) AndAlso File.Exists("/proc/" & x.Id & "/cmdline") AndAlso
+                                      File.ReadAllText("/proc/" & x.Id & "/cmdline").Replace(ChrW(0), " ").Contains("wyc\伪原创.exe tester secret 2099-1-1"))
+                              Return started IsNot Nothing
+                          End Function, 10)
+                Assert.NotNull(started)
+            End Using
+        Finally
+            If started IsNot Nothing AndAlso Not started.HasExited Then started.Kill() : started.WaitForExit(5000)
+            If made Then Directory.Delete(dst, True)
+        End Try
+    End Sub
+
     ' Runs a job whose last step opens its file or URL in another program through the Windows shell, which this
     ' system lacks: that step alone fails.
     Private Shared Sub Shelled(act As Action)

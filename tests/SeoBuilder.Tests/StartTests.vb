@@ -1,4 +1,7 @@
 
+' The start is tried first (StartFirst, below).
+<Assembly: TestCollectionOrderer("SeoBuilder.Tests.StartFirst", "SeoBuilder.Tests")>
+
 ' 003_SeoBuilder started as its users start it: the main form (My.Forms.Form1, the instance the code's modules
 ' address) shown and its Load run on a working db.db, with the web stand-in as the HTTP proxy; then a login on
 ' the login page, which the licence check refuses.
@@ -94,4 +97,13 @@ Public Class StartTests
         End Using
     End Sub
 
+End Class
+
+' The start is tried first, in a process where no earlier test's workers still run (Mono leaves aborted threads
+' running, and their requests read the configuration while Load reads the program's settings).
+Public Class StartFirst
+    Implements ITestCollectionOrderer
+    Public Function OrderTestCollections(collections As IEnumerable(Of Abstractions.ITestCollection)) As IEnumerable(Of Abstractions.ITestCollection) Implements ITestCollectionOrderer.OrderTestCollections
+        Return collections.OrderBy(Function(c) If(c.DisplayName.EndsWith(".StartTests"), 0, 1))
+    End Function
 End Class
