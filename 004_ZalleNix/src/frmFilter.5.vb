@@ -6,6 +6,17 @@ Partial Public Class FrmFilter
     Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
 
     Private Sub Button27_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button27.Click
+        FilterList(Me.ListView4, Me.TextBox20, Me.ComboBox20, Me.TextBox19, Me.ComboBox19, Me.TextBox18, Me.ComboBox18, Me.TextBox17, Me.ComboBox17, Me.TextBox16, Me.ComboBox16, 2)
+    End Sub
+
+    ''' <summary>开始过滤 on ListView3 (手工挖掘过滤), as Button27 filters ListView4 (ListView3's columns start one to the left).</summary>
+    Private Sub Button24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button24.Click
+        FilterList(Me.ListView3, Me.TextBox15, Me.ComboBox15, Me.TextBox14, Me.ComboBox14, Me.TextBox13, Me.ComboBox13, Me.TextBox12, Me.ComboBox12, Me.TextBox11, Me.ComboBox11, 1)
+    End Sub
+
+    ''' <summary>Filters a result list: the text condition (kws), then 百度收录, 月均搜索量, 昨日搜索量 and
+    ''' 百度优化指数, the list's columns col to col + 3.</summary>
+    Private Sub FilterList(ByVal lv As ListView, ByVal kws As TextBox, ByVal kwsMode As ComboBox, ByVal pages As TextBox, ByVal pagesMode As ComboBox, ByVal monthly As TextBox, ByVal monthlyMode As ComboBox, ByVal yesterday As TextBox, ByVal yesterdayMode As ComboBox, ByVal score As TextBox, ByVal scoreMode As ComboBox, ByVal col As Integer)
         ' Any runtime error, such as a cell that is not a number, skips only the failing statement
         ' and the click carries on, so a filter can half apply instead of stopping.
         On Error Resume Next
@@ -14,21 +25,21 @@ Partial Public Class FrmFilter
 
         ' Checked marks the rows to keep for the keep-filter below, so marks left from an earlier
         ' run are cleared first.
-        For i = 0 To Me.ListView4.Items.Count - 1
-            Me.ListView4.Items(i).Checked = False
+        For i = 0 To lv.Items.Count - 1
+            lv.Items(i).Checked = False
         Next
 
-        If Me.TextBox20.Text <> "" Then
-            Select Case Me.ComboBox20.SelectedIndex
+        If kws.Text <> "" Then
+            Select Case kwsMode.SelectedIndex
                 Case 0
-                    For i = 0 To Me.ListView4.Items.Count - 1
+                    For i = 0 To lv.Items.Count - 1
                         ' Only the whole text is trimmed, not each term. An empty term, as in
                         ' "a##b" or a trailing '#', is found in every keyword by InStr.
-                        Dim t As Object = Me.TextBox20.Text.Trim.ToLower.Split(New [Char]() {"#"c})
+                        Dim t As Object = kws.Text.Trim.ToLower.Split(New [Char]() {"#"c})
                         For j = 0 To UBound(t)
                             ' Without Exit For, a keyword holding two terms is listed twice. That
                             ' is harmless here because checking a row twice changes nothing.
-                            If InStr(Me.ListView4.Items(i).Text, t(j)) Then
+                            If InStr(lv.Items(i).Text, t(j)) Then
                                 tmp = tmp & "," & i
                             End If
                         Next
@@ -40,7 +51,7 @@ Partial Public Class FrmFilter
                     ' tmp starts with ",", so element 0 of the split is always empty and the loop
                     ' starts at 1. With no match, UBound is 0 and nothing is checked.
                     For i = 1 To UBound(tmp2)
-                        Me.ListView4.Items(CInt(tmp2(i))).Checked = True
+                        lv.Items(CInt(tmp2(i))).Checked = True
                     Next
 
 
@@ -48,24 +59,24 @@ Partial Public Class FrmFilter
 ' the top after every removal.
 Status0:
                     i = 0
-                    For i = 0 To Me.ListView4.Items.Count - 1
-                        If Me.ListView4.Items(i).Checked = False Then
-                            Me.ListView4.Items.Remove(Me.ListView4.Items(i))
+                    For i = 0 To lv.Items.Count - 1
+                        If lv.Items(i).Checked = False Then
+                            lv.Items.Remove(lv.Items(i))
                             GoTo Status0
                         End If
                     Next
 
                     ' Clears the keep marks so the next run starts with every row unchecked.
-                    For i = 0 To Me.ListView4.Items.Count - 1
-                        Me.ListView4.Items(i).Checked = False
+                    For i = 0 To lv.Items.Count - 1
+                        lv.Items(i).Checked = False
                     Next
 
 
                 Case 1
-                    For i = 0 To Me.ListView4.Items.Count - 1
-                        Dim t As Object = Me.TextBox20.Text.Trim.ToLower.Split(New [Char]() {"#"c})
+                    For i = 0 To lv.Items.Count - 1
+                        Dim t As Object = kws.Text.Trim.ToLower.Split(New [Char]() {"#"c})
                         For j = 0 To UBound(t)
-                            If InStr(Me.ListView4.Items(i).Text, t(j)) > 0 Then
+                            If InStr(lv.Items(i).Text, t(j)) > 0 Then
                                 tmp = tmp & "," & i
                                 ' Exit For keeps each index listed once. The shifted removal below
                                 ' needs distinct indices in ascending order.
@@ -81,7 +92,7 @@ Status0:
                         ' The nth removal has already moved the later rows up n-1 places. With
                         ' matches at 2 and 5, this removes 2 - 1 + 1 = 2, then 5 - 2 + 1 = 4,
                         ' which is the old row 5.
-                        Me.ListView4.Items.Remove(Me.ListView4.Items(CInt(tmp2(i)) - i + 1))
+                        lv.Items.Remove(lv.Items(CInt(tmp2(i)) - i + 1))
                     Next
 
 
@@ -92,18 +103,18 @@ Status0:
         ' Reusing the old list would remove the wrong rows.
         tmp = ""
 
-        If Me.TextBox19.Text <> "" And IsNumeric(Me.TextBox19.Text) Then
-            Select Case Me.ComboBox19.SelectedIndex
+        If pages.Text <> "" And IsNumeric(pages.Text) Then
+            Select Case pagesMode.SelectedIndex
                 ' Index 2 is "equal" and drops every row that differs. Index 0 is "greater than"
                 ' and drops rows at or below the value. Index 1 is "less than" and drops rows at
                 ' or above it.
                 Case 2
-                    For i = 0 To Me.ListView4.Items.Count - 1
+                    For i = 0 To lv.Items.Count - 1
                         ' Cells holding "-" or nothing are always kept, whatever the condition.
-                        If Me.ListView4.Items(i).SubItems(2).Text <> "-" And Me.ListView4.Items(i).SubItems(2).Text <> "" Then
+                        If lv.Items(i).SubItems(col).Text <> "-" And lv.Items(i).SubItems(col).Text <> "" Then
                             ' Thousands separators are stripped before converting, so "1,234"
                             ' compares as 1234.
-                            If CLng(Replace(Me.ListView4.Items(i).SubItems(2).Text, ",", "")) <> CInt(Me.TextBox19.Text) Then
+                            If CLng(Replace(lv.Items(i).SubItems(col).Text, ",", "")) <> CInt(pages.Text) Then
                                 tmp = tmp & "," & i
                             End If
                         End If
@@ -111,9 +122,9 @@ Status0:
                     Next
 
                 Case 0
-                    For i = 0 To Me.ListView4.Items.Count - 1
-                        If Me.ListView4.Items(i).SubItems(2).Text <> "-" And Me.ListView4.Items(i).SubItems(2).Text <> "" Then
-                            If CLng(Replace(Me.ListView4.Items(i).SubItems(2).Text, ",", "")) <= CInt(Me.TextBox19.Text) Then
+                    For i = 0 To lv.Items.Count - 1
+                        If lv.Items(i).SubItems(col).Text <> "-" And lv.Items(i).SubItems(col).Text <> "" Then
+                            If CLng(Replace(lv.Items(i).SubItems(col).Text, ",", "")) <= CInt(pages.Text) Then
                                 tmp = tmp & "," & i
                             End If
                         End If
@@ -121,9 +132,9 @@ Status0:
                     Next
 
                 Case 1
-                    For i = 0 To Me.ListView4.Items.Count - 1
-                        If Me.ListView4.Items(i).SubItems(2).Text <> "-" And Me.ListView4.Items(i).SubItems(2).Text <> "" Then
-                            If CLng(Replace(Me.ListView4.Items(i).SubItems(2).Text, ",", "")) >= CLng(Me.TextBox19.Text) Then
+                    For i = 0 To lv.Items.Count - 1
+                        If lv.Items(i).SubItems(col).Text <> "-" And lv.Items(i).SubItems(col).Text <> "" Then
+                            If CLng(Replace(lv.Items(i).SubItems(col).Text, ",", "")) >= CLng(pages.Text) Then
                                 tmp = tmp & "," & i
                             End If
                         End If
@@ -138,17 +149,17 @@ Status0:
 
         ' If this filter matched nothing, the split has one empty element and no row is removed.
         For i = 1 To UBound(tmp3)
-            Me.ListView4.Items.Remove(Me.ListView4.Items(CInt(tmp3(i)) - i + 1))
+            lv.Items.Remove(lv.Items(CInt(tmp3(i)) - i + 1))
         Next
 
         tmp = ""
 
-        If Me.TextBox18.Text <> "" And IsNumeric(Me.TextBox18.Text) Then
-            Select Case Me.ComboBox18.SelectedIndex
+        If monthly.Text <> "" And IsNumeric(monthly.Text) Then
+            Select Case monthlyMode.SelectedIndex
                 Case 2
-                    For i = 0 To Me.ListView4.Items.Count - 1
-                        If Me.ListView4.Items(i).SubItems(3).Text <> "-" And Me.ListView4.Items(i).SubItems(3).Text <> "" Then
-                            If CLng(Replace(Me.ListView4.Items(i).SubItems(3).Text, ",", "")) <> CLng(Me.TextBox18.Text) Then
+                    For i = 0 To lv.Items.Count - 1
+                        If lv.Items(i).SubItems(col + 1).Text <> "-" And lv.Items(i).SubItems(col + 1).Text <> "" Then
+                            If CLng(Replace(lv.Items(i).SubItems(col + 1).Text, ",", "")) <> CLng(monthly.Text) Then
                                 tmp = tmp & "," & i
                             End If
                         End If
@@ -156,9 +167,9 @@ Status0:
                     Next
 
                 Case 0
-                    For i = 0 To Me.ListView4.Items.Count - 1
-                        If Me.ListView4.Items(i).SubItems(3).Text <> "-" And Me.ListView4.Items(i).SubItems(3).Text <> "" Then
-                            If CLng(Replace(Me.ListView4.Items(i).SubItems(3).Text, ",", "")) <= CLng(Me.TextBox18.Text) Then
+                    For i = 0 To lv.Items.Count - 1
+                        If lv.Items(i).SubItems(col + 1).Text <> "-" And lv.Items(i).SubItems(col + 1).Text <> "" Then
+                            If CLng(Replace(lv.Items(i).SubItems(col + 1).Text, ",", "")) <= CLng(monthly.Text) Then
                                 tmp = tmp & "," & i
                             End If
                         End If
@@ -166,9 +177,9 @@ Status0:
                     Next
 
                 Case 1
-                    For i = 0 To Me.ListView4.Items.Count - 1
-                        If Me.ListView4.Items(i).SubItems(3).Text <> "-" And Me.ListView4.Items(i).SubItems(3).Text <> "" Then
-                            If CLng(Replace(Me.ListView4.Items(i).SubItems(3).Text, ",", "")) >= CLng(Me.TextBox18.Text) Then
+                    For i = 0 To lv.Items.Count - 1
+                        If lv.Items(i).SubItems(col + 1).Text <> "-" And lv.Items(i).SubItems(col + 1).Text <> "" Then
+                            If CLng(Replace(lv.Items(i).SubItems(col + 1).Text, ",", "")) >= CLng(monthly.Text) Then
                                 tmp = tmp & "," & i
                             End If
                         End If
@@ -181,17 +192,17 @@ Status0:
         tmp3 = Split(tmp, ",")
 
         For i = 1 To UBound(tmp3)
-            Me.ListView4.Items.Remove(Me.ListView4.Items(CInt(tmp3(i)) - i + 1))
+            lv.Items.Remove(lv.Items(CInt(tmp3(i)) - i + 1))
         Next
 
         tmp = ""
 
-        If Me.TextBox17.Text <> "" And IsNumeric(Me.TextBox17.Text) Then
-            Select Case Me.ComboBox17.SelectedIndex
+        If yesterday.Text <> "" And IsNumeric(yesterday.Text) Then
+            Select Case yesterdayMode.SelectedIndex
                 Case 2
-                    For i = 0 To Me.ListView4.Items.Count - 1
-                        If Me.ListView4.Items(i).SubItems(4).Text <> "-" And Me.ListView4.Items(i).SubItems(4).Text <> "" Then
-                            If CLng(Replace(Me.ListView4.Items(i).SubItems(4).Text, ",", "")) <> CLng(Me.TextBox17.Text) Then
+                    For i = 0 To lv.Items.Count - 1
+                        If lv.Items(i).SubItems(col + 2).Text <> "-" And lv.Items(i).SubItems(col + 2).Text <> "" Then
+                            If CLng(Replace(lv.Items(i).SubItems(col + 2).Text, ",", "")) <> CLng(yesterday.Text) Then
                                 tmp = tmp & "," & i
                             End If
                         End If
@@ -199,9 +210,9 @@ Status0:
                     Next
 
                 Case 0
-                    For i = 0 To Me.ListView4.Items.Count - 1
-                        If Me.ListView4.Items(i).SubItems(4).Text <> "-" And Me.ListView4.Items(i).SubItems(4).Text <> "" Then
-                            If CLng(Replace(Me.ListView4.Items(i).SubItems(4).Text, ",", "")) <= CLng(Me.TextBox17.Text) Then
+                    For i = 0 To lv.Items.Count - 1
+                        If lv.Items(i).SubItems(col + 2).Text <> "-" And lv.Items(i).SubItems(col + 2).Text <> "" Then
+                            If CLng(Replace(lv.Items(i).SubItems(col + 2).Text, ",", "")) <= CLng(yesterday.Text) Then
                                 tmp = tmp & "," & i
                             End If
                         End If
@@ -209,9 +220,9 @@ Status0:
                     Next
 
                 Case 1
-                    For i = 0 To Me.ListView4.Items.Count - 1
-                        If Me.ListView4.Items(i).SubItems(4).Text <> "-" And Me.ListView4.Items(i).SubItems(4).Text <> "" Then
-                            If CLng(Replace(Me.ListView4.Items(i).SubItems(4).Text, ",", "")) >= CLng(Me.TextBox17.Text) Then
+                    For i = 0 To lv.Items.Count - 1
+                        If lv.Items(i).SubItems(col + 2).Text <> "-" And lv.Items(i).SubItems(col + 2).Text <> "" Then
+                            If CLng(Replace(lv.Items(i).SubItems(col + 2).Text, ",", "")) >= CLng(yesterday.Text) Then
                                 tmp = tmp & "," & i
                             End If
                         End If
@@ -224,19 +235,19 @@ Status0:
         tmp3 = Split(tmp, ",")
 
         For i = 1 To UBound(tmp3)
-            Me.ListView4.Items.Remove(Me.ListView4.Items(CInt(tmp3(i)) - i + 1))
+            lv.Items.Remove(lv.Items(CInt(tmp3(i)) - i + 1))
         Next
 
         tmp = ""
 
-        If Me.TextBox16.Text <> "" And IsNumeric(Me.TextBox16.Text) Then
-            Select Case Me.ComboBox16.SelectedIndex
+        If score.Text <> "" And IsNumeric(score.Text) Then
+            Select Case scoreMode.SelectedIndex
                 Case 2
-                    For i = 0 To Me.ListView4.Items.Count - 1
-                        If Me.ListView4.Items(i).SubItems(5).Text <> "-" And Me.ListView4.Items(i).SubItems(5).Text <> "" Then
+                    For i = 0 To lv.Items.Count - 1
+                        If lv.Items(i).SubItems(col + 3).Text <> "-" And lv.Items(i).SubItems(col + 3).Text <> "" Then
                             ' This column converts with CDbl, so fractions compare exactly instead
                             ' of being rounded.
-                            If CDbl(Replace(Me.ListView4.Items(i).SubItems(5).Text, ",", "")) <> CDbl(Me.TextBox16.Text) Then
+                            If CDbl(Replace(lv.Items(i).SubItems(col + 3).Text, ",", "")) <> CDbl(score.Text) Then
                                 tmp = tmp & "," & i
                             End If
                         End If
@@ -244,9 +255,9 @@ Status0:
                     Next
 
                 Case 0
-                    For i = 0 To Me.ListView4.Items.Count - 1
-                        If Me.ListView4.Items(i).SubItems(5).Text <> "-" And Me.ListView4.Items(i).SubItems(5).Text <> "" Then
-                            If CDbl(Replace(Me.ListView4.Items(i).SubItems(5).Text, ",", "")) <= CDbl(Me.TextBox16.Text) Then
+                    For i = 0 To lv.Items.Count - 1
+                        If lv.Items(i).SubItems(col + 3).Text <> "-" And lv.Items(i).SubItems(col + 3).Text <> "" Then
+                            If CDbl(Replace(lv.Items(i).SubItems(col + 3).Text, ",", "")) <= CDbl(score.Text) Then
                                 tmp = tmp & "," & i
                             End If
                         End If
@@ -254,9 +265,9 @@ Status0:
                     Next
 
                 Case 1
-                    For i = 0 To Me.ListView4.Items.Count - 1
-                        If Me.ListView4.Items(i).SubItems(5).Text <> "-" And Me.ListView4.Items(i).SubItems(5).Text <> "" Then
-                            If CDbl(Replace(Me.ListView4.Items(i).SubItems(5).Text, ",", "")) >= CDbl(Me.TextBox16.Text) Then
+                    For i = 0 To lv.Items.Count - 1
+                        If lv.Items(i).SubItems(col + 3).Text <> "-" And lv.Items(i).SubItems(col + 3).Text <> "" Then
+                            If CDbl(Replace(lv.Items(i).SubItems(col + 3).Text, ",", "")) >= CDbl(score.Text) Then
                                 tmp = tmp & "," & i
                             End If
                         End If
@@ -269,248 +280,7 @@ Status0:
         tmp3 = Split(tmp, ",")
 
         For i = 1 To UBound(tmp3)
-            Me.ListView4.Items.Remove(Me.ListView4.Items(CInt(tmp3(i)) - i + 1))
-        Next
-    End Sub
-
-    ''' <summary>开始过滤 on ListView3 (手工挖掘过滤), as Button27 filters ListView4: the text condition, then
-    ''' 百度收录, 月均搜索量, 昨日搜索量 and 百度优化指数 (ListView3's columns 1-4).</summary>
-    Private Sub Button24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button24.Click
-        On Error Resume Next
-        Dim i%, tmp$
-        tmp = ""
-
-        For i = 0 To Me.ListView3.Items.Count - 1
-            Me.ListView3.Items(i).Checked = False
-        Next
-
-        If Me.TextBox15.Text <> "" Then
-            Select Case Me.ComboBox15.SelectedIndex
-                Case 0
-                    For i = 0 To Me.ListView3.Items.Count - 1
-                        Dim t As Object = Me.TextBox15.Text.Trim.ToLower.Split(New [Char]() {"#"c})
-                        For j = 0 To UBound(t)
-                            If InStr(Me.ListView3.Items(i).Text, t(j)) Then
-                                tmp = tmp & "," & i
-                            End If
-                        Next
-                    Next
-
-                    Dim tmp2
-                    tmp2 = Split(tmp, ",")
-
-                    For i = 1 To UBound(tmp2)
-                        Me.ListView3.Items(CInt(tmp2(i))).Checked = True
-                    Next
-
-
-Status1:
-                    i = 0
-                    For i = 0 To Me.ListView3.Items.Count - 1
-                        If Me.ListView3.Items(i).Checked = False Then
-                            Me.ListView3.Items.Remove(Me.ListView3.Items(i))
-                            GoTo Status1
-                        End If
-                    Next
-
-                    For i = 0 To Me.ListView3.Items.Count - 1
-                        Me.ListView3.Items(i).Checked = False
-                    Next
-
-
-                Case 1
-                    For i = 0 To Me.ListView3.Items.Count - 1
-                        Dim t As Object = Me.TextBox15.Text.Trim.ToLower.Split(New [Char]() {"#"c})
-                        For j = 0 To UBound(t)
-                            If InStr(Me.ListView3.Items(i).Text, t(j)) > 0 Then
-                                tmp = tmp & "," & i
-                                Exit For
-                            End If
-                        Next
-                    Next
-
-                    Dim tmp2
-                    tmp2 = Split(tmp, ",")
-
-                    For i = 1 To UBound(tmp2)
-                        Me.ListView3.Items.Remove(Me.ListView3.Items(CInt(tmp2(i)) - i + 1))
-                    Next
-
-
-            End Select
-        End If
-
-        tmp = ""
-
-        If Me.TextBox14.Text <> "" And IsNumeric(Me.TextBox14.Text) Then
-            Select Case Me.ComboBox14.SelectedIndex
-                Case 2
-                    For i = 0 To Me.ListView3.Items.Count - 1
-                        If Me.ListView3.Items(i).SubItems(1).Text <> "-" And Me.ListView3.Items(i).SubItems(1).Text <> "" Then
-                            If CLng(Replace(Me.ListView3.Items(i).SubItems(1).Text, ",", "")) <> CInt(Me.TextBox14.Text) Then
-                                tmp = tmp & "," & i
-                            End If
-                        End If
-
-                    Next
-
-                Case 0
-                    For i = 0 To Me.ListView3.Items.Count - 1
-                        If Me.ListView3.Items(i).SubItems(1).Text <> "-" And Me.ListView3.Items(i).SubItems(1).Text <> "" Then
-                            If CLng(Replace(Me.ListView3.Items(i).SubItems(1).Text, ",", "")) <= CInt(Me.TextBox14.Text) Then
-                                tmp = tmp & "," & i
-                            End If
-                        End If
-
-                    Next
-
-                Case 1
-                    For i = 0 To Me.ListView3.Items.Count - 1
-                        If Me.ListView3.Items(i).SubItems(1).Text <> "-" And Me.ListView3.Items(i).SubItems(1).Text <> "" Then
-                            If CLng(Replace(Me.ListView3.Items(i).SubItems(1).Text, ",", "")) >= CLng(Me.TextBox14.Text) Then
-                                tmp = tmp & "," & i
-                            End If
-                        End If
-
-                    Next
-
-            End Select
-        End If
-
-        Dim tmp3
-        tmp3 = Split(tmp, ",")
-
-        For i = 1 To UBound(tmp3)
-            Me.ListView3.Items.Remove(Me.ListView3.Items(CInt(tmp3(i)) - i + 1))
-        Next
-
-        tmp = ""
-
-        If Me.TextBox13.Text <> "" And IsNumeric(Me.TextBox13.Text) Then
-            Select Case Me.ComboBox13.SelectedIndex
-                Case 2
-                    For i = 0 To Me.ListView3.Items.Count - 1
-                        If Me.ListView3.Items(i).SubItems(2).Text <> "-" And Me.ListView3.Items(i).SubItems(2).Text <> "" Then
-                            If CLng(Replace(Me.ListView3.Items(i).SubItems(2).Text, ",", "")) <> CLng(Me.TextBox13.Text) Then
-                                tmp = tmp & "," & i
-                            End If
-                        End If
-
-                    Next
-
-                Case 0
-                    For i = 0 To Me.ListView3.Items.Count - 1
-                        If Me.ListView3.Items(i).SubItems(2).Text <> "-" And Me.ListView3.Items(i).SubItems(2).Text <> "" Then
-                            If CLng(Replace(Me.ListView3.Items(i).SubItems(2).Text, ",", "")) <= CLng(Me.TextBox13.Text) Then
-                                tmp = tmp & "," & i
-                            End If
-                        End If
-
-                    Next
-
-                Case 1
-                    For i = 0 To Me.ListView3.Items.Count - 1
-                        If Me.ListView3.Items(i).SubItems(2).Text <> "-" And Me.ListView3.Items(i).SubItems(2).Text <> "" Then
-                            If CLng(Replace(Me.ListView3.Items(i).SubItems(2).Text, ",", "")) >= CLng(Me.TextBox13.Text) Then
-                                tmp = tmp & "," & i
-                            End If
-                        End If
-
-                    Next
-
-            End Select
-        End If
-
-        tmp3 = Split(tmp, ",")
-
-        For i = 1 To UBound(tmp3)
-            Me.ListView3.Items.Remove(Me.ListView3.Items(CInt(tmp3(i)) - i + 1))
-        Next
-
-        tmp = ""
-
-        If Me.TextBox12.Text <> "" And IsNumeric(Me.TextBox12.Text) Then
-            Select Case Me.ComboBox12.SelectedIndex
-                Case 2
-                    For i = 0 To Me.ListView3.Items.Count - 1
-                        If Me.ListView3.Items(i).SubItems(3).Text <> "-" And Me.ListView3.Items(i).SubItems(3).Text <> "" Then
-                            If CLng(Replace(Me.ListView3.Items(i).SubItems(3).Text, ",", "")) <> CLng(Me.TextBox12.Text) Then
-                                tmp = tmp & "," & i
-                            End If
-                        End If
-
-                    Next
-
-                Case 0
-                    For i = 0 To Me.ListView3.Items.Count - 1
-                        If Me.ListView3.Items(i).SubItems(3).Text <> "-" And Me.ListView3.Items(i).SubItems(3).Text <> "" Then
-                            If CLng(Replace(Me.ListView3.Items(i).SubItems(3).Text, ",", "")) <= CLng(Me.TextBox12.Text) Then
-                                tmp = tmp & "," & i
-                            End If
-                        End If
-
-                    Next
-
-                Case 1
-                    For i = 0 To Me.ListView3.Items.Count - 1
-                        If Me.ListView3.Items(i).SubItems(3).Text <> "-" And Me.ListView3.Items(i).SubItems(3).Text <> "" Then
-                            If CLng(Replace(Me.ListView3.Items(i).SubItems(3).Text, ",", "")) >= CLng(Me.TextBox12.Text) Then
-                                tmp = tmp & "," & i
-                            End If
-                        End If
-
-                    Next
-
-            End Select
-        End If
-
-        tmp3 = Split(tmp, ",")
-
-        For i = 1 To UBound(tmp3)
-            Me.ListView3.Items.Remove(Me.ListView3.Items(CInt(tmp3(i)) - i + 1))
-        Next
-
-        tmp = ""
-
-        If Me.TextBox11.Text <> "" And IsNumeric(Me.TextBox11.Text) Then
-            Select Case Me.ComboBox11.SelectedIndex
-                Case 2
-                    For i = 0 To Me.ListView3.Items.Count - 1
-                        If Me.ListView3.Items(i).SubItems(4).Text <> "-" And Me.ListView3.Items(i).SubItems(4).Text <> "" Then
-                            If CDbl(Replace(Me.ListView3.Items(i).SubItems(4).Text, ",", "")) <> CDbl(Me.TextBox11.Text) Then
-                                tmp = tmp & "," & i
-                            End If
-                        End If
-
-                    Next
-
-                Case 0
-                    For i = 0 To Me.ListView3.Items.Count - 1
-                        If Me.ListView3.Items(i).SubItems(4).Text <> "-" And Me.ListView3.Items(i).SubItems(4).Text <> "" Then
-                            If CDbl(Replace(Me.ListView3.Items(i).SubItems(4).Text, ",", "")) <= CDbl(Me.TextBox11.Text) Then
-                                tmp = tmp & "," & i
-                            End If
-                        End If
-
-                    Next
-
-                Case 1
-                    For i = 0 To Me.ListView3.Items.Count - 1
-                        If Me.ListView3.Items(i).SubItems(4).Text <> "-" And Me.ListView3.Items(i).SubItems(4).Text <> "" Then
-                            If CDbl(Replace(Me.ListView3.Items(i).SubItems(4).Text, ",", "")) >= CDbl(Me.TextBox11.Text) Then
-                                tmp = tmp & "," & i
-                            End If
-                        End If
-
-                    Next
-
-            End Select
-        End If
-
-        tmp3 = Split(tmp, ",")
-
-        For i = 1 To UBound(tmp3)
-            Me.ListView3.Items.Remove(Me.ListView3.Items(CInt(tmp3(i)) - i + 1))
+            lv.Items.Remove(lv.Items(CInt(tmp3(i)) - i + 1))
         Next
     End Sub
 
