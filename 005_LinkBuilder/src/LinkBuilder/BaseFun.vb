@@ -914,5 +914,10 @@ label:
         Return True
     End Function
 
+    ' Whether the worker thread running this was stopped with Thread.Abort: under Mono, On Error Resume Next swallows
+    ' the abort, so the workers' loops ask this and end themselves.
+    Public Function AbortRequested() As Boolean
+        Return Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested
+    End Function
 End Module
 End Namespace

@@ -612,8 +612,7 @@ Partial Public Class Form1
         Dim h As Integer
         Dim chuang, liuliang, shoulu, renqi, pingfen, riqi, lianjie, qq As String
         For k = pagenum To maxnum
-            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
-            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
+            If AbortRequested() Then Exit Sub
             lianjie = chku.Replace("[#]", k)
             nku = BaseFun.GetHttpPage(lianjie, "utf-8", 10)
             splitstr = Split(nku, "width=""140"">")
@@ -656,8 +655,7 @@ Partial Public Class Form1
         Dim h As Integer
         Dim chuang, liuliang, shoulu, renqi, pingfen, riqi, lianjie, qq As String
         For k = pagenum To maxnum
-            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
-            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
+            If AbortRequested() Then Exit Sub
             lianjie = chku.Replace("[#]", k)
             nku = BaseFun.GetHttpPage(lianjie, "gb2312", 10)
             splitstr = Split(nku, "<tr class=""tr1"" id=""tr1")
@@ -760,8 +758,7 @@ Partial Public Class Form1
         ' Pages 1 to maxnum are fetched. "[#]" in chku becomes the page number, so "list_[#].html" on
         ' page 3 becomes "list_3.html".
         For i = 1 To maxnum
-            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
-            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
+            If AbortRequested() Then Exit Sub
             tempresult = chku.Replace("[#]", CStr(i))
             temppagerank = GetHttpPage(tempresult, "gb2312", 10)
             ' Element 0 is the text before the first listing marker, so the loop below starts at 1.
@@ -797,8 +794,7 @@ Partial Public Class Form1
         Dim tempresult, tempUin As String
         On Error Resume Next
         For i = 1 To maxnum
-            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
-            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
+            If AbortRequested() Then Exit Sub
             tempresult = chku.Replace("[#]", CStr(i))
             temppagerank = GetHttpPage(tempresult, "gb2312", 10)
             allPageMemo = Split(temppagerank, "display.php?id=")

@@ -455,12 +455,11 @@ Partial Public Class Form1
         Dim s As String
         Dim davli As String
         While (1)
-            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
-            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
+            If AbortRequested() Then Exit Sub
             ' The For bound is read once per pass. URLs added to list meanwhile are picked up on
             ' the next pass of the outer loop, which ends only when the thread is stopped.
             For j = 0 To (list.Count - 1)
-                If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
+                If AbortRequested() Then Exit Sub
 
                 s = list(j)
                 ' While waiting is set, every iteration checks that URL. Once its text is stored,

@@ -18,12 +18,11 @@ Partial Public Class Form1
         On Error Resume Next
         Dim i As Integer
         While 1
-            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
-            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
+            If AbortRequested() Then Exit Sub
             ' The For bound is evaluated once, so URLs appended to list during this pass are
             ' picked up on the next pass of the outer While loop.
             For i = 0 To list.Count - 1
-                If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
+                If AbortRequested() Then Exit Sub
                 Dim key As String
                 Dim keyvalue As Dictionary(Of String, String)
                 key = list.Item(i)
@@ -185,8 +184,7 @@ Partial Public Class Form1
         Dim i As Integer
 
         Do
-            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
-            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
+            If AbortRequested() Then Exit Sub
             For i = 0 To list.Count - 1
                 Dim key As String
                 key = list.Item(i)
@@ -325,8 +323,7 @@ Partial Public Class Form1
         Dim i As Integer
 
         Do
-            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
-            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
+            If AbortRequested() Then Exit Sub
             For i = 0 To list.Count - 1
                 Dim key As String
                 key = list.Item(i)

@@ -275,8 +275,7 @@ Partial Public Class Form1
         Dim tags$
         Dim domain$ = bg.Split("的")(0)
 L01:
-        ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
-        If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
+        If AbortRequested() Then Exit Sub
         For i = 0 To list.Count - 1
             link = list.Item(i)
             If listW(link) = "" Then

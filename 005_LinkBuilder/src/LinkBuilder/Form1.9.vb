@@ -593,9 +593,8 @@ nextc1:
         Dim ipr As New PR
 nextw:
         ' This loop never ends by itself. It rescans list, fetching a rank only for sites still
-        ' marked "-", and stops only when the thread is aborted (under Mono the Abort is swallowed by
-        ' On Error Resume Next, so the thread ends itself here).
-        If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
+        ' marked "-", and stops only when the thread is aborted (AbortRequested).
+        If AbortRequested() Then Exit Sub
         For i = 0 To list.Count - 1
             osite = list(i)
             If listPr(osite) = "-" Then
@@ -620,8 +619,7 @@ nextw:
         iseo = New CSeo
         Dim ipr As New PR
 checknext1:
-        ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
-        If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
+        If AbortRequested() Then Exit Sub
         For i = 0 To list.Count - 1
             osite = list(i)
             ' listCheck uses "" for pending, "do" for in progress and "ok" for done. The site is
@@ -675,8 +673,7 @@ checknext1:
         iseo = New CSeo
         Dim ipr As New PR
 checknext2:
-        ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
-        If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
+        If AbortRequested() Then Exit Sub
         For i = 0 To list.Count - 1
             osite = list(i)
             ' Shares listCheck and the same "" / "do" / "ok" states with BackgroundProcessCheck1.

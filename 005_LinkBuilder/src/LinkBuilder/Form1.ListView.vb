@@ -32,8 +32,7 @@ Partial Public Class Form1
         Dim localcheckpr As New PR
         Dim c As Integer
         While True
-            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
-            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
+            If AbortRequested() Then Exit Sub
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
@@ -105,8 +104,7 @@ Partial Public Class Form1
         Dim localcheckpr As New PR
         Dim c As Integer
         While True
-            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
-            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
+            If AbortRequested() Then Exit Sub
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
@@ -162,8 +160,7 @@ Partial Public Class Form1
         Dim localcheckpr As New PR
         Dim c As Integer
         While True
-            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
-            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
+            If AbortRequested() Then Exit Sub
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
@@ -219,8 +216,7 @@ Partial Public Class Form1
         Dim localcheckpr As New PR
         Dim c As Integer
         While True
-            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
-            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
+            If AbortRequested() Then Exit Sub
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
@@ -276,8 +272,7 @@ Partial Public Class Form1
         Dim localcheckpr As New PR
         Dim c As Integer
         While True
-            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
-            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
+            If AbortRequested() Then Exit Sub
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
@@ -333,8 +328,7 @@ Partial Public Class Form1
         Dim localcheckpr As New PR
         Dim c As Integer
         While True
-            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
-            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
+            If AbortRequested() Then Exit Sub
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
@@ -390,8 +384,7 @@ Partial Public Class Form1
         Dim localcheckpr As New PR
         Dim c As Integer
         While True
-            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
-            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
+            If AbortRequested() Then Exit Sub
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
@@ -447,8 +440,7 @@ Partial Public Class Form1
         Dim localcheckpr As New PR
         Dim c As Integer
         While True
-            ' Stopped: under Mono the Abort is swallowed by On Error Resume Next, so the thread ends itself here.
-            If Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested Then Exit Sub
+            If AbortRequested() Then Exit Sub
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
