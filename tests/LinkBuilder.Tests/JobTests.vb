@@ -36,21 +36,15 @@ Public Class JobTests
         App.GetType("LinkBuilder.BaseFun").GetField(name).SetValue(Nothing, value)
     End Sub
 
-    ' Raises a control's event as the user's action would (On<Event> of the control or menu item).
-    Private Shared Sub Raise(target As Object, onEvent As String, Optional args As EventArgs = Nothing)
-        Dim m = target.GetType().GetMethods(BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).First(Function(x) x.Name = onEvent AndAlso x.GetParameters().Length = 1)
-        m.Invoke(target, {If(args, EventArgs.Empty)})
-    End Sub
-
     Private Shared Sub Click(f As Form, name As String)
-        Raise(Ctl(f, name), "OnClick")
+        Raise(Ctl(f, name), "Click")
     End Sub
 
     Private Shared Function Texts(lv As ListView, Optional col As Integer = 0) As String()
         Return lv.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(col).Text).ToArray()
     End Function
 
-    Private Shared Function Query(sql As String) As List(Of String)
+    Friend Shared Function Query(sql As String) As List(Of String)
         Dim rows As New List(Of String)
         Dim conn As Object = Activator.CreateInstance(App.GetType("System.Data.OleDb.OleDbConnection"), "Provider = Microsoft.Jet.OLEDB.4.0; Data Source =" & Application.StartupPath & "\db.db")
         conn.Open()
@@ -75,7 +69,7 @@ Public Class JobTests
             Dim f = p.Form
             Click(f, "ToolStripButton2")
             Dim tv2 = Find(Of TreeView)(f, "TreeView2")
-            Raise(tv2, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(tv2.Nodes(1), MouseButtons.Left, 1, 0, 0))
+            Raise(tv2, "NodeMouseClick", New TreeNodeMouseClickEventArgs(tv2.Nodes(1), MouseButtons.Left, 1, 0, 0))
             Dim lv = Find(Of ListView)(f, "ListView17")
             PumpUntil(Function() lv.Visible, 5)
             Find(Of ComboBox)(f, "ComboBox2").Text = ""
@@ -96,7 +90,7 @@ Public Class JobTests
             Assert.Equal("网址导航", lv.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "www.chayuan.com.cn/").SubItems(1).Text)
             ' Each page's PR (CheckPr through Timer4), from the web stand-in's rank service.
             Assert.All(lv.Items.Cast(Of ListViewItem), Sub(i) Assert.Matches("^\d+$", i.SubItems(2).Text))
-            Raise(lv, "OnColumnClick", New ColumnClickEventArgs(0))
+            Raise(lv, "ColumnClick", New ColumnClickEventArgs(0))
             Assert.Equal(linking, Texts(lv))
             ' Button65/66 export the list as a page and as text.
             For Each export In {"Button65|backlinks.htm", "Button66|backlinks.txt"}
@@ -203,7 +197,7 @@ Public Class JobTests
         Exec(App, "insert into website (url, title, classid, pclassid) values ('" & url & "', 'site', 1, 1)")
         Dim tv7 = Find(Of TreeView)(f, "TreeView7")
         Click(f, "ToolStripButton1")
-        Raise(tv7, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(tv7.Nodes(0), MouseButtons.Left, 1, 0, 0))
+        Raise(tv7, "NodeMouseClick", New TreeNodeMouseClickEventArgs(tv7.Nodes(0), MouseButtons.Left, 1, 0, 0))
         Dim lv14 = Find(Of ListView)(f, "ListView14")
         PumpUntil(Function() lv14.Visible, 5)
         Return lv14
@@ -305,7 +299,7 @@ Public Class JobTests
             Dim f = p.Form
             Click(f, "ToolStripButton3")
             Dim tv4 = Find(Of TreeView)(f, "TreeView4")
-            Raise(tv4, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(tv4.Nodes(1), MouseButtons.Left, 1, 0, 0))
+            Raise(tv4, "NodeMouseClick", New TreeNodeMouseClickEventArgs(tv4.Nodes(1), MouseButtons.Left, 1, 0, 0))
             Dim lv9 = Find(Of ListView)(f, "ListView9")
             PumpUntil(Function() lv9.Visible, 5)
             lv9.Items(0).Selected = True
@@ -326,7 +320,7 @@ Public Class JobTests
             Dim f = p.Form
             Click(f, "ToolStripButton3")
             Dim tv4 = Find(Of TreeView)(f, "TreeView4")
-            Raise(tv4, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(tv4.Nodes(1), MouseButtons.Left, 1, 0, 0))
+            Raise(tv4, "NodeMouseClick", New TreeNodeMouseClickEventArgs(tv4.Nodes(1), MouseButtons.Left, 1, 0, 0))
             Dim lv9 = Find(Of ListView)(f, "ListView9"), lv11 = Find(Of ListView)(f, "ListView11")
             PumpUntil(Function() lv9.Visible, 5)
             For m = 0 To 3
@@ -353,7 +347,7 @@ Public Class JobTests
             Click(f, "ToolStripButton3")
             Assert.Equal(3, tabs.SelectedIndex)
             Dim tv2 = Find(Of TreeView)(f, "TreeView2")
-            Raise(tv2, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(tv2.Nodes(0), MouseButtons.Left, 1, 0, 0))
+            Raise(tv2, "NodeMouseClick", New TreeNodeMouseClickEventArgs(tv2.Nodes(0), MouseButtons.Left, 1, 0, 0))
             Assert.Equal(0, Find(Of TabControl)(f, "TabControl3").SelectedIndex)
             p.Dialogs.Clear()
             CType(Ctl(f, "ToolStripMenuItem10"), ToolStripItem).PerformClick()
@@ -375,7 +369,7 @@ Public Class JobTests
             Find(Of TabControl)(f, "TabControl19").SelectedIndex = 2
             Dim menu = CType(Ctl(f, "ContextMenuStrip3"), ContextMenuStrip)
             Assert.Same(menu, Find(Of Button)(f, "Button103").ContextMenuStrip)
-            Raise(Find(Of Button)(f, "Button103"), "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+            Raise(Find(Of Button)(f, "Button103"), "MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
             Assert.True(menu.Visible)
             Dim closer = CType(GetType(StartedProgram).GetField("closer", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(p), Timer)
             Dim answer As New Timer With {.Interval = 20}

@@ -30,13 +30,13 @@ Public Class SiteTests
     Private Shared Sub Click(f As Form, name As String)
         Dim target = Ctl(f, name)
         If TypeOf target Is ToolStripItem Then CType(target, ToolStripItem).PerformClick() : Return
-        target.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty})
+        Raise(target, "Click")
     End Sub
 
     ' A click on a category of TreeView7, as the user's mouse gives it.
     Private Shared Sub ClickNode(f As Form, node As TreeNode)
         node.TreeView.SelectedNode = node
-        GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(node.TreeView, {New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, 0, 0)})
+        Raise(node.TreeView, "NodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, 0, 0))
     End Sub
 
     ' Runs act; each window it opens is answered in turn: a message box with Yes (its text kept in Dialogs), an input
@@ -74,23 +74,6 @@ Public Class SiteTests
         Return lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(1).Text).ToArray()
     End Function
 
-    Private Shared Function Query(sql As String) As String()
-        Dim rows As New List(Of String)
-        Dim conn As Object = Activator.CreateInstance(App.GetType("System.Data.OleDb.OleDbConnection"), "Provider = Microsoft.Jet.OLEDB.4.0; Data Source =" & Application.StartupPath & "\db.db")
-        conn.Open()
-        Dim r As Object = CType(Activator.CreateInstance(App.GetType("System.Data.OleDb.OleDbCommand"), sql, conn), Object).ExecuteReader()
-        While r.Read()
-            Dim cells As New List(Of String)
-            For i = 0 To r.FieldCount - 1
-                cells.Add(CStr(r(i).ToString()))
-            Next
-            rows.Add(String.Join("|", cells))
-        End While
-        r.Close()
-        conn.Close()
-        Return rows.ToArray()
-    End Function
-
     ' K3: no site added before a category is chosen; a category added under 我的网站 and renamed; a site added to
     ' it, edited, moved to 我关注的网站, exported and deleted; the category deleted. Each step in TreeView7/ListView14
     ' and in siteclass/website.
@@ -104,24 +87,24 @@ Public Class SiteTests
             tv7.SelectedNode = tv7.Nodes(0)
             Answer(p, Sub() Click(f, "mnuAddNode"), "友情站点")
             Dim cat = tv7.Nodes(0).Nodes.Cast(Of TreeNode).Single()
-            Assert.Equal({cat.Name & "|友情站点|1|1"}, Query("select id, title, parentid, classlevel from siteclass where id > 2"))
+            Assert.Equal({cat.Name & "|友情站点|1|1"}, JobTests.Query("select id, title, parentid, classlevel from siteclass where id > 2"))
             tv7.SelectedNode = cat
             Answer(p, Sub() Click(f, "mnuEditNode"), "合作站点")
             Assert.Equal("合作站点", cat.Text)
-            Assert.Equal({"合作站点"}, Query("select title from siteclass where id = " & cat.Name))
+            Assert.Equal({"合作站点"}, JobTests.Query("select title from siteclass where id = " & cat.Name))
             ClickNode(f, cat)
             Answer(p, Sub() Click(f, "ToolStripMenuItem1"), "www.seo-lab.cn#网站优化实验室")
             Assert.Equal({"www.seo-lab.cn|网站优化实验室"}, Rows(lv14))
-            Assert.Equal({"www.seo-lab.cn|网站优化实验室|" & cat.Name & "|1"}, Query("select url, title, classid, pclassid from website"))
+            Assert.Equal({"www.seo-lab.cn|网站优化实验室|" & cat.Name & "|1"}, JobTests.Query("select url, title, classid, pclassid from website"))
             lv14.Items(0).Selected = True
-            Answer(p, Sub() GetType(ListView).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lv14, {EventArgs.Empty}), "www.lvcha.org#绿茶网")
+            Answer(p, Sub() Raise(lv14, "DoubleClick"), "www.lvcha.org#绿茶网")
             Assert.Equal({"www.lvcha.org|绿茶网"}, Rows(lv14))
-            Assert.Equal({"www.lvcha.org|绿茶网"}, Query("select url, title from website"))
+            Assert.Equal({"www.lvcha.org|绿茶网"}, JobTests.Query("select url, title from website"))
             Dim combo = Find(Of ComboBox)(f, "ComboBox21")
             combo.SelectedItem = "我关注的网站(2)"
             Click(f, "Button95")
             Answer(p, Sub() Click(f, "Button96"))
-            Assert.Equal({"2|2"}, Query("select classid, pclassid from website"))
+            Assert.Equal({"2|2"}, JobTests.Query("select classid, pclassid from website"))
             ClickNode(f, tv7.Nodes(1))
             Assert.Equal({"www.lvcha.org|绿茶网"}, Rows(lv14))
             Dim saved = Here("sites.txt")
@@ -131,11 +114,11 @@ Public Class SiteTests
             File.Delete(saved)
             Answer(p, Sub() Click(f, "Button62"))
             Assert.Empty(lv14.Items)
-            Assert.Empty(Query("select id from website"))
+            Assert.Empty(JobTests.Query("select id from website"))
             tv7.SelectedNode = cat
             Answer(p, Sub() Click(f, "mnuDelNode"))
             Assert.Empty(tv7.Nodes(0).Nodes)
-            Assert.Empty(Query("select id from siteclass where id > 2"))
+            Assert.Empty(JobTests.Query("select id from siteclass where id > 2"))
         End Using
     End Sub
 
@@ -152,11 +135,11 @@ Public Class SiteTests
             Answer(p, Sub() Click(f, "ToolStripMenuItem4"), list)
             File.Delete(list)
             Assert.Equal({"www.seo-lab.cn|网站优化实验室", "www.lvcha.org|绿茶网"}, Rows(lv14))
-            Assert.Equal({"www.seo-lab.cn|网站优化实验室|1|1", "www.lvcha.org|绿茶网|1|1"}, Query("select url, title, classid, pclassid from website order by id"))
+            Assert.Equal({"www.seo-lab.cn|网站优化实验室|1|1", "www.lvcha.org|绿茶网|1|1"}, JobTests.Query("select url, title, classid, pclassid from website order by id"))
             Click(f, "Button95")
             Answer(p, Sub() Click(f, "Button62"))
             Assert.Empty(lv14.Items)
-            Assert.Empty(Query("select id from website"))
+            Assert.Empty(JobTests.Query("select id from website"))
         End Using
     End Sub
 End Class

@@ -42,12 +42,6 @@ Public Class JobTests
         Application.DoEvents()
     End Sub
 
-    ' Raises a control's event as a click or keypress would (its protected On<Event>), so the form's Handles run.
-    Private Shared Sub Raise(c As Object, ev As String, Optional args As EventArgs = Nothing)
-        c.GetType().GetMethod("On" & ev, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing,
-                              {If(args, EventArgs.Empty).GetType()}, Nothing).Invoke(c, {If(args, EventArgs.Empty)})
-    End Sub
-
     Private Shared Sub Click(f As Form, name As String)
         Raise(Ctl(f, name), "Click")
     End Sub

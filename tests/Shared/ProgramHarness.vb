@@ -30,6 +30,13 @@ Public Module ProgramHarness
         Return CType(forms.GetType().GetProperty(name).GetValue(forms), Form)
     End Function
 
+    ' Raises a control's (or menu item's, timer's) event the way it raises it itself, through its On<Event>, so the
+    ' form's Handles run.
+    Public Sub Raise(target As Object, evt As String, Optional args As EventArgs = Nothing)
+        Dim m = target.GetType().GetMethods(BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).First(Function(x) x.Name = "On" & evt AndAlso x.GetParameters().Length = 1)
+        m.Invoke(target, {If(args, EventArgs.Empty)})
+    End Sub
+
     Public Sub PumpUntil(done As Func(Of Boolean), Optional seconds As Integer = 20)
         Dim until = DateTime.Now.AddSeconds(seconds)
         While Not done() AndAlso DateTime.Now < until

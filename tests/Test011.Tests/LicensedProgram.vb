@@ -24,7 +24,7 @@ Public Class LicensedProgram
 
     ' Raises a control's event as the user's click (or double click) does, through the control's own On... method.
     Public Sub Click(name As String, Optional eventName As String = "Click")
-        GetType(Control).GetMethod("On" & eventName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(C(name), {EventArgs.Empty})
+        Raise(C(name), eventName)
     End Sub
 
     ' Clicks a control whose handler opens the form's folder or file dialog, which is answered with the path and OK.

@@ -7,7 +7,7 @@ Public Class RewriteTests
     ' Clicks a tree node as the mouse does (the tree's NodeMouseClick).
     Private Shared Sub ClickNode(p As LicensedProgram, tree As String, index As Integer)
         Dim tv As TreeView = p.C(tree)
-        GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tv, {New TreeNodeMouseClickEventArgs(tv.Nodes(index), MouseButtons.Left, 1, 0, 0)})
+        Raise(tv, "NodeMouseClick", New TreeNodeMouseClickEventArgs(tv.Nodes(index), MouseButtons.Left, 1, 0, 0))
     End Sub
 
     Private Shared Function Rows(lv As ListView) As List(Of String)

@@ -15,12 +15,6 @@ Public Class JobTests
                                             End Sub), Function(f) CBool(f.GetType().GetField("isload", Inst).GetValue(f)))
     End Function
 
-    ' Raises a control's (or timer's, menu item's) event the way the control itself raises it, through its On<Event>.
-    Private Shared Sub Raise(o As Object, evt As String, Optional e As EventArgs = Nothing)
-        Dim m = o.GetType().GetMethods(Inst).First(Function(x) x.Name = "On" & evt AndAlso x.GetParameters().Length = 1)
-        m.Invoke(o, {If(e, EventArgs.Empty)})
-    End Sub
-
     ' Answers the file dialog d that act opens as a user does: types the name and presses its 保存/打开 button. The
     ' program's dialog closer pauses meanwhile.
     Private Shared Sub AnswerFile(p As StartedProgram, d As FileDialog, name As String, act As Action)
