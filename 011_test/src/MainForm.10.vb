@@ -204,6 +204,7 @@ Partial Public Class MainForm
                     End If
                 End If
             Next
+            InitWords()
             MsgBox("导入完成！", MsgBoxStyle.Information, "提示")
         End If
     End Sub

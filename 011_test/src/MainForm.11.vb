@@ -296,7 +296,10 @@ Partial Public Class MainForm
     Private Sub ListView4_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView4.DoubleClick
         On Error Resume Next
         If ListView4.SelectedItems.Count = 0 Then Exit Sub
-        Dim rs As OleDb.OleDbDataReader = db_record("select * from spiderule where id = " & CInt(ListView4.SelectedItems(0).Tag))
+        If dbconn.State = ConnectionState.Closed Then dbconn.Open()
+        Dim cmd As New OleDb.OleDbCommand("select * from spiderule where id = ?", dbconn)
+        cmd.Parameters.AddWithValue("id", CInt(ListView4.SelectedItems(0).Tag))
+        Dim rs As OleDb.OleDbDataReader = cmd.ExecuteReader()
         If rs.Read() Then
             Dim cols = Split(RuleCols, ","), boxes = RuleBoxes()
             For i As Integer = 0 To UBound(cols)

@@ -414,38 +414,27 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' The trees of the collection, batch and publish tabs pick the pages of TabControl3, 4 and 5 (pages without
-    ''' headers) and show the node's help beside them, with TreeView1_NodeMouseClick's guard. A node 0 gets back
-    ''' the help text the designer gave the panel.
+    ''' headers) and title them after the node, with TreeView1_NodeMouseClick's guard.
     ''' </summary>
-    Private Sub ShowTreePage(ByVal e As TreeNodeMouseClickEventArgs, ByVal tabs As TabControl, ByVal title As Label, ByVal help As TextBox, ByVal ParamArray helps() As String)
+    Private Sub ShowTreePage(ByVal e As TreeNodeMouseClickEventArgs, ByVal tabs As TabControl, ByVal title As Label)
         If status1.Text = "进行中..." Then
             MsgBox("请先暂停当前的操作！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
-        If help.Tag Is Nothing Then help.Tag = help.Text
         tabs.SelectedIndex = e.Node.Index
         title.Text = e.Node.Text & "-功能介绍"
-        help.Text = If(e.Node.Index = 0, help.Tag, helps(e.Node.Index - 1))
     End Sub
 
     Private Sub TreeView2_NodeMouseClick(ByVal sender As Object, ByVal e As TreeNodeMouseClickEventArgs) Handles TreeView2.NodeMouseClick
-        ShowTreePage(e, TabControl3, Label5, TextBox1,
-            "规则采集：为一个网站设置采集规则（列表页网址，文章网址、标题、内容、时间、来源和作者的开始和结束字符串），测试规则后保存，选中规则即可开始采集。规则可以导出为文本文件，也可以从文本文件导入。",
-            "对采集到本地库的文章进行管理：按分类和时间获取数据，查看、修改和保存文章，更改分类，导入、导出和删除文章。")
+        ShowTreePage(e, TabControl3, Label5)
     End Sub
 
     Private Sub TreeView3_NodeMouseClick(ByVal sender As Object, ByVal e As TreeNodeMouseClickEventArgs) Handles TreeView3.NodeMouseClick
-        ShowTreePage(e, TabControl4, Label16, TextBox4,
-            "对一个文件夹下的文本文件（txt）进行批量伪原创：选择文件夹，获取文件列表，选择需要批量伪原创的文件，选择伪原创规则，点击开始批量伪原创，结果保存回原文件。",
-            "对Access数据库进行批量伪原创：打开数据库获取数据表，选择数据表并获取字段（标题、内容、ID字段），获取数据，选择需要批量伪原创的数据和伪原创规则，点击开始批量伪原创。",
-            "对SQLServer数据库进行批量伪原创：连接数据库获取数据表，选择数据表并获取字段（标题、内容、ID字段），获取数据，选择需要批量伪原创的数据和伪原创规则，点击开始批量伪原创。",
-            "对MySql数据库进行批量伪原创：连接数据库获取数据表，选择数据表并获取字段（标题、内容、ID字段），获取数据，选择需要批量伪原创的数据和伪原创规则，点击开始批量伪原创。")
+        ShowTreePage(e, TabControl4, Label16)
     End Sub
 
     Private Sub TreeView4_NodeMouseClick(ByVal sender As Object, ByVal e As TreeNodeMouseClickEventArgs) Handles TreeView4.NodeMouseClick
-        ShowTreePage(e, TabControl5, Label25, TextBox6,
-            "首先配置好需要发布的SQLServer数据库：连接数据库获取数据表，然后选择一个数据表并获取表里的字段，再设置好需要发布的文章标题、内容等各自对应的字段。然后获取本地库中的数据，选定需要的数据进行数据发布。",
-            "首先配置好需要发布的MySQL数据库：连接数据库获取数据表，然后选择一个数据表并获取表里的字段，再设置好需要发布的文章标题、内容等各自对应的字段。然后获取本地库中的数据，选定需要的数据进行数据发布。")
+        ShowTreePage(e, TabControl5, Label25)
     End Sub
 
     ''' <summary>

@@ -67,6 +67,7 @@ Partial Public Class MainForm
                 ' repeats the same fallback.
                 sqlstr = "insert into mykws (kws1,kws2,class) values ('" & TextBox66.Text.Trim.Replace("'", "''") & "','" & TextBox65.Text.Trim.Replace("'", "''") & "','" & IIf(ComboBox65.Text = "", "默认词库", ComboBox65.Text.Trim.Replace("'", "''")) & "')"
                 DbFun.db_do(sqlstr)
+                InitWords()
                 ListView14.Items.Clear()
                 ' After an insert the whole list is reloaded newest first, so the new row gets its
                 ' real id in Tag without a separate id lookup.
@@ -102,6 +103,7 @@ Partial Public Class MainForm
                 ' double-click has to come before an edit save.
                 sqlstr = "update mykws set kws1 ='" & TextBox66.Text.Trim.Replace("'", "''") & "',kws2 ='" & TextBox65.Text.Trim.Replace("'", "''") & "',class= '" & IIf(ComboBox65.Text = "", "默认词库", ComboBox65.Text.Trim.Replace("'", "''")) & "' where id = " & CInt(txtmykwsid.Text)
                 DbFun.db_do(sqlstr)
+                InitWords()
                 Dim i As Integer
                 For i = 0 To ListView14.Items.Count - 1
                     ' Only the on-screen row whose Tag matches the edited id is changed, so the
@@ -174,6 +176,7 @@ Partial Public Class MainForm
 
                 End If
             Next
+            InitWords()
             ListView14.Items.Clear()
             sqlstr = "select * from mykws order by id desc"
             Dim dr As OleDbDataReader = DbFun.db_record(sqlstr)
@@ -203,6 +206,7 @@ Partial Public Class MainForm
         ' DelListDb gets a delete prefix that ends in "id =", so the id of each row it removes is
         ' added to the end of this string.
         DelListDb(ListView14, "delete * from mykws where id =")
+        InitWords()
     End Sub
 
     Private Sub Button97_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button97.Click
@@ -460,6 +464,7 @@ Partial Public Class MainForm
                 My.Application.DoEvents()
             End If
         Next
+        InitWords()
         MsgBox("OK")
     End Sub
 

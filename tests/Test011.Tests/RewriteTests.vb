@@ -72,6 +72,31 @@ Public Class RewriteTests
         End Using
     End Sub
 
+    ' A synonym added in the form is used by the next rewrite test, and no longer once it is deleted.
+    <Fact>
+    Public Sub RewriteTestUsesASynonymAddedInTheSameSession()
+        Using p As New LicensedProgram(Sub() Exec(LicensedProgram.App, "insert into wyc (title) values ('改写')"))
+            PumpUntil(Function() p.C("WebBrowser3").Document IsNot Nothing AndAlso p.C("WebBrowser3").Document.Window.Frames("HtmlEditor") IsNot Nothing)
+            p.Tab(1)
+            ClickNode(p, "TreeView1", 3)
+            p.C("TextBox66").Text = "美丽"
+            p.C("TextBox65").Text = "漂亮"
+            p.Click("Button88")
+            ClickNode(p, "TreeView1", 1)
+            p.C("ComboBox59").Text = "改写"
+            p.C("WebBrowser3").Document.Window.Frames("HtmlEditor").Document.GetElementsByTagName("BODY")(0).InnerHtml = "<p>花很美丽。</p>"
+            Dim page = Path.Combine(Application.StartupPath, "HTMLedit", "blankpage1.htm")
+            p.Click("Button81")
+            Assert.Contains("花很漂亮。", File.ReadAllText(page, Text.Encoding.Default))
+            ClickNode(p, "TreeView1", 3)
+            CType(p.C("ListView14"), ListView).Items(0).Checked = True
+            p.Click("Button83")
+            ClickNode(p, "TreeView1", 1)
+            p.Click("Button81")
+            Assert.Contains("花很美丽。", File.ReadAllText(page, Text.Encoding.Default))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SynonymsAddedEditedExportedDeletedAndImported()
         Dim txt = Path.Combine(Path.GetTempPath(), "f011syn.txt")
@@ -165,9 +190,9 @@ Public Class RewriteTests
             ClickNode(p, "TreeView2", 1)
             Assert.Equal(1, p.C("TabControl3").SelectedIndex)
             Assert.Equal("规则采集-功能介绍", p.C("Label5").Text)
-            Assert.StartsWith("规则采集：", p.C("TextBox1").Text)
             ClickNode(p, "TreeView2", 0)
-            Assert.StartsWith("智能采集：", p.C("TextBox1").Text)
+            Assert.Equal(0, p.C("TabControl3").SelectedIndex)
+            Assert.Equal("智能采集-功能介绍", p.C("Label5").Text)
             p.Tab(3)
             ClickNode(p, "TreeView3", 4)
             Assert.Equal(4, p.C("TabControl4").SelectedIndex)
