@@ -46,12 +46,6 @@ Namespace Global.Scripting
             m_Writer.AutoFlush = True
         End Sub
 
-        Public ReadOnly Property AtEndOfStream As Boolean
-            Get
-                Return m_Reader.Peek() < 0
-            End Get
-        End Property
-
         ' True just before a line break or at the end of the file.
         Public ReadOnly Property AtEndOfLine As Boolean
             Get
@@ -64,10 +58,6 @@ Namespace Global.Scripting
             Dim s As String = m_Reader.ReadLine()
             If s Is Nothing Then Throw New IO.EndOfStreamException("Input past end of file")
             Return s
-        End Function
-
-        Public Function ReadAll() As String
-            Return m_Reader.ReadToEnd()
         End Function
 
         Public Sub WriteLine(Optional ByVal Text As String = "")

@@ -200,12 +200,6 @@ Namespace Global.System.Data.OleDb
             End SyncLock
         End Function
 
-        Public Function ExecuteScalar() As Object
-            Dim r As OleDbDataReader = ExecuteReader()
-            If r.Read() Then Return r(0)
-            Return Nothing
-        End Function
-
         Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
 
@@ -247,18 +241,6 @@ Namespace Global.System.Data.OleDb
         Public ReadOnly Property HasRows As Boolean
             Get
                 Return m_Rows.Count > 0
-            End Get
-        End Property
-
-        Public ReadOnly Property FieldCount As Integer
-            Get
-                Return m_Names.Count
-            End Get
-        End Property
-
-        Public ReadOnly Property IsClosed As Boolean
-            Get
-                Return m_Closed
             End Get
         End Property
 

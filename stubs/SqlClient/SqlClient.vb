@@ -187,12 +187,6 @@ Namespace Global.System.Data.SqlClient
             End SyncLock
         End Function
 
-        Public Function ExecuteScalar() As Object
-            Dim r As SqlDataReader = ExecuteReader()
-            If r.Read() Then Return r(0)
-            Return Nothing
-        End Function
-
         Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
 
@@ -221,12 +215,6 @@ Namespace Global.System.Data.SqlClient
         Public ReadOnly Property HasRows As Boolean
             Get
                 Return m_Rows.HasRows
-            End Get
-        End Property
-
-        Public ReadOnly Property FieldCount As Integer
-            Get
-                Return m_Rows.FieldCount
             End Get
         End Property
 

@@ -31,15 +31,6 @@ Namespace Global.System.Windows.Forms
 
     Public Class HtmlElementEventArgs
         Inherits EventArgs
-        Private ReadOnly _type As String
-        Friend Sub New(ByVal eventType As String)
-            _type = eventType
-        End Sub
-        Public ReadOnly Property EventType() As String
-            Get
-                Return _type
-            End Get
-        End Property
     End Class
 
     Public Class WebBrowser
@@ -63,10 +54,6 @@ Namespace Global.System.Windows.Forms
         End Sub
 
         Public Property ScriptErrorsSuppressed As Boolean
-        Public Property ScrollBarsEnabled As Boolean = True
-        Public Property IsWebBrowserContextMenuEnabled As Boolean = True
-        Public Property AllowWebBrowserDrop As Boolean = True
-        Public Property WebBrowserShortcutsEnabled As Boolean = True
 
         Public ReadOnly Property Document() As HtmlDocument
             Get
@@ -333,7 +320,7 @@ Namespace Global.System.Windows.Forms
         End Sub
 
         Friend Sub RaiseClick()
-            RaiseEvent Click(Me, New HtmlElementEventArgs("click"))
+            RaiseEvent Click(Me, New HtmlElementEventArgs())
         End Sub
 
         Friend Sub Changed(Optional ByVal whole As Boolean = False)

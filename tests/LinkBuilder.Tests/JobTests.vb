@@ -50,11 +50,7 @@ Public Class JobTests
         conn.Open()
         Dim r As Object = CType(Activator.CreateInstance(App.GetType("System.Data.OleDb.OleDbCommand"), sql, conn), Object).ExecuteReader()
         While r.Read()
-            Dim cells As New List(Of String)
-            For i = 0 To r.FieldCount - 1
-                cells.Add(CStr(r(i).ToString()))
-            Next
-            rows.Add(String.Join("|", cells))
+            rows.Add(String.Join("|", Cells(r).Select(Function(v) v.ToString())))
         End While
         r.Close()
         conn.Close()

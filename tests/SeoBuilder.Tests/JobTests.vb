@@ -98,11 +98,7 @@ Public Class JobTests
         conn.Open()
         Dim r As Object = Activator.CreateInstance(App.GetType("System.Data.OleDb.OleDbCommand"), sql, conn).ExecuteReader()
         While r.Read()
-            Dim vals As New List(Of String)
-            For i = 0 To r.FieldCount - 1
-                vals.Add(If(IsDBNull(r(i)), "NULL", CStr(r(i))))
-            Next
-            rows.Add(String.Join("|", vals))
+            rows.Add(String.Join("|", Cells(r).Select(Function(v) If(IsDBNull(v), "NULL", CStr(v)))))
         End While
         r.Close()
         conn.Close()

@@ -63,6 +63,18 @@ Public Module ProgramHarness
         conn.Close()
     End Sub
 
+    ' The current row of a reader of the program's Jet driver, read by position until the row ends.
+    Public Function Cells(r As Object) As List(Of Object)
+        Dim row As New List(Of Object)
+        Try
+            Do
+                row.Add(r(row.Count))
+            Loop
+        Catch ex As Exception
+        End Try
+        Return row
+    End Function
+
     ' A message box's caption and text.
     Public Function DialogText(o As Form) As String
         Dim s = o.Text

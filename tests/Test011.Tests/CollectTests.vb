@@ -57,7 +57,7 @@ Public Class CollectTests
         Dim r As Object = Activator.CreateInstance(LicensedProgram.App.GetType("System.Data.OleDb.OleDbCommand"), sql, conn).ExecuteReader()
         Dim rows As New List(Of String)
         While r.Read()
-            rows.Add(String.Join("|", Enumerable.Range(0, r.FieldCount).Select(Function(i) CStr(If(IsDBNull(r(i)), "", r(i))))))
+            rows.Add(String.Join("|", Cells(r).Select(Function(v) CStr(If(IsDBNull(v), "", v)))))
         End While
         conn.Close()
         Return rows
