@@ -319,7 +319,7 @@ Module BaseFun
             app.CreateSubKey(RegPath)
             appsub = app.OpenSubKey(RegPath, True)
         End If
-        rege = MainForm.TextBox8.Text.ToLower.Trim & "#" & MainForm.ComboBox1.SelectedIndex & "#" & MainForm.TextBox9.Text.Trim.ToLower & "#" & IIf(MainForm.CheckBox6.Checked = True, "1", "0") & "#" & IIf(MainForm.CheckBox11.Checked = True, "1", "0") & "#" & IIf(MainForm.CheckBox10.Checked = True, "1", "0") & "#" & IIf(MainForm.CheckBox9.Checked = True, "1", "0") & "#" & IIf(MainForm.CheckBox8.Checked = True, "1", "0") & "#" & IIf(MainForm.CheckBox7.Checked = True, "1", "0") & "#" & MainForm.TextBox10.Text.Trim.ToLower
+        rege = MainForm.TextBox8.Text.ToLower.Trim & "#" & MainForm.ComboBox1.SelectedIndex & "#" & MainForm.TextBox9.Text.Trim & "#" & IIf(MainForm.CheckBox6.Checked = True, "1", "0") & "#" & IIf(MainForm.CheckBox11.Checked = True, "1", "0") & "#" & IIf(MainForm.CheckBox10.Checked = True, "1", "0") & "#" & IIf(MainForm.CheckBox9.Checked = True, "1", "0") & "#" & IIf(MainForm.CheckBox8.Checked = True, "1", "0") & "#" & IIf(MainForm.CheckBox7.Checked = True, "1", "0") & "#" & MainForm.TextBox10.Text.Trim.ToLower
         appsub.SetValue("kwssetting2", rege)
         app.Close()
 
@@ -1395,5 +1395,10 @@ Module BaseFun
         Return False
     End Function
 
+    ' Whether the worker thread running this was stopped with Thread.Abort: under Mono, On Error Resume Next swallows
+    ' the abort, so the workers' loops ask this and end themselves.
+    Public Function AbortRequested() As Boolean
+        Return Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested
+    End Function
 End Module
 End Namespace

@@ -26,7 +26,7 @@ Partial Public Class MainForm
     ''' <summary>
     ''' Worker body run on scheck1. It passes over list repeatedly, takes each keyword whose status
     ''' in listkwsinfo1 is still "", looks up its result count and index, then marks it "ok". It
-    ''' returns only after a full pass takes no keyword. CheckKwsInfo2 and CheckKwsInfo3 follow the
+    ''' returns after a full pass takes no keyword, or once stopped. CheckKwsInfo2 and CheckKwsInfo3 follow the
     ''' same steps on their own index and check connections.
     ''' </summary>
     Private Sub CheckKwsInfo1(ByVal parentKey As String)
@@ -47,6 +47,7 @@ Partial Public Class MainForm
             ' worker.
             Dim checknum As Integer = 0
             For i As Integer = 0 To Me.list.Count - 1
+                If AbortRequested() Then Exit Sub
                 ' Reopened on every keyword because a failed index query closes IndexConn1 below.
                 If IndexConn1.State = ConnectionState.Closed Then IndexConn1.Open()
                 If CheckConn1.State = ConnectionState.Closed Then CheckConn1.Open()
@@ -308,6 +309,7 @@ Partial Public Class MainForm
         Do
             Dim checknum As Integer = 0
             For i As Integer = 0 To Me.list.Count - 1
+                If AbortRequested() Then Exit Sub
                 If IndexConn2.State = ConnectionState.Closed Then IndexConn2.Open()
                 If CheckConn2.State = ConnectionState.Closed Then CheckConn2.Open()
 
@@ -520,6 +522,7 @@ Partial Public Class MainForm
         Do
             Dim checknum As Integer = 0
             For i As Integer = 0 To Me.list.Count - 1
+                If AbortRequested() Then Exit Sub
                 If IndexConn3.State = ConnectionState.Closed Then IndexConn3.Open()
                 If CheckConn3.State = ConnectionState.Closed Then CheckConn3.Open()
 

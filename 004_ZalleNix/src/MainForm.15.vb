@@ -248,7 +248,7 @@ Start:
     End Sub
 
     ''' <summary>
-    ''' Endless worker loop. For each term whose listkwsinfo entry is set, it reads rank from kws,
+    ''' Worker loop that runs until stopped. For each term whose listkwsinfo entry is set, it reads rank from kws,
     ''' writes it to the local keywords table, reports it and clears the entry. Any reader error
     ''' closes CheckConn and restarts at retry, which reopens it and begins again from the first
     ''' term.
@@ -256,6 +256,7 @@ Start:
     Private Sub CheckIndex(ByVal s As Object)
         On Error Resume Next
 retry:
+        If AbortRequested() Then Exit Sub
         If Not BaseFun.CheckConn Is Nothing Then
             If Not BaseFun.CheckConn.State = ConnectionState.Open Then
                 BaseFun.CheckConn.Open()

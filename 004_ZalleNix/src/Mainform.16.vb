@@ -96,6 +96,8 @@ Partial Public Class MainForm
         If list.Count > mlok And mlok > 0 Then
             '快速加载采集词库信息
             If s1 = False Then
+                ' SpiderCheckKwsInfo does not use the tcheckkws argument. It takes it all the same: VB's
+                ' relaxed delegate conversion, which would drop it, is refused in a method with On Error Resume Next.
                 scheck1 = New Thread(New ParameterizedThreadStart(AddressOf SpiderCheckKwsInfo))
                 scheck1.Start(tcheckkws)
                 s1 = True
@@ -518,7 +520,7 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' tyoudao: expands lastkws and then the words found from it, as SpiderBaiduList does, until
-    ''' nothing is left or maxkwsnum words are found.
+    ''' nothing is left, maxkwsnum words are found or it is stopped.
     ''' </summary>
     Private Sub SpiderCheckKws()
         On Error Resume Next
@@ -527,6 +529,7 @@ Partial Public Class MainForm
         While found And listcheck.Count < maxkwsnum
             found = False
             For i As Integer = 0 To listcheck.Count - 1
+                If AbortRequested() Then Exit Sub
                 If listcheckkws(listcheck(i)) = "" Then
                     found = True
                     SpiderCheckKws1(listcheck(i))
@@ -793,8 +796,10 @@ h1:
 
         '爬索引
         Do
+            If AbortRequested() Then Exit Sub
 
             For n = 0 To listcheckall.Count - 1
+                If AbortRequested() Then Exit Sub
                 If listcheckallkws(listcheckall(n)) = "" Then
                     ' The keyword is marked taken before the slow work. A later pass, or another
                     ' checker thread testing for an empty entry, then passes it over.
