@@ -28,6 +28,9 @@ export MONO_PATH=$PWD
 for sub in baidukey linkbuilder wyc; do if [ -d "$sub" ]; then MONO_PATH=$MONO_PATH:$PWD/$sub; fi; done
 # 005 reads its link index and link-resource library (SQL Server) from databases made beside it from the corpus.
 case "$1" in 005*) mono "$root/stubs/web/bin/Debug/web.exe" --corpus "$root/stubs/web/corpus" --linkdb . ;; esac
+# 004 (on its own and in 003's baidukey\) reads its keyword index (SQL Server) from a database made beside it from the corpus.
+case "$1" in 004*) mono "$root/stubs/web/bin/Debug/web.exe" --corpus "$root/stubs/web/corpus" --fennerdb . ;;
+  003*) mono "$root/stubs/web/bin/Debug/web.exe" --corpus "$root/stubs/web/corpus" --fennerdb baidukey ;; esac
 status=0
 if [ -n "${DISPLAY:-}" ]; then mono "$exe" || status=$?; else xvfb-run -a mono "$exe" || status=$?; fi
 # The updater and the programs a program starts (Shell) outlive it: the web stand-in stays until they have ended too.

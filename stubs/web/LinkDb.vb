@@ -24,14 +24,14 @@ Public Class LinkDb
         End Using
     End Sub
 
-    Private Shared Function Open(file As String) As SqliteConnection
+    Friend Shared Function Open(file As String) As SqliteConnection
         If IO.File.Exists(file) Then IO.File.Delete(file)
         Dim db As New SqliteConnection("Data Source=" & file & ";Version=3")
         db.Open()
         Return db
     End Function
 
-    Private Shared Sub Exec(db As SqliteConnection, sql As String, ParamArray values As Object())
+    Friend Shared Sub Exec(db As SqliteConnection, sql As String, ParamArray values As Object())
         Using cmd As New SqliteCommand(sql, db)
             For i = 0 To values.Length - 1
                 cmd.Parameters.AddWithValue("@p" & i, values(i))

@@ -5,6 +5,7 @@
 ' tools, ...) and the search engines (Engines.vb), the corpus sites' own pages (Corpus.vb); anything else is 404.
 '   mono web.exe [--port P] [--corpus DIR] [--static DIR]
 '   mono web.exe [--corpus DIR] --linkdb FOLDER   (writes 005's databases into FOLDER and exits: LinkDb.vb)
+'   mono web.exe [--corpus DIR] --fennerdb FOLDER   (writes 004's keyword index into FOLDER and exits: FennerDb.vb)
 
 Public Class Request
     Public Method As String = "GET"
@@ -101,17 +102,22 @@ Public Class Server
     Public Shared Sub Main(args As String())
         Dim here = AppDomain.CurrentDomain.BaseDirectory
         Dim port = 8118
-        Dim corpusDir = Beside(here, "corpus"), staticDir = Beside(here, "static"), linkDir = ""
+        Dim corpusDir = Beside(here, "corpus"), staticDir = Beside(here, "static"), linkDir = "", fennerDir = ""
         For i = 0 To args.Length - 2
             Select Case args(i)
                 Case "--port" : port = CInt(args(i + 1))
                 Case "--corpus" : corpusDir = args(i + 1)
                 Case "--static" : staticDir = args(i + 1)
                 Case "--linkdb" : linkDir = args(i + 1)
+                Case "--fennerdb" : fennerDir = args(i + 1)
             End Select
         Next
         If linkDir <> "" Then
             LinkDb.Make(corpusDir, System.IO.Path.Combine(here, "..", "..", "..", "..", "005_LinkBuilder", "src", "linkresdb.sql"), linkDir)
+            Return
+        End If
+        If fennerDir <> "" Then
+            FennerDb.Make(corpusDir, fennerDir)
             Return
         End If
         Log = True

@@ -338,7 +338,7 @@ Public Class Services
     End Function
 
     ''' <summary>The corpus pages that mention a word (title, text, keywords; no case), with how often.</summary>
-    Private Shared Function Mentions(w As String, c As Corpus) As List(Of KeyValuePair(Of Page, Integer))
+    Friend Shared Function Mentions(w As String, c As Corpus) As List(Of KeyValuePair(Of Page, Integer))
         Dim lw = w.ToLowerInvariant()
         Dim list As New List(Of KeyValuePair(Of Page, Integer))
         For Each p In c.Pages.Where(Function(x) x.Kind <> "deleted")

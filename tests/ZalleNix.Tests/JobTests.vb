@@ -9,10 +9,28 @@ Public Class JobTests
     Private Shared ReadOnly App As [Assembly] = GetType(ZalleNix.MainForm).Assembly
     Private Const Inst = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
 
+    ' The keyword index (fennera) is made from the corpus where the SqlClient stand-in looks for it, beside the test
+    ' assembly, as the start command makes it beside the program.
     Private Shared Function Start(Optional setup As Action = Nothing) As StartedProgram
         Return New StartedProgram(App, "My.MyProject", "MainForm", "ZalleNix.BaseFun", "Software\BaiduKeywordsHelper", {"db.db.sql"}, {"db.db"},
-                                  If(setup, Sub()
-                                            End Sub), Function(f) CBool(f.GetType().GetField("isload", Inst).GetValue(f)))
+                                  Sub()
+                                      Global.web.FennerDb.Make(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "web", "corpus"), AppDomain.CurrentDomain.BaseDirectory)
+                                      If setup IsNot Nothing Then setup()
+                                  End Sub, Function(f) CBool(f.GetType().GetField("isload", Inst).GetValue(f)))
+    End Function
+
+    ' A word's monthly search volume in the keyword index, read through the program's own SQL Server driver.
+    Private Shared Function Volume(word As String) As String
+        Dim conn As Object = Activator.CreateInstance(App.GetType("System.Data.SqlClient.SqlConnection"), "Database=fennera")
+        conn.Open()
+        Dim cmd As Object = Activator.CreateInstance(App.GetType("System.Data.SqlClient.SqlCommand"))
+        cmd.Connection = conn
+        cmd.CommandText = "select monthrank from BaseKws where keyword = @kw"
+        cmd.Parameters.AddWithValue("@kw", word)
+        Dim r As Object = cmd.ExecuteReader()
+        r.Read()
+        Volume = CStr(r(0))
+        conn.Close()
     End Function
 
     ' Answers the file dialog d that act opens as a user does: types the name and presses its 保存/打开 button. The
@@ -102,33 +120,43 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Z1_WithCountsTheRowsKeepTheCorpusCounts()
+    Public Sub Z1_WithCountsAndVolumesTheRowsKeepTheCorpusCountsAndTheIndexVolumes()
         Using p = Start(Sub() Exec(App, "insert into kwlist (kws,setting) values ('关键词排名',1)"))
             Dim f = p.Form
             Dim tree = CType(Ctl(f, "TreeView1"), TreeView)
             Raise(tree, "NodeMouseClick", New TreeNodeMouseClickEventArgs(tree.Nodes(1), MouseButtons.Left, 1, 0, 0))
             CType(Ctl(f, "CheckBox4"), CheckBox).Checked = True
+            CType(Ctl(f, "CheckBox3"), CheckBox).Checked = True
             Raise(Ctl(f, "Button1"), "Click")
             PumpUntil(Function() p.Dialogs.Count > 0, 120)
-            ' The free edition saves nothing when figures are asked for; the rows keep the result counts.
+            ' The free edition saves nothing when figures are asked for; the rows keep the result counts and the
+            ' volumes of the keyword index.
             Assert.Contains("免费版不支持自动保存功能", p.Dialogs.Single())
             Dim found = Lv(f, "ListView1").Items.Cast(Of ListViewItem).ToDictionary(Function(i) i.Text, Function(i) i.SubItems(2).Text)
             Assert.Equal({"关键词排名", "关键词排名查询"}, found.Keys.ToArray())
             Assert.True(CInt(found("关键词排名")) > CInt(found("关键词排名查询")) AndAlso CInt(found("关键词排名查询")) > 0, String.Join(",", found.Values))
+            Assert.Equal(found.Keys.Select(Function(w) Volume(w)), Lv(f, "ListView1").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(3).Text))
         End Using
     End Sub
 
     <Fact>
-    Public Sub Z2_ImportedWordsAreMinedSavedDeletedAndExported()
-        Dim dir = Folder()
+    Public Sub Z2_ImportedWordsAreMinedIntoTheFolderKeptFromTheLastStartThenDeletedAndExported()
+        ' The save folder, named with capitals, is kept in the settings as typed and read back on the next start.
+        Dim dir = Path.Combine(Folder(), "Words")
+        Directory.CreateDirectory(dir)
+        Dim saved As Object
         Using p = Start()
+            CType(Ctl(p.Form, "TextBox9"), TextBox).Text = dir
+            saved = Registry.CurrentUser.OpenSubKey("Software\BaiduKeywordsHelper\Config").GetValue("kwssetting2")
+        End Using
+        Using p = Start(Sub() Registry.CurrentUser.CreateSubKey("Software\BaiduKeywordsHelper\Config").SetValue("kwssetting2", saved))
             Dim f = p.Form
+            Assert.Equal(dir, CType(Ctl(f, "TextBox9"), TextBox).Text)
             CType(Ctl(f, "TabControl2"), TabControl).SelectedIndex = 1
             ' Three words as Button10 imports them into ListView3.
             For Each w In {"关键词排名", "网站优化技巧", "网站优化教程"}
                 Lv(f, "ListView3").Items.Add(w)
             Next
-            CType(Ctl(f, "TextBox9"), TextBox).Text = dir
             CType(Ctl(f, "ComboBox1"), ComboBox).SelectedIndex = 0
             Raise(Ctl(f, "Button13"), "Click")
             Assert.Equal("暂停挖掘", CType(Ctl(f, "Button13"), Button).Text)
@@ -145,6 +173,10 @@ Public Class JobTests
             ' One file per word, in ComboBox1's type (Txt).
             Assert.Equal({"关键词排名.txt", "网站优化技巧.txt", "网站优化教程.txt"}, Directory.GetFiles(dir).Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x).ToArray())
             Assert.Contains("关键词排名查询", File.ReadAllText(Path.Combine(dir, "关键词排名.txt"), Text.Encoding.Default))
+            ' No worker is left: the last word's expander and checker have ended.
+            Dim alive = Function() {"tyoudao", "tsogou"}.Any(Function(t) CType(f.GetType().GetField(t, Inst).GetValue(f), Threading.Thread).IsAlive)
+            PumpUntil(Function() Not alive(), 5)
+            Assert.False(alive(), "a worker is left")
 
             ' 导出数据 writes ListView4 as text; 全选 ticks every row and 删除关键词 deletes the ticked rows.
             Dim export = Path.Combine(dir, "export.txt")
@@ -157,7 +189,7 @@ Public Class JobTests
             Assert.Empty(Lv(f, "ListView4").Items)
             Assert.Empty(Lv(f, "ListView5").Items)
         End Using
-        Directory.Delete(dir, True)
+        Directory.Delete(Path.GetDirectoryName(dir), True)
     End Sub
 
     <Fact>
@@ -197,16 +229,12 @@ Public Class JobTests
             Assert.Contains("查询完毕！", p.Dialogs.Single())
             Assert.Equal("开始查询", CType(Ctl(f, "Button15"), Button).Text)
             Assert.True(CType(Ctl(f, "Button25"), Button).Enabled)
-            ' The result counts are the corpus'; the search volume comes from the vendor's index tables, absent here (0).
+            ' The result counts are the corpus'; the search volume is the keyword index's.
             Dim l8 = Lv(f, "ListView8")
             Assert.Equal({"关键词排名", "网站优化", "外链建设"}, l8.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
-            Assert.True(l8.Items.Cast(Of ListViewItem).All(Function(i) i.SubItems.Count = 4 AndAlso CInt(i.SubItems(1).Text) > 0), String.Join(";", Rows(l8)))
-            ' A word without a volume answers so on a double-click; given one, the double-click splits it by age,
-            ' job and education from the index page.
+            Assert.True(l8.Items.Cast(Of ListViewItem).All(Function(i) i.SubItems.Count = 4 AndAlso CInt(i.SubItems(1).Text) > 0 AndAlso i.SubItems(2).Text = Volume(i.Text)), String.Join(";", Rows(l8)))
+            ' A double-click splits the word's volume by age, job and education from the index page.
             l8.Items(1).Selected = True
-            Raise(l8, "DoubleClick")
-            Assert.Contains("该关键词没有指数信息！", p.Dialogs.Last())
-            l8.Items(1).SubItems(2).Text = "1000"
             Raise(l8, "DoubleClick")
             For Each name In {"ListView10", "ListView11", "ListView12"}
                 Dim parts = Lv(f, name).Items.Cast(Of ListViewItem).ToList()
