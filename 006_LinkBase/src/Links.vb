@@ -44,12 +44,13 @@ Public Class Links
     ''' <param name="chkurl">目标网站</param>
     Public Function CheckLinkDetail(ByVal chkurl As String) As String
         Dim i As Integer, k As Integer, s As String, a() As String, tstr As String, nostr As String, strurl As String, linkstr() As String, checkstr As String
-        Dim linkcount As Integer
+        Dim linkcount As Integer, nofollow As Boolean
 
         linkerr = False
         linktxt = ""
         linkurl = ""
         linkpos = 0
+        linknofollow = False
 
 
         Dim str As String = GetHttpPage("http://" & Replace(LCase(chkurl), "http://", ""), "")
@@ -73,9 +74,9 @@ Public Class Links
 
 
                 If InStr(tstr, "nofollow") <> 0 Then
-                    linknofollow = True
+                    nofollow = True
                 Else
-                    linknofollow = False
+                    nofollow = False
 
                 End If
 
@@ -96,10 +97,11 @@ Public Class Links
 
                         '检查链接是否有效（不能包括跳转链接）
                         If InStr(Trim(checkstr), vUrl) > 0 Then
-                            ' linkurl, linkpos and linktxt are overwritten by each later match,
-                            ' while the report in s keeps the first match.
+                            ' linkurl, linkpos, linktxt and linknofollow are overwritten by each
+                            ' later match, while the report in s keeps the first match.
                             linkurl = checkstr
                             linkpos = linkcount
+                            linknofollow = nofollow
 
                             If InStr(strurl, ">") Then
                                 linktxt = Split(ClearHtml(strurl), ">")(1).Trim

@@ -145,25 +145,27 @@ Public Class JobTests
         Return CBool(f.GetType().GetMethod("CheckThread", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing))
     End Function
 
-    ' K10: the whole-site dead-link check of a site with a dead page ends by itself: its dead link in ListView12,
-    ' 检测完毕, no worker left, so a later tab switch is allowed.
+    ' K10: the whole-site dead-link check of a site with a dead page, with ten workers, ends by itself: each link
+    ' once in ListView5, its dead link once in ListView12, 检测完毕, no worker left, so a later tab switch is allowed.
     <Fact>
     Public Sub K10DeadLinksRunEnds()
         Using p = Start()
             Dim f = p.Form
             Find(Of ComboBox)(f, "ComboBox8").Text = "www.chayuan.com.cn/gongxiao.html"
-            Find(Of NumericUpDown)(f, "NumericUpDown1").Value = 2
+            Find(Of NumericUpDown)(f, "NumericUpDown1").Value = 10
             Click(f, "Button16")
             PumpUntil(Function() Not CType(Ctl(f, "Timer3"), Timer).Enabled, 60)
             Assert.Contains("检测完毕！", p.Dialogs.Last())
-            Assert.Contains("http://www.chayuan.com.cn/oldpage.html", Texts(Find(Of ListView)(f, "ListView12")))
+            Dim lv5 = Texts(Find(Of ListView)(f, "ListView5"))
+            Assert.Equal(lv5.Distinct().ToArray(), lv5)
+            Assert.Equal({"http://www.chayuan.com.cn/oldpage.html"}, Texts(Find(Of ListView)(f, "ListView12")))
             PumpUntil(Function() NoThreadLeft(f), 5)
             Assert.True(NoThreadLeft(f), "a worker is left")
         End Using
     End Sub
 
     ' K11: the link map of a site fills TreeView1 and ends with no worker left; Button9/10 expand and collapse it,
-    ' Button15 writes the sitemap file.
+    ' Button15 writes the sitemap file, whose links are the map's addresses.
     <Fact>
     Public Sub K11LinkMapAndSitemap()
         Using p = Start()
@@ -183,7 +185,9 @@ Public Class JobTests
             Dim map = Here("sitemap.htm")
             File.Delete(map)
             SaveAs(p, map, Sub() Click(f, "Button15"))
-            Assert.Contains("<a href = http://" & tree.Nodes(0).Text & " target=_blank>", File.ReadAllText(map, Text.Encoding.GetEncoding("gb2312")))
+            Dim html = File.ReadAllText(map, Text.Encoding.GetEncoding("gb2312"))
+            Assert.Contains("<a href = http://www.seo-lab.cn target=_blank>", html)
+            Assert.DoesNotContain("http://http://", html)
             File.Delete(map)
         End Using
     End Sub
@@ -222,8 +226,8 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' K6/K7: the site's friend links are checked (one links back, one is dead) into ListView21 and linkcheck; the
-    ' history lists the check.
+    ' K6/K7: the site's friend links are checked by ten workers (one links back, one is dead) into ListView21 and
+    ' linkcheck, each once; the history lists each link as it was checked.
     <Fact>
     Public Sub K6FriendLinksCheckedAndKept()
         Using p = Start()
@@ -236,16 +240,17 @@ Public Class JobTests
             tabs.SelectedIndex = 2
             Assert.Equal("www.seo-lab.cn的友情链接", Find(Of GroupBox)(f, "GroupBox35").Text)
             Assert.Equal(2, Find(Of ListView)(f, "ListView25").Items.Count)
+            Find(Of NumericUpDown)(f, "NumericUpDown8").Value = 10
             Click(f, "Button127")
             PumpUntil(Function() Not CType(Ctl(f, "Timer5"), Timer).Enabled, 60)
             Assert.Contains("检测完毕!", p.Dialogs.Last())
             Dim lv21 = Find(Of ListView)(f, "ListView21")
-            Assert.Equal(2, lv21.Items.Count)
+            Assert.Equal({7, 7}, lv21.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems.Count).ToArray())
             Assert.Single(Query("select website from linkcheck"))
             PumpUntil(Function() NoThreadLeft(f), 5)
             Assert.True(NoThreadLeft(f), "a worker is left")
             tabs.SelectedIndex = 3
-            Assert.NotEmpty(Find(Of ListView)(f, "ListView1").Items)
+            Assert.Equal({"www.chayuan.com.cn", "www.closed-site.com"}, Texts(Find(Of ListView)(f, "ListView1")).OrderBy(Function(x) x).ToArray())
         End Using
     End Sub
 
@@ -262,6 +267,20 @@ Public Class JobTests
             Assert.Equal({"www.chayuan.com.cn", "www.webdir.net"}, Texts(lv8).OrderBy(Function(x) x).ToArray())
             PumpUntil(Function() NoThreadLeft(f), 5)
             Assert.True(NoThreadLeft(f), "a worker is left")
+        End Using
+    End Sub
+
+    ' K8: www.lvcha.org's friend www.chayuan.com.cn links back with rel="nofollow" (not its last anchor): the NoFollow
+    ' column says 发现.
+    <Fact>
+    Public Sub K8NofollowOfTheLinkBack()
+        Using p = Start()
+            Dim f = p.Form
+            Find(Of ComboBox)(f, "ComboBox1").Text = "www.lvcha.org"
+            Click(f, "Button25")
+            PumpUntil(Function() p.Dialogs.Any(Function(d) d.Contains("检测完毕")), 60)
+            Dim row = Find(Of ListView)(f, "ListView8").Items.Cast(Of ListViewItem).Single()
+            Assert.Equal({"www.chayuan.com.cn", "发现"}, {row.Text, row.SubItems(8).Text})
         End Using
     End Sub
 
@@ -332,7 +351,8 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' K14: the toolbar switches tabs, the tool tree its pages, the menus open About and the settings.
+    ' K14: the toolbar switches tabs, the tool tree its pages, the menus open About and the settings, the help menu
+    ' its pages.
     <Fact>
     Public Sub K14NavigationAndMenus()
         Using p = Start()
@@ -351,6 +371,11 @@ Public Class JobTests
             CType(Ctl(f, "软件基本设置ToolStripMenuItem"), ToolStripItem).PerformClick()
             PumpUntil(Function() p.Dialogs.Count > 1, 5)
             Assert.Equal(2, p.Dialogs.Count)
+            ' 在线帮助 and 意见和建议 hand their pages to the Windows shell (ShellExecute), which this system lacks.
+            For Each item In {"自定义CToolStripMenuItem", "选项OToolStripMenuItem"}
+                Dim ex = Assert.ThrowsAny(Of TargetInvocationException)(Sub() Raise(Ctl(f, item), "Click"))
+                Assert.True(TypeOf ex.InnerException Is DllNotFoundException OrElse TypeOf ex.InnerException Is EntryPointNotFoundException, item & ": " & ex.InnerException.ToString())
+            Next
         End Using
     End Sub
 

@@ -744,7 +744,7 @@ Module BaseLink
                 ' Column 3 is taken by position from select *, so this depends on the column order
                 ' of linkcheck.
                 checkstr = myReader(3)
-                myvals = checkstr.Split(ControlChars.CrLf)
+                myvals = Split(checkstr, vbCrLf)
 
                 For i = 0 To UBound(myvals)
                     If myvals(i) <> "" Then
@@ -1005,19 +1005,19 @@ Module BaseLink
         ' Five levels are exported, each indented two more &nbsp; than its parent (0, 2, 4, 6, 8);
         ' nodes below the fifth level are left out.
         For i = 0 To tv.Nodes.Count - 1
-            linkname = linkname & "<a href = http://" & tv.Nodes(i).Text & " target=_blank>" & tv.Nodes(i).Text & "</a><br/>"
+            linkname = linkname & "<a href = " & tv.Nodes(i).Text & " target=_blank>" & tv.Nodes(i).Text & "</a><br/>"
             If tv.Nodes(i).Nodes.Count > 0 Then
                 For j = 0 To tv.Nodes(i).Nodes.Count - 1
-                    linkname = linkname & "&nbsp;&nbsp;<a href =  http://" & tv.Nodes(i).Nodes(j).Text & " target=_blank>" & tv.Nodes(i).Nodes(j).Text & "</a><br/>"
+                    linkname = linkname & "&nbsp;&nbsp;<a href =  " & tv.Nodes(i).Nodes(j).Text & " target=_blank>" & tv.Nodes(i).Nodes(j).Text & "</a><br/>"
                     If tv.Nodes(i).Nodes(j).Nodes.Count > 0 Then
                         For m = 0 To tv.Nodes(i).Nodes(j).Nodes.Count - 1
-                            linkname = linkname & "&nbsp;&nbsp;&nbsp;&nbsp;<a href =  http://" & tv.Nodes(i).Nodes(j).Nodes(m).Text & " target=_blank>" & tv.Nodes(i).Nodes(j).Nodes(m).Text & "</a><br/>"
+                            linkname = linkname & "&nbsp;&nbsp;&nbsp;&nbsp;<a href =  " & tv.Nodes(i).Nodes(j).Nodes(m).Text & " target=_blank>" & tv.Nodes(i).Nodes(j).Nodes(m).Text & "</a><br/>"
                             If tv.Nodes(i).Nodes(j).Nodes(m).Nodes.Count > 0 Then
                                 For n = 0 To tv.Nodes(i).Nodes(j).Nodes(m).Nodes.Count - 1
-                                    linkname = linkname & "&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;<a href =  http://" & tv.Nodes(i).Nodes(j).Nodes(m).Nodes(n).Text & " target=_blank>" & tv.Nodes(i).Nodes(j).Nodes(m).Nodes(n).Text & "</a><br/>"
+                                    linkname = linkname & "&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;<a href =  " & tv.Nodes(i).Nodes(j).Nodes(m).Nodes(n).Text & " target=_blank>" & tv.Nodes(i).Nodes(j).Nodes(m).Nodes(n).Text & "</a><br/>"
                                     If tv.Nodes(i).Nodes(j).Nodes(m).Nodes(n).Nodes.Count > 0 Then
                                         For k = 0 To tv.Nodes(i).Nodes(j).Nodes(m).Nodes(n).Nodes.Count - 1
-                                            linkname = linkname & "&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;<a href =  http://" & tv.Nodes(i).Nodes(j).Nodes(m).Nodes(n).Nodes(k).Text & " target=_blank>" & tv.Nodes(i).Nodes(j).Nodes(m).Nodes(n).Nodes(k).Text & "</a><br/>"
+                                            linkname = linkname & "&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;<a href =  " & tv.Nodes(i).Nodes(j).Nodes(m).Nodes(n).Nodes(k).Text & " target=_blank>" & tv.Nodes(i).Nodes(j).Nodes(m).Nodes(n).Nodes(k).Text & "</a><br/>"
                                         Next
                                     End If
                                 Next

@@ -416,8 +416,9 @@ Partial Public Class Form1
             If BaseFun.myConn.State = 0 Then
                 BaseFun.myConn.Open()
             End If
-            Dim myCommand As New OleDbCommand("update siteclass set title = ? where id = " & CInt(TreeView7.SelectedNode.Name), BaseFun.myConn)
+            Dim myCommand As New OleDbCommand("update siteclass set title = ? where id = ?", BaseFun.myConn)
             myCommand.Parameters.AddWithValue("?", ndtxt)
+            myCommand.Parameters.AddWithValue("?", CInt(TreeView7.SelectedNode.Name))
             myCommand.ExecuteNonQuery()
             TreeView7.SelectedNode.Text = ndtxt
         End If

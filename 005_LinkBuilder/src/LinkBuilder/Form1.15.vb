@@ -251,8 +251,9 @@ Partial Public Class Form1
             End If
         Next
         If fi = list.Count Then
-            ' The loop runs from 1 to 5, so it stops t1 to t5.
-            For tfi = 1 To 5
+            ' Stops t1 to t10, every worker Button127 can start (its Case 6 to 10 were never reached
+            ' while the loop ended at 5, and those workers ran on).
+            For tfi = 1 To 10
                 Select Case tfi
                     Case 1
                         t1.Abort()

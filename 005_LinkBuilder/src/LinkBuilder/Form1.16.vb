@@ -58,6 +58,17 @@ Partial Public Class Form1
 
     End Sub
 
+    ''' <summary>在线帮助 opens the help page, as 官方网站 opens the site; this program reads no help-page address
+    ''' of its own, so it is the site (SoftUrl), as 004's twin's IntroUrl is when none is set.</summary>
+    Private Sub 自定义CToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自定义CToolStripMenuItem.Click
+        ShellExecute(Me.Handle.ToInt32, "Open", SoftUrl, "", "", 1)
+    End Sub
+
+    ''' <summary>意见和建议 opens the site, as 官方网站 does.</summary>
+    Private Sub 选项OToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 选项OToolStripMenuItem.Click
+        ShellExecute(Me.Handle.ToInt32, "Open", SoftUrl, "", "", 1)
+    End Sub
+
 #Region "11111111111111111111111主功能区信息排序"
 
 

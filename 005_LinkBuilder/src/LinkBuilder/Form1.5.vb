@@ -27,12 +27,16 @@ Partial Public Class Form1
                 Dim keyvalue As Dictionary(Of String, String)
                 key = list.Item(i)
                 keyvalue = listHeader.Item(key)
-                If keyvalue("status") = "" Then
-
-                    ' Marking the entry "wait" before the slow fetch makes later passes skip it,
-                    ' because only an empty status is processed. This holds even while this page
-                    ' is still being fetched.
-                    keyvalue("status") = "wait"
+                ' Marking the entry "wait" before the slow fetch makes later passes skip it,
+                ' because only an empty status is processed. This holds even while this page
+                ' is still being fetched; the test and the mark are one step under a lock, so
+                ' of several workers only one takes the entry.
+                Dim take As Boolean = False
+                SyncLock keyvalue
+                    take = keyvalue("status") = ""
+                    If take Then keyvalue("status") = "wait"
+                End SyncLock
+                If take Then
 
                     SetText11(key, keyvalue("dep"))
 

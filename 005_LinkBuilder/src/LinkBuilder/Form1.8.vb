@@ -257,8 +257,8 @@ Partial Public Class Form1
     End Sub
     ''' <summary>
     ''' Link-check worker; several copies run at once over the same list. A link is taken only while
-    ''' its listW state is "", then marked "do" while running and "ok" when done, so each link is
-    ''' normally handled by one thread.
+    ''' its listW state is "", then marked "do" while running and "ok" when done; the test and the
+    ''' mark are one step under a lock, so each link is handled by one thread.
     ''' </summary>
     Private Sub BackgroundProcessCheckLink()
         Dim i%
@@ -278,8 +278,12 @@ L01:
         If AbortRequested() Then Exit Sub
         For i = 0 To list.Count - 1
             link = list.Item(i)
-            If listW(link) = "" Then
-                listW(link) = "do"
+            Dim take As Boolean = False
+            SyncLock listW
+                take = listW(link) = ""
+                If take Then listW(link) = "do"
+            End SyncLock
+            If take Then
                 v4 = PRObject.GetPageRank(link, -1)
                 v1 = seo.GetAlexa(link)
                 v0 = seo.GetBaidu(link, "site")
