@@ -698,12 +698,12 @@ Module BaseKws
                 End If
                 DelayBaidu()
                 baiduindex = getindex.GetData(tempstr2, keystr, cook)  '取百度指数
-                ' "-0" becomes "0-0" so the Split below always has an element 1. The part after
-                ' "-" is taken as the monthly figure.
+                ' "-0" becomes "0-0" so the Split below always has an element 1. The part before
+                ' "-" is the monthly figure.
                 If baiduindex = "-0" Then
                     baiduindex = "0-0"
                 End If
-                baidumonth = Split(baiduindex, "-")(1)  '取百度月指数
+                baidumonth = Split(baiduindex, "-")(0)  '取百度月指数
                 MainForm.ListView19.Items(l).SubItems.Add(tempstr1)
                 MainForm.ListView19.Items(l).SubItems.Add(baidumonth)
                 m = 0 : recentnum = 0 : n = 0
@@ -987,8 +987,8 @@ Module BaseKws
                     If baiduindex = "-0" Then
                         baiduindex = "0-0"
                     End If
-                    baiduday = baiduindex.split("-")(0)
-                    baidumonth = baiduindex.split("-")(1)
+                    baiduday = baiduindex.split("-")(1)
+                    baidumonth = baiduindex.split("-")(0)
                     If baidumonth <> "" Then
                         MainForm.ListView22.Items(rowcount).SubItems.Add(baidumonth)
                         MainForm.ListView23.Items(rowcount).SubItems.Add(baidumonth)

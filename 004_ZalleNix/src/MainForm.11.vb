@@ -429,7 +429,7 @@ h1:
                         monthint = Split(str, "-")(0)
                         daynum = Split(str, "-")(1)
                     Else
-                        str = daynum & "-" & monthint
+                        str = monthint & "-" & daynum
                     End If
 
                     SetKwsInfo(key, baidunum, str)

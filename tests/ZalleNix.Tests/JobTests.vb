@@ -269,6 +269,8 @@ Public Class JobTests
             ' 百度收录 is the corpus' result count; every column is filled.
             Assert.True(found.All(Function(i) i.SubItems.Count = 7 AndAlso CInt(i.SubItems(1).Text) > 0), String.Join(";", Rows(Lv(f, "ListView19"))))
             Assert.True(CInt(found(1).SubItems(1).Text) > CInt(found(0).SubItems(1).Text))
+            ' 月均搜索量 is the index page's monthly figure, the one the keyword index holds.
+            Assert.Equal(Volume("网站优化"), found(1).SubItems(2).Text)
         End Using
     End Sub
 
