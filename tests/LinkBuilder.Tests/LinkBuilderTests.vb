@@ -72,4 +72,35 @@ Public Class LinkBuilderTests
             StopForm(f, srv)
         End Try
     End Sub
+
+    ' K2: a version page newer than the program gives the prompt at start; its Yes starts 在线升级.exe from the
+    ' program's folder and ends the program (End, which would end the test runner too). So the program runs as its
+    ' own process, as the start command runs it, with the web stand-in as its proxy, and Yes is clicked on the
+    ' screen (xdotool).
+    <Fact>
+    Public Sub K2NewerVersionPromptYesStartsUpdater()
+        Dim page = Here(Path.Combine("k2", "update.example", "linkbuilder", "ver.htm"))
+        Directory.CreateDirectory(Path.GetDirectoryName(page))
+        File.WriteAllText(page, "<input id=""prever"" value=""""><input id=""ver"" value=""9.9"">")
+        Dim hadDb = File.Exists(Here("db.db")), srv = StartWeb(Here("k2")), updater As Process = Nothing
+        Dim start As New ProcessStartInfo("mono", "外链建设者.exe") With {.WorkingDirectory = Here(""), .UseShellExecute = False}
+        start.EnvironmentVariables("http_proxy") = "http://127.0.0.1:" & srv.Port
+        Dim program = Process.Start(start)
+        Try
+            Process.Start("xdotool", "search --sync --name ^Yes$ mousemove --window %1 5 5 click 1").WaitForExit(60000)
+            Assert.True(program.WaitForExit(20000), "the program ran on")
+            Dim exe = Path.GetDirectoryName(Here("外链建设者.exe")) & "\在线升级.exe"
+            PumpUntil(Function()
+                          updater = Process.GetProcesses().FirstOrDefault(Function(x) File.Exists("/proc/" & x.Id & "/cmdline") AndAlso File.ReadAllText("/proc/" & x.Id & "/cmdline").Contains(exe))
+                          Return updater IsNot Nothing
+                      End Function, 10)
+            Assert.NotNull(updater)
+        Finally
+            If Not program.HasExited Then program.Kill()
+            If updater IsNot Nothing Then updater.Kill()
+            srv.Stop()
+            Directory.Delete(Here("k2"), True)
+            If Not hadDb Then File.Delete(Here("db.db"))
+        End Try
+    End Sub
 End Class
