@@ -227,7 +227,7 @@ Public Class JobTests
     End Sub
 
     ' K6/K7: the site's friend links are checked by ten workers (one links back, one is dead) into ListView21 and
-    ' linkcheck, each once; the history lists each link as it was checked.
+    ' linkcheck, each once, in a first and a second check; the history lists each link as it was checked.
     <Fact>
     Public Sub K6FriendLinksCheckedAndKept()
         Using p = Start()
@@ -249,6 +249,10 @@ Public Class JobTests
             Assert.Single(Query("select website from linkcheck"))
             PumpUntil(Function() NoThreadLeft(f), 5)
             Assert.True(NoThreadLeft(f), "a worker is left")
+            ' A second check rewrites the same row with its own records only.
+            Click(f, "Button127")
+            PumpUntil(Function() Not CType(Ctl(f, "Timer5"), Timer).Enabled, 60)
+            Assert.Single(Query("select website from linkcheck"))
             tabs.SelectedIndex = 3
             Assert.Equal({"www.chayuan.com.cn", "www.closed-site.com"}, Texts(Find(Of ListView)(f, "ListView1")).OrderBy(Function(x) x).ToArray())
         End Using

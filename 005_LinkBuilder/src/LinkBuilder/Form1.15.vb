@@ -295,8 +295,9 @@ Partial Public Class Form1
                 sqlstr = "update linkcheck set checkstr = '" & Replace(alltags, "'", "''") & "' where id =" & xdbita.Item(0)
                 db_do(sqlstr)
                 xdbita.Close()
-                alltags = ""
             End If
+            ' The run's records are cleared after an insert too, so the next run does not store them again.
+            alltags = ""
 
             ' The last check time is written even when an existing row was updated.
             db_do("update website set lastlinktime = '" & Now & "' where url ='" & Replace(tmpsite, "'", "''") & "'")
