@@ -29,7 +29,7 @@ Public Class JobTests
 
     Private Shared Sub MakeDatabases()
         Dim root = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
-        Global.web.LinkDb.Make(Path.Combine(root, "stubs", "web", "corpus"), Path.Combine(root, "005_LinkBuilder", "src", "linkresdb.sql"), AppDomain.CurrentDomain.BaseDirectory)
+        Global.web.LinkDb.Make(Path.Combine(root, "stubs", "web", "corpus"), Path.Combine(root, "005_LinkBuilder", "src", "linkresdb.sql"), Application.StartupPath)
     End Sub
 
     Private Shared Sub SetBase(name As String, value As Object)
@@ -116,7 +116,7 @@ Public Class JobTests
     Public Sub K12WithoutLibraryEnds()
         Using p = Start()
             Dim f = p.Form
-            File.Delete(Here("linkresdb.mdf"))
+            File.Delete(Path.Combine(Application.StartupPath, "linkresdb.mdf"))
             Find(Of ListView)(f, "ListView6").Items(0).Checked = True
             Click(f, "Button19")
             Assert.True(Find(Of Button)(f, "Button19").Enabled)
@@ -255,6 +255,24 @@ Public Class JobTests
             Assert.Single(Query("select website from linkcheck"))
             tabs.SelectedIndex = 3
             Assert.Equal({"www.chayuan.com.cn", "www.closed-site.com"}, Texts(Find(Of ListView)(f, "ListView1")).OrderBy(Function(x) x).ToArray())
+        End Using
+    End Sub
+
+    ' K6 with no link ticked: the prompt alone; nothing is checked or stored, and Button127 can be clicked again.
+    <Fact>
+    Public Sub K6NoLinkTickedStoresNothing()
+        Using p = Start()
+            Dim f = p.Form
+            Dim lv14 = ShowMySite(f, "www.seo-lab.cn")
+            Exec(App, "insert into links (website, linktitle, linkurl) values ('www.seo-lab.cn', 'closed', 'www.closed-site.com')")
+            lv14.Items(0).Selected = True
+            Find(Of TabControl)(f, "TabControl19").SelectedIndex = 2
+            Find(Of ListView)(f, "ListView25").Items(0).Checked = False
+            Click(f, "Button127")
+            PumpUntil(Function() p.Dialogs.Count > 1, 2)
+            Assert.Contains("请选择一个需要检测的友情链接！", p.Dialogs.Single())
+            Assert.Empty(Query("select id from linkcheck"))
+            Assert.True(Find(Of Button)(f, "Button127").Enabled)
         End Using
     End Sub
 

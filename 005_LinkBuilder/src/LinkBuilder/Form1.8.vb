@@ -147,11 +147,13 @@ Partial Public Class Form1
                         listW.Add(ListView25.Items(i).Text, "")
                     End If
                 Next
-                Timer5.Enabled = True
-                Button127.Enabled = False
-                Button128.Enabled = True
-                GroupBox34.Enabled = False
+                ' Only a run with a ticked link starts: otherwise Timer5 ended an empty run and stored it
+                ' over the last check.
                 If b Then
+                    Timer5.Enabled = True
+                    Button127.Enabled = False
+                    Button128.Enabled = True
+                    GroupBox34.Enabled = False
                     status1.Text = "进行中..."
                     ' Starts NumericUpDown8 threads, all running the same worker; only values 1 to
                     ' 10 start one. Button128 stops them by reading NumericUpDown8 again, so it
