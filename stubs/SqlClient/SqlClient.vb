@@ -42,7 +42,7 @@ Namespace Global.System.Data.SqlClient
         Public Sub Open()
             If Jet.State = ConnectionState.Open Then Return
             Dim dir As String = Global.System.Configuration.ConfigurationManager.AppSettings("SqlDataDir")
-            If String.IsNullOrEmpty(dir) Then dir = AppDomain.CurrentDomain.BaseDirectory
+            If String.IsNullOrEmpty(dir) Then dir = Global.System.Windows.Forms.Application.StartupPath
             Dim file As String = IO.Path.Combine(dir.Replace("\", IO.Path.DirectorySeparatorChar), Database & ".mdf")
             If Database = "" OrElse Not IO.File.Exists(file) Then
                 Throw New InvalidOperationException("Cannot open database """ & Database & """ requested by the login. The login failed.")

@@ -109,7 +109,7 @@ Public Class BatchTests
 
     <Fact>
     Public Sub SqlServerDatabase()
-        Dim mdf = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "t011batch.mdf")
+        Dim mdf = Path.Combine(Application.StartupPath, "t011batch.mdf")
         LicensedProgram.MakeDb(mdf, "create table news (nid integer primary key, title text, content text)", "insert into news values (1,'花园','美丽的花园')")
         Try
             Using p As New LicensedProgram(AddressOf LicensedProgram.SeedRules)

@@ -57,7 +57,7 @@ Public Class PublishTests
 
     <Fact>
     Public Sub ToSqlServerDatabase()
-        Dim mdf = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "t011pub.mdf")
+        Dim mdf = Path.Combine(Application.StartupPath, "t011pub.mdf")
         LicensedProgram.MakeDb(mdf, Posts)
         Try
             Using p As New LicensedProgram(AddressOf Seed)
