@@ -165,47 +165,53 @@ Partial Public Class MainForm
     Private Sub Button77_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button77.Click
         MsgBox("免费版不支持此功能，请升级正式版！", MsgBoxStyle.Information, "提示")
     End Sub
-    ''' <summary>
-    ''' The button caption doubles as the toggle state. ListView32 mirrors ListView33 row for row,
-    ''' so the same index is set in both.
-    ''' </summary>
     Private Sub Button82_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button82.Click
-        If Button82.Text = "全选" Then
-            For i = 0 To ListView33.Items.Count - 1
-                ListView33.Items(i).Checked = True
-                ListView32.Items(i).Checked = True
+        CheckAll(Button82, ListView33, ListView32)
+    End Sub
+    ''' <summary>
+    ''' The button caption doubles as the toggle state. The mirror list (ListView32 of ListView33,
+    ''' ListView5 of ListView4) matches the list row for row, so the same index is set in both.
+    ''' </summary>
+    Private Sub CheckAll(ByVal button As Button, ByVal list As ListView, ByVal mirror As ListView)
+        If button.Text = "全选" Then
+            For i = 0 To list.Items.Count - 1
+                list.Items(i).Checked = True
+                mirror.Items(i).Checked = True
             Next
-            Button82.Text = "全不选"
+            button.Text = "全不选"
         Else
-            For i = 0 To ListView33.Items.Count - 1
-                ListView33.Items(i).Checked = False
-                ListView32.Items(i).Checked = False
+            For i = 0 To list.Items.Count - 1
+                list.Items(i).Checked = False
+                mirror.Items(i).Checked = False
             Next
-            Button82.Text = "全选"
+            button.Text = "全选"
         End If
+    End Sub
+    Private Sub Button81_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button81.Click
+        DeleteChecked(ListView33, ListView32)
     End Sub
     ''' <summary>
     ''' Removes one checked row per pass and rescans from the top, because removing a row shifts the
     ''' indices of the rows after it.
     ''' </summary>
-    Private Sub Button81_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button81.Click
+    Private Sub DeleteChecked(ByVal list As ListView, ByVal mirror As ListView)
         On Error Resume Next
         Dim tr As Boolean
         Do While 1 = 1
             Dim i As Integer = 0
-            For i = 0 To ListView33.Items.Count - 1
-                If ListView33.Items(i).Checked = True Then
+            For i = 0 To list.Items.Count - 1
+                If list.Items(i).Checked = True Then
                     tr = True
                     Exit For
                 End If
             Next
             If tr = True Then
-                For i = 0 To ListView33.Items.Count - 1
-                    If ListView33.Items(i).Checked = True Then
-                        ListView33.Items.Remove(ListView33.Items(i))
+                For i = 0 To list.Items.Count - 1
+                    If list.Items(i).Checked = True Then
+                        list.Items.Remove(list.Items(i))
                         ' The mirror list is trimmed at the same index to keep the two lists
                         ' aligned.
-                        ListView32.Items.Remove(ListView32.Items(i))
+                        mirror.Items.Remove(mirror.Items(i))
                         GoTo h1
                     End If
                 Next

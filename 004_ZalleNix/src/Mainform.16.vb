@@ -583,49 +583,12 @@ Partial Public Class MainForm
 
     ''' <summary>删除关键词: the checked rows of ListView4 and the same rows of its copy ListView5, as Button81 does.</summary>
     Private Sub Button94_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button94.Click
-        On Error Resume Next
-        Dim tr As Boolean
-        Do While 1 = 1
-            Dim i As Integer = 0
-            For i = 0 To ListView4.Items.Count - 1
-                If ListView4.Items(i).Checked = True Then
-                    tr = True
-                    Exit For
-                End If
-            Next
-            If tr = True Then
-                For i = 0 To ListView4.Items.Count - 1
-                    If ListView4.Items(i).Checked = True Then
-                        ListView4.Items.Remove(ListView4.Items(i))
-                        ListView5.Items.Remove(ListView5.Items(i))
-                        GoTo h1
-                    End If
-                Next
-            Else
-                MsgBox("请选择你要删除的关键词", MsgBoxStyle.Information, "提示")
-                Exit Sub
-            End If
-            Exit Do
-h1:
-        Loop
+        DeleteChecked(ListView4, ListView5)
     End Sub
 
     ''' <summary>全选 / 全不选 on ListView4 and ListView5, as Button82 does.</summary>
     Private Sub Button95_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button95.Click
-        On Error Resume Next
-        If Button95.Text = "全选" Then
-            For i = 0 To ListView4.Items.Count - 1
-                ListView4.Items(i).Checked = True
-                ListView5.Items(i).Checked = True
-            Next
-            Button95.Text = "全不选"
-        Else
-            For i = 0 To ListView4.Items.Count - 1
-                ListView4.Items(i).Checked = False
-                ListView5.Items(i).Checked = False
-            Next
-            Button95.Text = "全选"
-        End If
+        CheckAll(Button95, ListView4, ListView5)
     End Sub
 
     ''' <summary>导出数据: ListView4 as text (the free edition's export), as mnu_exportTxt writes a list.</summary>
