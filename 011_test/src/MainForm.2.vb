@@ -106,47 +106,7 @@ Partial Public Class MainForm
 
     '打开SQL SERVER目标数据库 获取数据表
     Private Sub Button57_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button57.Click
-        On Error Resume Next
-        If TextBox40.Text = "" Then
-            MsgBox("必须设置数据库服务器地址!", MsgBoxStyle.Information, "提示")
-            TextBox40.Focus()
-            Exit Sub
-        End If
-        If TextBox39.Text = "" Then
-            MsgBox("必须设置数据库用户名!", MsgBoxStyle.Information, "提示")
-            TextBox39.Focus()
-            Exit Sub
-        End If
-        If TextBox41.Text = "" Then
-            MsgBox("必须设置数据库用户密码!", MsgBoxStyle.Information, "提示")
-            TextBox41.Focus()
-            Exit Sub
-        End If
-        If TextBox42.Text = "" Then
-            MsgBox("必须设置数据库名称!", MsgBoxStyle.Information, "提示")
-            TextBox42.Focus()
-            Exit Sub
-        End If
-        Button57.Text = "正在打开中，请稍后..."
-        My.Application.DoEvents()
-        sqlserverConn = New SqlClient.SqlConnection("Server=" + TextBox40.Text.Trim + ";User ID=" + TextBox39.Text.Trim + ";Password=" + TextBox41.Text.Trim + ";Database=" + TextBox42.Text.Trim)
-        sqlserverConn.Open()
-        Button57.Text = " 打开数据库   获取数据表"
-        If Err.Description <> "" Then
-            MsgBox("打开数据库失败，原因：" & vbCrLf & Err.Description)
-            Err.Description = ""
-            Exit Sub
-        End If
-        Dim dt As DataTable = sqlserverConn.GetSchema("tables")
-        ComboBox27.Items.Clear()
-        For Each row As DataRow In dt.Rows
-            ComboBox27.Items.Add(row(2).ToString)
-        Next
-        If ComboBox27.Items.Count > 0 Then
-            ComboBox27.SelectedIndex = 0
-        Else
-            MsgBox("未获取数据表信息！", MsgBoxStyle.Information, "提示")
-        End If
+        OpenSqlServer(Button57, TextBox40, TextBox39, TextBox41, TextBox42, ComboBox27)
     End Sub
 
 
@@ -472,36 +432,44 @@ Partial Public Class MainForm
 
     '打开SQL SERVER 数据库 获取数据表
     Private Sub Button68_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button68.Click
+        OpenSqlServer(Button68, TextBox49, TextBox48, TextBox50, TextBox51, ComboBox47)
+    End Sub
+
+    ''' <summary>
+    ''' Opens the SQL Server named in the server, user, password and database boxes as sqlserverConn
+    ''' (Button68 on the batch page, Button57 on the publish page) and lists its tables.
+    ''' </summary>
+    Private Sub OpenSqlServer(ByVal button As Button, ByVal server As TextBox, ByVal user As TextBox, ByVal pass As TextBox, ByVal dbname As TextBox, ByVal tables As ComboBox)
         ' Unlike the MySQL form, this one also requires a password before connecting.
         On Error Resume Next
-        If TextBox49.Text = "" Then
+        If server.Text = "" Then
             MsgBox("必须设置数据库服务器地址!", MsgBoxStyle.Information, "提示")
-            TextBox49.Focus()
+            server.Focus()
             Exit Sub
         End If
 
-        If TextBox48.Text = "" Then
+        If user.Text = "" Then
             MsgBox("必须设置数据库用户名!", MsgBoxStyle.Information, "提示")
-            TextBox48.Focus()
+            user.Focus()
             Exit Sub
         End If
-        If TextBox50.Text = "" Then
+        If pass.Text = "" Then
             MsgBox("必须设置数据库用户密码!", MsgBoxStyle.Information, "提示")
-            TextBox50.Focus()
+            pass.Focus()
             Exit Sub
         End If
 
-        If TextBox51.Text = "" Then
+        If dbname.Text = "" Then
             MsgBox("必须设置数据库名称!", MsgBoxStyle.Information, "提示")
-            TextBox51.Focus()
+            dbname.Focus()
             Exit Sub
         End If
 
-        Button68.Text = "正在打开中，请稍后..."
+        button.Text = "正在打开中，请稍后..."
         My.Application.DoEvents()
         ' This builds a SQL Server authentication connection string from the trimmed Server, User
         ' ID, Password and Database values.
-        Dim connStr As String = "Server=" + TextBox49.Text.Trim + ";User ID=" + TextBox48.Text.Trim + ";Password=" + TextBox50.Text.Trim + ";Database=" + TextBox51.Text.Trim
+        Dim connStr As String = "Server=" + server.Text.Trim + ";User ID=" + user.Text.Trim + ";Password=" + pass.Text.Trim + ";Database=" + dbname.Text.Trim
 
         ' The new connection replaces sqlserverConn. It is shared with Button55_Click,
         ' Button56_Click and Button67_Click, which use whichever connection was opened last.
@@ -510,26 +478,26 @@ Partial Public Class MainForm
 
         If Err.Description <> "" Then
             MsgBox("打开数据库失败，原因：" & vbCrLf & Err.Description)
-            Button68.Text = " 打开数据库   获取数据表"
+            button.Text = " 打开数据库   获取数据表"
             Err.Description = ""
             Exit Sub
         End If
         ' The button caption is restored whether or not tables are found afterwards.
-        Button68.Text = " 打开数据库   获取数据表"
+        button.Text = " 打开数据库   获取数据表"
 
         '获取Sqlserver中数据库中所有表
         Dim dt As DataTable = sqlserverConn.GetSchema("tables")
         dt.DefaultView.RowFilter = "table_type='table'"
-        ComboBox47.Items.Clear()
+        tables.Items.Clear()
         Dim row As DataRow
         ' Index 2 of a SqlClient "tables" schema row is TABLE_NAME. The loop walks dt.Rows
         ' directly.
         For Each row In dt.Rows
-            ComboBox47.Items.Add(row(2).ToString)
+            tables.Items.Add(row(2).ToString)
         Next
 
-        If ComboBox47.Items.Count > 0 Then
-            ComboBox47.SelectedIndex = 0
+        If tables.Items.Count > 0 Then
+            tables.SelectedIndex = 0
         Else
             MsgBox("未获取数据表信息！", MsgBoxStyle.Information, "提示")
         End If
