@@ -58,14 +58,9 @@ Partial Public Class Form1
 
     End Sub
 
-    ''' <summary>在线帮助 opens the help page, as 官方网站 opens the site; this program reads no help-page address
-    ''' of its own, so it is the site (SoftUrl), as 004's twin's IntroUrl is when none is set.</summary>
-    Private Sub 自定义CToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自定义CToolStripMenuItem.Click
-        ShellExecute(Me.Handle.ToInt32, "Open", SoftUrl, "", "", 1)
-    End Sub
-
-    ''' <summary>意见和建议 opens the site, as 官方网站 does.</summary>
-    Private Sub 选项OToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 选项OToolStripMenuItem.Click
+    ''' <summary>在线帮助 and 意见和建议 open the site (SoftUrl) as 官方网站 opens its page: this program reads no
+    ''' help-page address of its own, and 004's twins fall back to the site when none is set.</summary>
+    Private Sub 自定义CToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自定义CToolStripMenuItem.Click, 选项OToolStripMenuItem.Click
         ShellExecute(Me.Handle.ToInt32, "Open", SoftUrl, "", "", 1)
     End Sub
 
