@@ -9,14 +9,16 @@ Public Class JobTests
     Private Shared ReadOnly App As [Assembly] = GetType(ZalleNix.MainForm).Assembly
     Private Const Inst = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
 
-    ' The keyword index (fennera) is made from the corpus where the SqlClient stand-in looks for it, in the program's
-    ' (the runner's) folder, as the start command makes it beside the program.
+    ' The keyword index (fennera) is made once from the corpus where the SqlClient stand-in looks for it, in the
+    ' program's (the runner's) folder, as the start command makes it beside the program.
+    Shared Sub New()
+        Global.web.FennerDb.Make(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "web", "corpus"), Application.StartupPath)
+    End Sub
+
     Private Shared Function Start(Optional setup As Action = Nothing) As StartedProgram
         Return New StartedProgram(App, "My.MyProject", "MainForm", "ZalleNix.BaseFun", "Software\BaiduKeywordsHelper", {"db.db.sql"}, {"db.db"},
-                                  Sub()
-                                      Global.web.FennerDb.Make(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "web", "corpus"), Application.StartupPath)
-                                      If setup IsNot Nothing Then setup()
-                                  End Sub, Function(f) CBool(f.GetType().GetField("isload", Inst).GetValue(f)))
+                                  If(setup, Sub()
+                                            End Sub), Function(f) CBool(f.GetType().GetField("isload", Inst).GetValue(f)))
     End Function
 
     ' A word's monthly search volume in the keyword index, read through the program's own SQL Server driver.
