@@ -1,13 +1,14 @@
 ' 005_LinkBuilder's jobs K3-K14, each through Form1's own handlers, behind the licence: the program is started as
 ' its users start it, then given the state checksqllogin sets after a successful login (BaseFun.vb, the end of
 ' checksqllogin). The link index and the link-resource library are made from the corpus (web.LinkDb) where
-' the SqlClient stand-in looks for them, beside the test assembly, as the start command makes them beside the program.
+' the SqlClient stand-in looks for them, in the program's (the runner's) folder, as the start command makes them beside
+' the program.
 <Collection("LinkBuilder")>
 Public Class JobTests
 
     Private Shared ReadOnly App As [Assembly] = GetType(LinkBuilder.Form1).Assembly
 
-    Private Shared Function Start() As StartedProgram
+    Friend Shared Function Start() As StartedProgram
         Dim p As New StartedProgram(App, "My.MyProject", "Form1", "LinkBuilder.BaseFun", "Software\LinkBuilder",
                                     {"db.db.sql", Path.Combine("loginweb", "login.html")}, {"db.db"},
                                     AddressOf MakeDatabases,

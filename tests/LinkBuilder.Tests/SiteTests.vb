@@ -6,24 +6,10 @@ Public Class SiteTests
 
     Private Shared ReadOnly App As [Assembly] = GetType(LinkBuilder.Form1).Assembly
 
+    ' JobTests' start (past the licence), then the site list (ToolStripButton1).
     Private Shared Function Start() As StartedProgram
-        Dim p As New StartedProgram(App, "My.MyProject", "Form1", "LinkBuilder.BaseFun", "Software\LinkBuilder",
-                                    {"db.db.sql", Path.Combine("loginweb", "login.html")}, {"db.db"}, Sub()
-                                                                                                      End Sub,
-                                    Function(fm) CType(Ctl(fm, "WebBrowser1"), Object).Document IsNot Nothing AndAlso CType(Ctl(fm, "WebBrowser2"), Object).Document IsNot Nothing)
-        Dim f = p.Form
-        For Each name In {"ToolStrip1", "TabControl1"}
-            CType(Ctl(f, name), Control).Enabled = True
-        Next
-        CType(Ctl(f, "GroupBox12"), Control).Visible = True
-        CType(Ctl(f, "lbluser"), Label).Text = "tester"
-        CType(Ctl(f, "lblver"), Label).Text = "正式版"
-        CType(Ctl(f, "lblexp"), Label).Text = Date.Today.AddYears(1).ToShortDateString()
-        CType(Ctl(f, "文件FToolStripMenuItem"), ToolStripItem).Visible = True
-        CType(Ctl(f, "AutoUpdate"), ToolStripItem).Visible = True
-        App.GetType("LinkBuilder.BaseFun").GetField("setting_user").SetValue(Nothing, "tester")
-        App.GetType("LinkBuilder.BaseFun").GetField("expdate").SetValue(Nothing, Date.Today.AddYears(1).ToShortDateString())
-        Click(f, "ToolStripButton1")
+        Dim p = JobTests.Start()
+        Click(p.Form, "ToolStripButton1")
         Return p
     End Function
 
