@@ -11,9 +11,8 @@ Public Class AddKws
         Dim cmd As New OleDb.OleDbCommand
         Dim dr As OleDb.OleDbDataReader
         cmd.Connection = myConn
-        ' A String passed here becomes only its first character, carriage return, so every later
-        ' line keeps a leading line feed that checkkws strips.
-        Dim str() As String = TextBox1.Text.Split(vbCrLf)
+        ' One keyword a line, whether the lines end in CR LF or in LF alone.
+        Dim str() As String = Split(TextBox1.Text.Replace(vbCrLf, vbLf), vbLf)
         Dim kws As String
         Dim a, i As Integer
         kws = ""

@@ -16,9 +16,8 @@ Public Class Addsite
 
             Dim sqlstr As String
             Dim mstr As String = TextBox1.Text
-            ' Split takes only the first character of vbCrLf, so every piece after the first
-            ' starts with a line feed. The Trim calls on address and title remove it.
-            Dim txtarray() As String = mstr.Split(vbCrLf)
+            ' One line a piece, whether the lines end in CR LF or in LF alone.
+            Dim txtarray() As String = Split(mstr.Replace(vbCrLf, vbLf), vbLf)
             Dim siteurl As String = ""
             Dim sitetitle As String = ""
             Dim subtype As String = ""

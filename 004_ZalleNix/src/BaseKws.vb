@@ -137,14 +137,14 @@ Module BaseKws
         End If
     End Function
     ''' <summary>
-    ''' True when str2 contains any non-empty line of str1. Lines split on CR LF and blank lines are
+    ''' True when str2 contains any non-empty line of str1. Lines end in CR LF or LF and blank lines are
     ''' skipped, so an empty list gives False. Example: "seo", "", "baidu" against "baidu tools"
     ''' gives True.
     ''' </summary>
     Public Function checkinkws(ByVal str1 As String, ByVal str2 As String) As Boolean
         Dim arr As Object
         Dim i As Integer
-        arr = Split(str1, vbNewLine)
+        arr = Split(str1.Replace(vbCrLf, vbLf), vbLf)
         checkinkws = False
         For i = 0 To UBound(arr)
             If arr(i) <> "" Then
@@ -162,7 +162,7 @@ Module BaseKws
     Public Function checkinkws1(ByVal str1 As String, ByVal str2 As String) As Boolean
         Dim arr As Object
         Dim i As Integer
-        arr = Split(str1, vbNewLine)
+        arr = Split(str1.Replace(vbCrLf, vbLf), vbLf)
         checkinkws1 = True
         For i = 0 To UBound(arr)
             If arr(i) <> "" Then

@@ -28,9 +28,8 @@ Public Class KwsList
             Dim j As Integer
             Dim kws As String = TextBox1.Text
 
-            ' Lines end in CR LF, so every piece after the first still starts with LF; the Trim
-            ' calls below drop it. "a" CR LF "b" gives "a" and LF "b".
-            tmparr = kws.Split(Chr(13))
+            ' One keyword a line, whether the lines end in CR LF or in LF alone.
+            tmparr = Split(kws.Replace(vbCrLf, vbLf), vbLf)
             Dim suss As Integer = 0
             For j = 0 To UBound(tmparr)
                 ' Keeps the window responsive while a long list is added.

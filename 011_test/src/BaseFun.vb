@@ -1040,7 +1040,7 @@ step1:
             ' Existing anchors are stripped first so new links are not nested inside old ones.
             ' Each line is "text#url" and links only the first occurrence.
             nr = ReplaceHtml("</?a[^>]*>", nr)
-            mStr = Split(rd("ljth"), vbCrLf)
+            mStr = Split(rd("ljth").Replace(vbCrLf, vbLf), vbLf)
             For o As Integer = 0 To UBound(mStr)
                 If mStr(o) <> "" Then
 
@@ -1059,7 +1059,7 @@ step1:
             Next
         End If
         If rd("nrcr") <> "" Then
-            mStr = Split(rd("nrcr"), vbCrLf)
+            mStr = Split(rd("nrcr").Replace(vbCrLf, vbLf), vbLf)
 
             ' nrgjcxz picks the line to insert: 0 the first, 1 the last non-empty line, 2 a random
             ' line, 3 all lines.
@@ -1111,7 +1111,7 @@ step1:
                     tp = nr.Length
                     po = UBound(mStr)
                     Dim dis As Integer = tp / po
-                    mStr = Split(rs, vbCrLf)
+                    mStr = Split(rs.Replace(vbCrLf, vbLf), vbLf)
                     For i1 As Integer = 0 To UBound(mStr)
                         Randomize()
                         tp = nr.Length
@@ -1172,7 +1172,7 @@ step1:
             Else
                 Dim ss As String = ""
                 If rd("nrgjcxz") = 3 Then
-                    mStr = Split(rd("nrcr"), vbCrLf)
+                    mStr = Split(rd("nrcr").Replace(vbCrLf, vbLf), vbLf)
                     For i1 As Integer = 0 To UBound(mStr)
                         If mStr(i1) <> "" Then
                             If InStr(mStr(i1), "#") <> 0 Then
@@ -1195,7 +1195,7 @@ step1:
             End If
         End If
         If rd("btcr") <> "" Then
-            mStr = Split(rd("btcr"), vbCrLf)
+            mStr = Split(rd("btcr").Replace(vbCrLf, vbLf), vbLf)
             Select Case rd("btgjcxz")
                 Case 0
                     rs = mStr(0)
@@ -1217,7 +1217,7 @@ step1:
             If rd("btgjcxz") = 3 Then
                 Select Case rd("btcrms")
                     Case 0
-                        mt = Replace(rd("btcr"), vbCrLf, "") & mt
+                        mt = Join(mStr, "") & mt
                     Case 1
                         Dim jjj As Integer
                         Dim sss As Integer
@@ -1237,7 +1237,7 @@ step1:
                             End If
                         Next
                     Case Else
-                        mt = mt & Replace(rd("btcr"), vbCrLf, "")
+                        mt = mt & Join(mStr, "")
                 End Select
             Else
                 Select Case rd("btcrms")

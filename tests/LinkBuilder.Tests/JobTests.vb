@@ -125,15 +125,15 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' K3: sites batch-added through Addsite under 我的网站, one per line: each row is its own address (no line feed
-    ' kept from the line break) in ListView14 and the website table.
+    ' K3: sites batch-added through Addsite under 我的网站, one a line as typed (ending in LF alone under Mono): each
+    ' row is its own address in ListView14 and the website table.
     <Fact>
     Public Sub K3BatchAddSplitsLines()
         Using p = Start()
             Dim f = p.Form
             CType(Ctl(f, "txtsiteclass"), TextBox).Text = "1"
             Dim add = DefaultForm(App, "My.MyProject", "Addsite")
-            CType(Ctl(add, "TextBox1"), TextBox).Text = "www.seo-lab.cn#网站优化实验室" & vbCrLf & "www.lvcha.org#绿茶网"
+            CType(Ctl(add, "TextBox1"), TextBox).Text = "www.seo-lab.cn#网站优化实验室" & vbLf & "www.lvcha.org#绿茶网"
             CType(Ctl(add, "TextBox2"), TextBox).Text = "1"
             Click(add, "Button1")
             Assert.Equal({"www.seo-lab.cn", "www.lvcha.org"}, Texts(Find(Of ListView)(f, "ListView14")))

@@ -182,7 +182,7 @@ Public Class JobTests
             Answering(p, Sub() Click(f, "ToolStripMenuItem1"), Typed("www.one.example#一号"))
             Answering(p, Sub() Click(f, "ToolStripMenuItem3"),
                       Sub(box)
-                          box.Controls.Find("TextBox1", True)(0).Text = "www.two.example#二号" & vbCrLf & "www.three.example#三号"
+                          box.Controls.Find("TextBox1", True)(0).Text = "www.two.example#二号" & vbLf & "www.three.example#三号"
                           Raise(box.Controls.Find("Button1", True)(0), "Click")
                       End Sub)
             Answering(p, Sub() Click(f, "ToolStripMenuItem4"),
@@ -365,7 +365,7 @@ Public Class JobTests
             Answering(p, Sub() Click(f, "ToolStripMenuItem13"), Typed("网站优化"))
             Answering(p, Sub() Click(f, "ToolStripMenuItem14"),
                       Sub(box)
-                          box.Controls.Find("TextBox1", True)(0).Text = "关键词排名" & vbCrLf & "茶叶"
+                          box.Controls.Find("TextBox1", True)(0).Text = "关键词排名" & vbLf & "茶叶"
                           Raise(box.Controls.Find("Button1", True)(0), "Click")
                       End Sub)
             Dim kws = CType(Ctl(f, "ListView27"), ListView)

@@ -97,6 +97,26 @@ Public Class RewriteTests
         End Using
     End Sub
 
+    ' A rule whose 链接替换 holds two lines typed in its box (ending in LF alone under Mono) links both words.
+    <Fact>
+    Public Sub RuleWithTwoTypedLinkLinesLinksBothWords()
+        Using p As New LicensedProgram(Sub()
+                                       End Sub)
+            PumpUntil(Function() p.C("WebBrowser3").Document IsNot Nothing AndAlso p.C("WebBrowser3").Document.Window.Frames("HtmlEditor") IsNot Nothing)
+            p.Tab(1)
+            ClickNode(p, "TreeView1", 0)
+            p.C("TextBox60").Text = "链接"
+            p.C("TextBox59").Text = "绿茶#www.lvcha.org" & vbLf & "花园#www.huayuan.example"
+            p.Click("Button75")
+            ClickNode(p, "TreeView1", 1)
+            p.C("ComboBox59").Text = "链接"
+            p.C("WebBrowser3").Document.Window.Frames("HtmlEditor").Document.GetElementsByTagName("BODY")(0).InnerHtml = "<p>花园里有绿茶。</p>"
+            p.Click("Button81")
+            Dim page = File.ReadAllText(Path.Combine(Application.StartupPath, "HTMLedit", "blankpage1.htm"), Text.Encoding.Default)
+            Assert.Contains("<a href=""http://www.huayuan.example"" target=_blank>花园</a>里有<a href=""http://www.lvcha.org"" target=_blank>绿茶</a>", page)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SynonymsAddedEditedExportedDeletedAndImported()
         Dim txt = Path.Combine(Path.GetTempPath(), "f011syn.txt")

@@ -56,8 +56,9 @@ Public Class JobTests
         closer.Start()
     End Sub
 
-    ' Runs act, which asks the user to confirm, and answers 确定 (the program's dialog closer pauses meanwhile).
-    Private Shared Sub Confirm(p As StartedProgram, act As Action)
+    ' Runs act, which opens a dialog, and answers it with reply, by default 确定 (the program's dialog closer pauses
+    ' meanwhile).
+    Private Shared Sub Confirm(p As StartedProgram, act As Action, Optional reply As Action(Of Form) = Nothing)
         Dim closer = CType(GetType(StartedProgram).GetField("closer", Inst).GetValue(p), Timer)
         closer.Stop()
         Dim t As New Timer With {.Interval = 50}
@@ -66,7 +67,7 @@ Public Class JobTests
                                    If box.Modal Then
                                        t.Stop()
                                        p.Dialogs.Add(DialogText(box))
-                                       box.DialogResult = DialogResult.OK
+                                       If reply Is Nothing Then box.DialogResult = DialogResult.OK Else reply(box)
                                    End If
                                Next
                            End Sub
@@ -94,12 +95,16 @@ Public Class JobTests
     <Fact>
     Public Sub Z1_QueuedSeedsAreMinedOneAfterTheOtherAndEachSaved()
         Dim dir = Folder()
-        Using p = Start(Sub()
-                            Exec(App, "insert into kwlist (kws,setting) values ('关键词排名',1)")
-                            Exec(App, "insert into kwlist (kws,setting) values ('网站优化',1)")
-                        End Sub)
+        Using p = Start()
             Dim f = p.Form
-            ' 批量挖掘 in the tree loads the queue from kwlist.
+            ' 批量添加 queues the seeds typed one a line (ending in LF alone under Mono); 批量挖掘 in the tree loads
+            ' the queue back from kwlist.
+            Confirm(p, Sub() Raise(Ctl(f, "Button7"), "Click"),
+                    Sub(box)
+                        CType(Ctl(box, "TextBox1"), TextBox).Text = "关键词排名" & vbLf & "网站优化"
+                        Raise(Ctl(box, "Button1"), "Click")
+                    End Sub)
+            p.Dialogs.Clear()
             Dim tree = CType(Ctl(f, "TreeView1"), TreeView)
             Raise(tree, "NodeMouseClick", New TreeNodeMouseClickEventArgs(tree.Nodes(1), MouseButtons.Left, 1, 0, 0))
             Assert.Equal({"关键词排名|", "网站优化|"}, Rows(Lv(f, "ListView6")))

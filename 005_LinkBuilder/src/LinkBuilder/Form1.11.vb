@@ -65,9 +65,9 @@ Partial Public Class Form1
                         End If
                     Next
                 Else
-                    ' Manual mode takes one URL per CRLF-separated line and skips blank lines.
+                    ' Manual mode takes one URL a line (ending in CR LF or LF) and skips blank lines.
                     Dim allline As String = TextBox4.Text
-                    Dim bArr As String() = Split(allline, vbCrLf)
+                    Dim bArr As String() = Split(allline.Replace(vbCrLf, vbLf), vbLf)
                     For a = 0 To UBound(bArr)
                         If bArr(a) <> "" Then
                             list.Add(bArr(a))
