@@ -41,6 +41,7 @@ Namespace ZalleNix
             Me.ComboBox1.Size = New System.Drawing.Size(110, 20)
             Me.TextBox1.Enabled = False
             Me.TextBox1.Multiline = True
+            Me.TextBox1.AcceptsReturn = True
             Me.TextBox1.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
             Me.TextBox1.Location = New System.Drawing.Point(12, 36)
             Me.TextBox1.Size = New System.Drawing.Size(268, 90)
@@ -53,6 +54,7 @@ Namespace ZalleNix
             Me.ComboBox2.Size = New System.Drawing.Size(110, 20)
             Me.TextBox2.Enabled = False
             Me.TextBox2.Multiline = True
+            Me.TextBox2.AcceptsReturn = True
             Me.TextBox2.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
             Me.TextBox2.Location = New System.Drawing.Point(12, 160)
             Me.TextBox2.Size = New System.Drawing.Size(268, 90)

@@ -212,15 +212,20 @@ Public Class JobTests
                 Assert.False(CType(Ctl(f, box), CheckBox).Checked)
                 p.Dialogs.Clear()
             Next
+            ' The filter dialog's exclude list, typed one a line (ending in LF alone under Mono), drops what holds a word.
+            Dim filter = DefaultForm(App, "My.MyProject", "FrmFilter2")
+            CType(Ctl(filter, "CheckBox2"), CheckBox).Checked = True
+            CType(Ctl(filter, "TextBox2"), TextBox).Text = "网站" & vbLf & "查询"
             CType(Ctl(f, "TextBox14"), TextBox).Text = "关键词排名"
             Raise(Ctl(f, "Button75"), "Click")
             PumpUntil(Function() p.Dialogs.Count > 0, 120)
             Assert.Contains("查询完毕！", p.Dialogs.Single())
-            Assert.Equal({"关键词排名", "关键词排名查询"}, Rows(Lv(f, "ListView33")))
+            Assert.Equal({"关键词排名"}, Rows(Lv(f, "ListView33")))
             ' Selecting a row makes ListView33 the list the menus act on.
-            Lv(f, "ListView33").Items(1).Selected = True
+            Lv(f, "ListView33").Items(0).Selected = True
             Raise(Lv(f, "ListView33"), "SelectedIndexChanged")
             Assert.Equal("listview33", f.GetType().GetField("lastlistview", Inst).GetValue(f))
+            CType(Ctl(filter, "CheckBox2"), CheckBox).Checked = False
         End Using
     End Sub
 
