@@ -298,7 +298,7 @@ Partial Class MainForm
         Me.Label174.Text = "关键词列表"
         Me.ComboBox66.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox66.FormattingEnabled = true
-        Me.ComboBox66.Items.AddRange(New Object() {"列表中第一个关键词", "列表中最后一个关键词", "列表中所有关键词", "列表中随机的一个关键词"})
+        Me.ComboBox66.Items.AddRange(New Object() {"列表中第一个关键词", "列表中最后一个关键词", "列表中随机的一个关键词", "列表中所有关键词"})
         Me.ComboBox66.Location = New System.Drawing.Point(248, 43)
         Me.ComboBox66.Name = "ComboBox66"
         Me.ComboBox66.Size = New System.Drawing.Size(156, 20)

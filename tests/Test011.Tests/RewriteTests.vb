@@ -97,9 +97,10 @@ Public Class RewriteTests
         End Using
     End Sub
 
-    ' A rule whose 链接替换 holds two lines typed in its box (ending in LF alone under Mono) links both words.
+    ' A rule whose 链接替换 holds two lines typed in its box (ending in LF alone under Mono) links both words; its
+    ' 标题中插入关键词 with two such lines and 列表中所有关键词 puts both before the title.
     <Fact>
-    Public Sub RuleWithTwoTypedLinkLinesLinksBothWords()
+    Public Sub RuleWithTwoTypedLinesLinksBothWordsAndInsertsBothTitleWords()
         Using p As New LicensedProgram(Sub()
                                        End Sub)
             PumpUntil(Function() p.C("WebBrowser3").Document IsNot Nothing AndAlso p.C("WebBrowser3").Document.Window.Frames("HtmlEditor") IsNot Nothing)
@@ -107,13 +108,17 @@ Public Class RewriteTests
             ClickNode(p, "TreeView1", 0)
             p.C("TextBox60").Text = "链接"
             p.C("TextBox59").Text = "绿茶#www.lvcha.org" & vbLf & "花园#www.huayuan.example"
+            p.C("TextBox68").Text = "热门" & vbLf & "推荐"
+            p.C("ComboBox66").SelectedItem = "列表中所有关键词"
             p.Click("Button75")
             ClickNode(p, "TreeView1", 1)
             p.C("ComboBox59").Text = "链接"
+            p.C("TextBox62").Text = "茶文化"
             p.C("WebBrowser3").Document.Window.Frames("HtmlEditor").Document.GetElementsByTagName("BODY")(0).InnerHtml = "<p>花园里有绿茶。</p>"
             p.Click("Button81")
             Dim page = File.ReadAllText(Path.Combine(Application.StartupPath, "HTMLedit", "blankpage1.htm"), Text.Encoding.Default)
             Assert.Contains("<a href=""http://www.huayuan.example"" target=_blank>花园</a>里有<a href=""http://www.lvcha.org"" target=_blank>绿茶</a>", page)
+            Assert.Equal("热门推荐茶文化", p.C("TextBox61").Text)
         End Using
     End Sub
 
