@@ -11,7 +11,13 @@ log=$(mktemp)
 status=0
 if [ -n "${DISPLAY:-}" ]; then run=(); else run=(xvfb-run -a); fi
 # One test project at a time: the programs under test keep db.db in the test runner's folder, which all of them share.
-"${run[@]}" dotnet test Tools.sln --no-build -m:1 2>&1 | tee "$log" || status=$?
+# A test host that Mono's WinForms brings down (a crash on its finalizer thread, not a test's verdict) makes the run
+# go once more; a failed test does not.
+for try in 1 2; do
+  status=0
+  "${run[@]}" dotnet test Tools.sln --no-build -m:1 2>&1 | tee "$log" || status=$?
+  grep -q "Test host process crashed" "$log" || break
+done
 passed=$(grep -oE 'Passed: +[0-9]+' "$log" | awk '{s+=$2} END {print s+0}')
 failed=$(grep -oE 'Failed: +[0-9]+' "$log" | awk '{s+=$2} END {print s+0}')
 echo "$passed passed, $failed failed"

@@ -24,7 +24,7 @@ Public Class LinkBuilderTests
     End Function
 
     Private Shared Sub StopForm(ByVal f As Form, ByVal srv As web.Server)
-        f.Dispose()
+        DisposeForm(f)
         srv.Stop()
         Files.Restore()
     End Sub

@@ -75,6 +75,27 @@ Public Module ProgramHarness
         Return row
     End Function
 
+    ' Disposes a form with the forms it owns and the items of its tool and status strips, which Mono leaves to their
+    ' finalizers, then runs the finalizers of what the test left while the message loop waits: a WinForms finalizer
+    ' lays out or frees windows on the finalizer thread, and run beside a later test's message loop it can bring the
+    ' test host down.
+    Public Sub DisposeForm(f As Form)
+        For Each o In f.OwnedForms
+            DisposeForm(o)
+        Next
+        For Each strip In AllControls(f).OfType(Of ToolStrip)()
+            For Each item In strip.Items.Cast(Of ToolStripItem)().ToList()
+                item.Dispose()
+            Next
+        Next
+        f.Dispose()
+        GC.Collect() : GC.WaitForPendingFinalizers()
+    End Sub
+
+    Private Function AllControls(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
     ' A message box's caption and text.
     Public Function DialogText(o As Form) As String
         Dim s = o.Text
@@ -190,7 +211,7 @@ Public Class StartedProgram
 
     Public Sub Dispose() Implements IDisposable.Dispose
         closer.Stop()
-        Form.Dispose()
+        DisposeForm(Form)
         web.Stop()
         CType(Field(app, baseFun, "myConn"), Object).Close()
         files.Restore()
