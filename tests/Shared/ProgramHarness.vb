@@ -81,7 +81,7 @@ Public Module ProgramHarness
     ' test host down.
     Public Sub DisposeForm(f As Form)
         For Each o In f.OwnedForms
-            DisposeForm(o)
+            o.Dispose()
         Next
         For Each strip In AllControls(f).OfType(Of ToolStrip)()
             For Each item In strip.Items.Cast(Of ToolStripItem)().ToList()
