@@ -27,7 +27,7 @@ Public Class AMFPostData
         Dim i As Integer = 0
 
         For y = 1 To str.Length
-            i = CLng(Mid(str, y, 1))
+            i = AscW(Mid(str, y, 1)) - AscW("0"c)
 
             If i >= 0 And i <= 9 Then
                 r = r * 10 + i
@@ -40,12 +40,12 @@ Public Class AMFPostData
     End Function
 
     Public Sub AddTargetAndResponse(ByVal target As String, ByVal response As String)
-        Message.Add(BitConverter.GetBytes(target.Length)(1))
-        Message.Add(BitConverter.GetBytes(target.Length)(0))
+        Message.Add(BitConverter.GetBytes(Text.Encoding.UTF8.GetBytes(target).Length)(1))
+        Message.Add(BitConverter.GetBytes(Text.Encoding.UTF8.GetBytes(target).Length)(0))
         Message.AddRange(Text.Encoding.UTF8.GetBytes(target))
 
-        Message.Add(BitConverter.GetBytes(response.Length)(1))
-        Message.Add(BitConverter.GetBytes(response.Length)(0))
+        Message.Add(BitConverter.GetBytes(Text.Encoding.UTF8.GetBytes(response).Length)(1))
+        Message.Add(BitConverter.GetBytes(Text.Encoding.UTF8.GetBytes(response).Length)(0))
         Message.AddRange(Text.Encoding.UTF8.GetBytes(response))
     End Sub
 

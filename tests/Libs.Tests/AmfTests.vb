@@ -31,5 +31,9 @@ Public Class AmfTests
         Dim body As New AMFPostDataBody(DataType.String, 0)
         body.AddData(DataType.String, "é")
         Assert.Equal(New Byte() {2, 2, 0, 2, &HC3, &HA9}, body.Content.ToArray())
+        ' The target's length counts its UTF-8 bytes too.
+        Dim named As New AMFPostData(AMFType.AMF0, 0, 0)
+        named.AddTargetAndResponse("é", "/1")
+        Assert.Equal(New Byte() {0, 0, 0, 0, 0, 0, 0, 2, &HC3, &HA9, 0, 2, &H2F, &H31}, named.Message.ToArray())
     End Sub
 End Class
