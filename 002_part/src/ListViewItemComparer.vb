@@ -48,15 +48,34 @@ Public Class ListViewItemComparer
     ' Comparison function
     Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements System.Collections.IComparer.Compare
 
-        ' Stays -1 when a date column holds text that is not a date, so such rows are never
-        ' reported equal.
-        Dim result As Integer = -1
+        ' Cells that are not dates or numbers sort after valid ones, and among themselves by text.
+        Dim result As Integer = 0
+        Dim xText As String = CType(x, ListViewItem).SubItems(col).Text
+        Dim yText As String = CType(y, ListViewItem).SubItems(col).Text
 
         Select Case objComparedType
-            Case ComparedType.IsDate : If IsDate(CType(x, ListViewItem).SubItems(col).Text) AndAlso IsDate(CType(y, ListViewItem).SubItems(col).Text) Then _
-                    result = DateTime.Compare(CDate(CType(x, ListViewItem).SubItems(col).Text), CDate(CType(y, ListViewItem).SubItems(col).Text))
-            ' CDec raises an exception when either cell is not a number.
-            Case ComparedType.IsNumeric : result = System.Decimal.Compare(CDec(CType(x, ListViewItem).SubItems(col).Text), CDec(CType(y, ListViewItem).SubItems(col).Text))
+            Case ComparedType.IsDate
+                Dim xIsDate As Boolean = IsDate(xText)
+                Dim yIsDate As Boolean = IsDate(yText)
+                If xIsDate AndAlso yIsDate Then
+                    result = DateTime.Compare(CDate(xText), CDate(yText))
+                ElseIf xIsDate OrElse yIsDate Then
+                    result = If(xIsDate, -1, 1)
+                Else
+                    result = String.Compare(xText, yText)
+                End If
+            Case ComparedType.IsNumeric
+                Dim xValue As Decimal
+                Dim yValue As Decimal
+                Dim xIsNumber As Boolean = TryToDecimal(xText, xValue)
+                Dim yIsNumber As Boolean = TryToDecimal(yText, yValue)
+                If xIsNumber AndAlso yIsNumber Then
+                    result = System.Decimal.Compare(xValue, yValue)
+                ElseIf xIsNumber OrElse yIsNumber Then
+                    result = If(xIsNumber, -1, 1)
+                Else
+                    result = String.Compare(xText, yText)
+                End If
             ' Text order puts "10" before "9", so numbers need IsNumeric.
             Case ComparedType.IsString : result = String.Compare(CType(x, ListViewItem).SubItems(col).Text, CType(y, ListViewItem).SubItems(col).Text)
         End Select
@@ -65,6 +84,17 @@ Public Class ListViewItemComparer
         If objSort = SortOrder.Ascending Then Return result
         Return -result
 
+    End Function
+
+    Private Shared Function TryToDecimal(ByVal text As String, ByRef value As Decimal) As Boolean
+        Try
+            value = CDec(text)
+            Return True
+        Catch ex As InvalidCastException
+            Return False
+        Catch ex As OverflowException
+            Return False
+        End Try
     End Function
 #End Region
 End Class

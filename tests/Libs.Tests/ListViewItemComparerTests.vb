@@ -26,5 +26,8 @@ Public Class ListViewItemComparerTests
                      Sorted(ListViewItemComparer.ComparedType.IsDate, SortOrder.Ascending, "2011-02-01", "2010-12-01", "2011-01-05"))
         Assert.Equal({"2011-02-01", "2011-01-05", "2010-12-01"},
                      Sorted(ListViewItemComparer.ComparedType.IsDate, SortOrder.Descending, "2011-01-05", "2011-02-01", "2010-12-01"))
+        ' A cell that is not a number or a date sorts after the others.
+        Assert.Equal({"9", "10", ""}, Sorted(ListViewItemComparer.ComparedType.IsNumeric, SortOrder.Ascending, "9", "", "10"))
+        Assert.Equal({"2010-12-01", "2011-01-05", "-"}, Sorted(ListViewItemComparer.ComparedType.IsDate, SortOrder.Ascending, "-", "2011-01-05", "2010-12-01"))
     End Sub
 End Class
