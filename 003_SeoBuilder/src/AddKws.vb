@@ -19,6 +19,8 @@ Public Class AddKws
         a = 0
         If Form1.GroupBox35.Text.Split("的")(0) = "" Then
             MsgBox("请首先选择一个网站", vbInformation, "提示")
+            cmd.Dispose()
+            myConn.Close()
             Exit Sub
         End If
         ' Search engine is the caption text before the first 的.
