@@ -41,11 +41,12 @@ Public Class Addsite
                             ' Entries without a dot are skipped and not counted. This includes
                             ' blank lines after the first.
                             If InStr(siteurl, ".") <> 0 Then
+                                sitetitle = ""
                                 sitetitle = n.Split("#")(1)
                                 sqlstr = "select id from website where url = ?"
                                 myCmd.CommandText = sqlstr
                                 myCmd.Parameters.Clear()
-                                myCmd.Parameters.AddWithValue("@url", siteurl.ToLower.Trim)
+                                myCmd.Parameters.AddWithValue("@url", Replace(siteurl.ToLower.Trim, "http://", ""))
                                 Dim theReader As OleDbDataReader = myCmd.ExecuteReader()
                                 ' The reader must be closed before the same connection runs the
                                 ' insert.
@@ -58,7 +59,7 @@ Public Class Addsite
                                         sqlstr = "insert into website (url,title,classid,pclassid) values (?,?,?,?)"
                                         myCmd.Parameters.Clear()
                                         myCmd.Parameters.AddWithValue("@url", Replace(siteurl.ToLower.Trim, "http://", ""))
-                                        myCmd.Parameters.AddWithValue("@title", sitetitle.Trim.ToLower)
+                                        myCmd.Parameters.AddWithValue("@title", sitetitle)
                                         myCmd.Parameters.AddWithValue("@classid", CInt(Form1.txtsiteclass.Text))
                                         myCmd.Parameters.AddWithValue("@pclassid", CInt(Form1.txtsiteclass.Text))
                                     Else
@@ -66,7 +67,7 @@ Public Class Addsite
                                         sqlstr = "insert into website (url,title,classid,pclassid) values (?,?,?,?)"
                                         myCmd.Parameters.Clear()
                                         myCmd.Parameters.AddWithValue("@url", Replace(siteurl.ToLower.Trim, "http://", ""))
-                                        myCmd.Parameters.AddWithValue("@title", sitetitle.Trim.ToLower)
+                                        myCmd.Parameters.AddWithValue("@title", sitetitle)
                                         myCmd.Parameters.AddWithValue("@classid", CInt(Form1.txtsiteclass.Text))
                                         myCmd.Parameters.AddWithValue("@pclassid", psiteclass)
                                     End If
@@ -74,8 +75,8 @@ Public Class Addsite
                                     myCmd.ExecuteNonQuery()
                                     insertcount = insertcount + 1
 
-                                    ' The list shows the address and title as typed, not the
-                                    ' lowercased stored form.
+                                    ' The list shows the address as typed, not the lowercased
+                                    ' stored form.
                                     Form1.ListView14.Items.Add(siteurl.Trim)
                                     Form1.ListView14.Items(Form1.ListView14.Items.Count - 1).SubItems.Add(sitetitle)
                                     ' The row's Tag holds the id returned right after the insert.
@@ -99,11 +100,12 @@ Public Class Addsite
                             subtype = "友链网站"
                             siteurl = n.Split("#")(0)
                             If InStr(siteurl, ".") <> 0 Then
+                                sitetitle = ""
                                 sitetitle = n.Split("#")(1)
                                 sqlstr = "select id from links where linkurl = ? and website = ?"
                                 myCmd.CommandText = sqlstr
                                 myCmd.Parameters.Clear()
-                                myCmd.Parameters.AddWithValue("@linkurl", siteurl.ToLower.Trim)
+                                myCmd.Parameters.AddWithValue("@linkurl", Replace(siteurl.ToLower.Trim, "http://", ""))
                                 myCmd.Parameters.AddWithValue("@website", webtitle)
                                 Dim theReader As OleDbDataReader = myCmd.ExecuteReader()
                                 If theReader.HasRows = False Then
