@@ -174,21 +174,27 @@ Module BaseFun
         Form1.CheckBox17.Checked = IIf(kwsstr(4) = "1", True, False)
         Form1.NumericUpDown1.Value = CInt(kwsstr(5))
 
-        ' The ElseIf chain checks only the first engine found in this order, so "百度谷歌" checks
-        ' Baidu only.
+        ' Every engine found in the saved names is checked, so "百度谷歌" checks Baidu and
+        ' Google.
         If InStr(kwsstr(6), "百度") Then
             Form1.chk_baidu.Checked = True
-        ElseIf InStr(kwsstr(6), "谷歌") Then
+        End If
+        If InStr(kwsstr(6), "谷歌") Then
             Form1.chk_google.Checked = True
-        ElseIf InStr(kwsstr(6), "雅虎") Then
+        End If
+        If InStr(kwsstr(6), "雅虎") Then
             Form1.chk_yahoo.Checked = True
-        ElseIf InStr(kwsstr(6), "搜狗") Then
+        End If
+        If InStr(kwsstr(6), "搜狗") Then
             Form1.chk_sogou.Checked = True
-        ElseIf InStr(kwsstr(6), "搜搜") Then
+        End If
+        If InStr(kwsstr(6), "搜搜") Then
             Form1.chk_soso.Checked = True
-        ElseIf InStr(kwsstr(6), "有道") Then
+        End If
+        If InStr(kwsstr(6), "有道") Then
             Form1.chk_youdao.Checked = True
-        ElseIf InStr(kwsstr(6), "必应") Then
+        End If
+        If InStr(kwsstr(6), "必应") Then
             Form1.chk_bing.Checked = True
         End If
 
@@ -222,6 +228,9 @@ Module BaseFun
         End If
         If Form1.chk_soso.Checked = True Then
             kws = kws & "搜搜"
+        End If
+        If Form1.chk_youdao.Checked = True Then
+            kws = kws & "有道"
         End If
         If Form1.chk_bing.Checked = True Then
             kws = kws & "必应"
@@ -322,7 +331,7 @@ Module BaseFun
     '获取目标网页URL源码
     Public Function GetHttpPage(ByVal url As String, ByVal encode As String, Optional ByVal trytime As Integer = 10) As String
         Try
-            If Strings.Left(url, 7).ToLower <> "http://" Then
+            If Strings.Left(url, 7).ToLower <> "http://" And Strings.Left(url, 8).ToLower <> "https://" Then
                 url = "http://" & url
             End If
             Dim objReq As System.Net.HttpWebRequest
@@ -341,14 +350,20 @@ Module BaseFun
             Dim objStream As Stream
             Dim objReader As StreamReader
 
-            objStream = objReq.GetResponse().GetResponseStream()
-            ' encode must be a name Encoding.GetEncoding accepts, such as "gb2312" or "utf-8".
-            objReader = New StreamReader(objStream, System.Text.Encoding.GetEncoding(encode))
-            Dim content As String
-            content = objReader.ReadToEnd()
-            My.Application.DoEvents()
-            Return content
+            Using objResp As WebResponse = objReq.GetResponse()
+                objStream = objResp.GetResponseStream()
+                ' encode must be a name Encoding.GetEncoding accepts, such as "gb2312" or "utf-8".
+                objReader = New StreamReader(objStream, System.Text.Encoding.GetEncoding(encode))
+                Dim content As String
+                content = objReader.ReadToEnd()
+                objReader.Close()
+                My.Application.DoEvents()
+                Return content
+            End Using
         Catch ex As Exception
+            If TypeOf ex Is WebException AndAlso DirectCast(ex, WebException).Response IsNot Nothing Then
+                DirectCast(ex, WebException).Response.Close()
+            End If
             ' Failure returns the exception text, not "", so an empty result cannot be used to
             ' detect errors.
             Return ex.ToString
@@ -384,7 +399,7 @@ Module BaseFun
 
         ' HttpWebRequest throws on timeouts and error statuses, and nothing here catches them, so
         ' they reach the caller.
-        Dim res As HttpWebResponse = DirectCast(req.GetResponse(), HttpWebResponse) '获取Web请求的响应
+        Using res As HttpWebResponse = DirectCast(req.GetResponse(), HttpWebResponse) '获取Web请求的响应
         If res.StatusCode = HttpStatusCode.OK Then
             Dim objStream As Stream
             Dim objReader As StreamReader
@@ -393,10 +408,12 @@ Module BaseFun
             ' The response is always decoded as GB2312.
             objReader = New StreamReader(objStream, System.Text.Encoding.GetEncoding("GB2312")) '页面编码为GB2312
             Dim content As String = objReader.ReadToEnd() '取得HTML代码
+            objReader.Close()
             Return content
         Else
             Return ""
         End If
+        End Using
     End Function
 
     '判断指示数据是否存在于ListView
@@ -536,7 +553,7 @@ Module BaseFun
         If linkstr <> "" Then
             ' The range is found in a separate pass before the main loop. Without linkstr, every
             ' outbound link is listed.
-            tmppos = GetLinkPos(curentsite, tmplink, linkstr)
+            tmppos = GetLinkPos(tmpcursite, tmplink, linkstr)
             linkpos1 = CInt(Split(CStr(tmppos), "|")(0))
             linkpos1 = CInt(linkpos1)
 
@@ -574,7 +591,7 @@ Module BaseFun
                             ' Both ends of the range are inclusive.
                             If linkcount1 >= linkpos1 And linkcount1 <= linkpos2 Then
 
-                                If CheckInListview(Replace(linkhref_this, "http://", ""), lv) = False Then
+                                If CheckInListview(Replace(linkhref_this, "http://", ""), lv) = False AndAlso CheckTagInListview(linkhref_this, lv) = False Then
                                     If showtxt = True Then
                                         lv.Items.Add(Replace(linkhref_this, "http://", "") & "(" & linktext & ")")
                                     Else
@@ -587,7 +604,7 @@ Module BaseFun
 
                             End If
                         Else
-                            If CheckInListview(Replace(linkhref_this, "http://", ""), lv) = False Then
+                            If CheckInListview(Replace(linkhref_this, "http://", ""), lv) = False AndAlso CheckTagInListview(linkhref_this, lv) = False Then
                                 If showtxt = True Then
                                     lv.Items.Add(Replace(linkhref_this, "http://", "") & "(" & linktext & ")")
                                 Else
@@ -602,6 +619,17 @@ Module BaseFun
             End If
         Next i
     End Sub
+
+    '判断链接URL是否已存在于ListView的Tag中
+    Private Function CheckTagInListview(ByVal tagstr As String, ByVal lvw As ListView) As Boolean
+        Dim i As Integer
+        For i = 0 To lvw.Items.Count - 1
+            If CStr(lvw.Items(i).Tag) = tagstr Then
+                Return True
+            End If
+        Next
+        Return False
+    End Function
 
     '获取指定关键词URL在网页中中的关键词位置
     Private Function GetLinkPos(ByVal tmpurl As String, ByVal websrc As String, ByVal Linkstr As String) As String
@@ -708,7 +736,12 @@ Module BaseFun
                             ' so the Tag must hold the value that completes it. An empty dbsql
                             ' only removes the list items.
                             tmpsql = dbsql & lst.Items(i).Tag
+                            Err.Clear()
                             DbFun.db_do(tmpsql)
+                            If Err.Number <> 0 Then
+                                MsgBox(Err.Description, MsgBoxStyle.Exclamation, "提示")
+                                Exit Sub
+                            End If
                         End If
                         lst.Items.Remove(lst.Items(i))
                         GoTo delb
@@ -845,7 +878,7 @@ objNetworkConfig.GetInstances()
                 If txt = True Then
                     f = "查询日期 百度收录 百度反链 百度快照日期 百度一周收录 百度一月收录 百度一年收录 谷歌收录 谷歌反链 谷歌快照日期 谷歌一周收录 谷歌一月收录 谷歌一年收录 雅虎收录 雅虎反链 雅虎快照日期 搜狗收录 搜狗反链 搜狗快照日期 搜搜收录 搜搜反链 搜搜快照日期 有道收录 有道反链 有道快照日期 PR Alexa SogouRank ChinaRank"
                 Else
-                    f = "<html><title>相关关键词分析报告</title><meta http-equiv=""Content-Type"" content=""text/html; charset=gb2312"" /><body><table width='100%' border='0' style='font-size:12px'><tr align=center style='font-weight:bold'><td width='4%' height='25'>查询日期</td><td width='4%'>百度收录</td><td width='4%'>百度反链</td><td width='4%'>百度快照日期</td><td width='4%'>百度一周收录</td><td width='4%'>百度一月收录</td><td width='4%'>百度一年收录</td><td width='4%'>谷歌收录</td><td width='4%'>谷歌反链</td><td width='4%'>谷歌一周收录</td><td width='4%'>谷歌一月收录</td><td width='4%'>谷歌一年收录</td><td width='4%'>雅虎收录</td><td width='4%'>雅虎反链</td><td width='4%'>雅虎快照日期</td><td width='4%'>搜狗收录</td><td width='4%'>搜狗反链</td><td width='4%'>搜狗快照日期</td><td width='4%'>搜搜收录</td><td width='4%'>搜搜反链</td><td width='4%'>有道收录</td><td width='4%'>有道反链</td><td width='4%'>有道快照日期</td><td width='4%'>PR</td><td width='4%'>Alexa</td><td width='4%'>SogouRank</td><td width='4%'>ChinaRank</td></tr>"
+                    f = "<html><title>相关关键词分析报告</title><meta http-equiv=""Content-Type"" content=""text/html; charset=gb2312"" /><body><table width='100%' border='0' style='font-size:12px'><tr align=center style='font-weight:bold'><td width='4%' height='25'>查询日期</td><td width='4%'>百度收录</td><td width='4%'>百度反链</td><td width='4%'>百度快照日期</td><td width='4%'>百度一周收录</td><td width='4%'>百度一月收录</td><td width='4%'>百度一年收录</td><td width='4%'>谷歌收录</td><td width='4%'>谷歌反链</td><td width='4%'>谷歌一周收录</td><td width='4%'>谷歌一月收录</td><td width='4%'>谷歌一年收录</td><td width='4%'>雅虎收录</td><td width='4%'>雅虎快照日期</td><td width='4%'>搜狗收录</td><td width='4%'>搜狗反链</td><td width='4%'>搜狗快照日期</td><td width='4%'>搜搜收录</td><td width='4%'>搜搜快照日期</td><td width='4%'>有道收录</td><td width='4%'>有道反链</td><td width='4%'>有道快照日期</td><td width='4%'>PR</td><td width='4%'>Alexa</td><td width='4%'>SogouRank</td><td width='4%'>网站</td></tr>"
                 End If
             Case 10
                 If txt = True Then

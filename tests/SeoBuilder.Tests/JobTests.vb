@@ -381,7 +381,7 @@ Public Class JobTests
             Assert.Equal(2, Query("select id from kws").Count)
 
             CType(Ctl(f, "NumericUpDown1"), NumericUpDown).Value = 0
-            CType(Ctl(f, "chk_google"), CheckBox).Checked = True  ' the settings tick only the first engine they name
+            Assert.True(CType(Ctl(f, "chk_google"), CheckBox).Checked)  ' the settings ("百度谷歌") tick every engine they name
             Assert.Equal("开始查询关键词排名", CType(Ctl(f, "Button127"), Button).Text)
             Click(f, "Button127")
             PumpUntil(Function() p.Dialogs.Any(Function(d) d.Contains("检测完毕")), 60)
