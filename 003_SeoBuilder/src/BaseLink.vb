@@ -77,7 +77,7 @@ Module BaseLink
     Public Sub QuerySeo()
         Dim sql As String, sitename As String
         Dim googles As String, googled As String, googlezd7 As String, googlezd30 As String, googlezd365 As String, yahoos As String, yahood As String, yahoosnap As String
-        Dim pr1 As String, sogourank As String, cnrank As String, alexa As String
+        Dim pr1 As String, sogourank As String = "-", cnrank As String = "-", alexa As String = "-"
         Dim zsogous As String, zsogoud As String, ysogous As String, ysogoud As String, ysogousnap As String, zsosos As String, zsososnap As String, ysosos As String
         Dim zyoudaos As String, zyoudaod As String, zyoudaosnap As String, yyoudaos As String, yyoudaod As String, yyoudaosnap As String
         Dim objx As New CSeo, newpr As New PR
@@ -179,7 +179,7 @@ Module BaseLink
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(zsogous) : Application.DoEvents()
                         If Form1.seolink.Checked = True Then zsogoud = objx.GetSogou(sitename, "link") Else zsogoud = "-"
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(zsogoud) : Application.DoEvents()
-                        If Form1.seolink.Checked = True Then ysogousnap = objx.GetSogouSnap(sitename) Else ysogousnap = "-"
+                        If Form1.seosnap.Checked = True Then ysogousnap = objx.GetSogouSnap(sitename) Else ysogousnap = "-"
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(ysogousnap) : Application.DoEvents()
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add("-")
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(sitename) : Application.DoEvents()
@@ -195,7 +195,7 @@ Module BaseLink
                         If Form1.seoindex.Checked = True Then zsosos = objx.GetSoso(sitename, "site") Else zsosos = "-"
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(zsosos) : Application.DoEvents()
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add("-") : Application.DoEvents()
-                        If Form1.seolink.Checked = True Then zsososnap = objx.GetSosoSnap(sitename) Else zsososnap = "-"
+                        If Form1.seosnap.Checked = True Then zsososnap = objx.GetSosoSnap(sitename) Else zsososnap = "-"
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(zsososnap) : Application.DoEvents()
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add("-")
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(sitename) : Application.DoEvents()
@@ -210,7 +210,7 @@ Module BaseLink
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(yyoudaos) : Application.DoEvents()
                         If Form1.seolink.Checked = True Then yyoudaod = objx.GetYoudao(sitename, "link") Else yyoudaod = "-"
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(yyoudaod) : Application.DoEvents()
-                        If Form1.seolink.Checked = True Then yyoudaosnap = objx.GetYoudaoSnap(sitename) Else yyoudaosnap = "-"
+                        If Form1.seosnap.Checked = True Then yyoudaosnap = objx.GetYoudaoSnap(sitename) Else yyoudaosnap = "-"
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(yyoudaosnap) : Application.DoEvents()
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add("-")
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(sitename) : Application.DoEvents()
@@ -271,19 +271,19 @@ Module BaseLink
                         ' The id is taken from the open reader here, before the reader is closed
                         ' at the next step.
                         sql &= " where id = " & dr(0)
-                        sql = Replace(sql, ",where", "where")
+                        sql = Replace(sql, ",  where", " where")
                         ' Close the reader before the same command and connection run the write.
                         dr.Close()
                         da.CommandText = sql
-                        da.ExecuteNonQuery()
+                        If da.Parameters.Count > 0 Then da.ExecuteNonQuery()
                     Else
                         dr.Close()
                         da.Parameters.Clear()
-                        sql = "insert into seohis(baidus,baidud,baidusnap,baiduzd7,baiduzd30,baiduzd365,googles,googled,googlezd7,googlezd30,googlezd365,yahoos,yahood,yahoosnap,pr,alexa,sogourank,cnrank,siteurl,addtime) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,'" & Date.Today & "')"
-                        ' The nineteen values must line up one to one with the nineteen "?"
+                        sql = "insert into seohis(baidus,baidud,baidusnap,baiduzd7,baiduzd30,baiduzd365,googles,googled,googlezd7,googlezd30,googlezd365,yahoos,yahood,yahoosnap,sogous,sogoud,sogousnap,sosos,sososnap,youdaos,youdaod,youdaosnap,pr,alexa,sogourank,cnrank,siteurl,addtime) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,'" & Date.Today & "')"
+                        ' The twenty-seven values must line up one to one with the twenty-seven "?"
                         ' placeholders; addtime is a literal, not a parameter. Unlike the update
                         ' branch, "-" values are stored as they are here.
-                        For Each value As String In New String() {ysogous, ysogoud, ysosos, zyoudaos, zyoudaod, zyoudaosnap, googles, googled, googlezd30, googlezd7, googlezd365, yahoos, yahood, yahoosnap, pr1, alexa, sogourank, cnrank, sitename}
+                        For Each value As String In New String() {ysogous, ysogoud, ysosos, zyoudaos, zyoudaod, zyoudaosnap, googles, googled, googlezd30, googlezd7, googlezd365, yahoos, yahood, yahoosnap, zsogous, zsogoud, ysogousnap, zsosos, zsososnap, yyoudaos, yyoudaod, yyoudaosnap, pr1, alexa, sogourank, cnrank, sitename}
                             AddParam(da, value)
                         Next
                         da.CommandText = sql
@@ -478,7 +478,7 @@ Module BaseLink
     End Sub
     Public Sub GetKwsCheckInit()
         On Error Resume Next
-        If Form1.GroupBox16.Text.Split("关")(0) <> "" Or Form1.GroupBox16.Text.Split("关")(0) <> "网站" Then
+        If Form1.GroupBox16.Text.Split("关")(0) <> "" And Form1.GroupBox16.Text.Split("关")(0) <> "网站" Then
             If myConn.State = ConnectionState.Closed Then myConn.Open()
             Dim da As New OleDbCommand, dr As OleDbDataReader, sql As String
             da.Connection = myConn
@@ -503,7 +503,7 @@ Module BaseLink
     End Sub
     Public Sub GetKwsCheckHis()
         On Error Resume Next
-        If Form1.GroupBox16.Text.Split("关")(0) <> "" Or Form1.GroupBox16.Text.Split("关")(0) <> "网站" Then
+        If Form1.GroupBox16.Text.Split("关")(0) <> "" And Form1.GroupBox16.Text.Split("关")(0) <> "网站" Then
             ' Removing the sorter keeps rows in query order (id descending) and avoids re-sorting
             ' on each add.
             Form1.ListView28.ListViewItemSorter = Nothing
@@ -664,6 +664,8 @@ Module BaseLink
                 ' the cost on each row.
                 If id Mod 10 = 0 Then My.Application.DoEvents()
             End While
+            dr.Close()
+            da.Dispose()
             Form1.status1.Text = "就绪"
             Form1.status2.Text = ""
         End If
@@ -672,7 +674,7 @@ Module BaseLink
 
     Public Sub GetLinkCheckInit()
         On Error Resume Next
-        If Form1.GroupBox1.Text.Split("友")(0) <> "" Or Form1.GroupBox1.Text.Split("友")(0) <> "网站" Then
+        If Form1.GroupBox1.Text.Split("友")(0) <> "" And Form1.GroupBox1.Text.Split("友")(0) <> "网站" Then
             If myConn.State = ConnectionState.Closed Then myConn.Open()
             Dim da As New OleDbCommand, dr As OleDbDataReader, sql As String
             da.Connection = myConn
@@ -706,7 +708,7 @@ Module BaseLink
     End Sub
     Public Sub GetLinkCheckHis()
         On Error Resume Next
-        If Form1.GroupBox1.Text.Split("友")(0) <> "" Or Form1.GroupBox1.Text.Split("友")(0) <> "网站" Then
+        If Form1.GroupBox1.Text.Split("友")(0) <> "" And Form1.GroupBox1.Text.Split("友")(0) <> "网站" Then
             Form1.ListView1.ListViewItemSorter = Nothing
             Form1.status1.Text = "进行中..."
             Form1.status2.Text = "正在获取友链检测历史数据"
@@ -748,7 +750,7 @@ Module BaseLink
                                 ' SubItems(6) is the seventh "||" field, the link result written
                                 ' by CheckLinks. SubItems(7) is the check time added just above.
                                 ' Changing the field order in CheckLinks moves this index.
-                                If InStr(Form1.ListView1.Items(Form1.ListView1.Items.Count - 1).SubItems(6).Text, "对方网站不可达到") Then
+                                If InStr(Form1.ListView1.Items(Form1.ListView1.Items.Count - 1).SubItems(6).Text, "对方网站无法") Then
                                     Form1.ListView1.Items(Form1.ListView1.Items.Count - 1).ImageKey = "no"
                                 Else
                                     If InStr(Form1.ListView1.Items(Form1.ListView1.Items.Count - 1).SubItems(6).Text, "未发现本站") Then
@@ -763,6 +765,8 @@ Module BaseLink
                     End If
                 Next
             End While
+            dr.Close()
+            da.Dispose()
             Form1.status1.Text = "就绪"
             Form1.status2.Text = ""
         End If
@@ -812,10 +816,12 @@ Module BaseLink
         AddParam(da, chksite)
         dr = da.ExecuteReader
         dr.Read()
-        If IsDBNull(dr(0)) = True Then
+        If Not IsDBNull(dr(0)) Then lastchk = dr(0)
+        dr.Close()
+        da.Dispose()
+        If lastchk Is Nothing Then
             Return True
         Else
-            lastchk = dr(0)
             If DateDiff("h", lastchk, Now) > CInt(Form1.ComboBox23.Text.Replace("小时", "")) Then
                 Return True
             Else
