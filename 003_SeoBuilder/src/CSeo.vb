@@ -46,14 +46,14 @@ Public Class CSeo
         ' second time and decoded as GB2312, so such pages cost two requests.
         charset = GetMemo(src, "charset=", """")
         '编码不同
-        If charset <> "utf-8" And charset <> "" Then
+        If LCase(charset) <> "utf-8" And charset <> "" Then
             src = GetHttpPage(strurl, "gb2312", 10)
         End If
         ' A page shorter than 1000 characters, or one that carries this access notice, is treated
         ' as unusable. The query goes to GetBaiduSrc1, which picks another random host.
         ' GetBaiduSrc2 is the last step in this chain and returns "" instead.
         If Len(src) < 1000 Or InStr(src, "您的电脑或所在的局域网络有异常的访问") Then
-            Return GetBaiduSrc1(q)
+            Return GetBaiduSrc1(q, lm)
         End If
         Return src
     End Function
@@ -87,11 +87,11 @@ Public Class CSeo
         src = GetHttpPage(strurl, "utf-8", 10)
         charset = GetMemo(src, "charset=", """")
         '编码不同
-        If charset <> "utf-8" And charset <> "" Then
+        If LCase(charset) <> "utf-8" And charset <> "" Then
             src = GetHttpPage(strurl, "gb2312", 10)
         End If
         If Len(src) < 1000 Or InStr(src, "您的电脑或所在的局域网络有异常的访问") Then
-            Return GetBaiduSrc2(q)
+            Return GetBaiduSrc2(q, lm)
         End If
         Return src
     End Function
@@ -126,7 +126,7 @@ Public Class CSeo
         src = GetHttpPage(strurl, "utf-8", 10)
         charset = GetMemo(src, "charset=", """")
         '编码不同
-        If charset <> "utf-8" And charset <> "" Then
+        If LCase(charset) <> "utf-8" And charset <> "" Then
             src = GetHttpPage(strurl, "gb2312", 10)
         End If
         If Len(src) < 1000 Or InStr(src, "您的电脑或所在的局域网络有异常的访问") Then
@@ -220,7 +220,7 @@ Public Class CSeo
                         myurl = Left(myurl, Len(myurl) - 1)
                     End If
 
-                    If Not InStr(Replace(myurl.ToLower, "http://", ""), "/") > 0 Then
+                    If myurl <> "" AndAlso Not InStr(Replace(myurl.ToLower, "http://", ""), "/") > 0 Then
                         j = j + 1
                     End If
                 Next
@@ -244,7 +244,7 @@ Public Class CSeo
                     ' The snapshot text is split on spaces, and the second token is taken as its
                     ' date. A result counts when that date is no more than 3 days before today, so
                     ' a date in the future also counts.
-                    If DateDiff("d", m_Date(1), Date.Today) <= 3 Then
+                    If UBound(m_Date) >= 1 AndAlso IsDate(m_Date(1)) AndAlso DateDiff("d", m_Date(1), Date.Today) <= 3 Then
                         j = j + 1
                     End If
                 Next
@@ -272,7 +272,7 @@ Public Class CSeo
                 src = GetBaiduSrc(HttpUtility.UrlEncode(q, System.Text.Encoding.GetEncoding("gb2312")))
                 Dim r1, r2, r3, r4 As String
                 If InStr(src, "抱歉，没有找到与") Then
-                    Return "0#0#0#0"
+                    Return "0-0-0-0"
                 End If
                 Dim i, j, k As Integer
                 '第一个
@@ -298,7 +298,7 @@ Public Class CSeo
                         myurl = Left(myurl, Len(myurl) - 1)
                     End If
 
-                    If Not InStr(Replace(myurl.ToLower, "http://", ""), "/") > 0 Then
+                    If myurl <> "" AndAlso Not InStr(Replace(myurl.ToLower, "http://", ""), "/") > 0 Then
                         j = j + 1
                     End If
                 Next
@@ -313,7 +313,7 @@ Public Class CSeo
                 For i = 1 To UBound(blk1)
                     r4s = GetMemo(blk1(i), ">", "  </span>")
                     Dim m_Date() = Split(r4s, " ")
-                    If DateDiff("d", m_Date(1), Date.Today) <= 3 Then
+                    If UBound(m_Date) >= 1 AndAlso IsDate(m_Date(1)) AndAlso DateDiff("d", m_Date(1), Date.Today) <= 3 Then
                         k = k + 1
                     End If
                 Next
@@ -713,9 +713,9 @@ Public Class CSeo
                 If InStr(GetYoudao, "万") Then
                     Dim youdao() As String
                     youdao = Split(GetYoudao, "万")
-                    If UBound(youdao) > 1 Then
-                        ' The count may be written as a number of 10000s. For example, "12万"
-                        ' splits into "12" and "", and gives 12 * 10000 = 120000.
+                    If UBound(youdao) >= 1 AndAlso Trim(youdao(1)) <> "" Then
+                        ' The count may be written as a number of 10000s. For example, "12万3456"
+                        ' splits into "12" and "3456", and gives 12 * 10000 + 3456 = 123456.
                         GetYoudao = CInt(youdao(0)) * 10000 + CInt(youdao(1))
                     Else
                         GetYoudao = CInt(youdao(0)) * 10000
