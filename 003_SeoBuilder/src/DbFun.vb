@@ -56,13 +56,16 @@ Module DbFun
         cmd.Connection = dbconn
         cmd.CommandText = sql
         Dim dr As OleDbDataReader = cmd.ExecuteReader
-        If dr.Read Then
-            db_query = dr(fd)
-        Else
-            db_query = ""
-        End If
-        dr.Close()
-        cmd.Dispose()
+        Try
+            If dr.Read Then
+                If IsDBNull(dr(fd)) Then db_query = "" Else db_query = dr(fd)
+            Else
+                db_query = ""
+            End If
+        Finally
+            dr.Close()
+            cmd.Dispose()
+        End Try
     End Function
     ''' <summary>
     ''' Highest value of fd as a string: ids 3, 7, 5 give "7"; an empty table gives "0".
