@@ -698,7 +698,12 @@ LblLeft1:
                         mycomm.CommandText = sql
                         mycomm.Parameters.Clear()
                         mycomm.Parameters.AddWithValue("@id", ListView1.Items(i).Tag)
+                        Err.Clear()
                         mycomm.ExecuteNonQuery()
+                        If Err.Number <> 0 Then
+                            MsgBox("删除失败：" & Err.Description, MsgBoxStyle.Exclamation, "提示")
+                            Exit Sub
+                        End If
                         ' Removing an item shifts the later indices, so the scan restarts from the
                         ' label instead of continuing the loop.
                         ListView1.Items.Remove(ListView1.Items(i))
