@@ -20,8 +20,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ToolStripMenuItem13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem13.Click
-        ' Any failure, such as a closed connection or a failed reader, skips to the next line, so
-        ' a failed insert can still add a row to the list.
+        ' Any failure, such as a closed connection or a failed reader, skips to the next line; the
+        ' insert is checked through Err before a row is added to the list.
         On Error Resume Next
         Dim myWebKey As String
         Dim mySite As String
@@ -56,10 +56,15 @@ Partial Public Class Form1
             myCmd1.Parameters.AddWithValue("txt", myWebKey)
             myCmd1.Parameters.AddWithValue("se", mySite)
             myCmd1.CommandText = sSQL
+            Err.Clear()
             myCmd1.ExecuteNonQuery()
-            ListView27.Items.Add(myWebKey)
-            ListView27.Items(ListView27.Items.Count - 1).Tag = GetMaxKwsId()
-            ListView27.Items(ListView27.Items.Count - 1).Checked = True
+            If Err.Number = 0 Then
+                ListView27.Items.Add(myWebKey)
+                ListView27.Items(ListView27.Items.Count - 1).Tag = GetMaxKwsId()
+                ListView27.Items(ListView27.Items.Count - 1).Checked = True
+            Else
+                MsgBox(Err.Description, MsgBoxStyle.Exclamation, "提示")
+            End If
         End If
         myDataReader1.Close()
         myCmd1.Dispose()
@@ -96,7 +101,12 @@ RS:
                         '从数据库删除
                         sSQL = "delete * from kws where id = " & ListView27.Items(i).Tag
                         myCmd1.CommandText = sSQL
+                        Err.Clear()
                         myCmd1.ExecuteNonQuery()
+                        If Err.Number <> 0 Then
+                            MsgBox(Err.Description, MsgBoxStyle.Exclamation, "提示")
+                            Exit Sub
+                        End If
                         ' Removing an item shifts every later index, so the scan restarts from the
                         ' top after each delete instead of continuing the For loop.
                         ListView27.Items.Remove(ListView27.Items(i))
@@ -167,7 +177,12 @@ RS:
                     ' are stored once, as are keywords already in the database.
                     If db_check(sSQL) = False Then '如果不存在则插入
                         sSQL = "insert into kws (se,txt) values ('" & Replace(s, "'", "''") & "','" & Replace(sar(0), "'", "''") & "')"
+                        Err.Clear()
                         db_do(sSQL)
+                        If Err.Number <> 0 Then
+                            MsgBox(Err.Description, MsgBoxStyle.Exclamation, "提示")
+                            Exit Sub
+                        End If
                         ListView27.Items.Add(sar(0))
                         ListView27.Items(ListView27.Items.Count - 1).Checked = True
 
