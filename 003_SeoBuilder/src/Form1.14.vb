@@ -185,7 +185,7 @@ Partial Public Class Form1
                         parenturl = rk.SogouUrlStr
                     End If
 
-                    SetKeyRank("搜狗", "sogou", strkeyurl, keyw, iszero, parenturl, rk.Yahoostr)
+                    SetKeyRank("搜狗", "sogou", strkeyurl, keyw, iszero, parenturl, rk.Sogoustr)
 
                     sql = "select id from keywords where keys = ? and monthrank = ? and dayrank = '搜狗' and googlenum = ?"
                     sqlCommand.CommandText = sql
@@ -415,11 +415,14 @@ Partial Public Class Form1
             myrequest.Timeout = 30000
 
             Dim stream As System.IO.Stream
-            stream = myrequest.GetResponse().GetResponseStream()
+            Using response As System.Net.WebResponse = myrequest.GetResponse()
+                stream = response.GetResponseStream()
 
-            Dim reader As New StreamReader(stream, System.Text.Encoding.GetEncoding(encode))
+                Using reader As New StreamReader(stream, System.Text.Encoding.GetEncoding(encode))
 
-            GetHttpPage0 = reader.ReadToEnd()
+                    GetHttpPage0 = reader.ReadToEnd()
+                End Using
+            End Using
         Catch ex As Exception
             GetHttpPage0 = ex.ToString
         End Try
@@ -434,11 +437,11 @@ Partial Public Class Form1
         url = "http://www.ip138.com/ips.asp?ip=" & chkurl & "&action=2"
         httpcode = GetHttpPage(url, "gb2312", 10)
 
+        geo = GetMemo(httpcode, " >> ", "</font")
+        geostr = GetMemo(httpcode, "<li>本站主数据：", "</li>")
 
         httpcode = GetHttpPage0(chkurl, "gb2312")
 
-        geo = GetMemo(httpcode, " >> ", "</font")
-        geostr = GetMemo(httpcode, "<li>本站主数据：", "</li>")
         ' Title and meta values are taken from the lower-cased page, so they are shown in lower
         ' case.
         title = GetMemo(LCase(httpcode), "<title>", "</title>")
@@ -446,6 +449,7 @@ Partial Public Class Form1
         ' Removing double quotes lets one pattern match both quoting styles. For example, <meta
         ' name="keywords" content="a,b"> becomes <meta name=keywords content=a,b>.
         httpcode = Replace(httpcode, Chr(34), "")
+        head = Replace(head, Chr(34), "")
         If InStr(LCase(httpcode), "<meta name=keywords") <> 0 Then
             metas = GetMemo(LCase(httpcode), "<meta name=keywords", ">")
             ' Takes the text after "content=". If a tag has no content attribute, indexing the
@@ -483,24 +487,24 @@ Partial Public Class Form1
         ListView6.Items(ListView6.Items.Count - 1).SubItems.Add(geostr)
 
         ListView7.Items.Add("Title")
-        ' Items 0 to 2 are addressed by fixed index, so this assumes ListView7 is empty when the
-        ' button is pressed. Otherwise the cells are added to earlier rows.
-        ListView7.Items(0).SubItems.Add(title)
-        ListView7.Items(0).SubItems.Add(getsize(title))
+        ' Each row is addressed as the last item added, so earlier rows are left as they
+        ' are.
+        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add(title)
+        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add(getsize(title))
 
         ' Recommended upper bound shown beside the measured size from getsize.
-        ListView7.Items(0).SubItems.Add("<=80")
+        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add("<=80")
 
         ListView7.Items.Add("Keywords")
-        ListView7.Items(1).SubItems.Add(keywords)
-        ListView7.Items(1).SubItems.Add(getsize(keywords))
-        ListView7.Items(1).SubItems.Add("<=100")
+        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add(keywords)
+        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add(getsize(keywords))
+        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add("<=100")
 
 
         ListView7.Items.Add("Descriptions")
-        ListView7.Items(2).SubItems.Add(description)
-        ListView7.Items(2).SubItems.Add(getsize(description))
-        ListView7.Items(2).SubItems.Add("<=200")
+        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add(description)
+        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add(getsize(description))
+        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add("<=200")
 
     End Sub
 
