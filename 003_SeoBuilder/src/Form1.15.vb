@@ -181,11 +181,17 @@ Partial Public Class Form1
 
     Private Sub WebBrowser4_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles WebBrowser4.DocumentCompleted
         Dim html As String
+        If e.Url <> WebBrowser4.Url Then Exit Sub
+        If WebBrowser4.Document Is Nothing OrElse WebBrowser4.Document.Body Is Nothing Then Exit Sub
         html = WebBrowser4.Document.Body.InnerHtml
-        prever = WebBrowser4.Document.GetElementById("prever").GetAttribute("value")
+        Dim preEl As System.Windows.Forms.HtmlElement = WebBrowser4.Document.GetElementById("prever")
+        Dim verEl As System.Windows.Forms.HtmlElement = WebBrowser4.Document.GetElementById("ver")
+        prever = ""
+        If preEl IsNot Nothing Then prever = preEl.GetAttribute("value")
         If prever = "" Then prever = "0.1"
-        remotever = WebBrowser4.Document.GetElementById("ver").GetAttribute("value")
-        If CDbl(prever) > CDbl(ver) Then
+        remotever = ""
+        If verEl IsNot Nothing Then remotever = verEl.GetAttribute("value")
+        If IsNumeric(prever) AndAlso CDbl(prever) > CDbl(ver) Then
             If SoftKey <> "" Then
                 MsgBox("发现新版本v" & prever & "可用，本次升级不支持自动更新，" & vbCrLf & "请联系软件客服下载最新版软件。", CType((MsgBoxStyle.OkOnly + MsgBoxStyle.Information), MsgBoxStyle), "提示")
             Else
