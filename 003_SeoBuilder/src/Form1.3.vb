@@ -191,6 +191,8 @@ Partial Public Class Form1
             FillNode(reader(0), ndtmp) '递归
 
         End While
+        reader.Close()
+        cmd.Dispose()
 
     End Sub
 
@@ -269,7 +271,7 @@ Partial Public Class Form1
             If nodename >= 0 Then
                 ' The node Name holds the database id, the same as in FillNode.
                 cls.Name = nodename
-                cls.Text = treetxt
+                cls.Text = treetxt.Trim
 
                 ' These integers become the string keys "0" and "1", so they match ImageList keys,
                 ' not indexes.
@@ -315,6 +317,8 @@ Partial Public Class Form1
         reader = cmd.ExecuteReader()
         If reader.HasRows Then
             checknode1 = -1
+            reader.Close()
+            cmd.Dispose()
         Else
             ' The reader must be closed before this command is executed again.
             reader.Close()
@@ -322,7 +326,7 @@ Partial Public Class Form1
             ' Parameters are cleared so the old value does not bind to the new statement's
             ' placeholder.
             cmd.Parameters.Clear()
-            cmd.Parameters.AddWithValue("@title", ndtxt)
+            cmd.Parameters.AddWithValue("@title", ndtxt.Trim)
             cmd.CommandText = sqlstr
             cmd.ExecuteNonQuery()
             ' The new id is taken as max(id). This holds only while ids grow with each insert and
@@ -411,9 +415,14 @@ Partial Public Class Form1
                     cmd.Parameters.Clear()
                     ' Bound in placeholder order: url first, then title.
                     cmd.Parameters.AddWithValue("@url", url)
-                    cmd.Parameters.AddWithValue("@title", title.Trim.ToLower)
+                    cmd.Parameters.AddWithValue("@title", title)
                     cmd.CommandText = sqlstr
+                    Err.Clear()
                     cmd.ExecuteNonQuery()
+                    If Err.Number <> 0 Then
+                        MsgBox(Err.Description, MsgBoxStyle.Exclamation, "提示")
+                        Exit Sub
+                    End If
                     Me.ListView14.Items.Add(url)
                     ListView14.Items(Me.ListView14.Items.Count - 1).SubItems.Add(title)
                     ' The Tag holds the website id and relies on the same max-id assumption as
@@ -553,7 +562,12 @@ Partial Public Class Form1
                             ' removed.
                             sqlstr = "delete * from website where id = " & ListView14.Items(i).Tag
                             cmd.CommandText = sqlstr
+                            Err.Clear()
                             cmd.ExecuteNonQuery()
+                            If Err.Number <> 0 Then
+                                MsgBox(Err.Description, MsgBoxStyle.Exclamation, "提示")
+                                Exit Sub
+                            End If
                             ListView14.Items.Remove(ListView14.Items(i))
                             Continue While
                         End If
