@@ -20,6 +20,12 @@ Partial Public Class Form1
         Dim p As New PR
         For i = 0 To list1.Count - 1
             listName = list1(i)
+            baidu = ""
+            alexaFlag = ""
+            sogouFlag = ""
+            pageRank = "-"
+            alexa = "-"
+            sogou = "-"
             ' Each entry is "site|flags". Flag characters are page rank, Alexa and Sogou in that
             ' order, and only "1" triggers a lookup. For example, "a.com|101" gets page rank and
             ' Sogou, with "-" for Alexa.
