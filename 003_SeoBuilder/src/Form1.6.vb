@@ -10,12 +10,17 @@ Imports System.Data
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
+    ' Caption of Button127 when the current check was started.
+    Private startedMode As String
+
     Private Sub Button127_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button127.Click
         On Error Resume Next
         Dim i As Integer
         Dim sCol As String
         Dim j As Integer
         Dim ischked As Boolean
+
+        startedMode = Button127.Text
 
         ' The caption of Button127 selects the mode: SEO indicators, link checking, or keyword
         ' ranking. TabControl19_SelectedIndexChanged sets it, so the current tab decides what this
@@ -37,6 +42,13 @@ Partial Public Class Form1
             Next
 
             If ischked = True Then
+                ' Column 0 holds the site name. At least one more column must be present, since each
+                ' extra column is an indicator to query.
+                If ListView19.Columns.Count <= 1 Then
+                    MsgBox("请至少选择一个需要检测SEO指数的项目。", MsgBoxStyle.Information, "提示")
+                    Exit Sub
+                End If
+
                 status1.Text = "进行中..."
                 list.Clear()
                 list1.Clear()
@@ -47,13 +59,6 @@ Partial Public Class Form1
                 MsgBox("请钩选一个需要查询SEO指数的网站！", MsgBoxStyle.Information, "提示")
                 Exit Sub
 
-            End If
-
-            ' Column 0 holds the site name. At least one more column must be present, since each
-            ' extra column is an indicator to query.
-            If ListView19.Columns.Count <= 1 Then
-                MsgBox("请至少选择一个需要检测SEO指数的项目。", MsgBoxStyle.Information, "提示")
-                Exit Sub
             End If
 
             For i = 0 To ListView14.Items.Count - 1
@@ -209,6 +214,8 @@ Partial Public Class Form1
                 sid1 = gpt.Split("的")(0)
                 If sid1 = "网站" Then
                     MsgBox("必须要先选定一个网站！", MsgBoxStyle.Information, "提示")
+                    Button127.Enabled = True
+                    Button128.Enabled = False
                     Exit Sub
                 End If
                 listchkkws.Add(sid1)
@@ -427,8 +434,8 @@ Partial Public Class Form1
 
         On Error Resume Next
 
-        ' The mode is read from Button127's caption, the same as when the check was started.
-        If Button127.Text = "开始查询SEO指数" Then
+        ' The mode is the caption Button127 had when the check was started.
+        If startedMode = "开始查询SEO指数" Then
             Timer4.Enabled = False
 
             ' Abort raises a ThreadAbortException in the worker. Under On Error Resume Next,
@@ -447,7 +454,7 @@ Partial Public Class Form1
             MsgBox("检测完毕!", MsgBoxStyle.Information, "提示")
 
 
-        ElseIf Button127.Text = "开始检测友情链接" Then
+        ElseIf startedMode = "开始检测友情链接" Then
             Timer3.Enabled = False
 
             For i As Integer = 1 To NumericUpDown8.Value
@@ -486,7 +493,7 @@ Partial Public Class Form1
             GroupBox34.Enabled = True
             MsgBox("检测完毕!", MsgBoxStyle.Information, "提示")
 
-        ElseIf Button127.Text = "开始查询关键词排名" Or Button127.Text = "暂停查询" Then
+        ElseIf startedMode = "开始查询关键词排名" Or startedMode = "暂停查询" Then
             Button127.Text = "开始查询关键词排名"
             Button127.Enabled = True
             Button128.Enabled = False
@@ -544,10 +551,10 @@ Partial Public Class Form1
                 ' starts over from the top.
                 For i = 0 To ListView19.Items.Count - 1
                     If ListView19.Items(i).Checked = True Then
-                        ' FindItemWithText matches the first item whose text begins with this
+                        ' FindItemWithText matches the first item whose text equals this
                         ' text. That keeps the stored results in ListView22 in step with the
                         ' display.
-                        ListView22.FindItemWithText(ListView19.Items(i).Text).Remove()
+                        ListView22.FindItemWithText(ListView19.Items(i).Text, False, 0, False).Remove()
                         ListView19.Items.Remove(ListView19.Items(i))
                         Continue While
                     End If
@@ -695,7 +702,12 @@ Partial Public Class Form1
                             cmd.CommandText = sSQL
                             cmd.Parameters.Clear()
                             cmd.Parameters.AddWithValue("@id", CInt(ListView25.Items(i).Tag))
+                            Err.Clear()
                             cmd.ExecuteNonQuery()
+                            If Err.Number <> 0 Then
+                                MsgBox(Err.Description, MsgBoxStyle.Exclamation, "提示")
+                                Exit Sub
+                            End If
 
                             ListView25.Items.Remove(ListView25.Items(i))
                             Continue While
@@ -800,7 +812,12 @@ Partial Public Class Form1
                             cmd.CommandText = sSQL
                             cmd.Parameters.Clear()
                             cmd.Parameters.AddWithValue("@id", CInt(ListView20.Items(i).Tag))
+                            Err.Clear()
                             cmd.ExecuteNonQuery()
+                            If Err.Number <> 0 Then
+                                MsgBox(Err.Description, MsgBoxStyle.Exclamation, "提示")
+                                Exit Sub
+                            End If
 
                             ListView20.Items.Remove(ListView20.Items(i))
                             Continue While
