@@ -143,6 +143,7 @@ Partial Public Class Form1
 
                 ' This is text relative to the rest (markup), not to the whole page. Example: 1000
                 ' total and 250 text gives 100*250/750 = 33.33%.
+                uptj = 0
                 uptj = (100 * solen2) / (solen - solen2)
                 ListView12.Items.Add(urls(ctubiao))
 
@@ -285,6 +286,7 @@ Partial Public Class Form1
 
         ' Rows are addressed as 0, 1 and 2, so this expects the list to hold exactly these three
         ' rows.
+        ListView4.Items.Clear()
         ListView4.Items.Add("Title")
         ListView4.Items(0).SubItems.Add(title)
         ListView4.Items(0).SubItems.Add(Len(title))
