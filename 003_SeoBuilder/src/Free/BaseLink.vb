@@ -276,7 +276,7 @@ Module BaseLink
                             End If
                             Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(sogoud)
                             Application.DoEvents()
-                            If Form1.seolink.Checked Then
+                            If Form1.seosnap.Checked Then
                                 sogousnap = CSeo.GetSogouSnap(linktemp)
                             Else
                                 sogousnap = "-"
@@ -305,7 +305,7 @@ Module BaseLink
                             ' SubItems(5).
                             Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add("-")
                             Application.DoEvents()
-                            If Form1.seolink.Checked Then
+                            If Form1.seosnap.Checked Then
                                 sososnap = CSeo.GetSosoSnap(linktemp)
                             Else
                                 sososnap = "-"
@@ -338,7 +338,7 @@ Module BaseLink
                             End If
                             Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(youdaod)
                             Application.DoEvents()
-                            If Form1.seolink.Checked Then
+                            If Form1.seosnap.Checked Then
                                 youdaosnap = CSeo.GetYoudaoSnap(linktemp)
                             Else
                                 youdaosnap = "-"
@@ -400,7 +400,7 @@ Module BaseLink
                             ' A metric that was turned off holds "-" and gets no SET clause.
                             ' Running again on the same day only overwrites the metrics that were
                             ' ticked and keeps the rest of today's row.
-                            sqlstr = "update seohis set "
+                            sqlstr = "update seohis set siteurl = siteurl, "
                             .Parameters.Clear()
                             ' Each clause and its parameter are added together, in the same order,
                             ' because OleDb binds "?" by position. The id parameter for the WHERE
@@ -516,8 +516,8 @@ Module BaseLink
                             .Parameters.AddWithValue("?", dr0(0))
                             ' Each SET clause ends in ", " and the key clause is joined as "
                             ' where". A trailing comma therefore shows up as ",  where" with two
-                            ' spaces, and this removes it. Example: "update seohis set pr = ?,
-                            ' where id = ?" becomes "update seohis set pr = ? where id = ?". When
+                            ' spaces, and this removes it. Example: "update seohis set siteurl =
+                            ' siteurl, pr = ?,  where id = ?" becomes "... pr = ? where id = ?". When
                             ' sogourank is set it is the last clause and carries no comma, so
                             ' nothing is replaced.
                             sqlstr = Replace(sqlstr, ",  where", " where")
@@ -531,7 +531,7 @@ Module BaseLink
                             ' Metrics that were not queried are written as the literal "-". The
                             ' parameters below follow this column list one to one, with sogourank
                             ' bound before cnrank.
-                            sqlstr = "insert into seohis(baidus,baidud,baidusnap,baiduzd7,baiduzd30,baiduzd365,googles,googled,googlezd7,googlezd30,googlezd365,yahoos,yahood,yahoosnap,pr,alexa,sogourank,cnrank,siteurl,addtime) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
+                            sqlstr = "insert into seohis(baidus,baidud,baidusnap,baiduzd7,baiduzd30,baiduzd365,googles,googled,googlezd7,googlezd30,googlezd365,yahoos,yahood,yahoosnap,sogous,sogoud,sogousnap,sosos,sososnap,youdaos,youdaod,youdaosnap,pr,alexa,sogourank,cnrank,siteurl,addtime) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
                             .Parameters.Clear()
                             .Parameters.AddWithValue("?", baidus)
                             .Parameters.AddWithValue("?", baidud)
@@ -547,6 +547,14 @@ Module BaseLink
                             .Parameters.AddWithValue("?", yahoos)
                             .Parameters.AddWithValue("?", yahood)
                             .Parameters.AddWithValue("?", yahoosnap)
+                            .Parameters.AddWithValue("?", sogous)
+                            .Parameters.AddWithValue("?", sogoud)
+                            .Parameters.AddWithValue("?", sogousnap)
+                            .Parameters.AddWithValue("?", sosos)
+                            .Parameters.AddWithValue("?", sososnap)
+                            .Parameters.AddWithValue("?", youdaos)
+                            .Parameters.AddWithValue("?", youdaod)
+                            .Parameters.AddWithValue("?", youdaosnap)
                             .Parameters.AddWithValue("?", prstr)
                             .Parameters.AddWithValue("?", alexastr)
                             .Parameters.AddWithValue("?", sorank)
@@ -796,7 +804,7 @@ Module BaseLink
         On Error Resume Next
         ' The site is the GroupBox16 text before the first "关"; for example, "example.com关键词排名"
         ' gives "example.com".
-        If Form1.GroupBox16.Text.Split("关")(0) <> "" Or Form1.GroupBox16.Text.Split("关")(0) <> "网站" Then
+        If Form1.GroupBox16.Text.Split("关")(0) <> "" And Form1.GroupBox16.Text.Split("关")(0) <> "网站" Then
             If myConn.State = ConnectionState.Closed Then myConn.Open()
             Dim myOleDbCommand As New OleDb.OleDbCommand
             Dim sqlstr As String
@@ -826,7 +834,7 @@ Module BaseLink
     ''' </summary>
     Public Sub GetKwsCheckHis()
         On Error Resume Next
-        If Form1.GroupBox16.Text.Split("关")(0) <> "" Or Form1.GroupBox16.Text.Split("关")(0) <> "网站" Then
+        If Form1.GroupBox16.Text.Split("关")(0) <> "" And Form1.GroupBox16.Text.Split("关")(0) <> "网站" Then
             Dim siteurl As String
             Dim id As Integer
             Form1.status1.Text = "进行中..."
@@ -1009,6 +1017,8 @@ Module BaseLink
                     End If
                     If id Mod 10 = 0 Then My.Application.DoEvents()
                 Loop
+                dr0.Close()
+                .Dispose()
                 Form1.status1.Text = "就绪"
                 Form1.status2.Text = ""
             End With
@@ -1020,7 +1030,7 @@ Module BaseLink
     Public Sub GetLinkCheckInit()
         On Error Resume Next
         ' The site is the GroupBox1 text before the first "友".
-        If Form1.GroupBox1.Text.Split("友")(0) <> "" Or Form1.GroupBox1.Text.Split("友")(0) <> "网站" Then
+        If Form1.GroupBox1.Text.Split("友")(0) <> "" And Form1.GroupBox1.Text.Split("友")(0) <> "网站" Then
             If myConn.State = ConnectionState.Closed Then myConn.Open()
             Dim myOleDbCommand As New OleDb.OleDbCommand
             Dim sqlstr As String
@@ -1062,7 +1072,7 @@ Module BaseLink
     ''' </summary>
     Public Sub GetLinkCheckHis()
         On Error Resume Next
-        If Form1.GroupBox1.Text.Split("友")(0) <> "" Or Form1.GroupBox1.Text.Split("友")(0) <> "网站" Then
+        If Form1.GroupBox1.Text.Split("友")(0) <> "" And Form1.GroupBox1.Text.Split("友")(0) <> "网站" Then
             Dim siteurl As String
             Dim i, j As Integer
             Dim linkarr, mycheck As Object
@@ -1111,7 +1121,7 @@ Module BaseLink
                                     Dim okstr As String = Form1.ListView1.Items(Form1.ListView1.Items.Count - 1).SubItems(6).Text
                                     ' SubItems(6) is the seventh record field, the link detail,
                                     ' because SubItems(0) is the link itself.
-                                    If InStr(Form1.ListView1.Items(Form1.ListView1.Items.Count - 1).SubItems(6).Text, "对方网站不可达到") <> 0 Then
+                                    If InStr(Form1.ListView1.Items(Form1.ListView1.Items.Count - 1).SubItems(6).Text, "对方网站无法访问") <> 0 Then
                                         Form1.ListView1.Items(Form1.ListView1.Items.Count - 1).ImageKey = "no"
                                     Else
                                         If InStr(Form1.ListView1.Items(Form1.ListView1.Items.Count - 1).SubItems(6).Text, "未发现本站") <> 0 Then
@@ -1128,6 +1138,8 @@ Module BaseLink
                         End If
                     Next
                 Loop
+                dr0.Close()
+                .Dispose()
                 Form1.status1.Text = "就绪"
                 Form1.status2.Text = ""
             End With
@@ -1187,9 +1199,11 @@ Module BaseLink
             dr0 = .ExecuteReader()
             dr0.Read()
             If IsDBNull(dr0(0)) Then
+                dr0.Close()
                 Return True
             Else
                 lastlinktime = dr0(0)
+                dr0.Close()
                 ' DateDiff("h") counts hour boundaries crossed, and the test is strictly greater.
                 ' With a last check at 08:00 and an interval of 24, 08:00 or 08:59 the next day
                 ' gives 24 and returns False. 09:00 gives 25 and returns True.
