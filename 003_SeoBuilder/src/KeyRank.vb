@@ -78,9 +78,11 @@ Public Class KeyRank
         Dim Charset As String
         Dim url As String
         BaiduUrlStr = ""
+        Baidustr = ""
         Dim tempurl As String = ""
         Dim ChinaRank As Integer = 0
         Dim m As Integer
+        Dim tgurl As String = ""
         ' A Maxnum of exactly 1000 is a special case: eight requests of 100 results each (pn 0,
         ' 100 … 700) cover up to 800 results. Any other value is sent as rn in a single request
         ' and also bounds the result ids scanned below.
@@ -91,9 +93,9 @@ Public Class KeyRank
                 Charset = GetMemo(leftstr, "charset=", """")
                 ' The first request is sent and read as utf-8. If the page declares any other
                 ' non-empty charset, it is fetched again with the keyword encoded and the page
-                ' decoded as gb2312. The comparison is case-sensitive, so a declared "UTF-8" also
-                ' causes the second request.
-                If Charset <> "utf-8" And Charset <> "" Then
+                ' decoded as gb2312. The comparison ignores case, so a declared "UTF-8" does not
+                ' cause the second request.
+                If LCase(Charset) <> "utf-8" And Charset <> "" Then
                     url = "http://www.baidu.com/s?wd=" & HttpUtility.UrlEncode(vKeyword, System.Text.Encoding.GetEncoding("gb2312")) & "&rn=100&pn=" & (J - 1) * 100
                     leftstr = GetHttpPage(url, "gb2312", 10)
                 End If
@@ -117,6 +119,7 @@ Public Class KeyRank
                                 End If
                             End If
                             If Bflag Then
+                                tgurl = value1
                                 Exit For
                             End If
                             m += 1
@@ -140,6 +143,7 @@ Public Class KeyRank
                                 End If
                             End If
                             If Bflag Then
+                                If tgurl = "" Then tgurl = value1
                                 Exit For
                             End If
                             m += 1
@@ -162,6 +166,10 @@ Public Class KeyRank
                     tempurl = tempurl.Replace("<font size=3>", "")
                     tempurl = tempurl.Replace("</font>", "")
                     value = GetMemo(tempurl, "href=""", """")
+                    value = value.Replace("http://", "")
+                    If Microsoft.VisualBasic.Right(value, 1) = "/" Then
+                        value = Microsoft.VisualBasic.Left(value, Len(value) - 1)
+                    End If
                     If jq Then
                         If value = vUrl Then
                             Bflag = True
@@ -178,6 +186,7 @@ Public Class KeyRank
                         ' The rank counts all earlier 100-result pages plus the paid entries
                         ' passed over. Example: J=3, I=5, m=2 gives 5 + 200 + 2 = 207.
                         ChinaRank = I + (J - 1) * 100 + m
+                        If tgurl <> "" Then value = tgurl
                         BaiduUrlStr = value
                         Return ChinaRank
                     End If
@@ -189,7 +198,7 @@ Public Class KeyRank
             url = "http://www.baidu.com/s?wd=" & HttpUtility.UrlEncode(vKeyword, System.Text.Encoding.GetEncoding("utf-8")) & "&rn=" & vMaxnum
             leftstr = GetHttpPage(url, "utf-8", 10)
             Charset = GetMemo(leftstr, "charset=", """")
-            If Charset <> "utf-8" And Charset <> "" Then
+            If LCase(Charset) <> "utf-8" And Charset <> "" Then
                 url = "http://www.baidu.com/s?wd=" & HttpUtility.UrlEncode(vKeyword, System.Text.Encoding.GetEncoding("gb2312")) & "&rn=" & vMaxnum
                 leftstr = GetHttpPage(url, "gb2312", 10)
             End If
@@ -209,6 +218,7 @@ Public Class KeyRank
                             End If
                         End If
                         If Bflag Then
+                            tgurl = value1
                             Exit For
                         End If
                         m += 1
@@ -230,6 +240,7 @@ Public Class KeyRank
                             End If
                         End If
                         If Bflag Then
+                            If tgurl = "" Then tgurl = value1
                             Exit For
                         End If
                         m += 1
@@ -271,13 +282,14 @@ Public Class KeyRank
                     ' page that holds the hit. Example: I=37 gives pn=30.
                     Baidustr = "http://www.baidu.com/s?lm=0&ie=gb2312&ct=0&wd=" & HttpUtility.UrlEncode(vKeyword, System.Text.Encoding.GetEncoding("utf-8")) & "&pn=" & I - I Mod 10
                     ChinaRank = I + m
+                    If tgurl <> "" Then value = tgurl
                     BaiduUrlStr = value
                     Return ChinaRank
                 End If
             Next I
         End If
-        ' Baidustr is not cleared at the start, so a link left by an earlier call stops this
-        ' fallback search link from being set.
+        ' Baidustr is cleared at the start, so the plain search link is used whenever no hit was
+        ' found in this call.
         If Baidustr = "" Then
             Baidustr = "http://www.baidu.com/s?lm=0&ie=gb2312&ct=0&wd=" & HttpUtility.UrlEncode(vKeyword, System.Text.Encoding.GetEncoding("utf-8"))
         End If
@@ -316,6 +328,7 @@ Public Class KeyRank
                 ' extracted address then decides the match.
                 If InStr(value(I), vUrl) <> 0 Then
                     tempstr = GetMemo(value(I), "href=""", """")
+                    Bflag = False
                     ' The address is lowercased only when it has a scheme or a trailing slash.
                     ' Exact matching with jq therefore compares against a lowercased value in
                     ' those cases.
@@ -383,6 +396,7 @@ Public Class KeyRank
                 tempstr = GetMemo(value(I), "<h3>", "</h3>")
                 If InStr(tempstr, vUrl) <> 0 Then
                     tempstr = GetMemo(value(I), "})"" href=""", """")
+                    Bflag = False
                     If InStr(LCase(tempstr), "http://") <> 0 Then
                         tempstr = Replace(LCase(tempstr), "http://", "")
                     End If
@@ -428,6 +442,7 @@ Public Class KeyRank
         Dim url As String, tempstr As String
         Dim value
         SogouUrlStr = ""
+        Sogoustr = ""
         Dim tempurl As String = ""
         Dim Bflag As Boolean
         ' Sogou and Soso are queried with the keyword encoded as gb2312, and their pages are read
@@ -437,13 +452,14 @@ Public Class KeyRank
         Dim m As Integer
         For J = s To vMaxnum - 1
             'q=mp3&hl=zh-CN&newwindow=1&rls=com.microsoft:en-us:IE-SearchBox&start=10&sa=N
-            m = 10 * J
+            m = J + 1
             url = "http://www.sogou.com/web?query=" & vkey & "&page=" & m
             tempstr = GetHttpPage(url, "gb2312", 10)
             value = Split(tempstr, " class=""ff"" ")
             For I = 1 To UBound(value)
                 If InStr(value(I), vUrl) <> 0 Then
                     tempurl = GetMemo(value(I), "href=""", """")
+                    Bflag = False
                     If InStr(LCase(tempurl), "http://") <> 0 Then
                         tempurl = Replace(LCase(tempurl), "http://", "")
                     End If
@@ -472,13 +488,13 @@ Public Class KeyRank
                     End If
                 End If
             Next
-            ' Once a match was seen on this page, the search stops and returns the last computed
-            ' rank, even one not above the rank argument.
-            If Bflag Then Return GetSogouRank
+            ' A match on this page whose rank was not above the rank argument is cleared, and the
+            ' scan goes on to the next page.
+            If Bflag Then Bflag = False
             m = 0
         Next
-        ' Sogoustr is not cleared at the start. A link from an earlier call is kept, and this
-        ' fallback is then skipped.
+        ' Sogoustr is cleared at the start, so the plain search link is used whenever no hit was
+        ' found in this call.
         If Sogoustr = "" Then
             Sogoustr = "http://www.sogou.com/web?query=" & vkey
         End If
@@ -494,6 +510,7 @@ Public Class KeyRank
         Dim url As String, tempstr As String
         Dim value
         SoSoUrlStr = ""
+        SoSostr = ""
         Dim tempurl As String = ""
         Dim Bflag As Boolean
         Dim vkey As String = HttpUtility.UrlEncode(vKeyword, System.Text.Encoding.GetEncoding("gb2312"))
@@ -501,13 +518,14 @@ Public Class KeyRank
         Dim m As Integer
         For J = s To vMaxnum - 1
             'q=mp3&hl=zh-CN&newwindow=1&rls=com.microsoft:en-us:IE-SearchBox&start=10&sa=N
-            m = 10 * J
+            m = J + 1
             url = "http://www.soso.com/q?w=" & vkey & "&pg=" & m
             tempstr = GetHttpPage(url, "gb2312", 10)
             value = Split(tempstr, "><h3><a")
             For I = 1 To UBound(value)
                 If InStr(value(I), vUrl) <> 0 Then
                     tempurl = GetMemo(value(I), "href=""", """")
+                    Bflag = False
                     If InStr(LCase(tempurl), "http://") <> 0 Then
                         tempurl = Replace(LCase(tempurl), "http://", "")
                     End If
@@ -536,7 +554,7 @@ Public Class KeyRank
                     End If
                 End If
             Next
-            If Bflag Then Return GetSoSoRank
+            If Bflag Then Bflag = False
             m = 0
         Next
         If SoSostr = "" Then
@@ -553,6 +571,7 @@ Public Class KeyRank
         Dim url As String, tempstr As String
         Dim value
         YoudaoUrlStr = ""
+        Youdaostr = ""
         Dim tempurl As String = ""
         Dim Bflag As Boolean
         Dim vkey As String = HttpUtility.UrlEncode(vKeyword, System.Text.Encoding.GetEncoding("utf-8"))
@@ -569,6 +588,7 @@ Public Class KeyRank
                     ' The split consumed `<a href="http`, so the address is read from after "://"
                     ' up to the closing quote.
                     tempurl = GetMemo(value(I), "://", """")
+                    Bflag = False
                     If InStr(LCase(tempurl), "http://") <> 0 Then
                         tempurl = Replace(LCase(tempurl), "http://", "")
                     End If
@@ -597,7 +617,7 @@ Public Class KeyRank
                     End If
                 End If
             Next
-            If Bflag Then Return GetYoudaoRank
+            If Bflag Then Bflag = False
             m = 0
         Next
         If Youdaostr = "" Then
@@ -614,6 +634,7 @@ Public Class KeyRank
         Dim url As String, tempstr As String
         Dim value
         BingUrlStr = ""
+        Bingstr = ""
         Dim tempurl As String = ""
         Dim Bflag As Boolean
         Dim vkey As String = HttpUtility.UrlEncode(vKeyword, System.Text.Encoding.GetEncoding("utf-8"))
@@ -628,6 +649,7 @@ Public Class KeyRank
             For I = 1 To UBound(value)
                 If InStr(value(I), vUrl) <> 0 Then
                     tempurl = GetMemo(value(I), "href=""", """")
+                    Bflag = False
                     If InStr(LCase(tempurl), "http://") <> 0 Then
                         tempurl = Replace(LCase(tempurl), "http://", "")
                     End If
@@ -656,7 +678,7 @@ Public Class KeyRank
                     End If
                 End If
             Next
-            If Bflag Then Return GetBingRank
+            If Bflag Then Bflag = False
             m = 0
         Next
         If Bingstr = "" Then
