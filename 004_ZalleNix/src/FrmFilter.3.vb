@@ -17,12 +17,14 @@ Partial Public Class FrmFilter
         isdo = True
         isexit = False
         status1.Text = "进行中..."
-        ' Every error from here on is skipped, including a CLng on a cell that is not a number.
+        ' Every error from here on is skipped. A cell is read through CellToLong, which fails on
+        ' text that is not a number or a missing cell.
         On Error Resume Next
         Dim index1, index2 As Integer
         Dim x1 As String
         Dim s1, s2, s3
         Dim x2 As Integer
+        Dim v As Long
 
         If MainForm.TextBox40.Text <> "" Then
             Select Case MainForm.ComboBox26.SelectedIndex
@@ -33,7 +35,7 @@ Partial Public Class FrmFilter
                         Dim array = MainForm.TextBox40.Text.Trim().ToLower().Split("#")
                         For index2 = 0 To UBound(array, 1)
 
-                            If InStr(MainForm.ListView35.Items(index1).Text, array(index2)) Then
+                            If InStr(MainForm.ListView35.Items(index1).Text.ToLower(), array(index2)) Then
                                 ' A row that holds several of the words is added once per word.
                                 ' The repeated index does no harm, since checking a row twice has
                                 ' the same effect as once.
@@ -42,20 +44,21 @@ Partial Public Class FrmFilter
                         Next
 
                     Next
-                    clist = str1
+                    clist = str1 & ""
                 Case 1
                     For index1 = 0 To MainForm.ListView35.Items.Count - 1
                         Dim array = MainForm.TextBox40.Text.Trim().ToLower().Split("#")
                         For index2 = 0 To UBound(array, 1)
 
-                            ' The index is added for every word the row lacks, so a row passes if
-                            ' any one word is absent from it.
-                            If InStr(MainForm.ListView35.Items(index1).Text, array(index2)) <= 0 Then
-                                str1 = str1 & "," & index1
+                            ' The search stops at the first word the row holds, so a row passes
+                            ' only if every word is absent from it.
+                            If InStr(MainForm.ListView35.Items(index1).Text.ToLower(), array(index2)) > 0 Then
+                                Exit For
                             End If
                         Next
+                        If index2 > UBound(array, 1) Then str1 = str1 & "," & index1
                     Next
-                    clist = str1
+                    clist = str1 & ""
             End Select
         End If
 
@@ -68,7 +71,7 @@ Partial Public Class FrmFilter
                         If MainForm.ListView35.Items(index1).SubItems(1).Text <> "-" And MainForm.ListView35.Items(index1).SubItems(1).Text <> "" Then
                             ' Thousands separators are removed before the number is read, so
                             ' "1,234" becomes 1234.
-                            If CLng(Replace(MainForm.ListView35.Items(index1).SubItems(1).Text, ",", "")) = CInt(MainForm.TextBox39.Text) Then
+                            If CellToLong(MainForm.ListView35.Items(index1), 1, v) AndAlso v = CLng(MainForm.TextBox39.Text) Then
                                 str2 = str2 & "," & index1
 
                             End If
@@ -78,7 +81,7 @@ Partial Public Class FrmFilter
                 Case 0
                     For index1 = 0 To MainForm.ListView35.Items.Count - 1
                         If MainForm.ListView35.Items(index1).SubItems(1).Text <> "-" And MainForm.ListView35.Items(index1).SubItems(1).Text <> "" Then
-                            If CLng(Replace(MainForm.ListView35.Items(index1).SubItems(1).Text, ",", "")) > CInt(MainForm.TextBox39.Text) Then
+                            If CellToLong(MainForm.ListView35.Items(index1), 1, v) AndAlso v > CLng(MainForm.TextBox39.Text) Then
                                 str2 = str2 & "," & index1
 
                             End If
@@ -88,7 +91,7 @@ Partial Public Class FrmFilter
                 Case 1
                     For index1 = 0 To MainForm.ListView35.Items.Count - 1
                         If MainForm.ListView35.Items(index1).SubItems(1).Text <> "-" And MainForm.ListView35.Items(index1).SubItems(1).Text <> "" Then
-                            If CLng(Replace(MainForm.ListView35.Items(index1).SubItems(1).Text, ",", "")) < CLng(MainForm.TextBox39.Text) Then
+                            If CellToLong(MainForm.ListView35.Items(index1), 1, v) AndAlso v < CLng(MainForm.TextBox39.Text) Then
                                 str2 = str2 & "," & index1
 
                             End If
@@ -96,9 +99,9 @@ Partial Public Class FrmFilter
 
                     Next
             End Select
-            ' An empty running list here is taken as no earlier filter, and this step's list is
+            ' A running list of Nothing here is taken as no earlier filter, and this step's list is
             ' used as it is.
-            If clist <> "" Then
+            If clist IsNot Nothing Then
                 s1 = Split(str2, ",")
                 x1 = clist
                 clist = ""
@@ -113,7 +116,7 @@ Partial Public Class FrmFilter
 
                 Next
             Else
-                clist = str2
+                clist = str2 & ""
             End If
         End If
 
@@ -124,7 +127,7 @@ Partial Public Class FrmFilter
                 Case 2
                     For index1 = 0 To MainForm.ListView35.Items.Count - 1
                         If MainForm.ListView35.Items(index1).SubItems(2).Text <> "-" And MainForm.ListView35.Items(index1).SubItems(2).Text <> "" Then
-                            If CLng(Replace(MainForm.ListView35.Items(index1).SubItems(2).Text, ",", "")) = CLng(MainForm.TextBox38.Text) Then
+                            If CellToLong(MainForm.ListView35.Items(index1), 2, v) AndAlso v = CLng(MainForm.TextBox38.Text) Then
                                 str3 = str3 & "," & index1
 
                             End If
@@ -134,7 +137,7 @@ Partial Public Class FrmFilter
                 Case 0
                     For index1 = 0 To MainForm.ListView35.Items.Count - 1
                         If MainForm.ListView35.Items(index1).SubItems(2).Text <> "-" And MainForm.ListView35.Items(index1).SubItems(2).Text <> "" Then
-                            If CLng(Replace(MainForm.ListView35.Items(index1).SubItems(2).Text, ",", "")) > CLng(MainForm.TextBox38.Text) Then
+                            If CellToLong(MainForm.ListView35.Items(index1), 2, v) AndAlso v > CLng(MainForm.TextBox38.Text) Then
                                 str3 = str3 & "," & index1
 
                             End If
@@ -144,7 +147,7 @@ Partial Public Class FrmFilter
                 Case 1
                     For index1 = 0 To MainForm.ListView35.Items.Count - 1
                         If MainForm.ListView35.Items(index1).SubItems(2).Text <> "-" And MainForm.ListView35.Items(index1).SubItems(2).Text <> "" Then
-                            If CLng(Replace(MainForm.ListView35.Items(index1).SubItems(2).Text, ",", "")) < CLng(MainForm.TextBox38.Text) Then
+                            If CellToLong(MainForm.ListView35.Items(index1), 2, v) AndAlso v < CLng(MainForm.TextBox38.Text) Then
                                 str3 = str3 & "," & index1
 
                             End If
@@ -152,7 +155,7 @@ Partial Public Class FrmFilter
 
                     Next
             End Select
-            If clist <> "" Then
+            If clist IsNot Nothing Then
                 s2 = Split(str3, ",")
                 x1 = clist
                 clist = ""
@@ -163,7 +166,7 @@ Partial Public Class FrmFilter
 
                 Next
             Else
-                clist = str3
+                clist = str3 & ""
             End If
         End If
 
@@ -173,7 +176,7 @@ Partial Public Class FrmFilter
                 Case 2
                     For index1 = 0 To MainForm.ListView35.Items.Count - 1
                         If MainForm.ListView35.Items(index1).SubItems(3).Text <> "-" And MainForm.ListView35.Items(index1).SubItems(3).Text <> "" Then
-                            If CLng(Replace(MainForm.ListView35.Items(index1).SubItems(3).Text, ",", "")) <> CLng(MainForm.TextBox36.Text) Then
+                            If CellToLong(MainForm.ListView35.Items(index1), 3, v) AndAlso v = CLng(MainForm.TextBox36.Text) Then
                                 str4 = str4 & "," & index1
 
                             End If
@@ -183,7 +186,7 @@ Partial Public Class FrmFilter
                 Case 0
                     For index1 = 0 To MainForm.ListView35.Items.Count - 1
                         If MainForm.ListView35.Items(index1).SubItems(3).Text <> "-" And MainForm.ListView35.Items(index1).SubItems(3).Text <> "" Then
-                            If CLng(Replace(MainForm.ListView35.Items(index1).SubItems(3).Text, ",", "")) <= CLng(MainForm.TextBox36.Text) Then
+                            If CellToLong(MainForm.ListView35.Items(index1), 3, v) AndAlso v > CLng(MainForm.TextBox36.Text) Then
                                 str4 = str4 & "," & index1
 
                             End If
@@ -193,7 +196,7 @@ Partial Public Class FrmFilter
                 Case 1
                     For index1 = 0 To MainForm.ListView35.Items.Count - 1
                         If MainForm.ListView35.Items(index1).SubItems(3).Text <> "-" And MainForm.ListView35.Items(index1).SubItems(3).Text <> "" Then
-                            If CLng(Replace(MainForm.ListView35.Items(index1).SubItems(3).Text, ",", "")) >= CLng(MainForm.TextBox36.Text) Then
+                            If CellToLong(MainForm.ListView35.Items(index1), 3, v) AndAlso v < CLng(MainForm.TextBox36.Text) Then
                                 str4 = str4 & "," & index1
 
                             End If
@@ -201,7 +204,7 @@ Partial Public Class FrmFilter
 
                     Next
             End Select
-            If clist <> "" Then
+            If clist IsNot Nothing Then
                 s3 = Split(str4, ",")
                 x1 = clist
                 clist = ""
