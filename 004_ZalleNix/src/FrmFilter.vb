@@ -26,6 +26,7 @@ Partial Public Class FrmFilter
         '查询一般关键词的数组
         On Error Resume Next
         Dim i, j As Integer
+        Dim v As Long
         Dim tempPrev As String
         Dim arr1, arr2, arr3, arr4, arr5
         Dim temp1, temp2, temp3, temp4, temp5, temp6 As String
@@ -38,28 +39,31 @@ Partial Public Class FrmFilter
                         ' {"a","b"}, and each word is tested on its own.
                         arr1 = MainForm.TextBox35.Text.Trim.ToLower.Split("#")
                         For j = 0 To UBound(arr1)
-                            If InStr(MainForm.ListView33.Items.Item(i).Text, arr1(j)) Then
+                            If InStr(MainForm.ListView33.Items.Item(i).Text.ToLower, arr1(j)) Then
                                 temp1 = temp1 & "," & i
                             End If
                         Next
                     Next
                     ' The text condition seeds temp6. Each later condition can only keep indexes
                     ' already in it.
-                    temp6 = temp1
+                    temp6 = temp1 & ""
                 Case 1 '不出现
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         arr1 = MainForm.TextBox35.Text.Trim.ToLower.Split("#")
                         For j = 0 To UBound(arr1)
-                            If InStr(MainForm.ListView33.Items.Item(i).Text, arr1(j)) <= 0 Then
-                                temp1 = temp1 & "," & i
+                            If InStr(MainForm.ListView33.Items.Item(i).Text.ToLower, arr1(j)) > 0 Then
+                                Exit For
                             End If
                         Next
+                        If j > UBound(arr1) Then
+                            temp1 = temp1 & "," & i
+                        End If
                     Next
-                    temp6 = temp1
+                    temp6 = temp1 & ""
             End Select
         End If
 
-        ' IsNumeric is checked before CLng or CInt is used on the box. "And" evaluates both sides;
+        ' IsNumeric is checked before CLng is used on the box. "And" evaluates both sides;
         ' it does not short-circuit.
         If MainForm.TextBox34.Text <> "" And IsNumeric(MainForm.TextBox34.Text) = True Then
             Select Case MainForm.ComboBox34.SelectedIndex
@@ -70,7 +74,7 @@ Partial Public Class FrmFilter
                         If MainForm.ListView33.Items(i).SubItems(1).Text <> "-" And MainForm.ListView33.Items(i).SubItems(1).Text <> "" Then
                             ' Thousands separators are removed first. For example, "1,234" becomes
                             ' 1234.
-                            If CLng(Replace(MainForm.ListView33.Items(i).SubItems(1).Text, ",", "")) = CInt(MainForm.TextBox34.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 1, v) AndAlso v = CLng(MainForm.TextBox34.Text) Then
                                 temp2 = temp2 & "," & i
                             End If
                         End If
@@ -78,7 +82,7 @@ Partial Public Class FrmFilter
                 Case 0 '大于
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(1).Text <> "-" And MainForm.ListView33.Items(i).SubItems(1).Text <> "" Then
-                            If CLng(Replace(MainForm.ListView33.Items(i).SubItems(1).Text, ",", "")) > CInt(MainForm.TextBox34.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 1, v) AndAlso v > CLng(MainForm.TextBox34.Text) Then
                                 temp2 = temp2 & "," & i
                             End If
                         End If
@@ -86,15 +90,15 @@ Partial Public Class FrmFilter
                 Case 1 '小于
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(1).Text <> "-" And MainForm.ListView33.Items(i).SubItems(1).Text <> "" Then
-                            If CLng(Replace(MainForm.ListView33.Items(i).SubItems(1).Text, ",", "")) < CLng(MainForm.TextBox34.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 1, v) AndAlso v < CLng(MainForm.TextBox34.Text) Then
                                 temp2 = temp2 & "," & i
                             End If
                         End If
                     Next
             End Select
-            ' An empty temp6 means no earlier condition has produced indexes, so this condition's
+            ' temp6 is Nothing only while no earlier condition has run, so this condition's
             ' list becomes the result as it stands.
-            If temp6 <> "" Then '如果上一个条件已经满足
+            If temp6 IsNot Nothing Then '如果上一个条件已经满足
                 arr2 = Split(temp2, ",")
                 tempPrev = temp6
                 temp6 = ""
@@ -109,7 +113,7 @@ Partial Public Class FrmFilter
                     End If
                 Next
             Else
-                temp6 = temp2
+                temp6 = temp2 & ""
             End If
             '删完搜索
         End If
@@ -120,7 +124,7 @@ Partial Public Class FrmFilter
                 Case 2 '等于
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(2).Text <> "-" And MainForm.ListView33.Items(i).SubItems(2).Text <> "" Then
-                            If CLng(Replace(MainForm.ListView33.Items(i).SubItems(2).Text, ",", "")) = CLng(MainForm.TextBox33.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 2, v) AndAlso v = CLng(MainForm.TextBox33.Text) Then
                                 temp3 = temp3 & "," & i
                             End If
                         End If
@@ -128,7 +132,7 @@ Partial Public Class FrmFilter
                 Case 0 '大于
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(2).Text <> "-" And MainForm.ListView33.Items(i).SubItems(2).Text <> "" Then
-                            If CLng(Replace(MainForm.ListView33.Items(i).SubItems(2).Text, ",", "")) > CLng(MainForm.TextBox33.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 2, v) AndAlso v > CLng(MainForm.TextBox33.Text) Then
                                 temp3 = temp3 & "," & i
                             End If
                         End If
@@ -136,13 +140,13 @@ Partial Public Class FrmFilter
                 Case 1 '小于
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(2).Text <> "-" And MainForm.ListView33.Items(i).SubItems(2).Text <> "" Then
-                            If CLng(Replace(MainForm.ListView33.Items(i).SubItems(2).Text, ",", "")) < CLng(MainForm.TextBox33.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 2, v) AndAlso v < CLng(MainForm.TextBox33.Text) Then
                                 temp3 = temp3 & "," & i
                             End If
                         End If
                     Next
             End Select
-            If temp6 <> "" Then '如果上一个条件已经满足
+            If temp6 IsNot Nothing Then '如果上一个条件已经满足
                 arr3 = Split(temp3, ",")
                 tempPrev = temp6
                 temp6 = ""
@@ -152,7 +156,7 @@ Partial Public Class FrmFilter
                     End If
                 Next
             Else
-                temp6 = temp3
+                temp6 = temp3 & ""
             End If
             '删完搜索
         End If
@@ -162,7 +166,7 @@ Partial Public Class FrmFilter
                 Case 2 '等于
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(3).Text <> "-" And MainForm.ListView33.Items(i).SubItems(3).Text <> "" Then
-                            If CLng(Replace(MainForm.ListView33.Items(i).SubItems(3).Text, ",", "")) = CLng(MainForm.TextBox32.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 3, v) AndAlso v = CLng(MainForm.TextBox32.Text) Then
                                 temp4 = temp4 & "," & i
                             End If
                         End If
@@ -170,7 +174,7 @@ Partial Public Class FrmFilter
                 Case 0 '大于
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(3).Text <> "-" And MainForm.ListView33.Items(i).SubItems(3).Text <> "" Then
-                            If CLng(Replace(MainForm.ListView33.Items(i).SubItems(3).Text, ",", "")) > CLng(MainForm.TextBox32.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 3, v) AndAlso v > CLng(MainForm.TextBox32.Text) Then
                                 temp4 = temp4 & "," & i
                             End If
                         End If
@@ -178,13 +182,13 @@ Partial Public Class FrmFilter
                 Case 1 '小于
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(3).Text <> "-" And MainForm.ListView33.Items(i).SubItems(3).Text <> "" Then
-                            If CLng(Replace(MainForm.ListView33.Items(i).SubItems(3).Text, ",", "")) < CLng(MainForm.TextBox32.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 3, v) AndAlso v < CLng(MainForm.TextBox32.Text) Then
                                 temp4 = temp4 & "," & i
                             End If
                         End If
                     Next
             End Select
-            If temp6 <> "" Then '如果上一个条件已经满足
+            If temp6 IsNot Nothing Then '如果上一个条件已经满足
                 arr4 = Split(temp4, ",")
                 tempPrev = temp6
                 temp6 = ""
@@ -194,7 +198,7 @@ Partial Public Class FrmFilter
                     End If
                 Next
             Else
-                temp6 = temp4
+                temp6 = temp4 & ""
             End If
             '删完搜索
         End If
@@ -205,7 +209,7 @@ Partial Public Class FrmFilter
                 Case 2
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(4).Text <> "-" And MainForm.ListView33.Items(i).SubItems(4).Text <> "" Then
-                            If CLng(Replace(MainForm.ListView33.Items(i).SubItems(4).Text, ",", "")) <> CLng(MainForm.TextBox31.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 4, v) AndAlso v = CLng(MainForm.TextBox31.Text) Then
                                 temp5 = temp5 & "," & i
                             End If
                         End If
@@ -213,7 +217,7 @@ Partial Public Class FrmFilter
                 Case 0
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(4).Text <> "-" And MainForm.ListView33.Items(i).SubItems(4).Text <> "" Then
-                            If CLng(Replace(MainForm.ListView33.Items(i).SubItems(4).Text, ",", "")) <= CLng(MainForm.TextBox31.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 4, v) AndAlso v > CLng(MainForm.TextBox31.Text) Then
                                 temp5 = temp5 & "," & i
                             End If
                         End If
@@ -221,13 +225,13 @@ Partial Public Class FrmFilter
                 Case 1
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(4).Text <> "-" And MainForm.ListView33.Items(i).SubItems(4).Text <> "" Then
-                            If CLng(Replace(MainForm.ListView33.Items(i).SubItems(4).Text, ",", "")) >= CLng(MainForm.TextBox31.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 4, v) AndAlso v < CLng(MainForm.TextBox31.Text) Then
                                 temp5 = temp5 & "," & i
                             End If
                         End If
                     Next
             End Select
-            If temp6 <> "" Then '如果上一个条件已经满足
+            If temp6 IsNot Nothing Then '如果上一个条件已经满足
                 arr5 = Split(temp5, ",")
                 tempPrev = temp6
                 temp6 = ""
@@ -237,7 +241,7 @@ Partial Public Class FrmFilter
                     End If
                 Next
             Else
-                temp6 = temp5
+                temp6 = temp5 & ""
             End If
             '删完搜索
         End If
@@ -283,6 +287,15 @@ Partial Public Class FrmFilter
         status1.Text = "已完成"
 
     End Sub
+
+    Private Function CellToLong(ByVal item As System.Windows.Forms.ListViewItem, ByVal col As Integer, ByRef value As Long) As Boolean
+        Try
+            value = CLng(Replace(item.SubItems(col).Text, ",", ""))
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
 
 End Class
 End Namespace
