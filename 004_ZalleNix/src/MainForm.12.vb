@@ -39,7 +39,9 @@ Partial Public Class MainForm
 
         ' myConn is opened here by whichever worker finds it closed. All three workers run their
         ' keywords queries on it.
+        Monitor.Enter(myConn)
         If myConn.State = ConnectionState.Closed Then myConn.Open()
+        Monitor.Exit(myConn)
 
         Me.s1 = True
         Do
@@ -53,13 +55,19 @@ Partial Public Class MainForm
                 If CheckConn1.State = ConnectionState.Closed Then CheckConn1.Open()
 
                 Dim kw As String = Me.list.Item(i)
-                Me.checknum1 += 1
+                Interlocked.Increment(Me.checknum1)
 
                 ' The status string coordinates the three workers. "" means not yet taken, "wait"
                 ' means a worker has claimed it, and "ok" means done. Setting "wait" at once keeps
                 ' the other workers from starting the same keyword.
+                Dim claimed As Boolean = False
+                Monitor.Enter(Me.listkwsinfo1)
                 If Me.listkwsinfo1(kw) = "" Then
                     Me.listkwsinfo1(kw) = "wait"
+                    claimed = True
+                End If
+                Monitor.Exit(Me.listkwsinfo1)
+                If claimed Then
                     If Me.chkbaidus Then
                         ' OleDb binds "?" placeholders by position and ignores the parameter
                         ' names. The parameters must be added in the same order as the "?" marks,
@@ -76,6 +84,7 @@ Partial Public Class MainForm
                         myCommand.CommandText = sqlstr
                         myCommand.Parameters.AddWithValue("@keys", Trim(kw))
 
+                        Monitor.Enter(myCommand.Connection)
                         Dim mystate = myCommand.ExecuteReader
                         ' Only the first matching row is used.
                         mystate.Read()
@@ -98,11 +107,12 @@ Partial Public Class MainForm
                         ' to any error raised from here on, not only to Fill's own.
                         Err.Clear()
                         mystate.Close()
+                        Monitor.Exit(myCommand.Connection)
                         ' A fresh count is fetched when nothing usable is cached, or when the
-                        ' cached row is less than 2 calendar days old. With adddate one day ago,
-                        ' DateDiff gives 1 and the count is fetched again. With adddate five days
-                        ' ago it gives 5, and the cached count is kept.
-                        If baidu = "-1" Or DateDiff("d", CDate(adddate), Date.Today) < 2 Then
+                        ' cached row is 2 or more calendar days old. With adddate one day ago,
+                        ' DateDiff gives 1 and the cached count is kept. With adddate five days
+                        ' ago it gives 5, and the count is fetched again.
+                        If baidu = "-1" Or DateDiff("d", CDate(adddate), Date.Today) >= 2 Then
                             baidu = Seo.GetBaidu(kw, "")
                         End If
                         ' The parent key goes with the figures only when tab1 is 3 or tab2 is 0.
@@ -118,6 +128,7 @@ Partial Public Class MainForm
 
                         ' With adddb set, a new keyword is inserted with today's date. An existing
                         ' row is rewritten only when its adddate is not today.
+                        Monitor.Enter(myCommand.Connection)
                         If Me.adddb Then
                             If wasadd Then
                                 sqlstr = "insert into keywords (keys,parentkeys,baidunum,adddate) values (?,?,?,?)"
@@ -141,10 +152,10 @@ Partial Public Class MainForm
                                     myCommand.Parameters.AddWithValue("@adddate", Replace(Date.Today, "/", "-"))
                                     myCommand.Parameters.AddWithValue("@keys", Trim(kw))
                                     myCommand.ExecuteNonQuery()
-                                    myCommand.ExecuteReader()
                                 End If
                             End If
                         End If
+                        Monitor.Exit(myCommand.Connection)
                         myCommand.Dispose()
                     End If
                     ' The popularity index is read from the server table BaseKws on IndexConn1.
@@ -170,7 +181,7 @@ Partial Public Class MainForm
                             End If
                         End If
 
-                        Dim dp As DataTable
+                        Dim dp As DataTable = Nothing
                         Dim baiduindex As String
                         dp = ds.Tables(0)
                         ' No table and no row both give "0", which sends the keyword to the
@@ -207,7 +218,9 @@ Partial Public Class MainForm
 
                                     ' Recorded whether or not the keyword already has a row in
                                     ' kws.
-                                    listkwsinfo(kw) = kname
+                                    SyncLock Me.listkwsinfo
+                                        listkwsinfo(kw) = kname
+                                    End SyncLock
                                     ' SqlConnection allows only one open reader per connection
                                     ' unless multiple active result sets are enabled. The reader
                                     ' is closed before ExecuteNonQuery reuses CheckConn1 and the
@@ -304,7 +317,9 @@ Partial Public Class MainForm
         Dim Seo As New CSeo
         Dim index As New baiduindex.GetIndex
 
+        Monitor.Enter(myConn)
         If myConn.State = ConnectionState.Closed Then myConn.Open()
+        Monitor.Exit(myConn)
         Me.s2 = True
         Do
             Dim checknum As Integer = 0
@@ -314,12 +329,18 @@ Partial Public Class MainForm
                 If CheckConn2.State = ConnectionState.Closed Then CheckConn2.Open()
 
                 Dim kw As String = Me.list.Item(i)
-                Me.checknum1 += 1
+                Interlocked.Increment(Me.checknum1)
 
                 ' The "wait" claim is what keeps this worker and the other two from handling the
                 ' same keyword.
+                Dim claimed As Boolean = False
+                Monitor.Enter(Me.listkwsinfo1)
                 If Me.listkwsinfo1(kw) = "" Then
                     Me.listkwsinfo1(kw) = "wait"
+                    claimed = True
+                End If
+                Monitor.Exit(Me.listkwsinfo1)
+                If claimed Then
                     If Me.chkbaidus Then
                         Dim sqlstr = "select id,keys,baidunum,adddate from keywords where keys = ?"
                         Dim exist As Boolean
@@ -333,6 +354,7 @@ Partial Public Class MainForm
                         myCommand.CommandText = sqlstr
                         myCommand.Parameters.AddWithValue("@keys", Trim(kw))
 
+                        Monitor.Enter(myCommand.Connection)
                         Dim mystate = myCommand.ExecuteReader
                         mystate.Read()
                         If Not mystate.HasRows Then
@@ -350,7 +372,8 @@ Partial Public Class MainForm
                         End If
                         Err.Clear()
                         mystate.Close()
-                        If baidu = "-1" Or DateDiff("d", CDate(adddate), Date.Today) < 2 Then
+                        Monitor.Exit(myCommand.Connection)
+                        If baidu = "-1" Or DateDiff("d", CDate(adddate), Date.Today) >= 2 Then
                             baidu = Seo.GetBaidu(kw, "")
                         End If
                         If Me.tab1 = 3 Then
@@ -361,6 +384,7 @@ Partial Public Class MainForm
                             SetKwsInfos1(kw, baidu, "")
                         End If
 
+                        Monitor.Enter(myCommand.Connection)
                         If Me.adddb Then
                             If wasadd Then
                                 sqlstr = "insert into keywords (keys,parentkeys,baidunum,adddate) values (?,?,?,?)"
@@ -380,10 +404,10 @@ Partial Public Class MainForm
                                     myCommand.Parameters.AddWithValue("@adddate", Replace(Date.Today, "/", "-"))
                                     myCommand.Parameters.AddWithValue("@keys", Trim(kw))
                                     myCommand.ExecuteNonQuery()
-                                    myCommand.ExecuteReader()
                                 End If
                             End If
                         End If
+                        Monitor.Exit(myCommand.Connection)
                         myCommand.Dispose()
                     End If
                     If Me.chkbaidusindex Then
@@ -405,7 +429,7 @@ Partial Public Class MainForm
                             End If
                         End If
 
-                        Dim dp As DataTable
+                        Dim dp As DataTable = Nothing
                         Dim baiduindex As String
                         dp = ds.Tables(0)
                         If dp Is Nothing Then
@@ -433,7 +457,9 @@ Partial Public Class MainForm
                                     Dim sq = checkcm.ExecuteReader
                                     sq.Read()
 
-                                    listkwsinfo(kw) = kname
+                                    SyncLock Me.listkwsinfo
+                                        listkwsinfo(kw) = kname
+                                    End SyncLock
                                     If sq.HasRows = False Then
                                         sq.Close()
 
@@ -517,7 +543,9 @@ Partial Public Class MainForm
         Dim Seo As New CSeo
         Dim index As New baiduindex.GetIndex
 
+        Monitor.Enter(myConn)
         If myConn.State = ConnectionState.Closed Then myConn.Open()
+        Monitor.Exit(myConn)
         Me.s3 = True
         Do
             Dim checknum As Integer = 0
@@ -527,12 +555,18 @@ Partial Public Class MainForm
                 If CheckConn3.State = ConnectionState.Closed Then CheckConn3.Open()
 
                 Dim kw As String = Me.list.Item(i)
-                Me.checknum1 += 1
+                Interlocked.Increment(Me.checknum1)
 
                 ' The "wait" claim is what keeps this worker and the other two from handling the
                 ' same keyword.
+                Dim claimed As Boolean = False
+                Monitor.Enter(Me.listkwsinfo1)
                 If Me.listkwsinfo1(kw) = "" Then
                     Me.listkwsinfo1(kw) = "wait"
+                    claimed = True
+                End If
+                Monitor.Exit(Me.listkwsinfo1)
+                If claimed Then
                     If Me.chkbaidus Then
                         Dim sqlstr = "select id,keys,baidunum,adddate from keywords where keys = ?"
                         Dim exist As Boolean
@@ -546,6 +580,7 @@ Partial Public Class MainForm
                         myCommand.CommandText = sqlstr
                         myCommand.Parameters.AddWithValue("@keys", Trim(kw))
 
+                        Monitor.Enter(myCommand.Connection)
                         Dim mystate = myCommand.ExecuteReader
                         mystate.Read()
                         If Not mystate.HasRows Then
@@ -563,7 +598,8 @@ Partial Public Class MainForm
                         End If
                         Err.Clear()
                         mystate.Close()
-                        If baidu = "-1" Or DateDiff("d", CDate(adddate), Date.Today) < 2 Then
+                        Monitor.Exit(myCommand.Connection)
+                        If baidu = "-1" Or DateDiff("d", CDate(adddate), Date.Today) >= 2 Then
                             baidu = Seo.GetBaidu(kw, "")
                         End If
                         If Me.tab1 = 3 Then
@@ -574,6 +610,7 @@ Partial Public Class MainForm
                             SetKwsInfos1(kw, baidu, "")
                         End If
 
+                        Monitor.Enter(myCommand.Connection)
                         If Me.adddb Then
                             If wasadd Then
                                 sqlstr = "insert into keywords (keys,parentkeys,baidunum,adddate) values (?,?,?,?)"
@@ -593,10 +630,10 @@ Partial Public Class MainForm
                                     myCommand.Parameters.AddWithValue("@adddate", Replace(Date.Today, "/", "-"))
                                     myCommand.Parameters.AddWithValue("@keys", Trim(kw))
                                     myCommand.ExecuteNonQuery()
-                                    myCommand.ExecuteReader()
                                 End If
                             End If
                         End If
+                        Monitor.Exit(myCommand.Connection)
                         myCommand.Dispose()
                     End If
                     If Me.chkbaidusindex Then
@@ -618,7 +655,7 @@ Partial Public Class MainForm
                             End If
                         End If
 
-                        Dim dp As DataTable
+                        Dim dp As DataTable = Nothing
                         Dim baiduindex As String
                         dp = ds.Tables(0)
                         If dp Is Nothing Then
@@ -646,7 +683,9 @@ Partial Public Class MainForm
                                     Dim sq = checkcm.ExecuteReader
                                     sq.Read()
 
-                                    listkwsinfo(kw) = kname
+                                    SyncLock Me.listkwsinfo
+                                        listkwsinfo(kw) = kname
+                                    End SyncLock
                                     If sq.HasRows = False Then
                                         sq.Close()
 
