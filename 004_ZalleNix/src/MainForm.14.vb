@@ -293,7 +293,7 @@ Partial Public Class MainForm
                 If TabControl2.SelectedIndex = 0 Then
                     ' The cap is the number in TextBox19, or 100 when the text is not numeric.
                     ' Once the cap is reached, NowKwsOk is set.
-                    If (list.Count < IIf(IsNumeric(TextBox19.Text.Trim), CInt(TextBox19.Text.Trim), 100)) Then
+                    If (list.Count < If(IsNumeric(TextBox19.Text.Trim), CInt(TextBox19.Text.Trim), 100)) Then
                         If CheckBox13.Checked Then
                             If InStr(j, tcheckkws) Then
                                 chks = True
@@ -304,6 +304,7 @@ Partial Public Class MainForm
                             chks = True
                         End If
                     Else
+                        chks = False
                         NowKwsOk = True
                     End If
 
@@ -347,11 +348,6 @@ Partial Public Class MainForm
 
                             ListView24.Items.Add(j)
                             If chkbaidus Or chkbaidusindex Then
-                                ' This repeats the enclosing check, so ListView24 rows get v1 in
-                                ' both column 1 and column 2.
-                                If TabControl2.SelectedIndex = 0 Then
-                                    ListView24.Items(ListView24.Items.Count - 1).SubItems.Add(v1)
-                                End If
                                 ListView24.Items(ListView24.Items.Count - 1).SubItems.Add(v1)
                                 ListView24.Items(ListView24.Items.Count - 1).SubItems.Add("-1")
                                 ListView24.Items(ListView24.Items.Count - 1).SubItems.Add("-1")
