@@ -79,8 +79,8 @@ Partial Public Class MainForm
                     Exit Sub
                 End If
                 If Me.TabControl2.SelectedIndex = 0 Then
-                    ' bb is declared outside the loop and is not reset when the list is full, so
-                    ' it keeps the value from the previous term.
+                    ' bb is declared outside the loop, so it is set to False when the list is
+                    ' full.
                     If list.Count < Me.maxkwsnum Then
                         If CheckBox13.Checked Then
                             If InStr(ii, Me.tcheckkws) <> 0 Then
@@ -92,6 +92,7 @@ Partial Public Class MainForm
                             bb = True
                         End If
                     Else
+                        bb = False
                         ' When the list is full, NowKwsOk is set to True exactly when
                         ' BaseKws.CheckKws returns False.
                         If Not CBool(BaseKws.CheckKws()) Then
@@ -113,9 +114,11 @@ Partial Public Class MainForm
                             If Me.listkws.ContainsKey(ii) = False Then
                                 Me.listkws.Add(ii, "")
                             End If
-                            If Me.listkwsinfo.ContainsKey(ii) = False Then
-                                Me.listkwsinfo.Add(ii, "")
-                            End If
+                            SyncLock Me.listkwsinfo
+                                If Me.listkwsinfo.ContainsKey(ii) = False Then
+                                    Me.listkwsinfo.Add(ii, "")
+                                End If
+                            End SyncLock
                             If Me.listkwsinfo1.ContainsKey(ii) = False Then
                                 Me.listkwsinfo1.Add(ii, "")
                             End If
@@ -165,9 +168,11 @@ Partial Public Class MainForm
                             If Me.listkws.ContainsKey(ii) = False Then
                                 Me.listkws.Add(ii, "")
                             End If
-                            If Me.listkwsinfo.ContainsKey(ii) = False Then
-                                Me.listkwsinfo.Add(ii, "")
-                            End If
+                            SyncLock Me.listkwsinfo
+                                If Me.listkwsinfo.ContainsKey(ii) = False Then
+                                    Me.listkwsinfo.Add(ii, "")
+                                End If
+                            End SyncLock
                             If Me.listkwsinfo1.ContainsKey(ii) = False Then
                                 Me.listkwsinfo1.Add(ii, "")
                             End If
@@ -316,17 +321,25 @@ retry:
 
                             If s = "multiThread" Then
                                 SetKwsInfos(u, r, "")
-                                listkwsinfo(u) = ""
+                                SyncLock Me.listkwsinfo
+                                    listkwsinfo(u) = ""
+                                End SyncLock
                             ElseIf s = "multiIndex" Then
                                 ' multiIndex passes the list index i instead of the term.
                                 SetKwsInfos(i, r, "")
-                                listkwsinfo(u) = ""
+                                SyncLock Me.listkwsinfo
+                                    listkwsinfo(u) = ""
+                                End SyncLock
                             ElseIf s = "dbindex" Then
                                 SetKwsInfos(u, r, s)
-                                listkwsinfo(u) = ""
+                                SyncLock Me.listkwsinfo
+                                    listkwsinfo(u) = ""
+                                End SyncLock
                             Else
                                 SetKwsInfos(u, r, s)
-                                listkwsinfo(u) = ""
+                                SyncLock Me.listkwsinfo
+                                    listkwsinfo(u) = ""
+                                End SyncLock
                             End If
                         End If
                     Else
@@ -353,8 +366,8 @@ retry:
 
     ''' <summary>
     ''' Finds the ListView8 row whose trimmed text equals v0. It replaces subitems 5 and 6 with v1
-    ''' and a derived value, and changes the same row index in ListView26. If no row matches, intext
-    ''' stays 0 and the first row is changed.
+    ''' and a derived value, and changes the same row index in ListView26. If no row matches, no row
+    ''' is changed.
     ''' </summary>
     Private Sub SetKwsInfos2(ByVal v0, ByVal v1)
         If Me.InvokeRequired Then
@@ -362,7 +375,7 @@ retry:
             Me.Invoke(e, New Object() {v0, v1})
         Else
             Try
-                Dim intext As Integer
+                Dim intext As Integer = -1
                 Dim itext As String
                 Dim j As Integer
 
@@ -372,6 +385,9 @@ retry:
                         Exit For
                     End If
                 Next
+                If intext = -1 Then
+                    Exit Sub
+                End If
                 itext = Me.ListView8.Items(intext).SubItems(1).Text
                 ' Removing 6 before 5 keeps index 5 pointing at the intended subitem. Rows need
                 ' seven subitems, or RemoveAt throws and the Catch skips the rest.

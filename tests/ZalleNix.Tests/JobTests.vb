@@ -119,9 +119,11 @@ Public Class JobTests
             Assert.Contains("所有关键词查询完毕，并已经自动保存！", p.Dialogs.Single())
             ' Both seeds were mined, each into its own file, and the queue is still there.
             Assert.Equal({"关键词排名|", "网站优化|"}, Rows(Lv(f, "ListView6")))
-            Assert.Contains("网站优化技巧", File.ReadAllText(Path.Combine(dir, "网站优化.txt"), Text.Encoding.Default))
+            ' Each seed's terms stop at the limit of 5 (the seed and four terms), and each is saved.
+            Dim second = Rows(Lv(f, "ListView1")).Where(Function(r) r.EndsWith("|网站优化")).Select(Function(r) r.Split("|"c)(0)).ToArray()
+            Assert.Equal(5, second.Length)
+            Assert.All(second, Sub(w) Assert.Contains(w & "    ", File.ReadAllText(Path.Combine(dir, "网站优化.txt"), Text.Encoding.Default)))
             Assert.Contains("关键词排名查询", File.ReadAllText(Path.Combine(dir, "关键词排名.txt"), Text.Encoding.Default))
-            Assert.Contains("网站优化教程|网站优化", Rows(Lv(f, "ListView1")))
         End Using
         Directory.Delete(dir, True)
     End Sub
