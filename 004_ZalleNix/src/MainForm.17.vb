@@ -55,6 +55,8 @@ Partial Public Class MainForm
                 NowKwsZt = False
                 IsLocalDoing = False
                 t10.Resume()
+                tbaidu.Resume()
+                Timer6.Enabled = True
                 Timer8.Enabled = True
                 t1.Resume()
                 t2.Resume()
@@ -190,6 +192,7 @@ Partial Public Class MainForm
             ' repeats the same lookup.
             If rechard.HasRows Then
                 rechastr = ""
+                If BaseFun.myConn.State = ConnectionState.Closed Then BaseFun.myConn.Open()
                 Dim cmd As New OleDbCommand
                 cmd.Connection = BaseFun.myConn
                 Dim tempsql As String = "update keywords set monthrank = ?,adddate = ? where keys = ?"
@@ -383,6 +386,7 @@ Partial Public Class MainForm
                             For i As Integer = 0 To ListView1.Items.Count - 1
                                 If ListView1.Items(i).SubItems(2).Text = "-1" Then
                                     ListView1.Items.Remove(ListView1.Items(i))
+                                    ListView24.Items.Remove(ListView24.Items(i))
                                     GoTo A
                                 End If
                             Next
@@ -662,6 +666,7 @@ A:
         ' state.
         lastkws = ""
         allkws = ""
+        NowKwsZt = False
         Button1.Text = "开始挖掘"
         Button14.Enabled = False
         Button1.Enabled = True
