@@ -88,8 +88,8 @@ Partial Public Class MainForm
 
             ' status4 holds "done/total", and its two halves set the progress bar.
             If status4.Text <> "" Then
-                statuspg.Value = status4.Text.Split("/")(0)
                 statuspg.Maximum = status4.Text.Split("/")(1)
+                statuspg.Value = status4.Text.Split("/")(0)
             Else
                 statuspg.Value = 0
             End If
@@ -346,7 +346,7 @@ WhileLoop:
         Dim sqlstr As String
         ' Lines are lowercased and trimmed, and a line already in ListView3 is skipped. A keyword
         ' that differs only in case or surrounding spaces is therefore imported once.
-        Do While Not myTS.AtEndOfLine
+        Do While Not myTS.AtEndOfStream
             line = myTS.ReadLine.ToLower.Trim    '将读到的数据赋值到line变量中
             If CheckInListview(line, ListView3) = False Then
                 ListView3.Items.Add(line)
@@ -354,6 +354,9 @@ WhileLoop:
                 ' eleventh keyword arrives, before that keyword is written to kwlist.
                 If ListView3.Items.Count > 10 Then
                     MsgBox("免费版最多批量查询10个关键词的长尾词，请升级正式版！", MsgBoxStyle.Information, "提示")
+                    myTS.Close()
+                    Cmd.Dispose()
+                    myConn.Close()
                     Exit Sub
                 End If
                 ' OleDb binds "?" placeholders by position, so the parameter name does not matter
@@ -366,6 +369,7 @@ WhileLoop:
             End If
             Application.DoEvents()
         Loop
+        myTS.Close()
 
         Cmd.Dispose()
         myConn.Close()
@@ -381,7 +385,7 @@ WhileLoop:
             Exit Sub
         End If
         SaveFileDialog1.Filter = "文本文档(*.txt)|*.txt"
-        SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         If SaveFileDialog1.FileName = "" Then
             MsgBox("请输入文件名", MsgBoxStyle.Information, "提示")
             Exit Sub
@@ -398,6 +402,7 @@ WhileLoop:
                 myTS.WriteLine(ListView3.Items(count).Text)
             End If
         Next
+        myTS.Close()
         If MsgBox("导出完成，是否打开文件?", MsgBoxStyle.OkCancel, "提示") = MsgBoxResult.Ok Then
             ' The quotes keep a path with spaces as a single argument to Notepad.
             Shell("notepad """ & filePath & """", AppWinStyle.NormalFocus)
@@ -405,10 +410,11 @@ WhileLoop:
     End Sub
 
     Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
-        FolderBrowserDialog1.ShowDialog()
         FolderBrowserDialog1.Description = "请选择保存路径"
         FolderBrowserDialog1.ShowNewFolderButton = True
-        TextBox9.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            TextBox9.Text = FolderBrowserDialog1.SelectedPath
+        End If
     End Sub
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
@@ -542,7 +548,7 @@ WhileLoop:
                         End If
                     End If
                 End If
-                If CInt(ListView14.Items(i).SubItems(2).Text) >= 4 Then
+                If ListView14.Items(i).SubItems(2).Text <> "" AndAlso CInt(ListView14.Items(i).SubItems(2).Text) >= 4 Then
                     maxkz = maxkz + 1
                 End If
                 If InStr(Replace(ListView14.Items(i).Text, "http://", ""), "/") = 0 Then

@@ -54,6 +54,12 @@ Namespace Global.Scripting
             End Get
         End Property
 
+        Public ReadOnly Property AtEndOfStream As Boolean
+            Get
+                Return m_Reader.Peek() < 0
+            End Get
+        End Property
+
         Public Function ReadLine() As String
             Dim s As String = m_Reader.ReadLine()
             If s Is Nothing Then Throw New IO.EndOfStreamException("Input past end of file")

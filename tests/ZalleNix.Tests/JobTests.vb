@@ -162,10 +162,12 @@ Public Class JobTests
             Dim f = p.Form
             Assert.Equal(dir, CType(Ctl(f, "TextBox9"), TextBox).Text)
             CType(Ctl(f, "TabControl2"), TabControl).SelectedIndex = 1
-            ' Three words as Button10 imports them into ListView3.
-            For Each w In {"关键词排名", "网站优化技巧", "网站优化教程"}
-                Lv(f, "ListView3").Items.Add(w)
-            Next
+            ' Button10 imports three words from a file, a blank line among them, into ListView3.
+            Dim words = Path.Combine(Folder(), "words.txt")
+            File.WriteAllText(words, "关键词排名" & vbCrLf & vbCrLf & "网站优化技巧" & vbCrLf & "网站优化教程" & vbCrLf, Text.Encoding.Default)
+            AnswerFile(p, CType(Ctl(f, "OpenFileDialog1"), FileDialog), words, Sub() Raise(Ctl(f, "Button10"), "Click"))
+            Assert.Equal({"关键词排名", "网站优化技巧", "网站优化教程"}, Rows(Lv(f, "ListView3")))
+            p.Dialogs.Clear()
             CType(Ctl(f, "ComboBox1"), ComboBox).SelectedIndex = 0
             Raise(Ctl(f, "Button13"), "Click")
             Assert.Equal("暂停挖掘", CType(Ctl(f, "Button13"), Button).Text)
