@@ -18,7 +18,7 @@ Partial Public Class MainForm
 
     Private Sub Button34_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button34.Click
         ' Under On Error Resume Next a failing statement is skipped and the next one runs, so a
-        ' failed insert or read does not stop the rest of the handler.
+        ' failed read does not stop the rest of the handler; a failed insert ends it.
         On Error Resume Next
         Dim cn2 As OleDbCommand
         Dim drr As OleDbDataReader
@@ -72,7 +72,9 @@ Partial Public Class MainForm
                 ' added in the order the placeholders appear.
                 cn2.Parameters.AddWithValue("@txt", rs_txt)
                 cn2.Parameters.AddWithValue("@subtxt", wz_txt)
+                Err.Clear()
                 cn2.ExecuteNonQuery()
+                If Err.Number <> 0 Then Exit Sub
                 cn2.Parameters.Clear()
 
                 ' The new row's id is read back by taking the highest id, which relies on this
@@ -87,7 +89,7 @@ Partial Public Class MainForm
                 ' as its Tag and becomes the current site.
                 ListView15.Items(ListView15.Items.Count - 1).Tag = rs_txt
                 wz_index = rs_txt
-                chkkws(wz_index)
+                chgkws(wz_index)
             End If
         Else
             txt = Trim(InputBox("请输入要查询的关键词", "关键词排名查询"))
@@ -120,7 +122,9 @@ Partial Public Class MainForm
                 cn2.Parameters.Clear()
                 cn2.Parameters.AddWithValue("@txt", kw_value)
                 cn2.Parameters.AddWithValue("@subtxt", kw_txt)
+                Err.Clear()
                 cn2.ExecuteNonQuery()
+                If Err.Number <> 0 Then Exit Sub
                 cn2.Parameters.Clear()
 
                 txt = "select top 1 id from kws order by id desc"
