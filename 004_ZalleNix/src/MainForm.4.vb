@@ -374,12 +374,12 @@ Partial Public Class MainForm
         Dim n, i As Integer
         If Me.RadioButton1.Checked = True Then
             For n = 0 To Me.ListView15.Items.Count - 1
-                If Me.ListView15.Items.Item(n).Selected Then
+                If n = e.Item Then
                     sql = "update kws set txt = ? where id = " & Me.ListView15.Items.Item(n).Tag
                     mycmd.CommandText = sql
                     mycmd.Parameters.AddWithValue("@txt", e.Label.ToString().Trim())
                     mycmd.ExecuteNonQuery()
-                    ' Only the first selected item is renamed. Its Tag holds the kws row id.
+                    ' Only the edited item is renamed. Its Tag holds the kws row id.
                     Exit Sub
                 End If
             Next
@@ -440,7 +440,7 @@ Partial Public Class MainForm
         ' RadioButton2 turns on direct renames here.
         If Me.RadioButton2.Checked = True Then
             For n = 0 To Me.ListView16.Items.Count - 1
-                If Me.ListView16.Items.Item(n).Selected Then
+                If n = e.Item Then
                     sql = "update kws set txt = ? where id = " & Me.ListView16.Items.Item(n).Tag
                     mycmd.CommandText = sql
                     mycmd.Parameters.AddWithValue("@txt", e.Label.ToString().Trim())
