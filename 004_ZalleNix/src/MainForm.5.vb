@@ -164,6 +164,8 @@ Partial Public Class MainForm
                     itm = ListView21.Items.Add("有道", "youdao")
                 Case "必应"
                     itm = ListView21.Items.Add("必应", "live")
+                Case Else
+                    Continue Do
             End Select
             ' Display order is engine, then ranks columns 3 and 2 swapped, then columns 4 to 6.
             itm.SubItems.Add(Trim(reader(3)))
@@ -289,6 +291,8 @@ Partial Public Class MainForm
                     itm = ListView21.Items.Add("有道", "youdao")
                 Case "必应"
                     itm = ListView21.Items.Add("必应", "live")
+                Case Else
+                    Continue Do
             End Select
 
             itm.SubItems.Add(Trim(reader(3)))
@@ -383,6 +387,8 @@ Partial Public Class MainForm
                     itm = ListView21.Items.Add("有道", "youdao")
                 Case "必应"
                     itm = ListView21.Items.Add("必应", "live")
+                Case Else
+                    Continue Do
             End Select
             itm.SubItems.Add(Trim(reader(3)))
             itm.SubItems.Add(Trim(reader(2)))
@@ -418,10 +424,10 @@ Partial Public Class MainForm
         Loop
         ' Always true once the "all" entry is added. Selecting index 0 raises that combo's
         ' SelectedIndexChanged handler.
+        reader.Close()
         If ComboBox9.Items.Count > 0 Then
             ComboBox9.SelectedIndex = 0
         End If
-        reader.Close()
         sqlstr = "select distinct kws from ranks"
         cmd.CommandText = sqlstr
         reader = cmd.ExecuteReader
@@ -430,10 +436,10 @@ Partial Public Class MainForm
         Do While reader.Read
             ComboBox10.Items.Add(reader(0))
         Loop
+        reader.Close()
         If ComboBox10.Items.Count > 0 Then
             ComboBox10.SelectedIndex = 0
         End If
-        reader.Close()
         sqlstr = "select distinct se from ranks"
         cmd.CommandText = sqlstr
         reader = cmd.ExecuteReader
@@ -442,10 +448,10 @@ Partial Public Class MainForm
         Do While reader.Read
             ComboBox11.Items.Add(reader(0))
         Loop
+        reader.Close()
         If ComboBox11.Items.Count > 0 Then
             ComboBox11.SelectedIndex = 0
         End If
-        reader.Close()
         sqlstr = "select * from ranks order by id desc"
         cmd.CommandText = sqlstr
         reader = cmd.ExecuteReader
@@ -466,6 +472,8 @@ Partial Public Class MainForm
                     itm = ListView21.Items.Add("有道", "youdao")
                 Case "必应"
                     itm = ListView21.Items.Add("必应", "live")
+                Case Else
+                    Continue Do
             End Select
             itm.SubItems.Add(Trim(reader(3)))
             itm.SubItems.Add(Trim(reader(2)))
@@ -474,6 +482,7 @@ Partial Public Class MainForm
             itm.SubItems.Add(Trim(reader(6)))
             itm.Tag = reader(0)
         Loop
+        reader.Close()
         cmd.Dispose()
     End Sub
     Private Sub Button56_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button56.Click
