@@ -702,6 +702,18 @@ Module BaseFun
         End Try
     End Sub
 
+    ' SaveToFile drops a write error, so an export first opens its target for writing and reports a
+    ' file that cannot be written instead of telling the user the export succeeded.
+    Function CanWriteFile(ByVal FileName As String) As Boolean
+        Try
+            System.IO.File.Open(FileName, System.IO.FileMode.OpenOrCreate, System.IO.FileAccess.Write).Close()
+            Return True
+        Catch ex As Exception
+            MsgBox("导出失败：" & ex.Message, MsgBoxStyle.Exclamation, "提示")
+            Return False
+        End Try
+    End Function
+
     '获取首尾字符串之间的字符串 
     Function GetMemo(ByVal temp, ByVal firststr, ByVal endstr) As String
         On Error Resume Next

@@ -514,6 +514,7 @@ Partial Public Class MainForm
         SaveFileDialog1.ShowDialog()
         If SaveFileDialog1.FileName = "" Then Exit Sub
         savef = SaveFileDialog1.FileName
+        If Not BaseFun.CanWriteFile(savef) Then Exit Sub
         ' lastexport was set by whichever button or menu opened this menu. With "selected only"
         ' on, the staging copy is written instead of the visible list.
         Select Case lastexport
