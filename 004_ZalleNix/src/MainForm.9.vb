@@ -29,7 +29,7 @@ Partial Public Class MainForm
                         ' comparison menu uses when joining keywords.
                         strArr = TextBox27.Text.Trim.ToLower.Split(Chr(35))
                         For i = 0 To UBound(strArr)
-                            If InStr(ListView22.Items(k).Text, strArr(i)) <> 0 Then
+                            If InStr(ListView22.Items(k).Text.ToLower, strArr(i)) <> 0 Then
                                 ' xstr starts with a comma, so Split yields an empty element 0 and
                                 ' the index loops start at 1. A row matching two terms is listed
                                 ' twice here, which is harmless because it only sets Checked
@@ -63,7 +63,7 @@ Partial Public Class MainForm
                     For k = 0 To ListView22.Items.Count - 1
                         strArr = TextBox27.Text.Trim.ToLower.Split(Chr(35))
                         For i = 0 To UBound(strArr)
-                            If InStr(ListView22.Items(k).Text, strArr(i)) > 0 Then
+                            If InStr(ListView22.Items(k).Text.ToLower, strArr(i)) > 0 Then
                                 xstr = xstr & "," & k
                                 Exit For
                             End If
@@ -92,7 +92,7 @@ Partial Public Class MainForm
                         If ListView22.Items(k).SubItems(2).Text <> "-" And ListView22.Items(k).SubItems(2).Text <> "" Then
                             ' Commas are stripped before conversion, so "12,345" compares as
                             ' 12345.
-                            If CLng(Replace(ListView22.Items(k).SubItems(2).Text, ",", "")) <> CInt(TextBox26.Text) Then
+                            If CLng(Replace(ListView22.Items(k).SubItems(2).Text, ",", "")) <> CLng(TextBox26.Text) Then
                                 xstr = xstr & "," & k
                             End If
                         End If
@@ -103,7 +103,7 @@ Partial Public Class MainForm
                         If ListView22.Items(k).SubItems(2).Text <> "-" And ListView22.Items(k).SubItems(2).Text <> "" Then
                             ' Rows whose value is not above the entered number are removed, so a
                             ' value equal to it is removed as well.
-                            If CLng(Replace(ListView22.Items(k).SubItems(2).Text, ",", "")) <= CInt(TextBox26.Text) Then
+                            If CLng(Replace(ListView22.Items(k).SubItems(2).Text, ",", "")) <= CLng(TextBox26.Text) Then
                                 xstr = xstr & "," & k
                             End If
                         End If
@@ -143,7 +143,7 @@ Partial Public Class MainForm
                     Next
                     '至少
                 Case 0
-                    For k = 1 To ListView22.Items.Count - 1
+                    For k = 0 To ListView22.Items.Count - 1
                         If ListView22.Items(k).SubItems(3).Text <> "-" And ListView22.Items(k).SubItems(3).Text <> "" Then
                             If CLng(Replace(ListView22.Items(k).SubItems(3).Text, ",", "")) <= CLng(TextBox20.Text) Then
                                 xstr = xstr & "," & k
@@ -152,7 +152,7 @@ Partial Public Class MainForm
                     Next
                     '至多
                 Case 1
-                    For k = 1 To ListView22.Items.Count - 1
+                    For k = 0 To ListView22.Items.Count - 1
                         If ListView22.Items(k).SubItems(3).Text <> "-" And ListView22.Items(k).SubItems(3).Text <> "" Then
                             If CLng(Replace(ListView22.Items(k).SubItems(3).Text, ",", "")) >= CLng(TextBox20.Text) Then
                                 xstr = xstr & "," & k
@@ -181,7 +181,7 @@ Partial Public Class MainForm
                     Next
                     '至少
                 Case 0
-                    For k = 1 To ListView22.Items.Count - 1
+                    For k = 0 To ListView22.Items.Count - 1
                         If ListView22.Items(k).SubItems(4).Text <> "-" And ListView22.Items(k).SubItems(4).Text <> "" Then
                             If CLng(Replace(ListView22.Items(k).SubItems(4).Text, ",", "")) <= CLng(TextBox19.Text) Then
                                 xstr = xstr & "," & k
@@ -190,7 +190,7 @@ Partial Public Class MainForm
                     Next
                     '至多
                 Case 1
-                    For k = 1 To ListView22.Items.Count - 1
+                    For k = 0 To ListView22.Items.Count - 1
                         If ListView22.Items(k).SubItems(4).Text <> "-" And ListView22.Items(k).SubItems(4).Text <> "" Then
                             If CLng(Replace(ListView22.Items(k).SubItems(4).Text, ",", "")) >= CLng(TextBox19.Text) Then
                                 xstr = xstr & "," & k
@@ -220,7 +220,7 @@ Partial Public Class MainForm
                     Next
                     '至少
                 Case 0
-                    For k = 1 To ListView22.Items.Count - 1
+                    For k = 0 To ListView22.Items.Count - 1
                         If ListView22.Items(k).SubItems(5).Text <> "-" And ListView22.Items(k).SubItems(5).Text <> "" Then
                             If CDbl(Replace(ListView22.Items(k).SubItems(5).Text, ",", "")) <= CDbl(TextBox18.Text) Then
                                 xstr = xstr & "," & k
@@ -229,7 +229,7 @@ Partial Public Class MainForm
                     Next
                     '至多
                 Case 1
-                    For k = 1 To ListView22.Items.Count - 1
+                    For k = 0 To ListView22.Items.Count - 1
                         If ListView22.Items(k).SubItems(5).Text <> "-" And ListView22.Items(k).SubItems(5).Text <> "" Then
                             If CDbl(Replace(ListView22.Items(k).SubItems(5).Text, ",", "")) >= CDbl(TextBox18.Text) Then
                                 xstr = xstr & "," & k
@@ -339,14 +339,15 @@ Partial Public Class MainForm
                             conm.Parameters.Clear()
                             conm.Parameters.AddWithValue("@keys", Trim(xintrank))
                             conm.Parameters.AddWithValue("@parentkeys", parentkey)
-                            conm.Parameters.AddWithValue("@dayrank", monthrank)
-                            conm.Parameters.AddWithValue("@monthrank", dayrank)
+                            conm.Parameters.AddWithValue("@dayrank", dayrank)
+                            conm.Parameters.AddWithValue("@monthrank", monthrank)
                             conm.Parameters.AddWithValue("@baidunum", hfkey)
                             ' The stored date text comes from the current culture's date format
                             ' with "/" replaced by "-".
                             conm.Parameters.AddWithValue("@adddate", Replace(Date.Today, "/", "-"))
+                            Err.Clear()
                             conm.ExecuteNonQuery()
-                            addnums = addnums + 1
+                            If Err.Number = 0 Then addnums = addnums + 1
                         Else
                             kwrs.Close()
                         End If
