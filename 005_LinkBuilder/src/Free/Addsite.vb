@@ -9,9 +9,8 @@ Namespace Free
 Public Class Addsite
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' A failing statement is skipped and the next one runs, so one bad line does not stop the
+        ' A line that fails is skipped and the next line runs, so one bad line does not stop the
         ' batch.
-        On Error Resume Next
         If TextBox1.Text = "" Then
             MsgBox("必须要输入关键词！", vbInformation, "提示")
             Exit Sub
@@ -37,6 +36,7 @@ Public Class Addsite
             Application.DoEvents()
             TempStr = Str(i)
             If TempStr <> "" Then
+                Try
 
                 Select Case TextBox2.Text.Trim
                     Case "1"
@@ -68,7 +68,7 @@ Public Class Addsite
                             SqlStr = "select id from website where url = ?"
                             myCmd.CommandText = SqlStr
                             myCmd.Parameters.Clear()
-                            myCmd.Parameters.AddWithValue("@url", Site.ToLower.Trim)
+                            myCmd.Parameters.AddWithValue("@url", Replace(Site.ToLower.Trim, "http://", ""))
                             myReader = myCmd.ExecuteReader
                             ' Only URLs not yet stored are inserted and counted.
                             If myReader.HasRows = False Then
@@ -117,10 +117,11 @@ Public Class Addsite
                         Site = TempStr.Split(Chr(35))(0)
                         If InStr(Site, ".") Then
                             SiteTitle = TempStr.Split(Chr(35))(1)
-                            SqlStr = "select id from links where website = ?"
+                            SqlStr = "select id from links where website = ? and linkurl = ?"
                             myCmd.CommandText = SqlStr
                             myCmd.Parameters.Clear()
-                            myCmd.Parameters.AddWithValue("@website", Site.ToLower.Trim)
+                            myCmd.Parameters.AddWithValue("@website", Form1.GroupBox35.Text.Split("的")(0))
+                            myCmd.Parameters.AddWithValue("@linkurl", Replace(Site.ToLower.Trim, "http://", ""))
                             myReader = myCmd.ExecuteReader
                             If myReader.HasRows = False Then
                                 myReader.Close()
@@ -145,6 +146,8 @@ Public Class Addsite
 
                     Case "3"
                 End Select
+                Catch
+                End Try
             End If
         Next i
         MsgBox("成功加入" & Count & "个" & strWord & "！", vbInformation, "提示")
