@@ -218,7 +218,7 @@ Module BaseLink
                     If Form1.seolink.Checked = True Then chkSogoud = seoTool.GetSogou(chksite, "link") Else chkSogoud = "-"
                     Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(chkSogoud)
                     Application.DoEvents()
-                    If Form1.seolink.Checked = True Then chkSogousnap = seoTool.GetSogouSnap(chksite) Else chkSogousnap = "-"
+                    If Form1.seosnap.Checked = True Then chkSogousnap = seoTool.GetSogouSnap(chksite) Else chkSogousnap = "-"
                     Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(chkSogousnap)
                     Application.DoEvents()
                     Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add("-")
@@ -236,7 +236,7 @@ Module BaseLink
                     ' Soso has no link count; the placeholder keeps the columns aligned.
                     Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add("-")
                     Application.DoEvents()
-                    If Form1.seolink.Checked = True Then chkSososnap = seoTool.GetSosoSnap(chksite) Else chkSososnap = "-"
+                    If Form1.seosnap.Checked = True Then chkSososnap = seoTool.GetSosoSnap(chksite) Else chkSososnap = "-"
                     Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(chkSososnap)
                     Application.DoEvents()
                     Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add("-")
@@ -254,7 +254,7 @@ Module BaseLink
                     If Form1.seolink.Checked = True Then chkYoudaod = seoTool.GetYoudao(chksite, "link") Else chkYoudaod = "-"
                     Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(chkYoudaod)
                     Application.DoEvents()
-                    If Form1.seolink.Checked = True Then chkYoudaosnap = seoTool.GetYoudaoSnap(chksite) Else chkYoudaosnap = "-"
+                    If Form1.seosnap.Checked = True Then chkYoudaosnap = seoTool.GetYoudaoSnap(chksite) Else chkYoudaosnap = "-"
                     Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(chkYoudaosnap)
                     Application.DoEvents()
                     Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add("-")
@@ -337,9 +337,9 @@ Module BaseLink
                     myComm.ExecuteNonQuery()
                 Else
                     myReader.Close()
-                    ' Twenty columns and twenty placeholders, filled in the same order below.
+                    ' Twenty-eight columns and twenty-eight placeholders, filled in the same order below.
                     ' Unqueried values are stored as the text "-".
-                    strsql = "insert into seohis(baidus,baidud,baidusnap,baiduzd7,baiduzd30,baiduzd365,googles,googled,googlezd7,googlezd30,googlezd365,yahoos,yahood,yahoosnap,pr,alexa,sogourank,cnrank,siteurl,addtime) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
+                    strsql = "insert into seohis(baidus,baidud,baidusnap,baiduzd7,baiduzd30,baiduzd365,googles,googled,googlezd7,googlezd30,googlezd365,yahoos,yahood,yahoosnap,pr,alexa,sogourank,cnrank,siteurl,addtime,sogous,sogoud,sogousnap,sosos,sososnap,youdaos,youdaod,youdaosnap) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
                     myComm.Parameters.Clear()
                     myComm.Parameters.AddWithValue("@baidus", chkBaidus)
                     myComm.Parameters.AddWithValue("@baidud", chkBaidud)
@@ -361,6 +361,14 @@ Module BaseLink
                     myComm.Parameters.AddWithValue("@cnrank", chkcnrank)
                     myComm.Parameters.AddWithValue("@siteurl", chksite)
                     myComm.Parameters.AddWithValue("@addtime", CStr(Date.Today))
+                    myComm.Parameters.AddWithValue("@sogous", chkSogous)
+                    myComm.Parameters.AddWithValue("@sogoud", chkSogoud)
+                    myComm.Parameters.AddWithValue("@sogousnap", chkSogousnap)
+                    myComm.Parameters.AddWithValue("@sosos", chkSosos)
+                    myComm.Parameters.AddWithValue("@sososnap", chkSososnap)
+                    myComm.Parameters.AddWithValue("@youdaos", chkYoudaos)
+                    myComm.Parameters.AddWithValue("@youdaod", chkYoudaod)
+                    myComm.Parameters.AddWithValue("@youdaosnap", chkYoudaosnap)
                     myComm.CommandText = strsql
                     myComm.ExecuteNonQuery()
                 End If
@@ -644,7 +652,7 @@ Module BaseLink
         While (objReader.Read())
             ' Column 3 of the linkcheck row is read as the stored check list.
             chkstr = objReader(3)
-            chkarr = chkstr.Split(vbCrLf)
+            chkarr = Split(chkstr, vbCrLf)
             For i = 0 To UBound(chkarr)
                 If chkarr(i) <> "" Then
                     chkstr2 = chkarr(i)
@@ -682,6 +690,8 @@ Module BaseLink
                 End If
             Next
         End While
+        objReader.Close()
+        myComm.Dispose()
         Form1.status1.Text = "就绪"
         Form1.status2.Text = ""
     End Sub
@@ -723,9 +733,11 @@ Module BaseLink
         objReader = myComm.ExecuteReader
         objReader.Read()
         If IsDBNull(objReader(0)) = True Then
+            objReader.Close()
             Return True
         Else
             ltime = objReader(0)
+            objReader.Close()
             ' DateDiff("h") counts hour boundaries crossed, and the limit comes from the combo
             ' text with "小时" removed, e.g. "12小时" gives 12. Exactly the limit returns False; only
             ' more hours return True.
