@@ -298,7 +298,7 @@ Partial Public Class Form1
             ' DoEvents inside it is what lets a click on this button run meanwhile and clear
             ' checklinkgo.
             checkwl(chkurl, lastchecklinkurl)
-            Timer1.Enabled = True
+            If checklinkgo Then Timer1.Enabled = True
         Else
             checklinkgo = False
             If CheckBox4.Checked Then
@@ -510,6 +510,12 @@ Partial Public Class Form1
             Button25.Enabled = False
             chkurl = ComboBox1.Text.Trim
             If chkurl <> oldchkurl Then '防止重复采集同一个URL
+                For Each ot As Thread In New Thread() {t1, t2, t3, t4, t5, t6, t7, t8, t9, t10}
+                    If ot IsNot Nothing AndAlso ot.IsAlive Then
+                        If (ot.ThreadState And System.Threading.ThreadState.Suspended) <> 0 Then ot.Resume()
+                        ot.Abort()
+                    End If
+                Next
                 listCheck.Clear()
                 list.Clear()
                 ListView8.Items.Clear()
@@ -653,6 +659,8 @@ Partial Public Class Form1
 
                     End Select
                 Next
+                Button25.Text = "暂停检测"
+                Button25.Enabled = True
             End If
 
             Timer2.Enabled = True
@@ -662,7 +670,7 @@ Partial Public Class Form1
             ' identical.
             status1.Text = "已暂停"
             Dim b As Decimal
-            For b = 1 To NumericUpDown1.Value
+            For b = 1 To NumericUpDown6.Value
                 Select Case b
                     Case 1
                         If t1.IsAlive Then
