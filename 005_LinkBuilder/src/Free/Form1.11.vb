@@ -21,7 +21,7 @@ Partial Public Class Form1
         On Error Resume Next
         ' Only threads 1 to the spinner value are stopped; a value above 10 matches no case.
         ' Decimal matches the type of NumericUpDown.Value.
-        For i As Decimal = 1 To NumericUpDown1.Value
+        For i As Decimal = 1 To NumericUpDown6.Value
             Select Case i
                 Case 1
                     If t1.IsAlive = True Then
@@ -251,7 +251,7 @@ Partial Public Class Form1
             linkinfo = Split(linkstr(m), "|")
             ' Lines of three characters or fewer, including blank ones, are ignored. Each kept
             ' line must be "url|title".
-            If Len(linkinfo(0)) > 3 Then
+            If Len(linkinfo(0)) > 3 AndAlso UBound(linkinfo) >= 1 Then
                 ' Single quotes are doubled for the SQL literal. The check is per site, so the
                 ' same URL may be added under different sites.
                 If Not db_check("select * from links where linkurl = '" & Replace(linkinfo(0), "'", "''") & "' and website = '" & Replace(webtitle, "'", "''") & "'") Then
@@ -288,7 +288,7 @@ Partial Public Class Form1
 
         For m = 0 To UBound(linkstr)
             linkinfo = Split(linkstr(m), "|")
-            If Len(Trim(linkinfo(0))) > 3 Then
+            If Len(Trim(linkinfo(0))) > 3 AndAlso UBound(linkinfo) >= 1 Then
                 If Not db_check("select id from website where url =  '" & Replace(Replace(linkinfo(0).ToString.Trim.ToLower, "http://", ""), "'", "''") & "'") Then
                     ' Classes 1 and 2 are their own parent. Any other class takes its parent id
                     ' from siteclass. The class text is inserted unquoted, so it must be numeric.
