@@ -90,9 +90,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ' A failing statement is skipped and the next one runs. No error reaches the user,
-        ' including a failed connection or query.
-        On Error Resume Next
+        ' A failing statement stops the load, and its message is shown to the user.
+        On Error GoTo LoadFailed
         ' -1 means no category is checked. The first checked index wins.
         Dim sCurListItem As Integer = -1
         For i As Integer = 0 To ListView6.Items.Count - 1
@@ -106,12 +105,9 @@ Partial Public Class Form1
             MsgBox("请选择一个资源分类！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
-        ' lasttype holds the category last loaded. The list is cleared only when the category
-        ' changes, so loading the same category twice adds its rows a second time.
-        If lasttype <> sCurListItem Then
-            ListView7.Items.Clear()
-            lasttype = sCurListItem
-        End If
+        ' lasttype holds the category last loaded. The list is cleared before every load.
+        ListView7.Items.Clear()
+        lasttype = sCurListItem
 
         ' One connection is created on first use and kept in DbFun.SqlConn for later clicks. If it
         ' was closed since, it is reopened below.
@@ -171,6 +167,12 @@ Partial Public Class Form1
         sqlcmd.Dispose()
         status1.Text = "就绪"
         Button19.Enabled = True
+        Exit Sub
+LoadFailed:
+        If sdr IsNot Nothing Then sdr.Close()
+        status1.Text = "就绪"
+        Button19.Enabled = True
+        MsgBox(Err.Description, MsgBoxStyle.Critical, "提示")
     End Sub
 
     Private Sub Button39_Click(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -288,6 +290,7 @@ Partial Public Class Form1
                 ComboBox8.Items.Add(rs(0))
                 ComboBox9.Items.Add(rs(0))
             End While
+            rs.Close()
         End If
     End Sub
 
