@@ -39,7 +39,7 @@ Partial Public Class Form1
         ' with 10 as TryTime. With a node given, its children are fetched through the background
         ' queue.
         If node Is Nothing Then
-            nodeText = "http://" & ComboBox9.Text
+            nodeText = "http://" & nodeText
             TreeView1.Nodes.Add(nodeText)
             node = TreeView1.Nodes.Item(0)
             MyLink.TryTime = 10
@@ -77,7 +77,7 @@ Partial Public Class Form1
                                 kword = ""
                             End If
 
-                            If golink <> "" And InStr(golink, "]") = 0 And Microsoft.VisualBasic.Right(golink, 4) <> ".exe" And Microsoft.VisualBasic.Right(golink, 4) <> ".rar" And golink <> "#" And golink <> "/" And golink <> "" And golink <> "http://" Then
+                            If golink <> "" And InStr(golink, "]") = 0 And Microsoft.VisualBasic.Right(golink, 4) <> ".exe" And Microsoft.VisualBasic.Right(golink, 4) <> ".rar" And golink <> "#" And golink <> "/" And golink <> "" And golink <> "http:/" Then
                                 newnode11 = New TreeNode
                                 If InStr(golink, "http://") <> 0 Then
                                     ' A link for which checkmult returns True is not added under
@@ -87,7 +87,7 @@ Partial Public Class Form1
                                         ' When CheckBox28 is checked, a link recorded anywhere
                                         ' earlier in the crawl is not added again. Otherwise it is
                                         ' added under every page that links to it.
-                                        If InStr(allhtm, "#" & golink) <> 0 Then
+                                        If InStr(allhtm & "#", "#" & golink & "#") <> 0 Then
                                             If CheckBox28.Checked = True Then
                                                 adddom1 = False
                                             Else
@@ -122,7 +122,7 @@ Partial Public Class Form1
                                     oklink = GetTrueUrl(node.Text, golink)
                                     found = checkmult(oklink, node)
                                     If found = False Then
-                                        If InStr(allhtm, "#" & oklink) <> 0 Then
+                                        If InStr(allhtm & "#", "#" & oklink & "#") <> 0 Then
                                             If CheckBox28.Checked = True Then
                                                 adddom1 = False
                                             Else
@@ -252,7 +252,7 @@ Partial Public Class Form1
                                                     If InStr(temps2, "http://") <> 0 Then
                                                         getlinkStatic = checkmult(temps2, node.Nodes(ii))
                                                         If getlinkStatic = False Then
-                                                            If InStr(allhtm, "#" & temps2) <> 0 Then
+                                                            If InStr(allhtm & "#", "#" & temps2 & "#") <> 0 Then
                                                                 If CheckBox28.Checked = True Then
                                                                     adddom1 = False
                                                                 Else
@@ -280,7 +280,7 @@ Partial Public Class Form1
                                                         golink = GetTrueUrl(node.Nodes(ii).Text, temps2)
                                                         getlinkStatic = checkmult(golink, node.Nodes(ii))
                                                         If getlinkStatic = False Then
-                                                            If InStr(allhtm, "#" & golink) <> 0 Then
+                                                            If InStr(allhtm & "#", "#" & golink & "#") <> 0 Then
                                                                 If CheckBox28.Checked = True Then
                                                                     adddom1 = False
                                                                 Else
@@ -324,7 +324,7 @@ Partial Public Class Form1
                                         node.Nodes(ii).SelectedImageKey = "no"
                                     End If
 
-                                    If list.Contains(nodeText) Then
+                                    If list.Contains(nodeText) = False Then
                                         list.Add(nodeText)
                                     End If
                                     TreeView6.Nodes.Add(node.Nodes(ii).Clone)
@@ -369,8 +369,8 @@ Partial Public Class Form1
                                 ListView4.Items.Add(nodeText)
                             End If
                             My.Application.DoEvents()
-                            statuspg.Value = TreeView6.Nodes.Count
                             statuspg.Maximum = list.Count
+                            statuspg.Value = TreeView6.Nodes.Count
                             status3.Text = TreeView6.Nodes.Count & "/" & list.Count
 
                         Else
@@ -400,9 +400,11 @@ Partial Public Class Form1
             ' string returned here is under 300 characters and holds no "timeout" text, so the
             ' caller marks the link "no", not "why".
             If DateDiff("s", starttime, Now) > 6 Then
+                waiting = ""
                 Return ""
             End If
         End While
+        waiting = ""
         Return listLink111(strs)
     End Function
     Private Sub BackgroundProcess1111()
