@@ -76,8 +76,8 @@ Partial Public Class Form1
                         For b As Integer = 1 To UBound(toget2) Step 1
 
                             Dim sight As String
-                            ' The anchor text is lowercased here, so every later comparison and
-                            ' every queued key is in lowercase.
+                            ' The anchor text is lowercased here, so every later comparison is in
+                            ' lowercase; a queued link takes back its original case.
                             sight = GetMemo(LCase(toget2(b)), "href=", "</a>")
                             If sight <> "" Then
                                 Dim one2 As String
@@ -95,9 +95,10 @@ Partial Public Class Form1
                                     link2 = Replace(link2, "\", "/")
                                     If InStr(link2, "#") Then link2 = Split(link2, "#")(0)
                                     If Microsoft.VisualBasic.Right(link2, 1) = "/" Then link2 = Microsoft.VisualBasic.Left(link2, Len(link2) - 1)
-                                    If link2 <> "" And InStr(link2, "]") = 0 And Microsoft.VisualBasic.Right(link2, 4) <> ".exe" And Microsoft.VisualBasic.Right(link2, 4) <> ".rar" And link2 <> "#" And link2 <> "/" And link2 <> "" And link2 <> "http://" Then
+                                    If link2 <> "" And InStr(link2, "]") = 0 And Microsoft.VisualBasic.Right(link2, 4) <> ".exe" And Microsoft.VisualBasic.Right(link2, 4) <> ".rar" And link2 <> "#" And link2 <> "/" And link2 <> "" And link2 <> "http:/" Then
                                         Dim it As New ListViewItem
-                                        If InStr(link2, "http://") Then
+                                        link2 = KeepCase(toget2(b), link2)
+                                        If InStr(LCase(link2), "http://") Then
 
 
                                             Dim c2 As Boolean = listHeader.ContainsKey(link2)
@@ -148,7 +149,7 @@ Partial Public Class Form1
 
     End Sub
     ''' <summary>
-    ''' Makes one pass, then calls itself for the next. listW marks a URL as taken while it is
+    ''' Makes one pass, then loops for the next. listW marks a URL as taken while it is
     ''' processed, and a pass skips URLs already in it. BackgroundProcess3 runs the same steps
     ''' against the same listW. Unlike BackgroundProcess1, the page source is stored, there is no
     ''' timeout status and new links are shown through SetText.
@@ -158,7 +159,8 @@ Partial Public Class Form1
 
         On Error Resume Next
 
-        ' The bound is read once, so links appended during this pass wait for the next call.
+        ' The bound is read once, so links appended during this pass wait for the next pass.
+        Do
         For c As Integer = 0 To list.Count - 1
             Dim u As String = list.Item(c)
 
@@ -211,9 +213,10 @@ Partial Public Class Form1
                                     link2 = Replace(link2, "\", "/")
                                     If InStr(link2, "#") Then link2 = Split(link2, "#")(0)
                                     If Microsoft.VisualBasic.Right(link2, 1) = "/" Then link2 = Microsoft.VisualBasic.Left(link2, Len(link2) - 1)
-                                    If link2 <> "" And InStr(link2, "]") = 0 And Microsoft.VisualBasic.Right(link2, 4) <> ".exe" And Microsoft.VisualBasic.Right(link2, 4) <> ".rar" And link2 <> "#" And link2 <> "/" And link2 <> "" And link2 <> "http://" Then
+                                    If link2 <> "" And InStr(link2, "]") = 0 And Microsoft.VisualBasic.Right(link2, 4) <> ".exe" And Microsoft.VisualBasic.Right(link2, 4) <> ".rar" And link2 <> "#" And link2 <> "/" And link2 <> "" And link2 <> "http:/" Then
                                         Dim it As New ListViewItem
-                                        If InStr(link2, "http://") Then
+                                        link2 = KeepCase(toget2(b), link2)
+                                        If InStr(LCase(link2), "http://") Then
 
 
                                             Dim c2 As Boolean = listHeader.ContainsKey(link2)
@@ -263,12 +266,13 @@ Partial Public Class Form1
             End If
         Next c
         ' Starts a fresh pass so links added during this one are also processed.
-        BackgroundProcess2()
+        Loop
     End Sub
     Private Sub BackgroundProcess3()
         On Error Resume Next
         On Error Resume Next
 
+        Do
         For c As Integer = 0 To list.Count - 1
             Dim u As String = list.Item(c)
 
@@ -321,9 +325,10 @@ Partial Public Class Form1
                                     link2 = Replace(link2, "\", "/")
                                     If InStr(link2, "#") Then link2 = Split(link2, "#")(0)
                                     If Microsoft.VisualBasic.Right(link2, 1) = "/" Then link2 = Microsoft.VisualBasic.Left(link2, Len(link2) - 1)
-                                    If link2 <> "" And InStr(link2, "]") = 0 And Microsoft.VisualBasic.Right(link2, 4) <> ".exe" And Microsoft.VisualBasic.Right(link2, 4) <> ".rar" And link2 <> "#" And link2 <> "/" And link2 <> "" And link2 <> "http://" Then
+                                    If link2 <> "" And InStr(link2, "]") = 0 And Microsoft.VisualBasic.Right(link2, 4) <> ".exe" And Microsoft.VisualBasic.Right(link2, 4) <> ".rar" And link2 <> "#" And link2 <> "/" And link2 <> "" And link2 <> "http:/" Then
                                         Dim it As New ListViewItem
-                                        If InStr(link2, "http://") Then
+                                        link2 = KeepCase(toget2(b), link2)
+                                        If InStr(LCase(link2), "http://") Then
 
 
                                             Dim c2 As Boolean = listHeader.ContainsKey(link2)
@@ -369,8 +374,13 @@ Partial Public Class Form1
                 Err.Clear()
             End If
         Next c
-        BackgroundProcess3()
+        Loop
     End Sub
+    Private Function KeepCase(ByVal src As String, ByVal low As String) As String
+        Dim p As Integer = InStr(Math.Max(1, InStr(LCase(src), "href=")), LCase(src), low)
+        If p > 0 Then Return Mid(src, p, Len(low))
+        Return low
+    End Function
     ''' <summary>
     ''' True only for a leaf node that already has a selected image, that is, a checked node with no
     ''' children.
