@@ -65,9 +65,9 @@ Partial Public Class Form1
             ndtxt, _
             TreeView7.SelectedNode.Level() + 1)
 
-            ' checknode1 returns -1 for a duplicate title under the same parent. Otherwise it
-            ' returns the id of the inserted row, which becomes the node's Name.
-            If checkvalue >= 0 Then
+            ' checknode1 returns -1 for a duplicate title under the same parent and 0 when the
+            ' insert fails. Otherwise it returns the id of the inserted row, which becomes the node's Name.
+            If checkvalue > 0 Then
 
                 ndCT.Name = checkvalue
 
@@ -81,7 +81,7 @@ Partial Public Class Form1
 
                 TreeView7.SelectedNode.Expand()
 
-            Else
+            ElseIf checkvalue = -1 Then
 
                 MsgBox("您添加的分类名称已经存在，请更换。", _
                 MsgBoxStyle.Information, _
@@ -153,6 +153,8 @@ Partial Public Class Form1
             '已存在该名称
             checknode1 = -1
 
+            reader.Close()
+
         Else
 
             '不存在，添加并获取id
@@ -181,6 +183,8 @@ Partial Public Class Form1
             comm.Dispose()
 
         End If
+
+        If Err.Number <> 0 Then checknode1 = 0
     End Function
     ''' <summary>
     ''' The free-edition limit counts every row in website across all categories, so three sites
@@ -257,7 +261,7 @@ Partial Public Class Form1
             sitename = inputresult.Split("#")(0)
 
             If _
-                InStr(sitename, ".") > 0 Then
+                InStr(sitename, ".") > 0 AndAlso InStr(inputresult, "#") > 0 Then
 
                 siteurl = inputresult.Split("#")(1)
 
@@ -685,7 +689,11 @@ Partial Public Class Form1
 
                         comm.CommandText = SQLDEL
 
+                        Err.Clear()
+
                         comm.ExecuteNonQuery()
+
+                        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "提示") : Exit Sub
 
                         ListView14.Items.Remove(ListView14.Items.Item(i))
 
