@@ -27,8 +27,8 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub BackgroundProcessSeo1()
         ' A failing fetch, split or database call skips only that statement, and the loop goes on
-        ' to the next entry. A variable whose assignment failed keeps the value it had for the
-        ' previous entry.
+        ' to the next entry. The fetched values start empty for each entry, so a failed fetch
+        ' leaves its value empty.
         On Error Resume Next
         Dim pr1, alexa1, sogourank1, cnrank1, siteurl As String
         Dim siteno As String
@@ -44,9 +44,10 @@ Partial Public Class Form1
             alexa1 = Mid(Split(siteno, "|")(1).ToString(), 2, 1)
             sogourank1 = Mid(Split(siteno, "|")(1).ToString(), 3, 1)
             cnrank1 = Mid(Split(siteno, "|")(1).ToString(), 4, 1)
-            ' With no initialiser, these locals also keep their values from the previous pass of
-            ' the loop.
+            ' With no initialiser, these locals keep their values across passes, so they are
+            ' emptied here.
             Dim prValue, alexa, sogourank, cnrank As Object
+            prValue = "" : alexa = "" : sogourank = "" : cnrank = ""
             If pr1 = "1" Then
                 prValue = prTool.GetPageRank(siteurl, -1)
             Else
@@ -91,7 +92,6 @@ Partial Public Class Form1
     ''' matches no case changes neither the window nor the database.
     ''' </summary>
     Private Sub BackgroundProcessSeo()
-        On Error Resume Next
         Dim baidus As String
         Dim baiduzd As String
         Dim yahoot As String
@@ -109,6 +109,7 @@ Partial Public Class Form1
         Dim sql As String
         Dim it As Integer = 0
         For it = 0 To list.Count - 1
+            Try
             siteno = list(it)
             siteurl = Split(siteno, "|")(0)
             siteyuming = Split(siteno, "|")(1)
@@ -206,6 +207,7 @@ Partial Public Class Form1
                     Else
                         sql = "insert into seohis (yahoos,yahood,yahoosnap,siteurl,addtime) values ('" & SqlQuote(yahoot) & "','" & SqlQuote(yahood) & "','" & SqlQuote(yahoosnap) & "','" & SqlQuote(siteurl) & "','" & Date.Today & "')"
                     End If
+                    db_do(sql)
 
                     ' Engines with no recent-indexing figures show "-" in those three cells.
                     SetSeo(it, yahoot, yahood, yahoosnap, "-", "-", "-")
@@ -227,6 +229,7 @@ Partial Public Class Form1
                     Else
                         sql = "insert into seohis (sogous,sogoud,sogousnap,siteurl,addtime) values ('" & SqlQuote(soogous1) & "','" & SqlQuote(ss) & "','" & SqlQuote(soogousnap) & "','" & SqlQuote(siteurl) & "','" & Date.Today & "')"
                     End If
+                    db_do(sql)
 
                     SetSeo(it, soogous1, ss, soogousnap, "-", "-", "-")
                 Case "搜搜"
@@ -247,6 +250,7 @@ Partial Public Class Form1
                     Else
                         sql = "insert into seohis (sosos,sosod,sososnap,siteurl,addtime) values ('" & SqlQuote(soosos1) & "','" & SqlQuote(x) & "','" & SqlQuote(sososnap) & "','" & SqlQuote(siteurl) & "','" & Date.Today & "')"
                     End If
+                    db_do(sql)
 
                     SetSeo(it, soosos1, x, sososnap, "-", "-", "-")
                 Case "有道"
@@ -263,14 +267,18 @@ Partial Public Class Form1
                     End If
                     sososnap = "-"
                     If db_check("select * from seohis where siteurl = '" & SqlQuote(siteurl) & "' and addtime = '" & Date.Today & "'") Then
-                        sql = "update seohis set youdaos = '" & SqlQuote(youdaos1) & "',youdaod = '" & SqlQuote(sososnap) & "',youdaosnap = '" & SqlQuote(sososnap) & "' where siteurl = '" & SqlQuote(siteurl) & "' and addtime = '" & Date.Today & "'"
+                        sql = "update seohis set youdaos = '" & SqlQuote(youdaos1) & "',youdaod = '" & SqlQuote(x) & "',youdaosnap = '" & SqlQuote(sososnap) & "' where siteurl = '" & SqlQuote(siteurl) & "' and addtime = '" & Date.Today & "'"
                     Else
                         sql = "insert into seohis (youdaos,youdaod,youdaosnap,siteurl,addtime) values ('" & SqlQuote(youdaos1) & "','" & SqlQuote(x) & "','" & SqlQuote(sososnap) & "','" & SqlQuote(siteurl) & "','" & Date.Today & "')"
                     End If
+                    db_do(sql)
 
                     SetSeo(it, youdaos1, x, sososnap, "-", "-", "-")
             End Select
-
+            Catch ex As Exception
+                ' A failing entry is skipped, so nothing is written for it and the loop goes on.
+                System.Diagnostics.Debug.WriteLine(ex.ToString())
+            End Try
         Next
         ' This is set once the whole list has been walked, whether or not individual entries
         ' failed.
