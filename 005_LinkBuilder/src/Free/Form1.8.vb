@@ -186,15 +186,14 @@ Partial Public Class Form1
                     End If
                 Next
 
-                Timer5.Enabled = True  '刷新检测进度
-
-                Button127.Enabled = False
-                Button128.Enabled = True
-
-                GroupBox34.Enabled = False
-
-
                 If mya = True Then  '判断是否有选中某友情连接
+                    Timer5.Enabled = True  '刷新检测进度
+
+                    Button127.Enabled = False
+                    Button128.Enabled = True
+
+                    GroupBox34.Enabled = False
+
                     status1.Text = "进行中..."
                     Dim t As Integer
                     ' Only values 1 to 10 start threads, so higher values still start ten and zero
@@ -331,8 +330,7 @@ Partial Public Class Form1
                 mylink0 = list(i)
                 ' listW is shared by all checking threads. "" means pending, "do" means a thread
                 ' has taken the link, and "ok" means its results have been shown.
-                If listW(mylink0) = "" Then
-                    listW(mylink0) = "do"
+                If TakeCheckLink(mylink0) Then
                     mypr = mypagerank.GetPageRank(mylink0, -1)
                     sl1 = myseo.GetAlexa(mylink0)
                     sl2 = myseo.GetBaidu(mylink0, "site")
@@ -355,7 +353,7 @@ Partial Public Class Form1
                     If Links.linkerr Then sl3 = "error"   '获取友链地址如果出现异常，将检测结果设为error
 
                     SetCheckLink1(mylink0, srb, srg, sl3)
-                    listW(mylink0) = "ok"
+                    SetCheckLinkState(mylink0, "ok")
 
 
                     If Links.linkerr Then
@@ -368,16 +366,40 @@ Partial Public Class Form1
                     End If
                     ' Records in alltags are separated by CRLF, and the first record has no
                     ' leading separator.
-                    If alltags = "" Then
-                        alltags = result
-                    Else
-                        alltags = alltags & vbCrLf & result
-                    End If
+                    AppendCheckResult(result)
                 End If
 
             Next
 
         Loop
+    End Sub
+
+    Private ReadOnly checkLinkLock As New Object
+
+    Private Function TakeCheckLink(ByVal mylink As String) As Boolean
+        SyncLock checkLinkLock
+            If listW(mylink) = "" Then
+                listW(mylink) = "do"
+                Return True
+            End If
+        End SyncLock
+        Return False
+    End Function
+
+    Private Sub SetCheckLinkState(ByVal mylink As String, ByVal mystate As String)
+        SyncLock checkLinkLock
+            listW(mylink) = mystate
+        End SyncLock
+    End Sub
+
+    Private Sub AppendCheckResult(ByVal result As String)
+        SyncLock checkLinkLock
+            If alltags = "" Then
+                alltags = result
+            Else
+                alltags = alltags & vbCrLf & result
+            End If
+        End SyncLock
     End Sub
     Private Sub TabPage30_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
         ' For example, a tab of 600×400 gives a list of 585×330, and the buttons sit at top 370.
@@ -637,11 +659,9 @@ AgainBlockName1:
             Dim mytitle As String = ""
             Dim myfriendlinkurl As String = ""
             myfriendlinkurl = url.Split("#")(0)
-            ' A URL part without "." is rejected.
-            If InStr(myfriendlinkurl, ".") > 0 Then
+            ' A URL part without "." or an input without "#" is rejected.
+            If InStr(myfriendlinkurl, ".") > 0 AndAlso InStr(url, "#") > 0 Then
 
-                ' If there is no "#", this line fails, On Error Resume Next skips it, and the
-                ' title stays "".
                 mytitle = url.Split("#")(1)
                 myfriendlinkurl = Replace(myfriendlinkurl.Trim.ToLower, "http://", "")
                 If myConn.State = ConnectionState.Closed Then
@@ -650,11 +670,12 @@ AgainBlockName1:
                 Dim myc As OleDbCommand = New OleDbCommand
                 myc.Connection = myConn
 
-                Dim myt As String = "select * from links where website = ?"
+                Dim myt As String = "select * from links where website = ? and linkurl = ?"
                 myc.CommandText = myt
                 ' OleDb binds "?" placeholders by position, not by name, so the order of
                 ' parameters must match the SQL.
-                myc.Parameters.AddWithValue("@website", myfriendlinkurl.Trim.ToLower)
+                myc.Parameters.AddWithValue("@website", myestr)
+                myc.Parameters.AddWithValue("@linkurl", myfriendlinkurl.Trim.ToLower)
                 Dim myr As OleDbDataReader = myc.ExecuteReader
                 If myr.HasRows = True Then
                     MsgBox("您添加的链接网站url已经存在，请换一个！", MsgBoxStyle.Information, "提示")
