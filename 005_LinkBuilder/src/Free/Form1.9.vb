@@ -47,7 +47,12 @@ Partial Public Class Form1
                         ' OleDb matches "?" placeholders by position, so the name passed here has
                         ' no effect; the item's Tag carries the record id.
                         oleComm.Parameters.AddWithValue("?", ListView25.Items(i).Tag)
+                        Err.Clear()
                         oleComm.ExecuteNonQuery()
+                        If Err.Number <> 0 Then
+                            MsgBox(Err.Description, MsgBoxStyle.Critical, "提示")
+                            Exit Sub
+                        End If
                         ListView25.Items.Remove(ListView25.Items(i))
                         ' Removing an item shifts the later indexes, so the scan restarts from
                         ' index 0 after every delete until no checked item is left.
@@ -535,9 +540,12 @@ Partial Public Class Form1
             For i = 0 To list.Count - 1
                 url1 = list.Item(i)
                 If listPr(url1) = "" Then
+                    Err.Clear()
                     rank = u.GetPageRank(url1, 0)
-                    listPr(url1) = rank
-                    SetPR(url1, rank)
+                    If Err.Number = 0 Then
+                        listPr(url1) = rank
+                        SetPR(url1, rank)
+                    End If
                 End If
             Next
         Loop
@@ -553,8 +561,9 @@ Partial Public Class Form1
                 ' Retries only URLs whose rank is "-". listPr leaves "-" only when SetPR1 finds a
                 ' matching ListView5 row, so a URL with no row is retried on every pass.
                 If listPr(url1) = "-" Then
+                    Err.Clear()
                     rank = u.GetPageRank(url1, -1)
-                    SetPR1(url1, rank)
+                    If Err.Number = 0 Then SetPR1(url1, rank)
                 End If
             Next
         Loop
@@ -608,9 +617,12 @@ Partial Public Class Form1
             For i = 0 To list.Count - 1
                 url1 = list.Item(i)
                 If listCheck(url1) = "" Then
+                    Err.Clear()
                     link.CheckBadLink("http://" & url1)
-                    listCheck(url1) = IIf(link.linkerr, "no", "ok")
-                    SetCheck(url1, IIf(link.linkerr, "no", "ok"))
+                    If Err.Number = 0 Then
+                        listCheck(url1) = IIf(link.linkerr, "no", "ok")
+                        SetCheck(url1, IIf(link.linkerr, "no", "ok"))
+                    End If
                 End If
             Next
         Loop
