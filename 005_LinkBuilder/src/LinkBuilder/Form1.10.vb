@@ -141,10 +141,11 @@ Partial Public Class Form1
             yunok25 = True
             SqlConnection.Close()
         Catch ex As Exception
-            ' Any error is dropped, but both flags are still set so the run can complete.
+            ' Any error is shown, and both flags are still set so the run can complete.
             ok25 = True
             yunok25 = True
             SqlConnection.Close()
+            MsgBox("外链数据查询失败（link5）：" & ex.Message, MsgBoxStyle.Exclamation, "提示")
         End Try
     End Sub
 
@@ -192,6 +193,7 @@ Partial Public Class Form1
             ok26 = True
             yunok26 = True
             SqlConnection.Close()
+            MsgBox("外链数据查询失败（link6）：" & ex.Message, MsgBoxStyle.Exclamation, "提示")
         End Try
     End Sub
 
@@ -239,6 +241,7 @@ Partial Public Class Form1
             ok27 = True
             yunok27 = True
             SqlConnection.Close()
+            MsgBox("外链数据查询失败（link7）：" & ex.Message, MsgBoxStyle.Exclamation, "提示")
         End Try
     End Sub
 
@@ -286,6 +289,7 @@ Partial Public Class Form1
             ok28 = True
             yunok28 = True
             SqlConnection.Close()
+            MsgBox("外链数据查询失败（link8）：" & ex.Message, MsgBoxStyle.Exclamation, "提示")
         End Try
     End Sub
 
@@ -333,6 +337,7 @@ Partial Public Class Form1
             ok29 = True
             yunok29 = True
             SqlConnection.Close()
+            MsgBox("外链数据查询失败（link9）：" & ex.Message, MsgBoxStyle.Exclamation, "提示")
         End Try
     End Sub
 
@@ -381,6 +386,7 @@ Partial Public Class Form1
             ok30 = True
             yunok30 = True
             SqlConnection.Close()
+            MsgBox("外链数据查询失败（link10）：" & ex.Message, MsgBoxStyle.Exclamation, "提示")
         End Try
     End Sub
 
@@ -428,6 +434,7 @@ Partial Public Class Form1
             ok31 = True
             yunok31 = True
             SqlConnection.Close()
+            MsgBox("外链数据查询失败（link11）：" & ex.Message, MsgBoxStyle.Exclamation, "提示")
         End Try
     End Sub
 
@@ -475,6 +482,7 @@ Partial Public Class Form1
             ok32 = True
             yunok32 = True
             SqlConnection.Close()
+            MsgBox("外链数据查询失败（link12）：" & ex.Message, MsgBoxStyle.Exclamation, "提示")
         End Try
     End Sub
 
