@@ -26,6 +26,12 @@ Partial Public Class Form1
             ' A new URL drops all earlier results. The same URL keeps listCheck, so the branch
             ' below resumes the paused workers instead of rebuilding the list.
             If chkurl <> oldchkurl Then
+                For Each t As Thread In New Thread() {t1, t2, t3, t4, t5, t6, t7, t8, t9, t10}
+                    If t IsNot Nothing AndAlso t.IsAlive Then
+                        If (t.ThreadState And Threading.ThreadState.Suspended) <> 0 Then t.Resume()
+                        t.Abort()
+                    End If
+                Next
                 listCheck.Clear()
                 list.Clear()
                 ListView8.Items.Clear()
@@ -34,7 +40,11 @@ Partial Public Class Form1
 
             End If
             oldchkurl = chkurl
-            chkurl = ("http://" + LCase(chkurl).Replace("http://", ""))
+            If LCase(chkurl).StartsWith("https://") Then
+                chkurl = LCase(chkurl)
+            Else
+                chkurl = ("http://" + LCase(chkurl).Replace("http://", ""))
+            End If
 
             ' An empty listCheck means a fresh run. Otherwise the earlier run was paused and its
             ' workers are resumed.
@@ -145,6 +155,8 @@ Partial Public Class Form1
                             If t10.IsAlive Then t10.Resume()
                     End Select
                 Next
+                Button25.Text = "暂停检测"
+                Button25.Enabled = True
             End If
 
             ' Timer2 polls for the end of the run and stops the workers once every URL is done.
@@ -423,7 +435,7 @@ Partial Public Class Form1
                 MsgBox("检测完毕!", MsgBoxStyle.Information, "提示")
             End If
         ElseIf Not CheckBox4.Checked And CheckBox5.Checked Then
-            If tmpcheck = list.Count Then
+            If tmpcheck = list.Count And list.Count > 0 Then
                 tCheck.Abort()
                 list.Clear()
                 listCheck.Clear()
