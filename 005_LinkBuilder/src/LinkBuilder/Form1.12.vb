@@ -38,6 +38,12 @@ Partial Public Class Form1
             ' A different site discards earlier results. The shared lists are cleared only when an
             ' earlier site existed; the two views are cleared either way.
             If chkurl <> oldchkurl Then
+                For Each t As System.Threading.Thread In New System.Threading.Thread() {t1, t2, t3, t4, t5, t6, t7, t8, t9, t10}
+                    If t IsNot Nothing AndAlso t.IsAlive Then
+                        If (t.ThreadState And Threading.ThreadState.Suspended) <> 0 Then t.Resume()
+                        t.Abort()
+                    End If
+                Next
                 If oldchkurl <> "" Then
                     list.Clear()
                     listW.Clear()
@@ -86,7 +92,7 @@ Partial Public Class Form1
                 End If
                 statuspg.Value = 1
                 statuspg.Maximum = ListView5.Items.Count
-                status3.Text = "1/" & CStr(ListView4.Items.Count)
+                status3.Text = "1/" & CStr(ListView5.Items.Count)
 
                 If NumericUpDown4.Value > 0 Then
                     ' Each index starts one worker running BackgroundProcess1. Only cases 1 to 10
