@@ -80,9 +80,9 @@ Partial Public Class Form1
         ' blank lines, are skipped. The check runs before every insert, so a URL repeated later in
         ' the same file is skipped too.
         For i = 0 To UBound(aa)
-            bb = Split(aa(i), "|")
+            bb = Split(aa(i) & "|", "|")
             If Len(bb(0)) > 3 Then
-                If Not db_check("select * from links where linkurl = '" & Replace(bb(0), "'", "''") & "' and website = '" & Replace(webname, "'", "''") & "'") Then
+                If Not db_check("select * from links where linkurl = '" & Replace(Trim(bb(0)), "'", "''") & "' and website = '" & Replace(webname, "'", "''") & "'") Then
 
                     ' Spaces and null characters are stripped from the title. Single quotes are
                     ' doubled so they stay inside the SQL literals.
@@ -153,7 +153,7 @@ Partial Public Class Form1
         Dim i As Integer
 
         For i = 0 To UBound(aa)
-            bb = Split(aa(i), "|")
+            bb = Split(aa(i) & "|", "|")
             If Len(Trim(bb(0))) > 3 Then
                 If Not db_check("select id from website where url =  '" & Replace(Replace(CStr(bb(0)).Trim.ToLower, "http://", ""), "'", "''") & "'") Then
                     Dim pid As Integer
@@ -283,11 +283,10 @@ Partial Public Class Form1
             End If
         Next
         If selindex = -1 Then MsgBox("请选择一个资源分类！", MsgBoxStyle.Information, "提示") : Exit Sub
-        ' The list is cleared only when the category changes, so fetching the same category again
-        ' appends its rows a second time. lasttype starts at 0, so a first fetch of position 0
-        ' does not clear, but the list is empty then.
+        ' The list is cleared on every fetch, so fetching the same category again does not
+        ' append its rows a second time. lasttype records the last category fetched.
+        ListView7.Items.Clear()
         If lasttype <> selindex Then
-            ListView7.Items.Clear()
             lasttype = selindex
         End If
         Dim command As New SqlClient.SqlCommand
@@ -325,12 +324,14 @@ Partial Public Class Form1
         command.CommandText = sql
         command.Connection = conn
         dr = command.ExecuteReader()
-        ' No database (or no answer): there is no reader to walk.
-        If dr Is Nothing Then Button19.Enabled = True : Exit Sub
+        ' No database (or no answer): there is no reader to walk, and the error is shown.
+        If dr Is Nothing Then MsgBox(Err.Description, MsgBoxStyle.Critical, "提示") : conn.Dispose() : Button19.Enabled = True : Exit Sub
         status1.Text = "正在获取数据..."
         Application.DoEvents()
 
+        Err.Clear()
         While dr.Read()
+            If Err.Number <> 0 Then Exit While
             ' Rows with a null second column are skipped, so the IIf on dr(1) always takes the
             ' value branch. Columns 1, 2 and 4 fill the text and two subitems.
             If Not IsDBNull(dr(1)) Then
@@ -339,9 +340,11 @@ Partial Public Class Form1
                 ListView7.Items(ListView7.Items.Count - 1).SubItems.Add(IIf(IsDBNull(dr(4)), "", dr(4)))
             End If
 
+            Err.Clear()
         End While
         dr.Close()
         command.Dispose()
+        conn.Dispose()
         status1.Text = "就绪"
         Button19.Enabled = True
     End Sub
