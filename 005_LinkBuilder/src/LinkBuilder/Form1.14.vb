@@ -120,6 +120,7 @@ Partial Public Class Form1
                 ComboBox8.Items.Add(rd(0))
                 ComboBox9.Items.Add(rd(0))
             Loop
+            rd.Close()
         End If
     End Sub
 
