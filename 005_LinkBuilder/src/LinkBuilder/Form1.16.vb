@@ -296,7 +296,12 @@ HAHA_Click:
                         comm.CommandText = sql
                         comm.Parameters.Clear()
                         comm.Parameters.AddWithValue("id", ListView1.Items(i).Tag)
+                        Err.Clear()
                         comm.ExecuteNonQuery()
+                        If Err.Number <> 0 Then
+                            MsgBox("删除历史记录失败：" & Err.Description, MsgBoxStyle.Exclamation, "提示")
+                            Exit Sub
+                        End If
                         ' The row is removed from the list only after its delete command has run.
                         ListView1.Items.Remove(ListView1.Items(i))
                         GoTo HAHA_Click
