@@ -27,13 +27,18 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub WebBrowser2_DocumentCompleted(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles WebBrowser2.DocumentCompleted
         Dim hh As String = WebBrowser2.Document.Body.InnerHtml
-        Dim prever As String = WebBrowser2.Document.GetElementById("prever").GetAttribute("value")
+        Dim preverElement As System.Windows.Forms.HtmlElement = WebBrowser2.Document.GetElementById("prever")
+        Dim verElement As System.Windows.Forms.HtmlElement = WebBrowser2.Document.GetElementById("ver")
+        If preverElement Is Nothing OrElse verElement Is Nothing Then
+            Exit Sub
+        End If
+        Dim prever As String = preverElement.GetAttribute("value")
         ' "0.1" keeps CDbl from failing on an empty value, so the updater branch decides unless
         ' ver is below 0.1.
         If prever = "" Then
             prever = "0.1"
         End If
-        remotever = WebBrowser2.Document.GetElementById("ver").GetAttribute("value")
+        remotever = verElement.GetAttribute("value")
 
         ' The versions are compared as numbers, so "1.10" counts as 1.1 and is older than "1.9".
         If CDbl(prever) > CDbl(ver) Then
