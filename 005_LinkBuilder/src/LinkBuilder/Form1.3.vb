@@ -117,10 +117,10 @@ Partial Public Class Form1
                     txtHelp1.Text = "本功能检测网站所有页面的链接有效性（死链接），支持多线程检测，效率较高。注意：检测深度越大，检测将越耗时。线程越大，速度将提升，同时会更加占用系统资源。"
                     TreeView2.Nodes(0).BackColor = Color.White
                     TreeView2.Nodes(1).BackColor = Color.White
-                    TreeView2.Nodes(2).BackColor = Color.White
+                    TreeView2.Nodes(3).BackColor = Color.White
                     TreeView2.Nodes(0).ForeColor = Color.Black
                     TreeView2.Nodes(1).ForeColor = Color.Black
-                    TreeView2.Nodes(2).ForeColor = Color.Black
+                    TreeView2.Nodes(3).ForeColor = Color.Black
                 ' This case resets all four nodes, the clicked one included, unlike the cases
                 ' above it.
                 Case 3
