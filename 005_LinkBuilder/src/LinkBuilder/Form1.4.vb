@@ -34,7 +34,7 @@ Partial Public Class Form1
             simLink = ComboBox9.Text.ToLower
         End If
         If node Is Nothing Then
-            simLink = "http://" & ComboBox9.Text
+            simLink = "http://" & simLink
             TreeView1.Nodes.Add(simLink)
             node = TreeView1.Nodes(0)
             crLink.TryTime = 10 '自定义最大尝试次数
@@ -84,17 +84,17 @@ Partial Public Class Form1
                             Else
                                 nohtml = ""
                             End If
-                            If httphref <> Nothing And InStr(httphref, "]") = 0 And Strings.Right(httphref, 4) <> ".exe" And Strings.Right(httphref, 4) <> ".rar" And httphref <> "#" And httphref <> "/" And httphref <> "" And httphref <> "http://" Then
+                            If httphref <> Nothing And InStr(httphref, "]") = 0 And Strings.Right(httphref, 4) <> ".exe" And Strings.Right(httphref, 4) <> ".rar" And httphref <> "#" And httphref <> "/" And httphref <> "" And httphref <> "http:/" Then
                                 Dim newNode As New TreeNode
                                 If InStr(httphref, "http://") Then
                                     bResult = checkmult(httphref, node)
 
                                     If Not bResult Then
                                         ' allhtm is one "#"-separated string of every URL seen,
-                                        ' and the test is a substring match. With CheckBox28
+                                        ' and the test matches a whole entry. With CheckBox28
                                         ' checked, a URL seen anywhere is not added again.
                                         ' Unchecked, it is added under each parent.
-                                        If InStr(allhtm, "#" & httphref) <> 0 Then
+                                        If InStr(allhtm & "#", "#" & httphref & "#") <> 0 Then
                                             If CheckBox28.Checked Then
                                                 addIt = False
                                             Else
@@ -130,7 +130,7 @@ Partial Public Class Form1
                                     strsurl = GetTrueUrl(node.Text, httphref)
                                     bResult = checkmult(strsurl, node)
                                     If Not bResult Then
-                                        If InStr(allhtm, "#" & strsurl) <> 0 Then
+                                        If InStr(allhtm & "#", "#" & strsurl & "#") <> 0 Then
                                             If CheckBox28.Checked Then
                                                 addIt = False
                                             Else
@@ -273,7 +273,7 @@ Partial Public Class Form1
                                                         bResult = checkmult(httphref, node.Nodes(i))
 
                                                         If Not bResult Then
-                                                            If InStr(allhtm, "#" & httphref) Then
+                                                            If InStr(allhtm & "#", "#" & httphref & "#") Then
                                                                 If CheckBox28.Checked Then
                                                                     addIt = False
                                                                 Else
@@ -304,7 +304,7 @@ Partial Public Class Form1
                                                         strsurl = GetTrueUrl(node.Nodes(i).Text, httphref)
                                                         bResult = checkmult(strsurl, node.Nodes(i))
                                                         If Not bResult Then
-                                                            If InStr(allhtm, "#" & strsurl) Then
+                                                            If InStr(allhtm & "#", "#" & strsurl & "#") Then
                                                                 If CheckBox28.Checked Then
                                                                     addIt = False
                                                                 Else
@@ -351,7 +351,7 @@ Partial Public Class Form1
                                         node.Nodes(i).ImageKey = "no"
                                         node.Nodes(i).SelectedImageKey = "no"
                                     End If
-                                    If list.Contains(simLink) Then
+                                    If Not list.Contains(simLink) Then
                                         list.Add(simLink)
                                     End If
 
@@ -407,8 +407,8 @@ Partial Public Class Form1
                                     ListView4.Items.Add(simLink)
                                 End If
                                 My.Application.DoEvents()
-                                statuspg.Value = TreeView6.Nodes.Count
                                 statuspg.Maximum = list.Count
+                                statuspg.Value = TreeView6.Nodes.Count
                                 status3.Text = TreeView6.Nodes.Count & "/" & list.Count
                             Else
                                 If Not checktag(mdel.Tag, node.Text) Then mdel.Tag = mdel.Tag & "$" & node.Text
@@ -444,8 +444,9 @@ Partial Public Class Form1
             My.Application.DoEvents()
             ' DateDiff counts whole-second boundaries, so this gives up on the seventh. The caller
             ' then gets "", which is under 300 characters and gets a timeout or broken icon.
-            If DateDiff("s", startTime, Now) > 6 Then Return ""
+            If DateDiff("s", startTime, Now) > 6 Then waiting = "" : Return ""
         End While
+        waiting = ""
         Return listLink111(strs)
     End Function
     Private Sub BackgroundProcess1111()
