@@ -9,6 +9,9 @@ Namespace LinkBuilder
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
+    Private ReadOnly listWLock As New Object
+    Private ReadOnly listLock As New Object
+
     ''' <summary>
     ''' Worker loop that runs until its thread is stopped. It fetches each queued URL with an empty status, records the
     ''' result, and queues the links it finds. On Error Resume Next continues at the next statement
@@ -130,7 +133,7 @@ Partial Public Class Form1
                                     If Strings.Right(strTrueUrl, 1) = "/" Then
                                         strTrueUrl = Strings.Left(strTrueUrl, Len(strTrueUrl) - 1)
                                     End If
-                                    If Not strTrueUrl = "" And InStr(strTrueUrl, "]") = 0 And Not Strings.Right(strTrueUrl, 4) = ".exe" And Not Strings.Right(strTrueUrl, 4) = ".rar" And Not strTrueUrl = "#" And Not strTrueUrl = "/" And Not strTrueUrl = "" And Not strTrueUrl = "http://" Then
+                                    If Not strTrueUrl = "" And InStr(strTrueUrl, "]") = 0 And Not Strings.Right(strTrueUrl, 4) = ".exe" And Not Strings.Right(strTrueUrl, 4) = ".rar" And Not strTrueUrl = "#" And Not strTrueUrl = "/" And Not strTrueUrl = "" And Not strTrueUrl = "http:/" Then
                                         Dim value3 As New ListViewItem
 
                                         If InStr(strTrueUrl, "http://") Then
@@ -144,8 +147,12 @@ Partial Public Class Form1
                                                 newheader.Add("status", "")
                                                 newheader.Add("dep", CInt(keyvalue("dep")) + 1)
                                                 newheader.Add("websrc", "")
-                                                listHeader.Add(strTrueUrl, newheader)
-                                                list.Add(strTrueUrl)
+                                                SyncLock listLock
+                                                    If Not listHeader.ContainsKey(strTrueUrl) Then
+                                                        listHeader.Add(strTrueUrl, newheader)
+                                                        list.Add(strTrueUrl)
+                                                    End If
+                                                End SyncLock
                                             Else
                                                 SetText2(strTrueUrl, key)
                                             End If
@@ -161,8 +168,12 @@ Partial Public Class Form1
                                                 newheader.Add("status", "")
                                                 newheader.Add("dep", CInt(keyvalue("dep")) + 1)
                                                 newheader.Add("websrc", "")
-                                                listHeader.Add(newurl, newheader)
-                                                list.Add(newurl)
+                                                SyncLock listLock
+                                                    If Not listHeader.ContainsKey(newurl) Then
+                                                        listHeader.Add(newurl, newheader)
+                                                        list.Add(newurl)
+                                                    End If
+                                                End SyncLock
                                             Else
                                                 SetText2(newurl, key)
                                             End If
@@ -192,8 +203,14 @@ Partial Public Class Form1
             For i = 0 To list.Count - 1
                 Dim key As String
                 key = list.Item(i)
-                If Not listW.ContainsKey(key) Then
-                    listW.Add(key, "")
+                Dim claimed As Boolean = False
+                SyncLock listWLock
+                    If Not listW.ContainsKey(key) Then
+                        listW.Add(key, "")
+                        claimed = True
+                    End If
+                End SyncLock
+                If claimed Then
                     Dim keyvalue As Dictionary(Of String, String)
                     keyvalue = listHeader.Item(key)
                     If keyvalue("status") = "" Then
@@ -263,7 +280,7 @@ Partial Public Class Form1
                                         If Strings.Right(strTrueUrl, 1) = "/" Then
                                             strTrueUrl = Strings.Left(strTrueUrl, Len(strTrueUrl) - 1)
                                         End If
-                                        If Not strTrueUrl = "" And InStr(strTrueUrl, "]") = 0 And Not Strings.Right(strTrueUrl, 4) = ".exe" And Not Strings.Right(strTrueUrl, 4) = ".rar" And Not strTrueUrl = "#" And Not strTrueUrl = "/" And Not strTrueUrl = "" And Not strTrueUrl = "http://" Then
+                                        If Not strTrueUrl = "" And InStr(strTrueUrl, "]") = 0 And Not Strings.Right(strTrueUrl, 4) = ".exe" And Not Strings.Right(strTrueUrl, 4) = ".rar" And Not strTrueUrl = "#" And Not strTrueUrl = "/" And Not strTrueUrl = "" And Not strTrueUrl = "http:/" Then
                                             Dim value3 As New ListViewItem
 
                                             If InStr(strTrueUrl, "http://") Then
@@ -274,8 +291,12 @@ Partial Public Class Form1
                                                     newheader.Add("status", "")
                                                     newheader.Add("dep", CInt(keyvalue("dep")) + 1)
                                                     newheader.Add("websrc", "")
-                                                    listHeader.Add(strTrueUrl, newheader)
-                                                    list.Add(strTrueUrl)
+                                                    SyncLock listLock
+                                                        If Not listHeader.ContainsKey(strTrueUrl) Then
+                                                            listHeader.Add(strTrueUrl, newheader)
+                                                            list.Add(strTrueUrl)
+                                                        End If
+                                                    End SyncLock
                                                     ' The new URL is reported with its depth and the
                                                     ' page that led to it.
                                                     SetText(strTrueUrl, CInt(keyvalue("dep")) + 1, key)
@@ -295,8 +316,12 @@ Partial Public Class Form1
                                                     newheader.Add("status", "")
                                                     newheader.Add("dep", CInt(keyvalue("dep")) + 1)
                                                     newheader.Add("websrc", "")
-                                                    listHeader.Add(newurl, newheader)
-                                                    list.Add(newurl)
+                                                    SyncLock listLock
+                                                        If Not listHeader.ContainsKey(newurl) Then
+                                                            listHeader.Add(newurl, newheader)
+                                                            list.Add(newurl)
+                                                        End If
+                                                    End SyncLock
                                                     SetText(newurl, CInt(keyvalue("dep")) + 1, key)
                                                 Else
                                                     SetText2(newurl, key)
@@ -308,7 +333,9 @@ Partial Public Class Form1
                             Next
                         End If
                     End If
-                    listW.Remove(key)
+                    SyncLock listWLock
+                        listW.Remove(key)
+                    End SyncLock
                     Err.Clear()
                 End If
 
@@ -334,8 +361,14 @@ Partial Public Class Form1
 
                 ' listW acts as a claim set. A key is added before work starts and removed only
                 ' after its status is set, so a worker skips keys another worker currently holds.
-                If Not listW.ContainsKey(key) Then
-                    listW.Add(key, "")
+                Dim claimed As Boolean = False
+                SyncLock listWLock
+                    If Not listW.ContainsKey(key) Then
+                        listW.Add(key, "")
+                        claimed = True
+                    End If
+                End SyncLock
+                If claimed Then
                     Dim keyvalue As Dictionary(Of String, String)
                     keyvalue = listHeader.Item(key)
                     If keyvalue("status") = "" Then
@@ -405,7 +438,7 @@ Partial Public Class Form1
                                         If Strings.Right(strTrueUrl, 1) = "/" Then
                                             strTrueUrl = Strings.Left(strTrueUrl, Len(strTrueUrl) - 1)
                                         End If
-                                        If Not strTrueUrl = "" And InStr(strTrueUrl, "]") = 0 And Not Strings.Right(strTrueUrl, 4) = ".exe" And Not Strings.Right(strTrueUrl, 4) = ".rar" And Not strTrueUrl = "#" And Not strTrueUrl = "/" And Not strTrueUrl = "" And Not strTrueUrl = "http://" Then
+                                        If Not strTrueUrl = "" And InStr(strTrueUrl, "]") = 0 And Not Strings.Right(strTrueUrl, 4) = ".exe" And Not Strings.Right(strTrueUrl, 4) = ".rar" And Not strTrueUrl = "#" And Not strTrueUrl = "/" And Not strTrueUrl = "" And Not strTrueUrl = "http:/" Then
                                             Dim value3 As New ListViewItem
 
                                             If InStr(strTrueUrl, "http://") Then
@@ -416,8 +449,12 @@ Partial Public Class Form1
                                                     newheader.Add("status", "")
                                                     newheader.Add("dep", CInt(keyvalue("dep")) + 1)
                                                     newheader.Add("websrc", "")
-                                                    listHeader.Add(strTrueUrl, newheader)
-                                                    list.Add(strTrueUrl)
+                                                    SyncLock listLock
+                                                        If Not listHeader.ContainsKey(strTrueUrl) Then
+                                                            listHeader.Add(strTrueUrl, newheader)
+                                                            list.Add(strTrueUrl)
+                                                        End If
+                                                    End SyncLock
                                                     SetText(strTrueUrl, CInt(keyvalue("dep")) + 1, key)
                                                 Else
                                                     SetText2(strTrueUrl, key)
@@ -435,8 +472,12 @@ Partial Public Class Form1
                                                     newheader.Add("status", "")
                                                     newheader.Add("dep", CInt(keyvalue("dep")) + 1)
                                                     newheader.Add("websrc", "")
-                                                    listHeader.Add(newurl, newheader)
-                                                    list.Add(newurl)
+                                                    SyncLock listLock
+                                                        If Not listHeader.ContainsKey(newurl) Then
+                                                            listHeader.Add(newurl, newheader)
+                                                            list.Add(newurl)
+                                                        End If
+                                                    End SyncLock
                                                     SetText(newurl, CInt(keyvalue("dep")) + 1, key)
                                                 Else
                                                     SetText2(newurl, key)
@@ -450,7 +491,9 @@ Partial Public Class Form1
                     End If
                     ' Status is already non-empty by this point, so releasing the claim does not
                     ' let the page be fetched again.
-                    listW.Remove(key)
+                    SyncLock listWLock
+                        listW.Remove(key)
+                    End SyncLock
                     ' Clears any error skipped under On Error Resume Next, so it does not carry
                     ' over to the next key.
                     Err.Clear()
@@ -568,8 +611,8 @@ Partial Public Class Form1
 
     Private Sub TabPage8_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabPage8.Resize
         On Error Resume Next
-        ListView17.Width = TabPage7.Width - 25
-        ListView17.Height = TabPage7.Height - 140
+        ListView17.Width = TabPage8.Width - 25
+        ListView17.Height = TabPage8.Height - 140
         Button17.Top = ListView17.Height + 50
         Button66.Top = ListView17.Height + 50
         Button65.Top = ListView17.Height + 50
