@@ -44,14 +44,14 @@ Partial Public Class Form1
         ndtxt = InputBox("输入要添加的下级分类", "提示")
         If ndtxt <> "" Then
             Dim myid As String = checknode1(ndname, ndtxt, TreeView7.SelectedNode.Level + 1)
-            If myid >= 0 Then
+            If myid > 0 Then
                 newNd.Name = myid
                 newNd.Text = ndtxt
                 newNd.SelectedImageKey = 0
                 newNd.ImageKey = 1
                 TreeView7.SelectedNode.Nodes.Add(newNd)
                 TreeView7.SelectedNode.Expand()
-            Else
+            ElseIf myid = -1 Then
                 MsgBox("您添加的分类名称已经存在，请更换。", MsgBoxStyle.Information, "提示")
                 Exit Sub
             End If
@@ -91,6 +91,7 @@ Partial Public Class Form1
         mydr = myCommand.ExecuteReader
         If mydr.HasRows Then
             checknode1 = "-1"
+            mydr.Close()
             Exit Function
         Else
             ' OleDb allows one open reader per connection, so the reader must be closed before the
@@ -114,6 +115,7 @@ Partial Public Class Form1
             mydr.Close()
             myCommand.Dispose()
         End If
+        If Err.Number <> 0 Then checknode1 = 0
     End Function
 
     Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
@@ -126,7 +128,7 @@ Partial Public Class Form1
         If tmptxt <> "" Then
             Dim myurl As String = "", myname As String = ""
             myurl = tmptxt.Split("#")(0)
-            If InStr(myurl, ".") > 0 Then
+            If InStr(myurl, ".") > 0 AndAlso InStr(tmptxt, "#") > 0 Then
                 myname = tmptxt.Split("#")(1)
                 myurl = Replace(myurl.Trim.ToLower, "http://", "")
                 If BaseFun.myConn.State = 0 Then
@@ -158,7 +160,7 @@ Partial Public Class Form1
                     myCommand.CommandText = mysql
                     myCommand.Parameters.Clear()
                     myCommand.Parameters.AddWithValue("?", myurl)
-                    myCommand.Parameters.AddWithValue("?", myname.Trim.ToLower)
+                    myCommand.Parameters.AddWithValue("?", myname)
                     myCommand.ExecuteNonQuery()
                     ListView14.Items.Add(myurl)
                     ListView14.Items(ListView14.Items.Count - 1).SubItems.Add(myname)
@@ -380,7 +382,9 @@ Partial Public Class Form1
                             ' finds nothing and leaves through Exit Do without the warning.
                             mysql = "delete * from website where id = " & ListView14.Items(i).Tag
                             myCommand.CommandText = mysql
+                            Err.Clear()
                             myCommand.ExecuteNonQuery()
+                            If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "提示") : Exit Sub
                             ListView14.Items.Remove(ListView14.Items(i))
                             Continue Do
                         End If
