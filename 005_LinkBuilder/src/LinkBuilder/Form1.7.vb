@@ -26,8 +26,8 @@ Partial Public Class Form1
     Private Sub BackgroundProcessSeo1()
         ' Works through list1, whose entries are domain|flags. Characters 1 to 4 of flags switch
         ' PR, Alexa, Sogou and Cnrank on when they are "1". With Resume Next, a failed statement
-        ' is skipped, so a failed lookup leaves the previous entry's value in its variable and the
-        ' loop goes on.
+        ' is skipped. Each entry starts from empty values, so a failed lookup leaves its value
+        ' empty and the loop goes on.
         On Error Resume Next
         Dim cjalexa, cjcnrank
         Dim nm, conbb As String
@@ -40,6 +40,8 @@ Partial Public Class Form1
         Dim cjsogourank1
 
         For i As Integer = 0 To list1.Count - 1
+            cjsl = "" : cjsf = "" : cjss = "" : cjse = ""
+            cjpr1 = "" : cjalexa = "" : cjsogourank1 = "" : cjcnrank = ""
             nm = list1(i)
             conbb = Split(nm, "|")(0)  '域名
 
@@ -117,6 +119,9 @@ Partial Public Class Form1
         Dim nm As String
 
         For i As Integer = 0 To list.Count - 1
+            conbb = "" : cjbc = "" : cjsl = "" : cjsf = "" : cjss = "" : cjse = ""
+            cjna = "" : cjnnb = "" : cjnc = "" : cjnd = "" : cjne = "" : cjnk = "" : cjnm = "" : cjnn = "" : cjnp = "" : cjnq = "" : cjns = ""
+            cjnu = "" : cjnv = "" : cjnx = "" : cjna1 = "" : cjnna = "" : cjne1 = "" : cjbcu = "" : cjbcc = "" : cjsm = ""
             nm = list(i)
 
             conbb = Split(nm, "|")(0) '域名
@@ -224,6 +229,7 @@ Partial Public Class Form1
                     Else
                         cjdosql = "insert into seohis (yahoos,yahood,yahoosnap,siteurl,addtime) values ('" & SeoSqlText(cjnu) & "','" & SeoSqlText(cjnx) & "','" & SeoSqlText(cjnv) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
                     End If
+                    DbFun.db_do(cjdosql)
 
                     ' This engine has no recent-addition counts, so the last three columns show
                     ' "-".
@@ -247,6 +253,7 @@ Partial Public Class Form1
                     Else
                         cjdosql = "insert into seohis (sogous,sogoud,sogousnap,siteurl,addtime) values ('" & SeoSqlText(cjnna) & "','" & SeoSqlText(cjna1) & "','" & SeoSqlText(cjnbb) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
                     End If
+                    DbFun.db_do(cjdosql)
 
                     SetSeo(i, cjnna, cjna1, cjnbb, "-", "-", "-")
                 Case "搜搜"
@@ -269,6 +276,7 @@ Partial Public Class Form1
                     Else
                         cjdosql = "insert into seohis (sosos,sosod,sososnap,siteurl,addtime) values ('" & SeoSqlText(cjne1) & "','" & SeoSqlText(cjsm) & "','" & SeoSqlText(cjmcs) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
                     End If
+                    DbFun.db_do(cjdosql)
 
                     SetSeo(i, cjne1, cjsm, cjmcs, "-", "-", "-")
                 Case "有道"
@@ -290,10 +298,11 @@ Partial Public Class Form1
 
                     Dim cjdosql As String
                     If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'") = True Then
-                        cjdosql = "update seohis set youdaos = '" & SeoSqlText(cjbcu) & "',youdaod = '" & SeoSqlText(cjbcnn) & "',youdaosnap = '" & SeoSqlText(cjbcnn) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
+                        cjdosql = "update seohis set youdaos = '" & SeoSqlText(cjbcu) & "',youdaod = '" & SeoSqlText(cjbcc) & "',youdaosnap = '" & SeoSqlText(cjbcnn) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
                     Else
                         cjdosql = "insert into seohis (youdaos,youdaod,youdaosnap,siteurl,addtime) values ('" & SeoSqlText(cjbcu) & "','" & SeoSqlText(cjbcc) & "','" & SeoSqlText(cjbcnn) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
                     End If
+                    DbFun.db_do(cjdosql)
 
                     SetSeo(i, cjbcu, cjbcc, cjbcnn, "-", "-", "-")
             End Select
