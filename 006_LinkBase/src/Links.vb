@@ -53,14 +53,14 @@ Public Class Links
         linknofollow = False
 
 
-        Dim str As String = GetHttpPage("http://" & Replace(LCase(chkurl), "http://", ""), "")
+        Dim str As String = GetHttpPage(chkurl, "")
         If linkerr = True Then
             ' Keeps the exception text between the first ": " and the next "。", or "" if either is
             ' missing.
             s = GetMemo(str, ": ", "。")
         Else
 
-            ' The page is lowercased, so a Url holding capitals never matches. Piece 0 is the text
+            ' The page is lowercased, and Url is lowercased when compared. Piece 0 is the text
             ' before the first anchor, so the loop starts at 1.
             a = Split(LCase(str), "<a")
             i = UBound(a)
@@ -96,7 +96,7 @@ Public Class Links
                         linkcount = linkcount + 1
 
                         '检查链接是否有效（不能包括跳转链接）
-                        If InStr(Trim(checkstr), vUrl) > 0 Then
+                        If InStr(Trim(checkstr), LCase(vUrl)) > 0 Then
                             ' linkurl, linkpos, linktxt and linknofollow are overwritten by each
                             ' later match, while the report in s keeps the first match.
                             linkurl = checkstr
@@ -185,13 +185,14 @@ Public Class Links
     Public Function GetChar(ByVal strs As String) As String
         On Error Resume Next
         Dim tempstr As String
-        ' Takes the text after the first "charset=" up to the next ">" and cuts it at the first
-        ' double quote, so charset=utf-8"> gives "utf-8". A missing or empty value gives gb2312.
+        ' Takes the text after the first "charset=" up to the next ">", drops any leading quote and
+        ' cuts it at the next quote, so charset=utf-8"> and charset="utf-8"> give "utf-8". A missing
+        ' or empty value gives gb2312.
         tempstr = Trim(GetMemo(LCase(strs), "charset=", ">"))
         If tempstr = "" Then
             GetChar = "gb2312"
         Else
-            GetChar = Trim(Split(tempstr, """")(0))
+            GetChar = Trim(Split(Split(tempstr.TrimStart(""""c, "'"c), """")(0), "'")(0))
             If GetChar = "" Then GetChar = "gb2312"
         End If
 
@@ -238,6 +239,7 @@ Public Class Links
         StreamWeb = New StreamReader(ReceiveStream, System.Text.Encoding.GetEncoding("gb2312"))
 
         content = StreamWeb.ReadToEnd
+        StreamWeb.Close()
         Return content
     End Function
 
@@ -256,7 +258,8 @@ Public Class Links
 
         Try
 
-            url = "http://" & url.ToLower.Replace("http://", "")
+            url = Regex.Replace(url, "http://", "", RegexOptions.IgnoreCase)
+            If Not LCase(url).StartsWith("https://") Then url = "http://" & url
 
             Hwebreq = HttpWebRequest.Create(url)
 
@@ -315,6 +318,7 @@ Public Class Links
             StreamWeb.Close()
             Return content
         Catch ex As Exception
+            If ReceiveStream IsNot Nothing Then ReceiveStream.Close()
             linkheader.Clear()
             linkerr = True
             ' On failure the exception text is returned in place of page content; callers must
@@ -367,6 +371,7 @@ Public Class Links
             StreamWeb.Close()
             Return content
         Catch ex As Exception
+            If ReceiveStream IsNot Nothing Then ReceiveStream.Close()
             linkheader.Clear()
             linkerr = True
             Return ex.ToString
@@ -398,6 +403,7 @@ Public Class Links
             Debug.Print(Hwebreq.GetResponse.Headers.Keys(i).ToString)
             chdic.Add(Hwebreq.GetResponse.Headers.Keys(i).ToString, Hwebreq.GetResponse.Headers.Item(i).ToString)
         Next
+        Hwebreq.GetResponse.Close()
         Return chdic
 
     End Function
