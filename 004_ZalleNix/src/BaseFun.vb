@@ -750,10 +750,15 @@ Module BaseFun
             If trytime = 0 Then trytime = setting_trytime     ' 设置请求超时时间
             req.UserAgent = "Mozilla/4.0 (compatible; MSIE 6.0; Windows NT 5.1; SV1; Maxthon)" '修改浏览器名称
             req.Timeout = trytime * 1000 ' 设置请求超时时间
-            Dim Stream As IO.Stream = req.GetResponse.GetResponseStream
-            Dim reader As New StreamReader(Stream, System.Text.Encoding.GetEncoding(encode))
-            Return reader.ReadToEnd
+            Using resp As WebResponse = req.GetResponse
+                Dim Stream As IO.Stream = resp.GetResponseStream
+                Dim reader As New StreamReader(Stream, System.Text.Encoding.GetEncoding(encode))
+                Return reader.ReadToEnd
+            End Using
         Catch ex As Exception
+            If TypeOf ex Is WebException AndAlso DirectCast(ex, WebException).Response IsNot Nothing Then
+                DirectCast(ex, WebException).Response.Close()
+            End If
             Return ex.ToString
         End Try
     End Function
@@ -784,6 +789,7 @@ Module BaseFun
 
         '获得相应结果
         result = CType(req.GetResponse, System.Net.HttpWebResponse)
+        Using result
         '如果远程服务器返回200即OK表示得到了完整的数据
         If result.StatusCode = System.Net.HttpStatusCode.OK Then
             '从结果中读取数据
@@ -792,6 +798,7 @@ Module BaseFun
         Else
             Return ""
         End If
+        End Using
     End Function
 
     'CSeo (joined from 005) posts with a referer argument
