@@ -11,8 +11,8 @@ Partial Public Class FrmFilter
         isdo = True
         isexit = False
         status1.Text = "进行中..."
-        ' Any runtime error, such as a cell CLng cannot read, is skipped and the run carries on
-        ' instead of stopping.
+        ' Any runtime error is skipped and the run carries on instead of stopping. A cell is read
+        ' through CellToLong, which fails on text that is not a number or a missing cell.
         On Error Resume Next
 
         '域名section
@@ -28,13 +28,14 @@ Partial Public Class FrmFilter
 
         '-----------域名----------------
         Dim i, j As Integer
+        Dim v As Long
         '当过滤方式为包含时
         If MainForm.TextBox27.Text <> "" Then
             Dim a As Integer
             Dim domain2 As String
 
-            ' Index 0 keeps rows containing a word and index 1 keeps rows lacking one. A row is
-            ' appended once for every word that hits, so an index can repeat.
+            ' Index 0 keeps rows containing a word and index 1 keeps rows lacking every word. With
+            ' index 0 a row is appended once for every word that hits, so an index can repeat.
             Select Case MainForm.ComboBox16.SelectedIndex
                 Case 0
                     For a = 0 To MainForm.ListView22.Items.Count - 1
@@ -44,25 +45,22 @@ Partial Public Class FrmFilter
                         ' Words are separated by "#". An empty piece, as in "a##b", gives an empty
                         ' string, and InStr returns 1 for that, so it matches any row with text.
                         For j = 0 To UBound(aa)
-                            If InStr(MainForm.ListView22.Items(a).Text, aa(j)) <> 0 Then
+                            If InStr(MainForm.ListView22.Items(a).Text.ToLower, aa(j)) <> 0 Then
                                 domain1 = domain1 & "," & a
                             End If
                         Next
                     Next
-                    result1 = domain1
+                    result1 = domain1 & ""
                 Case 1
                     For a = 0 To MainForm.ListView22.Items.Count - 1
                         domain2 = MainForm.TextBox27.Text.Trim.ToLower
                         Dim aa = domain2.Split("#")
                         For j = 0 To UBound(aa)
-                            If InStr(MainForm.ListView22.Items(a).Text, aa(j)) > 0 Then
-                            Else
-                                ' A row is added here once for each word it does not contain.
-                                domain1 = domain1 & "," & a
-                            End If
+                            If InStr(MainForm.ListView22.Items(a).Text.ToLower, aa(j)) > 0 Then Exit For
                         Next
+                        If j > UBound(aa) Then domain1 = domain1 & "," & a
                     Next
-                    result1 = domain1
+                    result1 = domain1 & ""
             End Select
 
 
@@ -78,7 +76,7 @@ Partial Public Class FrmFilter
                         If MainForm.ListView22.Items(i).SubItems(2).Text <> "-" And MainForm.ListView22.Items(i).SubItems(2).Text <> "" Then
                             ' Thousands separators are removed before converting, so "12,345"
                             ' compares as 12345.
-                            If CLng(Replace((MainForm.ListView22.Items(i).SubItems(2).Text), ",", "")) = CInt(MainForm.TextBox26.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 2, v) AndAlso v = CLng(MainForm.TextBox26.Text) Then
                                 refer1 = refer1 & "," & i
                             End If
                         End If
@@ -86,7 +84,7 @@ Partial Public Class FrmFilter
                 Case 0
                     For i = 0 To MainForm.ListView22.Items.Count - 1
                         If MainForm.ListView22.Items(i).SubItems(2).Text <> "-" And MainForm.ListView22.Items(i).SubItems(2).Text <> "" Then
-                            If CLng(Replace((MainForm.ListView22.Items(i).SubItems(2).Text), ",", "")) > CInt(MainForm.TextBox26.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 2, v) AndAlso v > CLng(MainForm.TextBox26.Text) Then
                                 refer1 = refer1 & "," & i
                             End If
                         End If
@@ -94,16 +92,16 @@ Partial Public Class FrmFilter
                 Case 1
                     For i = 0 To MainForm.ListView22.Items.Count - 1
                         If MainForm.ListView22.Items(i).SubItems(2).Text <> "-" And MainForm.ListView22.Items(i).SubItems(2).Text <> "" Then
-                            If CLng(Replace((MainForm.ListView22.Items(i).SubItems(2).Text), ",", "")) < CLng(MainForm.TextBox26.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 2, v) AndAlso v < CLng(MainForm.TextBox26.Text) Then
                                 refer1 = refer1 & "," & i
                             End If
                         End If
                     Next
             End Select
 
-            ' Keeps only the indexes found both here and in the earlier result. An empty result1
-            ' leaves nothing to intersect with, so this section's list becomes the result.
-            If result1 <> "" Then
+            ' Keeps only the indexes found both here and in the earlier result. A result1 of Nothing
+            ' means no earlier section has run, so this section's list becomes the result.
+            If result1 IsNot Nothing Then
                 Dim referarr As Object
                 Dim result2 As String
                 referarr = Split(refer1, ",")
@@ -118,7 +116,7 @@ Partial Public Class FrmFilter
                     End If
                 Next
             Else
-                result1 = refer1
+                result1 = refer1 & ""
             End If
         End If
 
@@ -128,7 +126,7 @@ Partial Public Class FrmFilter
                 Case 2
                     For i = 0 To MainForm.ListView22.Items.Count - 1
                         If MainForm.ListView22.Items(i).SubItems(3).Text <> "-" And MainForm.ListView22.Items(i).SubItems(3).Text <> "" Then
-                            If CLng(Replace((MainForm.ListView22.Items(i).SubItems(3).Text), ",", "")) = CLng(MainForm.TextBox20.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 3, v) AndAlso v = CLng(MainForm.TextBox20.Text) Then
                                 target1 = target1 & "," & i
                             End If
                         End If
@@ -136,7 +134,7 @@ Partial Public Class FrmFilter
                 Case 0
                     For i = 0 To MainForm.ListView22.Items.Count - 1
                         If MainForm.ListView22.Items(i).SubItems(3).Text <> "-" And MainForm.ListView22.Items(i).SubItems(3).Text <> "" Then
-                            If CLng(Replace((MainForm.ListView22.Items(i).SubItems(3).Text), ",", "")) > CLng(MainForm.TextBox20.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 3, v) AndAlso v > CLng(MainForm.TextBox20.Text) Then
                                 target1 = target1 & "," & i
                             End If
                         End If
@@ -144,13 +142,13 @@ Partial Public Class FrmFilter
                 Case 1
                     For i = 0 To MainForm.ListView22.Items.Count - 1
                         If MainForm.ListView22.Items(i).SubItems(3).Text <> "-" And MainForm.ListView22.Items(i).SubItems(3).Text <> "" Then
-                            If CLng(Replace((MainForm.ListView22.Items(i).SubItems(3).Text), ",", "")) < CLng(MainForm.TextBox20.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 3, v) AndAlso v < CLng(MainForm.TextBox20.Text) Then
                                 target1 = target1 & "," & i
                             End If
                         End If
                     Next
             End Select
-            If result1 <> "" Then
+            If result1 IsNot Nothing Then
                 Dim targetarr As Object
                 Dim result2 As String
                 targetarr = Split(target1, ",")
@@ -162,7 +160,7 @@ Partial Public Class FrmFilter
                     End If
                 Next
             Else
-                result1 = target1
+                result1 = target1 & ""
             End If
         End If
         '--------------------------------
@@ -171,7 +169,7 @@ Partial Public Class FrmFilter
                 Case 2
                     For i = 0 To MainForm.ListView22.Items.Count - 1
                         If MainForm.ListView22.Items(i).SubItems(4).Text <> "-" And MainForm.ListView22.Items(i).SubItems(4).Text <> "" Then
-                            If CLng(Replace((MainForm.ListView22.Items(i).SubItems(4).Text), ",", "")) = CLng(MainForm.TextBox19.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 4, v) AndAlso v = CLng(MainForm.TextBox19.Text) Then
 
 
                                 target2 = target2 & "," & i
@@ -181,7 +179,7 @@ Partial Public Class FrmFilter
                 Case 0
                     For i = 0 To MainForm.ListView22.Items.Count - 1
                         If MainForm.ListView22.Items(i).SubItems(4).Text <> "-" And MainForm.ListView22.Items(i).SubItems(4).Text <> "" Then
-                            If CLng(Replace((MainForm.ListView22.Items(i).SubItems(4).Text), ",", "")) > CLng(MainForm.TextBox19.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 4, v) AndAlso v > CLng(MainForm.TextBox19.Text) Then
 
 
                                 target2 = target2 & "," & i
@@ -191,7 +189,7 @@ Partial Public Class FrmFilter
                 Case 1
                     For i = 0 To MainForm.ListView22.Items.Count - 1
                         If MainForm.ListView22.Items(i).SubItems(4).Text <> "-" And MainForm.ListView22.Items(i).SubItems(4).Text <> "" Then
-                            If CLng(Replace((MainForm.ListView22.Items(i).SubItems(4).Text), ",", "")) < CLng(MainForm.TextBox19.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 4, v) AndAlso v < CLng(MainForm.TextBox19.Text) Then
 
                                 target2 = target2 & "," & i
                             End If
@@ -199,7 +197,7 @@ Partial Public Class FrmFilter
                     Next
             End Select
 
-            If result1 <> "" Then
+            If result1 IsNot Nothing Then
                 Dim targetarr As Object
                 Dim result2 As String
                 targetarr = Split(target2, ",")
@@ -211,7 +209,7 @@ Partial Public Class FrmFilter
                     End If
                 Next
             Else
-                result1 = target2
+                result1 = target2 & ""
             End If
 
 
@@ -224,10 +222,7 @@ Partial Public Class FrmFilter
                 Case 2
                     For i = 0 To MainForm.ListView22.Items.Count - 1
                         If MainForm.ListView22.Items(i).SubItems(5).Text <> "-" And MainForm.ListView22.Items(i).SubItems(5).Text <> "" Then
-                            ' Every comparison in this section is negated. Index 2 keeps values
-                            ' that differ, 0 keeps values at or below the threshold, and 1 keeps
-                            ' values at or above it.
-                            If Not CLng(Replace((MainForm.ListView22.Items(i).SubItems(5).Text), ",", "")) = CLng(MainForm.TextBox18.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 5, v) AndAlso v = CLng(MainForm.TextBox18.Text) Then
 
                                 target3 = target3 & "," & i
 
@@ -238,7 +233,7 @@ Partial Public Class FrmFilter
                 Case 0
                     For i = 0 To MainForm.ListView22.Items.Count - 1
                         If MainForm.ListView22.Items(i).SubItems(5).Text <> "-" And MainForm.ListView22.Items(i).SubItems(5).Text <> "" Then
-                            If Not CLng(Replace((MainForm.ListView22.Items(i).SubItems(5).Text), ",", "")) > CLng(MainForm.TextBox18.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 5, v) AndAlso v > CLng(MainForm.TextBox18.Text) Then
                                 target3 = target3 & "," & i
 
                             End If
@@ -247,14 +242,14 @@ Partial Public Class FrmFilter
                 Case 1
                     For i = 0 To MainForm.ListView22.Items.Count - 1
                         If MainForm.ListView22.Items(i).SubItems(5).Text <> "-" And MainForm.ListView22.Items(i).SubItems(5).Text <> "" Then
-                            If Not CLng(Replace((MainForm.ListView22.Items(i).SubItems(5).Text), ",", "")) < CLng(MainForm.TextBox18.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 5, v) AndAlso v < CLng(MainForm.TextBox18.Text) Then
                                 target3 = target3 & "," & i
 
                             End If
                         End If
                     Next
             End Select
-            If result1 <> "" Then
+            If result1 IsNot Nothing Then
                 Dim targetarr As Object
                 Dim result2 As String
                 targetarr = Split(target3, ",")
@@ -266,7 +261,7 @@ Partial Public Class FrmFilter
                     End If
                 Next
             Else
-                result1 = target3
+                result1 = target3 & ""
             End If
         End If
         '-------------------
