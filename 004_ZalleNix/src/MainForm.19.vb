@@ -79,7 +79,14 @@ Partial Public Class MainForm
             For i As Integer = 0 To list.Count - 1
                 If g1 Or g2 Or g3 Then Exit Sub
                 Dim u As String = list(i)
+                Dim claimed As Boolean = False
+                Monitor.Enter(Me.listkws)
                 If listkws(u) = "" Then
+                    listkws(u) = "wait"
+                    claimed = True
+                End If
+                Monitor.Exit(Me.listkws)
+                If claimed Then
                     found = True
                     SpiderBaiduKws(u)
                     Thread.Sleep(Me.NumericUpDown4.Value * 1000)
