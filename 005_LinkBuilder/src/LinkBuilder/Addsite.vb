@@ -3,8 +3,6 @@ Namespace LinkBuilder
 Public Class Addsite
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        On Error Resume Next
-
         If Me.TextBox1.Text = "" Then
             MsgBox("必须要输入关键词！", 64, "提示")
             Exit Sub
@@ -33,6 +31,7 @@ Public Class Addsite
             System.Windows.Forms.Application.DoEvents()
             str = myarray(i)
             If str <> "" Then
+                Try
                 '地址，标题
                 Select Case Me.TextBox2.Text.Trim
                     Case "1"
@@ -48,7 +47,7 @@ Public Class Addsite
                                 str2 = "select id from website where url = ?"
                                 mycm.CommandText = str2
                                 mycm.Parameters.Clear()
-                                mycm.Parameters.AddWithValue("@url", Class_Id.ToLower.Trim)
+                                mycm.Parameters.AddWithValue("@url", Replace(Class_Id.ToLower.Trim, "http://", ""))
                                 myrd = mycm.ExecuteReader
                                 If Not myrd.HasRows Then
                                     myrd.Close()
@@ -56,7 +55,7 @@ Public Class Addsite
                                         str2 = "insert into website (url,title,classid,pclassid) values (?,?,?,?)"
                                         mycm.Parameters.Clear()
                                         mycm.Parameters.AddWithValue("@url", Replace((Class_Id.ToLower.Trim), "http://", ""))
-                                        mycm.Parameters.AddWithValue("@title", Pclass_Id.Trim.ToLower)
+                                        mycm.Parameters.AddWithValue("@title", Pclass_Id)
                                         mycm.Parameters.AddWithValue("@classid", CInt(Form1.txtsiteclass.Text))
                                         mycm.Parameters.AddWithValue("@pclassid", CInt(Form1.txtsiteclass.Text))
                                     Else
@@ -64,7 +63,7 @@ Public Class Addsite
                                         str2 = "insert into website (url,title,classid,pclassid) values (?,?,?,?)"
                                         mycm.Parameters.Clear()
                                         mycm.Parameters.AddWithValue("@url", Replace((Class_Id.ToLower.Trim), "http://", ""))
-                                        mycm.Parameters.AddWithValue("@title", Pclass_Id.Trim.ToLower)
+                                        mycm.Parameters.AddWithValue("@title", Pclass_Id)
                                         mycm.Parameters.AddWithValue("@classid", CInt(Form1.txtsiteclass.Text))
                                         mycm.Parameters.AddWithValue("@pclassid", articletype)
                                     End If
@@ -90,10 +89,11 @@ Public Class Addsite
                         Class_Id = str.Split("#")(0)
                         If InStr(Class_Id, ".") Then
                             Pclass_Id = str.Split("#")(1)
-                            str2 = "select id from links where website = ?"
+                            str2 = "select id from links where website = ? and linkurl = ?"
                             mycm.CommandText = str2
                             mycm.Parameters.Clear()
-                            mycm.Parameters.AddWithValue("@website", Class_Id.ToLower.Trim)
+                            mycm.Parameters.AddWithValue("@website", Form1.GroupBox35.Text.Split("的")(0))
+                            mycm.Parameters.AddWithValue("@linkurl", Replace(Class_Id.ToLower.Trim, "http://", ""))
                             myrd = mycm.ExecuteReader
                             If Not myrd.HasRows Then
                                 myrd.Close()
@@ -117,6 +117,8 @@ Public Class Addsite
                     Case "3"
 
                 End Select
+                Catch
+                End Try
             End If
         Next
         MsgBox("成功加入" & xm & "个" & mstr & "！", 64, "提示")
