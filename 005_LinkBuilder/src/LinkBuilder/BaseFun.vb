@@ -189,17 +189,20 @@ Module BaseFun
     End Function
     Public Function GetHttpPage(ByVal url As String, ByVal encode As String, Optional ByVal trytime As Integer = 10) As String
         Try
-            If Left(url, 7).ToLower <> "http://" Then url = "http://" & url
+            If Left(url, 7).ToLower <> "http://" And Left(url, 8).ToLower <> "https://" Then url = "http://" & url
             Dim request As HttpWebRequest = HttpWebRequest.Create(url)
             Dim conatiner As CookieContainer = New CookieContainer()
             request.CookieContainer = conatiner
             If trytime = 10 Then trytime = setting_trytime
             request.Timeout = trytime * 1000
-            Dim responseStream As System.IO.Stream = request.GetResponse().GetResponseStream()
+            Using response As WebResponse = request.GetResponse()
+            Dim responseStream As System.IO.Stream = response.GetResponseStream()
             Dim sr As System.IO.StreamReader = New System.IO.StreamReader(responseStream, System.Text.Encoding.GetEncoding(encode))
             GetHttpPage = sr.ReadToEnd()
+            End Using
             My.Application.DoEvents()
         Catch ex As Exception
+            If TypeOf ex Is WebException AndAlso DirectCast(ex, WebException).Response IsNot Nothing Then DirectCast(ex, WebException).Response.Close()
             GetHttpPage = ex.ToString()
         End Try
 
@@ -219,11 +222,12 @@ Module BaseFun
         Dim newStream As System.IO.Stream = request.GetRequestStream()
         newStream.Write(bys, 0, bys.Length)
         newStream.Close()
-        Dim response As HttpWebResponse = request.GetResponse()
+        Using response As HttpWebResponse = request.GetResponse()
         If response.StatusCode = HttpStatusCode.OK Then
             Dim sr As System.IO.StreamReader = New System.IO.StreamReader(response.GetResponseStream(), System.Text.Encoding.GetEncoding("GB2312"))
             Return sr.ReadToEnd()
         End If
+        End Using
         Return ""
 
     End Function
@@ -322,7 +326,7 @@ Module BaseFun
         Dim strLinkPos As String
         Dim intLinkPos, intLinkPosStart, intLinkPosEnd As Integer
         If linkstr <> "" Then
-            strLinkPos = GetLinkPos(tmpurl, websrc, linkstr)
+            strLinkPos = GetLinkPos(host, websrc, linkstr)
             intLinkPosStart = Split(strLinkPos, "|")(0)
             intLinkPosStart = CLng(intLinkPosStart)
             intLinkPosEnd = Split(strLinkPos, "|")(1)
@@ -351,7 +355,7 @@ Module BaseFun
                         If Right(url, 1) = "/" Then url = Left(url, Len(url) - 1)
                         If linkstr <> "" Then
                             If intLinkPos >= intLinkPosStart And intLinkPos <= intLinkPosEnd Then
-                                If Not CheckInListview(Replace(url, "http://", ""), lv) Then
+                                If Not CheckInListview(Replace(url, "http://", ""), lv) AndAlso Not CheckTagInListview(url, lv) Then
                                     If showtxt Then
                                         Call lv.Items.Add(Replace(url, "http://", "") & "(" & Ls & ")")
                                     Else
@@ -363,7 +367,7 @@ Module BaseFun
                         Else
 
                             If InStr(url, "miibeian.gov.cn") = 0 Then
-                                If Not CheckInListview(Replace(url, "http://", ""), lv) Then
+                                If Not CheckInListview(Replace(url, "http://", ""), lv) AndAlso Not CheckTagInListview(url, lv) Then
                                     If showtxt Then
                                         lv.Items.Add(Replace(url, "http://", "") & "(" & Ls & ")")
                                     Else
@@ -379,6 +383,14 @@ Module BaseFun
         Next
 
     End Sub
+    '判断链接URL是否已存在于ListView的Tag中
+    Private Function CheckTagInListview(ByVal tagstr As String, ByVal lvw As ListView) As Boolean
+        Dim i As Integer
+        For i = 0 To lvw.Items.Count - 1
+            If CStr(lvw.Items(i).Tag) = tagstr Then Return True
+        Next i
+        Return False
+    End Function
     Private Function GetLinkPos(ByVal tmpurl As String, ByVal websrc As String, ByVal Linkstr As String) As String
         Dim linkarray As Object
         Dim url, Linktxt As String
@@ -784,7 +796,7 @@ label:
                 If txt Then
                     str = "查询日期 百度收录 百度反链 百度快照日期 百度一周收录 百度一月收录 百度一年收录 谷歌收录 谷歌反链 谷歌快照日期 谷歌一周收录 谷歌一月收录 谷歌一年收录 雅虎收录 雅虎反链 雅虎快照日期 搜狗收录 搜狗反链 搜狗快照日期 搜搜收录 搜搜反链 搜搜快照日期 有道收录 有道反链 有道快照日期 PR Alexa SogouRank ChinaRank"
                 Else
-                    str = "<html><title>相关关键词分析报告</title>" + "<meta http-equiv=""Content-Type"" content=""text/html; charset=gb2312"" />" + "<body><table width='100%' border='0' style='font-size:12px'><tr align=center style='font-weight:bold'>" + "<td width='4%' height='25'>查询日期</td>" + "<td width='4%'>百度收录</td>" + "<td width='4%'>百度反链</td>" + "<td width='4%'>百度快照日期</td>" + "<td width='4%'>百度一周收录</td>" + "<td width='4%'>百度一月收录</td>" + "<td width='4%'>百度一年收录</td>" + "<td width='4%'>谷歌收录</td>" + "<td width='4%'>谷歌反链</td>" + "<td width='4%'>谷歌一周收录</td>" + "<td width='4%'>谷歌一月收录</td>" + "<td width='4%'>谷歌一年收录</td>" + "<td width='4%'>雅虎收录</td>" + "<td width='4%'>雅虎反链</td>" + "<td width='4%'>雅虎快照日期</td>" + "<td width='4%'>搜狗收录</td>" + "<td width='4%'>搜狗反链</td>" + "<td width='4%'>搜狗快照日期</td>" + "<td width='4%'>搜搜收录</td>" + "<td width='4%'>搜搜反链</td>" + "<td width='4%'>有道收录</td>" + "<td width='4%'>有道反链</td>" + "<td width='4%'>有道快照日期</td>" + "<td width='4%'>PR</td>" + "<td width='4%'>Alexa</td>" + "<td width='4%'>SogouRank</td>" + "<td width='4%'>ChinaRank</td>" + "</tr>"
+                    str = "<html><title>相关关键词分析报告</title>" + "<meta http-equiv=""Content-Type"" content=""text/html; charset=gb2312"" />" + "<body><table width='100%' border='0' style='font-size:12px'><tr align=center style='font-weight:bold'>" + "<td width='4%' height='25'>查询日期</td>" + "<td width='4%'>百度收录</td>" + "<td width='4%'>百度反链</td>" + "<td width='4%'>百度快照日期</td>" + "<td width='4%'>百度一周收录</td>" + "<td width='4%'>百度一月收录</td>" + "<td width='4%'>百度一年收录</td>" + "<td width='4%'>谷歌收录</td>" + "<td width='4%'>谷歌反链</td>" + "<td width='4%'>谷歌一周收录</td>" + "<td width='4%'>谷歌一月收录</td>" + "<td width='4%'>谷歌一年收录</td>" + "<td width='4%'>雅虎收录</td>" + "<td width='4%'>雅虎反链</td>" + "<td width='4%'>雅虎快照日期</td>" + "<td width='4%'>搜狗收录</td>" + "<td width='4%'>搜狗反链</td>" + "<td width='4%'>搜狗快照日期</td>" + "<td width='4%'>搜搜收录</td>" + "<td width='4%'>搜搜快照日期</td>" + "<td width='4%'>有道收录</td>" + "<td width='4%'>有道反链</td>" + "<td width='4%'>有道快照日期</td>" + "<td width='4%'>PR</td>" + "<td width='4%'>Alexa</td>" + "<td width='4%'>SogouRank</td>" + "<td width='4%'>ChinaRank</td>" + "</tr>"
                 End If
             Case 10
                 If txt Then
