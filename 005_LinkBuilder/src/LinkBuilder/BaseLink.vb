@@ -584,7 +584,7 @@ Module BaseLink
                     If Links.linkerr Then
                         ' Each record is seven "||"-separated fields: URL, PR, Alexa, Baidu index,
                         ' Baidu snapshot, Google index and detail. GetLinkCheckHis splits on "||",
-                        ' reads the detail at SubItems(6) and looks for the text "对方网站不可达到" there,
+                        ' reads the detail at SubItems(6) and looks for its start "对方网站" there,
                         ' so the field order and this wording must stay in step. A value that
                         ' itself contains "||" would shift the fields.
                         linkstr = siteurl & "||" & prank & "||" & alexa & "||" & baidus & "||" & baidusnap & "||" & googles & "||对方网站不可达到，原因:" & siteinfo
@@ -764,9 +764,9 @@ Module BaseLink
                                 ' SubItems(7).
                                 Form1.ListView1.Items(Form1.ListView1.Items.Count - 1).SubItems.Add(myReader("checktime"))
                                 Dim netype As String = Form1.ListView1.Items(Form1.ListView1.Items.Count - 1).SubItems(6).Text
-                                ' These texts are the ones CheckLinks writes: the
+                                ' These texts are the ones the link checks write: the start of the
                                 ' unreachable-reason prefix and the "not found" result.
-                                If InStr(Form1.ListView1.Items(Form1.ListView1.Items.Count - 1).SubItems(6).Text, "对方网站不可达到") <> 0 Then
+                                If InStr(Form1.ListView1.Items(Form1.ListView1.Items.Count - 1).SubItems(6).Text, "对方网站") <> 0 Then
                                     Form1.ListView1.Items(Form1.ListView1.Items.Count - 1).ImageKey = "no"
                                 Else
                                     If InStr(Form1.ListView1.Items(Form1.ListView1.Items.Count - 1).SubItems(6).Text, "未发现本站") <> 0 Then
@@ -780,6 +780,8 @@ Module BaseLink
                     End If
                 Next
             Loop
+            myReader.Close()
+            mycmd.Dispose()
             Form1.status1.Text = "就绪"
             Form1.status2.Text = ""
         End If
@@ -832,9 +834,11 @@ Module BaseLink
         myReader = mycmd.ExecuteReader()
         myReader.Read()
         If IsDBNull(myReader(0)) Then
+            myReader.Close()
             Return True
         Else
             strLastTime = myReader(0)
+            myReader.Close()
             ' "小时" is stripped from the setting, so "24小时" gives 24. DateDiff with "h" counts hour
             ' boundaries crossed, and the test is strictly greater, so exactly 24 gives False.
             If DateDiff("h", strLastTime, Now()) > CInt(Form1.ComboBox23.Text.Replace("小时", "")) Then
