@@ -506,12 +506,11 @@ Public Class CSeo
             GetYoudao = Trim(BaseFun.GetMemo(gs, """>共", "条"))
             GetYoudao = Replace(GetYoudao, "约", "")
             GetYoudao = Replace(GetYoudao, ",", "")
-            ' 万 is a ten-thousand multiplier. For example, "12万" splits into "12" and "", UBound
-            ' is 1, and the result is 12 * 10000 = 120000. The two-term sum runs only when 万
-            ' appears twice.
+            ' 万 is a ten-thousand multiplier. For example, "12万" gives 12 * 10000 = 120000, and
+            ' "12万3456" splits into "12" and "3456" and gives 12 * 10000 + 3456 = 123456.
             If InStr(GetYoudao, "万") <> 0 Then
                 ty = Split(GetYoudao, "万")
-                If UBound(ty) > 1 Then
+                If UBound(ty) >= 1 AndAlso Trim(ty(1)) <> "" Then
                     GetYoudao = CInt(ty(0)) * 10000 + CInt(ty(1))
                 Else
                     GetYoudao = CInt(ty(0)) * 10000
