@@ -307,7 +307,9 @@ L01:
                 If myfl.linkerr = True Then Clink = "error"
 
                 SetCheckLink1(link, v2, v5, Clink)
-                listW(link) = "ok"
+                SyncLock listW
+                    listW(link) = "ok"
+                End SyncLock
                 If myfl.linkerr = True Then
                     ' One record is seven fields joined by "||": link, PR, Alexa, site count,
                     ' snapshot, Google count, link status.
@@ -319,11 +321,13 @@ L01:
                 End If
                 ' Records go into alltags one per line, with CRLF between them and none before the
                 ' first.
-                If alltags = "" Then
-                    alltags = tags
-                Else
-                    alltags = alltags + vbCrLf + tags
-                End If
+                SyncLock listW
+                    If alltags = "" Then
+                        alltags = tags
+                    Else
+                        alltags = alltags + vbCrLf + tags
+                    End If
+                End SyncLock
 
             End If
         Next
@@ -571,15 +575,14 @@ L0:
         If sitename = "网站" Then
             MsgBox("请先在网站列表中选择一个网站", MsgBoxStyle.Information, "提示")
         Else
-            ' The input must be "url#title". Without "#", reading the title fails, the error is
-            ' skipped, and the title stays empty.
             Dim url$ = InputBox("格式为：链接网站URL#链接网站名称" + vbCrLf + "示例：www.sohu.com#搜狐", "请输入链接网站url和名称")
             If url <> "" Then
                 Dim mytitle$ = ""
                 Dim myurl$ = ""
                 myurl = url.Split("#")(0)
-                ' A URL with no dot is rejected before anything reaches the database.
-                If InStr(myurl, ".") <= 0 Then
+                ' A URL with no dot, or an input with no "#", is rejected before anything reaches
+                ' the database.
+                If InStr(myurl, ".") <= 0 OrElse InStr(url, "#") = 0 Then
                     MsgBox("URL格式不正确", MsgBoxStyle.Information, "提示")
                 Else
                     mytitle = url.Split("#")(1)
@@ -588,8 +591,9 @@ L0:
                     Dim cmd As New OleDb.OleDbCommand
                     Dim dr As OleDb.OleDbDataReader
                     cmd.Connection = myConn
-                    Dim sql$ = "select * from links where website = ?"
+                    Dim sql$ = "select * from links where website = ? and linkurl = ?"
                     cmd.CommandText = sql
+                    cmd.Parameters.AddWithValue("?", sitename)
                     cmd.Parameters.AddWithValue("?", myurl.Trim.ToLower)
                     dr = cmd.ExecuteReader
                     If dr.HasRows Then
