@@ -79,7 +79,9 @@ nextc1:
                         ' The item's Tag holds the database id for the links row; the visible text
                         ' is not used to find the row.
                         mycmd.Parameters.AddWithValue("?", ListView25.Items(i1).Tag)
+                        Err.Clear()
                         mycmd.ExecuteNonQuery()
+                        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "提示") : Exit Sub
                         ListView25.Items.Remove(ListView25.Items(i1))
                         GoTo nextc1
                     End If
