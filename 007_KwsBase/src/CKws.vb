@@ -212,14 +212,21 @@ Public Class CKws
             objreq.CookieContainer = objreq2
             objreq.Timeout = 5000
 
-            Dim objstream As System.IO.Stream = objreq.GetResponse().GetResponseStream()
-            ' The encoding must match the page's charset, or Chinese markers such as 相关搜索 will not
-            ' match the decoded text.
-            Dim objsr As New System.IO.StreamReader(objstream, System.Text.Encoding.GetEncoding(encode))
+            Using objresp As System.Net.WebResponse = objreq.GetResponse()
+                Dim objstream As System.IO.Stream = objresp.GetResponseStream()
+                ' The encoding must match the page's charset, or Chinese markers such as 相关搜索 will not
+                ' match the decoded text.
+                Dim objsr As New System.IO.StreamReader(objstream, System.Text.Encoding.GetEncoding(encode))
 
-            Return objsr.ReadToEnd()
+                Dim content As String = objsr.ReadToEnd()
+                objsr.Close()
+                Return content
+            End Using
 
         Catch ex As Exception
+            If TypeOf ex Is System.Net.WebException AndAlso DirectCast(ex, System.Net.WebException).Response IsNot Nothing Then
+                DirectCast(ex, System.Net.WebException).Response.Close()
+            End If
             ' Failures return the exception text instead of throwing. Callers then parse that
             ' text, find none of their markers, and get "".
             Return ex.ToString()
