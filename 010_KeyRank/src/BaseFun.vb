@@ -20,9 +20,16 @@ Module BaseFun
             req.CookieContainer = New System.Net.CookieContainer
             req.UserAgent = "Mozilla/4.0 (compatible; MSIE 6.0; Windows NT 5.1; SV1; Maxthon)"
             req.Timeout = 10000
-            Dim reader As New StreamReader(req.GetResponse.GetResponseStream, System.Text.Encoding.GetEncoding(encode))
-            Return reader.ReadToEnd
+            Using resp As System.Net.WebResponse = req.GetResponse
+                Dim reader As New StreamReader(resp.GetResponseStream, System.Text.Encoding.GetEncoding(encode))
+                Dim content As String = reader.ReadToEnd
+                reader.Close()
+                Return content
+            End Using
         Catch ex As Exception
+            If TypeOf ex Is System.Net.WebException AndAlso DirectCast(ex, System.Net.WebException).Response IsNot Nothing Then
+                DirectCast(ex, System.Net.WebException).Response.Close()
+            End If
             Return ex.ToString
         End Try
     End Function
