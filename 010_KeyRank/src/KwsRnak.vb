@@ -86,6 +86,7 @@ Public Class KwsRnak
         On Error Resume Next
         Dim keyword1 As String
         BaiduUrlStr = ""
+        Baidustr = ""
         yhdm = ""
         ' Baidu's query is encoded as gb2312, matching the page encoding passed to GetHttpPage.
         keyword1 = HttpUtility.UrlEncode(vKeyword, System.Text.Encoding.GetEncoding("gb2312"))
@@ -118,6 +119,8 @@ Public Class KwsRnak
 
 
                     j = BaseFun.GetMemo(i, "href=""", """")
+                    j = j.Replace("http://", "")
+                    If Right(j, 1) = "/" Then j = Left(j, Len(j) - 1)
                     If istg = True Then
                         k = 1
                     Else
@@ -221,6 +224,7 @@ Public Class KwsRnak
                 ' Only blocks containing vUrl anywhere are examined further.
                 If InStr(yhdm(c), vUrl) <> 0 Then
                     tmpurl = BaseFun.GetMemo(yhdm(c), "href=""", """")
+                    boolstr = False
 
                     ' These steps lowercase the link, but the comparison with vUrl is
                     ' case-sensitive. vUrl should therefore be lowercase to match.
@@ -285,6 +289,7 @@ Public Class KwsRnak
                 If InStr(BaseFun.GetMemo(yhdm(c), "<h3>", "</h3>"), vUrl) <> 0 Then
                     ' The link is taken from the href that follows the "})" text in the block.
                     tmpurl = BaseFun.GetMemo(yhdm(c), "})"" href=""", """")
+                    boolstr = False
 
                     If InStr(LCase(tmpurl), "http://") Then
                         tmpurl = Replace(LCase(tmpurl), "http://", "")
@@ -330,17 +335,19 @@ Public Class KwsRnak
         On Error Resume Next
         keyword1 = HttpUtility.UrlEncode(vKeyword, System.Text.Encoding.GetEncoding("gb2312"))
         SogouUrlStr = ""
+        Sogoustr = ""
         tzurl = ""
         a = 0
         For b = s To vMaxnum - 1
 
-            k = 10 * b
+            k = b + 1
             str = "http://www.sogou.com/web?query=" & keyword1 & "&page=" & k
             u = BaseFun.GetHttpPage(str, "gb2312")
             yhdm = Split(u, " class=""ff"" ")
             For c = 1 To UBound(yhdm)
                 If InStr(yhdm(c), vUrl) <> 0 Then
                     tmpurl = BaseFun.GetMemo(yhdm(c), "href=" & Chr(34), Chr(34))
+                    boolstr = False
 
                     If InStr(LCase(tmpurl), "http://") Then
                         tmpurl = Replace(LCase(tmpurl), "http://", "")
@@ -365,10 +372,10 @@ Public Class KwsRnak
                     End If
                 End If
             Next
-            ' Once a match has been seen, even at or below rank, boolstr stays True. The search
-            ' then ends after this page and returns that position.
+            ' A match on this page whose rank was not above the rank argument is cleared, and the
+            ' scan goes on to the next page.
             If boolstr = True Then
-                Return a
+                boolstr = False
             End If
 
             d = 0
@@ -392,17 +399,19 @@ Public Class KwsRnak
         On Error Resume Next
         keyword1 = HttpUtility.UrlEncode(vKeyword, System.Text.Encoding.GetEncoding("gb2312"))
         SoSoUrlStr = ""
+        SoSostr = ""
         tzurl = ""
         a = 0
         For b = s To vMaxnum - 1
 
-            k = 10 * b
+            k = b + 1
             str = "http://www.soso.com/q?w=" & keyword1 & "&pg=" & k
             u = BaseFun.GetHttpPage(str, "gb2312")
             yhdm = Split(u, "><h3><a")
             For c = 1 To UBound(yhdm)
                 If InStr(yhdm(c), vUrl) <> 0 Then
                     tmpurl = BaseFun.GetMemo(yhdm(c), "href=" & Chr(34), Chr(34))
+                    boolstr = False
 
                     If InStr(LCase(tmpurl), "http://") Then
                         tmpurl = Replace(LCase(tmpurl), "http://", "")
@@ -428,7 +437,7 @@ Public Class KwsRnak
                 End If
             Next
             If boolstr = True Then
-                Return a
+                boolstr = False
             End If
 
             d = 0
@@ -452,6 +461,7 @@ Public Class KwsRnak
         On Error Resume Next
         keyword1 = HttpUtility.UrlEncode(vKeyword, System.Text.Encoding.GetEncoding("utf-8"))
         YoudaoUrlStr = ""
+        Youdaostr = ""
         tzurl = ""
         a = 0
         For b = s To vMaxnum - 1
@@ -467,6 +477,7 @@ Public Class KwsRnak
                     ' The split removed the "http" prefix, so the link is read from "://" to the
                     ' closing quote and carries no scheme.
                     tmpurl = BaseFun.GetMemo(yhdm(c), "://", """")
+                    boolstr = False
 
                     If InStr(LCase(tmpurl), "http://") Then
                         tmpurl = Replace(LCase(tmpurl), "http://", "")
@@ -492,7 +503,7 @@ Public Class KwsRnak
                 End If
             Next
             If boolstr = True Then
-                Return a
+                boolstr = False
             End If
 
             d = 0
@@ -516,6 +527,7 @@ Public Class KwsRnak
         On Error Resume Next
         keyword1 = HttpUtility.UrlEncode(vKeyword, System.Text.Encoding.GetEncoding("utf-8"))
         BingUrlStr = ""
+        Bingstr = ""
         tzurl = ""
         a = 0
         For b = s To vMaxnum - 1
@@ -527,6 +539,7 @@ Public Class KwsRnak
             For c = 1 To UBound(yhdm)
                 If InStr(yhdm(c), vUrl) <> 0 Then
                     tmpurl = BaseFun.GetMemo(yhdm(c), "href=""", """")
+                    boolstr = False
 
                     If InStr(LCase(tmpurl), "http://") Then
                         tmpurl = Replace(LCase(tmpurl), "http://", "")
@@ -552,7 +565,7 @@ Public Class KwsRnak
                 End If
             Next
             If boolstr = True Then
-                Return a
+                boolstr = False
             End If
 
             d = 0
