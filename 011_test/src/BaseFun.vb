@@ -406,10 +406,17 @@ Module BaseFun
             HttpWReq.Accept = "text/html,application/xhtml+xml,application/xml;q=0.9,*/*;q=0.8"
             HttpWReq.UserAgent = "Mozilla/5.0 (Windows; U; Windows NT 5.2; zh-CN; rv:1.9.2.8) Gecko/20100722 Firefox/3.6.8"
             HttpWReq.Timeout = trytime * 1000
-            Dim ReceiveStream As Stream = HttpWReq.GetResponse.GetResponseStream
-            Dim readStream As StreamReader = New StreamReader(ReceiveStream, System.Text.Encoding.GetEncoding(encode))
-            Return readStream.ReadToEnd()
+            Using HttpWResp As WebResponse = HttpWReq.GetResponse
+                Dim ReceiveStream As Stream = HttpWResp.GetResponseStream
+                Dim readStream As StreamReader = New StreamReader(ReceiveStream, System.Text.Encoding.GetEncoding(encode))
+                Dim content As String = readStream.ReadToEnd()
+                readStream.Close()
+                Return content
+            End Using
         Catch ex As Exception
+            If TypeOf ex Is WebException AndAlso DirectCast(ex, WebException).Response IsNot Nothing Then
+                DirectCast(ex, WebException).Response.Close()
+            End If
             Return ex.ToString
         End Try
     End Function
