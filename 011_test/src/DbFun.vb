@@ -51,13 +51,16 @@ Module DbFun
         dbcom.Connection = dbconn
         dbcom.CommandText = sql
         Dim rs As OleDbDataReader = dbcom.ExecuteReader()
-        If (rs.Read()) Then
-            db_query = rs(fd)
-        Else
-            db_query = ""
-        End If
-        rs.Close()
-        dbcom.Dispose()
+        Try
+            If (rs.Read()) Then
+                If IsDBNull(rs(fd)) Then db_query = "" Else db_query = rs(fd)
+            Else
+                db_query = ""
+            End If
+        Finally
+            rs.Close()
+            dbcom.Dispose()
+        End Try
     End Function
     Public Function db_maxid(ByVal tb As String, ByVal fd As String) As String
         If dbconn.State = ConnectionState.Closed Then
@@ -122,13 +125,16 @@ Module DbFun
         dbcom.Connection = sqldbconn
         dbcom.CommandText = sql
         Dim rs As SqlDataReader = dbcom.ExecuteReader()
-        If (rs.Read()) Then
-            sqldb_query = rs(fd)
-        Else
-            sqldb_query = ""
-        End If
-        rs.Close()
-        dbcom.Dispose()
+        Try
+            If (rs.Read()) Then
+                If IsDBNull(rs(fd)) Then sqldb_query = "" Else sqldb_query = rs(fd)
+            Else
+                sqldb_query = ""
+            End If
+        Finally
+            rs.Close()
+            dbcom.Dispose()
+        End Try
     End Function
     Public Function sqldb_maxid(ByVal tb As String, ByVal fd As String) As String
         If sqldbconn.State = ConnectionState.Closed Then
