@@ -380,6 +380,7 @@ Partial Public Class FrmFilter
         SaveFileDialog1.FileName = ""
         SaveFileDialog1.ShowDialog()
         If SaveFileDialog1.FileName = "" Then Exit Sub '没选择要替换的文件返回
+        If Not BaseFun.CanWriteFile(SaveFileDialog1.FileName) Then Exit Sub
 
         Dim filename As String = SaveFileDialog1.FileName
 
@@ -417,6 +418,7 @@ Partial Public Class FrmFilter
         SaveFileDialog1.FileName = ""
         SaveFileDialog1.ShowDialog()
         If SaveFileDialog1.FileName = "" Then Exit Sub '没选择要替换的文件返回
+        If Not BaseFun.CanWriteFile(SaveFileDialog1.FileName) Then Exit Sub
 
         Dim filename As String = SaveFileDialog1.FileName
 

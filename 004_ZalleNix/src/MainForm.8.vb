@@ -26,6 +26,7 @@ Partial Public Class MainForm
         SaveFileDialog1.FileName = ""
         SaveFileDialog1.ShowDialog() '显示保存对话框()
         If SaveFileDialog1.FileName = "" Then Exit Sub '如果保存对话框中选择了路径，则将listview中的内容导出到txt中
+        If Not CanWriteFile(SaveFileDialog1.FileName) Then Exit Sub
         ' lastexport decides which list is written. If it names none of these, no file is written.
         If lastexport = "listview9" Then
             ListviewToHtml(Me.ListView9, SaveFileDialog1.FileName, True, 1, status2)

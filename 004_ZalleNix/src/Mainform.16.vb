@@ -598,6 +598,7 @@ Partial Public Class MainForm
         SaveFileDialog1.FileName = ""
         SaveFileDialog1.ShowDialog()
         If SaveFileDialog1.FileName = "" Then Exit Sub
+        If Not CanWriteFile(SaveFileDialog1.FileName) Then Exit Sub
         ListviewToHtml(ListView4, SaveFileDialog1.FileName, True, 10, status2)
         If MessageBox.Show("导出成功，是否现在打开！", "系统提示", MessageBoxButtons.OKCancel, MessageBoxIcon.Information) = Windows.Forms.DialogResult.OK Then
             Shell("notepad """ & SaveFileDialog1.FileName & """", AppWinStyle.NormalFocus)
