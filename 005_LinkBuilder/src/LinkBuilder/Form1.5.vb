@@ -12,6 +12,25 @@ Partial Public Class Form1
     Private ReadOnly listWLock As New Object
     Private ReadOnly listLock As New Object
 
+    ' A worker takes key only when no other worker holds it (listW is the claim set).
+    Private Function ClaimKey(ByVal key As String) As Boolean
+        SyncLock listWLock
+            If listW.ContainsKey(key) Then Return False
+            listW.Add(key, "")
+            Return True
+        End SyncLock
+    End Function
+
+    ' Queues url with its header, unless another worker queued it first.
+    Private Sub QueueUrl(ByVal url As String, ByVal header As Dictionary(Of String, String))
+        SyncLock listLock
+            If Not listHeader.ContainsKey(url) Then
+                listHeader.Add(url, header)
+                list.Add(url)
+            End If
+        End SyncLock
+    End Sub
+
     ''' <summary>
     ''' Worker loop that runs until its thread is stopped. It fetches each queued URL with an empty status, records the
     ''' result, and queues the links it finds. On Error Resume Next continues at the next statement
@@ -147,12 +166,7 @@ Partial Public Class Form1
                                                 newheader.Add("status", "")
                                                 newheader.Add("dep", CInt(keyvalue("dep")) + 1)
                                                 newheader.Add("websrc", "")
-                                                SyncLock listLock
-                                                    If Not listHeader.ContainsKey(strTrueUrl) Then
-                                                        listHeader.Add(strTrueUrl, newheader)
-                                                        list.Add(strTrueUrl)
-                                                    End If
-                                                End SyncLock
+                                                QueueUrl(strTrueUrl, newheader)
                                             Else
                                                 SetText2(strTrueUrl, key)
                                             End If
@@ -168,12 +182,7 @@ Partial Public Class Form1
                                                 newheader.Add("status", "")
                                                 newheader.Add("dep", CInt(keyvalue("dep")) + 1)
                                                 newheader.Add("websrc", "")
-                                                SyncLock listLock
-                                                    If Not listHeader.ContainsKey(newurl) Then
-                                                        listHeader.Add(newurl, newheader)
-                                                        list.Add(newurl)
-                                                    End If
-                                                End SyncLock
+                                                QueueUrl(newurl, newheader)
                                             Else
                                                 SetText2(newurl, key)
                                             End If
@@ -203,14 +212,7 @@ Partial Public Class Form1
             For i = 0 To list.Count - 1
                 Dim key As String
                 key = list.Item(i)
-                Dim claimed As Boolean = False
-                SyncLock listWLock
-                    If Not listW.ContainsKey(key) Then
-                        listW.Add(key, "")
-                        claimed = True
-                    End If
-                End SyncLock
-                If claimed Then
+                If ClaimKey(key) Then
                     Dim keyvalue As Dictionary(Of String, String)
                     keyvalue = listHeader.Item(key)
                     If keyvalue("status") = "" Then
@@ -291,12 +293,7 @@ Partial Public Class Form1
                                                     newheader.Add("status", "")
                                                     newheader.Add("dep", CInt(keyvalue("dep")) + 1)
                                                     newheader.Add("websrc", "")
-                                                    SyncLock listLock
-                                                        If Not listHeader.ContainsKey(strTrueUrl) Then
-                                                            listHeader.Add(strTrueUrl, newheader)
-                                                            list.Add(strTrueUrl)
-                                                        End If
-                                                    End SyncLock
+                                                    QueueUrl(strTrueUrl, newheader)
                                                     ' The new URL is reported with its depth and the
                                                     ' page that led to it.
                                                     SetText(strTrueUrl, CInt(keyvalue("dep")) + 1, key)
@@ -316,12 +313,7 @@ Partial Public Class Form1
                                                     newheader.Add("status", "")
                                                     newheader.Add("dep", CInt(keyvalue("dep")) + 1)
                                                     newheader.Add("websrc", "")
-                                                    SyncLock listLock
-                                                        If Not listHeader.ContainsKey(newurl) Then
-                                                            listHeader.Add(newurl, newheader)
-                                                            list.Add(newurl)
-                                                        End If
-                                                    End SyncLock
+                                                    QueueUrl(newurl, newheader)
                                                     SetText(newurl, CInt(keyvalue("dep")) + 1, key)
                                                 Else
                                                     SetText2(newurl, key)
@@ -361,14 +353,7 @@ Partial Public Class Form1
 
                 ' listW acts as a claim set. A key is added before work starts and removed only
                 ' after its status is set, so a worker skips keys another worker currently holds.
-                Dim claimed As Boolean = False
-                SyncLock listWLock
-                    If Not listW.ContainsKey(key) Then
-                        listW.Add(key, "")
-                        claimed = True
-                    End If
-                End SyncLock
-                If claimed Then
+                If ClaimKey(key) Then
                     Dim keyvalue As Dictionary(Of String, String)
                     keyvalue = listHeader.Item(key)
                     If keyvalue("status") = "" Then
@@ -449,12 +434,7 @@ Partial Public Class Form1
                                                     newheader.Add("status", "")
                                                     newheader.Add("dep", CInt(keyvalue("dep")) + 1)
                                                     newheader.Add("websrc", "")
-                                                    SyncLock listLock
-                                                        If Not listHeader.ContainsKey(strTrueUrl) Then
-                                                            listHeader.Add(strTrueUrl, newheader)
-                                                            list.Add(strTrueUrl)
-                                                        End If
-                                                    End SyncLock
+                                                    QueueUrl(strTrueUrl, newheader)
                                                     SetText(strTrueUrl, CInt(keyvalue("dep")) + 1, key)
                                                 Else
                                                     SetText2(strTrueUrl, key)
@@ -472,12 +452,7 @@ Partial Public Class Form1
                                                     newheader.Add("status", "")
                                                     newheader.Add("dep", CInt(keyvalue("dep")) + 1)
                                                     newheader.Add("websrc", "")
-                                                    SyncLock listLock
-                                                        If Not listHeader.ContainsKey(newurl) Then
-                                                            listHeader.Add(newurl, newheader)
-                                                            list.Add(newurl)
-                                                        End If
-                                                    End SyncLock
+                                                    QueueUrl(newurl, newheader)
                                                     SetText(newurl, CInt(keyvalue("dep")) + 1, key)
                                                 Else
                                                     SetText2(newurl, key)
