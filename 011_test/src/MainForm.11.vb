@@ -45,10 +45,11 @@ Partial Public Class MainForm
             ' GetFiles is called without a pattern, so every file in the folder is read, whatever
             ' its extension.
             For Each fileinfo In path.GetFiles()
+                Err.Clear()
                 titlename = fileinfo.Name
                 ' Only the text before the first dot is kept, so "news.rule.txt" gives the title
                 ' "news".
-                titlename = titlename.Split("."c)(0)
+                titlename = titlename.Split("."c)(0).Trim
                 Dim content As String
                 content = BaseFun.LoadFile(fileinfo.FullName)
                 ' The first three CRLF-separated lines are positional: line one holds two
@@ -72,14 +73,15 @@ Partial Public Class MainForm
                 Dim aa1, bb1 As String
                 aa1 = ""
                 bb1 = ""
+                Dim first1 As Boolean = True
                 For ii = 0 To UBound(listArr)
                     If listArr(ii) <> "" Then
-                        ' An empty aa1 marks the first entry, so no leading CRLF is added; if a
-                        ' line's left part is empty, aa1 stays empty and the next line is also
-                        ' treated as first.
-                        If aa1 = "" Then
+                        ' first1 marks the first entry, so no leading CRLF is added; it is
+                        ' cleared once any line is taken, even one whose left part is empty.
+                        If first1 Then
                             aa1 = aa1 & Split(listArr(ii), "//*//")(0)
                             bb1 = bb1 & Split(listArr(ii), "//*//")(1)
+                            first1 = False
                         Else
                             aa1 = aa1 & vbCrLf & Split(listArr(ii), "//*//")(0)
                             bb1 = bb1 & vbCrLf & Split(listArr(ii), "//*//")(1)
@@ -97,13 +99,15 @@ Partial Public Class MainForm
                 Dim aa2, bb2 As String
                 aa2 = ""
                 bb2 = ""
+                Dim first2 As Boolean = True
                 ' The same left/right split as for the content-page section, collecting title
                 ' rules into aa2 and bb2.
                 For i = 0 To UBound(listArr)
                     If listArr(i) <> "" Then
-                        If aa2 = "" Then
+                        If first2 Then
                             aa2 = aa2 & Split(listArr(i), "//*//")(0)
                             bb2 = bb2 & Split(listArr(i), "//*//")(1)
+                            first2 = False
                         Else
                             aa2 = aa2 & vbCrLf & Split(listArr(i), "//*//")(0)
                             bb2 = bb2 & vbCrLf & Split(listArr(i), "//*//")(1)
@@ -119,11 +123,13 @@ Partial Public Class MainForm
                 Dim aa3, bb3 As String
                 aa3 = ""
                 bb3 = ""
+                Dim first3 As Boolean = True
                 For ii = 0 To UBound(listArr)
                     If listArr(ii) <> "" Then
-                        If aa3 = "" Then
+                        If first3 Then
                             aa3 = aa3 & Split(listArr(ii), "//*//")(0)
                             bb3 = bb3 & Split(listArr(ii), "//*//")(1)
+                            first3 = False
                         Else
                             aa3 = aa3 & vbCrLf & Split(listArr(ii), "//*//")(0)
                             bb3 = bb3 & vbCrLf & Split(listArr(ii), "//*//")(1)
@@ -141,11 +147,13 @@ Partial Public Class MainForm
                 Dim aa4, bb4 As String
                 aa4 = ""
                 bb4 = ""
+                Dim first4 As Boolean = True
                 For ii = 0 To UBound(listArr)
                     If listArr(ii) <> "" Then
-                        If aa4 = "" Then
+                        If first4 Then
                             aa4 = aa4 & Split(listArr(ii), "//*//")(0)
                             bb4 = bb4 & Split(listArr(ii), "//*//")(1)
+                            first4 = False
                         Else
                             aa4 = aa4 & vbCrLf & Split(listArr(ii), "//*//")(0)
                             bb4 = bb4 & vbCrLf & Split(listArr(ii), "//*//")(1)
@@ -163,11 +171,13 @@ Partial Public Class MainForm
                 Dim aa5, bb5 As String
                 aa5 = ""
                 bb5 = ""
+                Dim first5 As Boolean = True
                 For ii = 0 To UBound(listArr)
                     If listArr(ii) <> "" Then
-                        If aa5 = "" Then
+                        If first5 Then
                             aa5 = aa5 & Split(listArr(ii), "//*//")(0)
                             bb5 = bb5 & Split(listArr(ii), "//*//")(1)
+                            first5 = False
                         Else
                             aa5 = aa5 & vbCrLf & Split(listArr(ii), "//*//")(0)
                             bb5 = bb5 & vbCrLf & Split(listArr(ii), "//*//")(1)
@@ -184,11 +194,13 @@ Partial Public Class MainForm
                 Dim aa6, bb6 As String
                 aa6 = ""
                 bb6 = ""
+                Dim first6 As Boolean = True
                 For ii = 0 To UBound(listArr)
                     If listArr(ii) <> "" Then
-                        If aa6 = "" Then
+                        If first6 Then
                             aa6 = aa6 & Split(listArr(ii), "//*//")(0)
                             bb6 = bb6 & Split(listArr(ii), "//*//")(1)
+                            first6 = False
                         Else
                             aa6 = aa6 & vbCrLf & Split(listArr(ii), "//*//")(0)
                             bb6 = bb6 & vbCrLf & Split(listArr(ii), "//*//")(1)
@@ -196,9 +208,9 @@ Partial Public Class MainForm
                     End If
                 Next
                 authorzhengze2 = BaseFun.GetMemo(content, "[/文章作者-", "//*//]")
-                ' A file is imported only when no spiderule row has its title. The lookup uses the
-                ' trimmed title, while the insert and the list item use titlename as it stands.
-                If DbFun.db_check("select id from spiderule where title = '" & SqlEscape(titlename.Trim) & "'") = False Then
+                ' A file is imported only when its parse raised no error and no spiderule row has
+                ' its title. The lookup, the insert and the list item all use the trimmed title.
+                If Err.Number = 0 AndAlso DbFun.db_check("select id from spiderule where title = '" & SqlEscape(titlename.Trim) & "'") = False Then
                     ' The values follow the column list in order. timespan and the time header go
                     ' in unquoted through Val, so "30" gives 30 and an empty string gives 0; every
                     ' other value is quoted through SqlEscape.
