@@ -321,6 +321,8 @@ Partial Public Class MainForm
         ' The arguments come from the text boxes: TextBox45 host, TextBox43 database, TextBox46
         ' user, TextBox44 password, TextBox47 port. A non-numeric port makes CInt fail; under
         ' Resume Next that error stays in Err and is reported by the check below.
+        If mysqlConn IsNot Nothing Then mysqlConn.Close()
+        Err.Clear()
         mysqlConn = New MySQLDriverCS.MySQLConnection(New MySQLDriverCS.MySQLConnectionString(TextBox45.Text.Trim, TextBox43.Text.Trim, TextBox46.Text.Trim, TextBox44.Text.Trim, CInt(TextBox47.Text.Trim)).AsString)
 
         mysqlConn.Open()
@@ -387,6 +389,12 @@ Partial Public Class MainForm
         ' with the column name in field 0.
         mySQLCmd.CommandText = "DESCRIBE `" & ComboBox36.Text.Trim.Replace("`", "``") & "`"
         MysqlDr = mySQLCmd.ExecuteReader
+        If Err.Description <> "" Then
+            MsgBox("获取数据表字段失败，原因：" & vbCrLf & Err.Description)
+            Err.Description = ""
+            mySQLCmd.Dispose()
+            Exit Sub
+        End If
         ComboBox35.Items.Clear()
         ComboBox37.Items.Clear()
         ComboBox39.Items.Clear()
@@ -473,6 +481,7 @@ Partial Public Class MainForm
 
         ' The new connection replaces sqlserverConn. It is shared with Button55_Click,
         ' Button56_Click and Button67_Click, which use whichever connection was opened last.
+        If sqlserverConn IsNot Nothing Then sqlserverConn.Close()
         sqlserverConn = New SqlClient.SqlConnection(connStr)
         sqlserverConn.Open()
 
@@ -607,6 +616,7 @@ Partial Public Class MainForm
         Button73.Text = "正在打开中，请稍后..."
 
         My.Application.DoEvents()
+        If mysqlConn IsNot Nothing Then mysqlConn.Close()
         mysqlConn = New MySQLDriverCS.MySQLConnection(New MySQLDriverCS.MySQLConnectionString(TextBox55.Text.Trim, TextBox52.Text.Trim, TextBox54.Text.Trim, TextBox53.Text.Trim, CInt(TextBox56.Text.Trim)).AsString)
 
         mysqlConn.Open()
