@@ -81,6 +81,8 @@ Partial Public Class MainForm
         ' clean.
         If Err.Description <> "" Then
             MsgBox("获取数据失败，原因：" & vbCrLf & Err.Description)
+            dbCmd2.Dispose()
+            status1.Text = "就绪"
             Button71.Text = "获取数据库数据"
             Button71.Enabled = True
             Err.Description = ""
@@ -230,6 +232,8 @@ Partial Public Class MainForm
         ' the button and clears the description before leaving.
         If Err.Description <> "" Then
             MsgBox("获取数据失败，原因：" & vbCrLf & Err.Description)
+            sqlserverCmd.Dispose()
+            status1.Text = "就绪"
             Button66.Text = "获取数据库数据"
             Button66.Enabled = True
             Err.Description = ""
