@@ -35,6 +35,7 @@ Partial Public Class MainForm
                         Exit Sub
                     End If
                     If ListView2.Items(i).Checked = True Then
+                        Err.Clear()
                         statuspg.Value = statuspg.Value + 1
                         ttl = ListView2.Items(i).Text.Trim
                         body = db_query("content", "content", "id=" & ListView2.Items(i).Tag)
@@ -42,8 +43,10 @@ Partial Public Class MainForm
                         strs = Split(s_tmp, "[=lormevio=]")
                         ttl = strs(0)
                         body = strs(1)
+                        If Err.Number <> 0 Then Err.Clear() : Continue For
                         wstr_sql = "update content set content = '" & body.Replace("'", "’") & "',title = '" & ttl.Replace("'", "’") & "' where id = " & ListView2.Items(i).Tag
                         db_do(wstr_sql)
+                        If Err.Number <> 0 Then Err.Clear() : Continue For
 
                         tit = tit + 1
                         ListView2.Items(i).Checked = False
@@ -92,6 +95,7 @@ Partial Public Class MainForm
                     If plwyc_isdoing = False Then
                         status1.Text = "已暂停"
                         Button41.Text = "开始批量伪原创"
+                        oleCmd.Dispose()
                         Exit Sub
                     End If
 
@@ -105,11 +109,14 @@ Partial Public Class MainForm
                         b = strs(1)
                         wstr_sql = "update " & ComboBox7.Text.Trim & " set " & ComboBox9.Text.Trim & " = '" & b.Replace("'", "’") & "'," & ComboBox8.Text.Trim & " = '" & ttl.Replace("'", "’") & "' where " & ComboBox68.Text.Trim & " = " & ListView3.Items(i).Tag
                         oleCmd.CommandText = wstr_sql
+                        Err.Clear()
                         oleCmd.ExecuteNonQuery()
                         If Err.Description <> "" Then
+                            Err.Clear()
                             wstr_sql = "update " & ComboBox7.Text.Trim & " set " & ComboBox9.Text.Trim & " = '" & b.Replace("'", "’") & "'," & ComboBox8.Text.Trim & " = '" & ttl.Replace("'", "’") & "' where " & ComboBox68.Text.Trim & " = '" & ListView3.Items(i).Tag & "'"
                             oleCmd.CommandText = wstr_sql
                             oleCmd.ExecuteNonQuery()
+                            If Err.Number <> 0 Then Err.Clear() : Continue For
                         End If
 
                         tit = tit + 1
@@ -118,6 +125,7 @@ Partial Public Class MainForm
                         My.Application.DoEvents()
                     End If
                 Next
+                oleCmd.Dispose()
                 Button41.Text = "开始批量伪原创"
                 status1.Text = "就绪"
                 dbconn = myConn
@@ -289,6 +297,7 @@ Partial Public Class MainForm
                 Dim s_tmp, wstr_sql, ttl As String
                 For i = 0 To ListView10.Items.Count - 1
                     If plwyc_isdoing = False Then
+                        status1.Text = "已暂停"
                         Button65.Text = "开始批量伪原创"
                         Exit Sub
                     End If
@@ -302,10 +311,13 @@ Partial Public Class MainForm
                         ttl = strs(0)
                         b = strs(1)
                         wstr_sql = "update " & ComboBox47.Text.Trim & " set " & ComboBox45.Text.Trim & " = '" & b.Replace("'", "’") & "'," & ComboBox46.Text.Trim & " = '" & ttl.Replace("'", "’") & "' where " & ComboBox52.Text.Trim & " = " & ListView10.Items(i).Tag
+                        Err.Clear()
                         sqldb_do(wstr_sql)
                         If Err.Description <> "" Then
+                            Err.Clear()
                             wstr_sql = "update " & ComboBox47.Text.Trim & " set " & ComboBox45.Text.Trim & " = '" & b.Replace("'", "’") & "'," & ComboBox46.Text.Trim & " = '" & ttl.Replace("'", "’") & "' where " & ComboBox52.Text.Trim & " = '" & ListView10.Items(i).Tag & "'"
                             sqldb_do(wstr_sql)
+                            If Err.Number <> 0 Then Err.Clear() : Continue For
                         End If
 
                         tit = tit + 1
@@ -366,11 +378,14 @@ Partial Public Class MainForm
                         ttl = strs(0)
                         b = strs(1)
                         wstr_sql = "update " & ComboBox51.Text.Trim & " set " & ComboBox49.Text.Trim & " = '" & b.Replace("\", "\\").Replace("'", "’") & "'," & ComboBox50.Text.Trim & " = '" & ttl.Replace("\", "\\").Replace("'", "’") & "' where " & ComboBox53.Text.Trim & " = " & ListView11.Items(i).Tag
+                        Err.Clear()
                         mysqldb_do(wstr_sql)
 
                         If Err.Description <> "" Then
+                            Err.Clear()
                             wstr_sql = "update " & ComboBox51.Text.Trim & " set " & ComboBox49.Text.Trim & " = '" & b.Replace("\", "\\").Replace("'", "’") & "'," & ComboBox50.Text.Trim & " = '" & ttl.Replace("\", "\\").Replace("'", "’") & "' where " & ComboBox53.Text.Trim & " = '" & ListView11.Items(i).Tag & "'"
                             mysqldb_do(wstr_sql)
+                            If Err.Number <> 0 Then Err.Clear() : Continue For
                         End If
 
                         tit = tit + 1
@@ -396,10 +411,13 @@ Partial Public Class MainForm
         If mysqlConn.State = ConnectionState.Closed Then mysqlConn.Open()
 
         Dim mc As New MySQLCommand
-        mc.Connection = mysqlConn
-        mc.CommandText = sql
-        mc.ExecuteNonQuery()
-        mc.Dispose()
+        Try
+            mc.Connection = mysqlConn
+            mc.CommandText = sql
+            mc.ExecuteNonQuery()
+        Finally
+            mc.Dispose()
+        End Try
     End Sub
 #End Region
 
