@@ -62,18 +62,25 @@ Partial Public Class MainForm
         ljthpl = ComboBox60.SelectedIndex
 
         ' The caption decides the mode: "确定添加" is set by Label132_Click for a new rule, and any
-        ' other caption means the loaded rule is being edited.
+        ' other caption means the loaded rule is being edited. Both modes demand a name that is
+        ' not blank.
+        If TextBox60.Text.Trim = "" Then
+            MsgBox("必须输入规则名称！", MsgBoxStyle.Information, "提示")
+            Exit Sub
+        End If
+        ' Looks for another rule already using the name. oldtitle is empty for a new rule, and
+        ' excluding the old title means saving a rule under its unchanged name never counts as a
+        ' clash.
+        Dim sql As String = "select id from wyc where title = '" & Replace(TextBox60.Text.Trim, "'", "''") & "' and title <>'" & Replace(Trim(oldtitle.Text), "'", "''") & "'"
+        If db_check(sql) = True Then
+            MsgBox("伪原创规则名称：" & TextBox60.Text.Trim & "，已经存在" & vbCrLf & "请重新起一个名称！")
+            Exit Sub
+        End If
         If Button75.Text = "确定添加" Then
-            ' Only the insert path demands a name; the edit path goes straight to the duplicate
-            ' check.
-            If TextBox60.Text = "" Then
-                MsgBox("必须输入规则名称！", MsgBoxStyle.Information, "提示")
-                Exit Sub
-            End If
             ' Text values are wrapped in single quotes with embedded quotes doubled, while the
             ' integer settings are concatenated unquoted. The column list and the value list must
             ' stay in the same order one for one.
-            Dim sql As String = "insert into wyc (title,tihuan,moshi,pinlv,dldl,yjdl,fjzh,fjck,ffgjc,htmtag,ljth,ljthpl,nrcr,nrgjcxz,nrcrms,btcr,btgjcxz,btcrms) values ('" & Replace(TextBox60.Text.Trim, "'", "''") & "'," & tihuan & "," & xsds & "," & pinlv & "," & dldl & "," & yjdl & "," & fjzh & ",'" & Replace(fjck, "'", "''") & "'," & ffgjc & ",'" & Replace(htmtag, "'", "''") & "','" & Replace(ljth, "'", "''") & "'," & ljthpl & ",'" & Replace(nrcr, "'", "''") & "'," & nrgjcxz & "," & nrcrms & ",'" & Replace(btcr, "'", "''") & "'," & btgjcxz & "," & btcrms & ")"
+            sql = "insert into wyc (title,tihuan,moshi,pinlv,dldl,yjdl,fjzh,fjck,ffgjc,htmtag,ljth,ljthpl,nrcr,nrgjcxz,nrcrms,btcr,btgjcxz,btcrms) values ('" & Replace(TextBox60.Text.Trim, "'", "''") & "'," & tihuan & "," & xsds & "," & pinlv & "," & dldl & "," & yjdl & "," & fjzh & ",'" & Replace(fjck, "'", "''") & "'," & ffgjc & ",'" & Replace(htmtag, "'", "''") & "','" & Replace(ljth, "'", "''") & "'," & ljthpl & ",'" & Replace(nrcr, "'", "''") & "'," & nrgjcxz & "," & nrcrms & ",'" & Replace(btcr, "'", "''") & "'," & btgjcxz & "," & btcrms & ")"
             db_do(sql)
             ' The list is rebuilt newest first. Each item's Tag keeps the row id so that a later
             ' double-click can load the rule.
@@ -87,17 +94,10 @@ Partial Public Class MainForm
             rs.Close()
             MsgBox("添加成功！", MsgBoxStyle.Information, "提示")
         Else
-            ' Looks for another rule already using the new name. Excluding the old title means
-            ' saving a rule under its unchanged name never counts as a clash.
-            Dim sql As String = "select id from wyc where title = '" & Replace(TextBox60.Text.Trim, "'", "''") & "' and title <>'" & Replace(Trim(oldtitle.Text), "'", "''") & "'"
-            If db_check(sql) = True Then
-                MsgBox("伪原创规则名称：" & TextBox60.Text.Trim & "，已经存在" & vbCrLf & "请重新起一个名称！")
-            Else
-                ' The row is found by the id that ReadRule put in txttitleid, not by title, so the
-                ' rule can be renamed.
-                sql = "update wyc set title = '" & Replace(TextBox60.Text.Trim, "'", "''") & "',tihuan = " & tihuan & ",moshi = " & xsds & ",pinlv = " & pinlv & ",dldl = " & dldl & ",yjdl =" & yjdl & ",fjzh =" & fjzh & ",fjck ='" & Replace(fjck, "'", "''") & "',ffgjc =" & ffgjc & ",htmtag ='" & Replace(htmtag, "'", "''") & "',ljth = '" & Replace(ljth, "'", "''") & "',ljthpl =" & ljthpl & ",nrcr='" & Replace(nrcr, "'", "''") & "',nrgjcxz=" & nrgjcxz & ",nrcrms=" & nrcrms & ",btcr='" & Replace(btcr, "'", "''") & "',btgjcxz =" & btgjcxz & ",btcrms =" & btcrms & " where id =" & CInt(txttitleid.Text)
-                db_do(sql)
-            End If
+            ' The row is found by the id that ReadRule put in txttitleid, not by title, so the
+            ' rule can be renamed.
+            sql = "update wyc set title = '" & Replace(TextBox60.Text.Trim, "'", "''") & "',tihuan = " & tihuan & ",moshi = " & xsds & ",pinlv = " & pinlv & ",dldl = " & dldl & ",yjdl =" & yjdl & ",fjzh =" & fjzh & ",fjck ='" & Replace(fjck, "'", "''") & "',ffgjc =" & ffgjc & ",htmtag ='" & Replace(htmtag, "'", "''") & "',ljth = '" & Replace(ljth, "'", "''") & "',ljthpl =" & ljthpl & ",nrcr='" & Replace(nrcr, "'", "''") & "',nrgjcxz=" & nrgjcxz & ",nrcrms=" & nrcrms & ",btcr='" & Replace(btcr, "'", "''") & "',btgjcxz =" & btgjcxz & ",btcrms =" & btcrms & " where id =" & CInt(txttitleid.Text)
+            db_do(sql)
             MsgBox("修改成功！", MsgBoxStyle.Information, "提示")
             ' The list shows only titles, so it is reloaded only when the name was changed.
             If TextBox60.Text.Trim <> Trim(oldtitle.Text) Then
@@ -192,12 +192,13 @@ Partial Public Class MainForm
             ' is split at the space to get its tag part; for "-超链接 <a>" that is "<a>".
             Dim temp = Split(rs("htmtag"), "-")
             For i = 1 To UBound(temp)
-                If temp(i).ToString.Split(" ")(1).ToString <> "" Then
+                If TagPart(temp(i).ToString) <> "" Then
                     ' A tag found inside the built-in list ticks the existing item whose full text
-                    ' equals the piece. Any other tag is appended as a new item holding only the
-                    ' tag part, and ticked. InStr tests for a substring, so the match is against
-                    ' the joined string, not against each entry separately.
-                    If InStr("<a><p><font><div><span><img><script><b><br><h1><h2><h3><iframe><*>", temp(i).ToString.Split(" ")(1).ToString) > 0 Then
+                    ' equals the piece. Any other tag ticks an existing item with the same tag
+                    ' part, or else is appended as a new item holding only the tag part, and
+                    ' ticked. InStr tests for a substring, so the match is against the joined
+                    ' string, not against each entry separately.
+                    If InStr("<a><p><font><div><span><img><script><b><br><h1><h2><h3><iframe><*>", TagPart(temp(i).ToString)) > 0 Then
                         For j = 0 To ListView13.Items.Count - 1
                             If temp(i) = ListView13.Items(j).Text Then
                                 ListView13.Items(j).Checked = True
@@ -205,8 +206,16 @@ Partial Public Class MainForm
                             End If
                         Next
                     Else
-                        ListView13.Items.Add(temp(i).ToString.Split(" ")(1).ToString)
-                        ListView13.Items(ListView13.Items.Count - 1).Checked = True
+                        For j = 0 To ListView13.Items.Count - 1
+                            If TagPart(ListView13.Items(j).Text) = TagPart(temp(i).ToString) Then
+                                ListView13.Items(j).Checked = True
+                                Exit For
+                            End If
+                        Next
+                        If j = ListView13.Items.Count Then
+                            ListView13.Items.Add(TagPart(temp(i).ToString))
+                            ListView13.Items(ListView13.Items.Count - 1).Checked = True
+                        End If
                     End If
                 End If
                 ' Lets the form handle pending messages between pieces so the window stays
@@ -236,6 +245,14 @@ Partial Public Class MainForm
         rs.Close()
         isread = False
     End Sub
+
+    Private Function TagPart(ByVal item As String) As String
+        Dim parts() As String = item.Split(" "c)
+        If parts.Length > 1 Then
+            Return parts(1)
+        End If
+        Return parts(0)
+    End Function
 
     ''' <summary>
     ''' Puts the editor back into add mode and restores the default selections: ComboBox57 at index
@@ -279,7 +296,7 @@ Partial Public Class MainForm
             Dim temp = Split(xintstr, " ")(1)
             If InStr(temp, "<") > 0 And InStr(temp, ">") > 0 Then
                 For i = 0 To ListView13.Items.Count - 1
-                    If temp = ListView13.Items(i).Text.Split(" ")(1) Then
+                    If temp = TagPart(ListView13.Items(i).Text) Then
                         MsgBox("和已存在的固定标签：" & temp & "冲突！" & vbCrLf & "请重新输入！", MsgBoxStyle.Information, "提示")
                         Exit Sub
                     End If
