@@ -84,6 +84,7 @@ Partial Public Class MainForm
                     ' row by row.
                     My.Application.DoEvents()
                 End While
+                dr.Close()
                 MsgBox("添加成功！", MsgBoxStyle.Information, "提示")
             Else
                 MsgBox("添加的同义替换关键词已经存在！请更换别的。", MsgBoxStyle.Information, "提示")
@@ -91,11 +92,11 @@ Partial Public Class MainForm
 
 
         Else
-            ' On edit the same two-way check runs with the new values, and a match blocks the
-            ' update.
-            Dim sqlstr As String = "select * from mykws where kws1 = '" & TextBox66.Text.Trim.Replace("'", "''") & "' and kws2 = '" & TextBox65.Text.Trim.Replace("'", "''") & "'"
+            ' On edit the same two-way check runs with the new values, and a match on another row
+            ' blocks the update.
+            Dim sqlstr As String = "select * from mykws where kws1 = '" & TextBox66.Text.Trim.Replace("'", "''") & "' and kws2 = '" & TextBox65.Text.Trim.Replace("'", "''") & "' and id <> " & CInt(txtmykwsid.Text)
             Dim ifexist As Boolean = DbFun.db_check(sqlstr)
-            sqlstr = "select * from mykws where kws2 = '" & TextBox66.Text.Trim.Replace("'", "''") & "' and kws1 = '" & TextBox65.Text.Trim.Replace("'", "''") & "'"
+            sqlstr = "select * from mykws where kws2 = '" & TextBox66.Text.Trim.Replace("'", "''") & "' and kws1 = '" & TextBox65.Text.Trim.Replace("'", "''") & "' and id <> " & CInt(txtmykwsid.Text)
             Dim ifexist2 As Boolean = DbFun.db_check(sqlstr)
             If ifexist = False And ifexist2 = False Then
 
@@ -187,6 +188,7 @@ Partial Public Class MainForm
                 ListView14.Items(ListView14.Items.Count - 1).Tag = dr(0)
                 My.Application.DoEvents()
             End While
+            dr.Close()
             MsgBox("更改分类成功！", MsgBoxStyle.Information, "提示")
             ' Hides the category-change group once the move is done.
             GroupBox27.Visible = False
@@ -432,8 +434,8 @@ Partial Public Class MainForm
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         On Error Resume Next
         Dim dict As String = BaseFun.LoadFile(Application.StartupPath & "\1.dict")
-        ' The text is split on LF alone, so each line still ends in one extra character, for
-        ' example the CR of a CRLF file, and that character is cut off next.
+        ' The text is split on LF alone, so a line of a CRLF file still ends in CR, and that CR
+        ' is cut off next.
         Dim kwss() As String = dict.Split(vbLf)
         Dim iscom As Integer
         Dim kws1 As String
@@ -442,9 +444,9 @@ Partial Public Class MainForm
         Dim i As Integer
         For i = 0 To UBound(kwss)
             If kwss(i) <> "" Then
-                ' For a line "1abc→xyz" plus its trailing character: tmpword becomes "1abc→xyz",
+                ' For a line "1abc→xyz" plus a trailing CR: tmpword becomes "1abc→xyz",
                 ' kws1 "1abc", kws2 "xyz", iscom 1, and then kws1 becomes "abc".
-                tmpword = Microsoft.VisualBasic.Left(kwss(i), Microsoft.VisualBasic.Len(kwss(i)) - 1)
+                tmpword = kwss(i).TrimEnd(ControlChars.Cr)
                 kws1 = Split(tmpword, "→")(0)
                 kws2 = Split(tmpword, "→")(1)
                 ' The first character of the left word is a numeric flag, stored in the stat
@@ -455,7 +457,7 @@ Partial Public Class MainForm
                 ifexi2 = "select id from kws where kws1 ='" & Replace(kws2, "'", "''") & "' and kws2 = '" & Replace(kws1, "'", "''") & "'"
                 ' As in the synonym form, a pair is skipped if it is already stored in either
                 ' order, so running the import again adds no duplicates.
-                If DbFun.db_check(ifexi1) = False And DbFun.db_check(ifexi2) = False Then
+                If InStr(tmpword, "→") > 0 And IsNumeric(Microsoft.VisualBasic.Left(tmpword, 1)) And DbFun.db_check(ifexi1) = False And DbFun.db_check(ifexi2) = False Then
                     sqlstr = "insert into kws (kws1,kws2,stat) values ('" & Replace(kws1, "'", "''") & "','" & Replace(kws2, "'", "''") & "'," & iscom & ")"
                     DbFun.db_do(sqlstr)
                 End If
@@ -518,6 +520,7 @@ Partial Public Class MainForm
 
         If iff Then
             MsgBox("相同设置的关键词已经存在！", MsgBoxStyle.Information, "提示")
+            Exit Sub
         Else
             ' The body is stored with each ' replaced by ’ instead of being doubled, which is why
             ' the loaders change ’ back to '.
