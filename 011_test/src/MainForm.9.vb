@@ -25,8 +25,14 @@ Partial Public Class MainForm
             beginhtm = listrule(i)
             ' The rule is marked as taken before the slow page work begins, so threads that scan
             ' past it later see 1 and skip it.
-            If listrulestat(beginhtm) = 0 Then
-                listrulestat(beginhtm) = 1
+            Dim claimed As Boolean = False
+            SyncLock listrulestat
+                If listrulestat(beginhtm) = 0 Then
+                    listrulestat(beginhtm) = 1
+                    claimed = True
+                End If
+            End SyncLock
+            If claimed Then
                 Dim myTags As String()
 
                 ' Single quotes in the title are doubled so the rule name fits inside the SQL
@@ -122,7 +128,7 @@ Partial Public Class MainForm
         ' source and author with the rule's markers, and either inserts a content row or logs a
         ' failure. The reader must already be positioned on the rule row.
         On Error Resume Next
-        Dim page, contentpage, arurlfrom, arurlauthor As String
+        Dim page, contentpage, arurlfrom, arurlauthor, baseurl As String
         Dim ifcontinue As Boolean = True
 		' Column values are copied into locals on every call; the same reader serves all list
 		' pages of the rule.
@@ -177,6 +183,11 @@ Partial Public Class MainForm
         ' at 1.
         For j = 1 To UBound(myTags)
             '属地区分
+            ifcontinue = True
+            contentpage = ""
+            timehtm = ""
+            fromhtm = ""
+            authorhtm = ""
             myTags2 = Split(myTags(j), filterend)
             arurlfrom = myTags2(0)
             ' A link that opens with a quote loses both its first and last characters, so "a.html"
@@ -184,22 +195,21 @@ Partial Public Class MainForm
             If Strings.Left(arurlfrom, 1) = """" Or Strings.Left(arurlfrom, 1) = "'" Then
                 arurlfrom = Mid(arurlfrom, 2, Len(arurlfrom) - 2)
             End If
-            If InStr(LCase(arurlfrom), "http://") <> 0 Then
+            If InStr(LCase(arurlfrom), "http://") <> 0 Or InStr(LCase(arurlfrom), "https://") <> 0 Then
             Else
                 myTags2 = Split(Replace(LCase(urls), "http://", ""), "/")
                 If Strings.Left(arurlfrom, 1) = "/" Then
                     ' A link starting with / is resolved against the host alone, which is the
-                    ' first segment of the address without its scheme. urls is overwritten here
-                    ' and below, so later links from the same list page are resolved against this
-                    ' shortened base.
-                    urls = myTags2(0)
+                    ' first segment of the address without its scheme. The shortened base is
+                    ' kept in baseurl, so urls stays the list page address for later links.
+                    baseurl = myTags2(0)
                 Else
                     arurlauthor = myTags2(UBound(myTags2))
-                    urls = Replace(urls, arurlauthor, "")
+                    baseurl = Replace(urls, arurlauthor, "")
                 End If
 
                 ' The base part is lower-cased by this join; the link part keeps its case.
-                arurlfrom = Replace(LCase(urls), "http://", "") & "/" & arurlfrom
+                arurlfrom = Replace(LCase(baseurl), "http://", "") & "/" & arurlfrom
                 arurlfrom = arurlfrom.Replace("///", "/")
                 arurlfrom = arurlfrom.Replace("//", "/")
                 arurlfrom = "http://" & arurlfrom
@@ -208,26 +218,27 @@ Partial Public Class MainForm
             ' contentpage now holds the whole article page, which is later cut down to the body.
             contentpage = GetHttpPage(arurlfrom, charset2.Trim, 10)
             '提取标题
-            Dim s1 As String = GetMemo(contentpage, filterrule(titlebeginhtm.Trim), filterrule(titleendhtm.Trim))
+            Dim s1 As String = ""
+            s1 = GetMemo(contentpage, filterrule(titlebeginhtm.Trim), filterrule(titleendhtm.Trim))
             If titlemustin <> "" Then
-                If InStr(s1, titlemustin) < 0 Then
+                If InStr(s1, titlemustin) = 0 Then
                     ifcontinue = False
                 End If
             End If
             If titlenotin <> "" Then
-                If InStr(s1, titlenotin) >= 0 Then
+                If InStr(s1, titlenotin) > 0 Then
                     ifcontinue = False
                 End If
             End If
             '文章内容
             contentpage = GetMemo(contentpage, filterrule(contentbeginhtm.Trim), filterrule(contentendhtm.Trim))
             If contentmustin <> "" Then
-                If InStr(s1, contentmustin) < 0 Then
+                If InStr(contentpage, contentmustin) = 0 Then
                     ifcontinue = False
                 End If
             End If
             If contentnotin <> "" Then
-                If InStr(s1, contentnotin) >= 0 Then
+                If InStr(contentpage, contentnotin) > 0 Then
                     ifcontinue = False
                 End If
             End If
@@ -245,8 +256,6 @@ Partial Public Class MainForm
                             If DateDiff("d", CDate(timehtm), Today) > 7 Then ifcontinue = False
                         Case 3
                             If DateDiff("d", CDate(timehtm), Today) > 30 Then ifcontinue = False
-                        Case Else
-                            ifcontinue = True
                     End Select
                 End If
             Else
@@ -267,8 +276,6 @@ Partial Public Class MainForm
 
             If s1 = "" Or contentpage = "" Then
                 ifcontinue = False
-            Else
-                ifcontinue = True
             End If
 
             If ifcontinue = True Then
