@@ -214,7 +214,7 @@ Public Class TestDb
                     ' Only the named columns are selected, so the reads below can find just these
                     ' names. Optional columns left blank are skipped, and the one trailing comma
                     ' is removed.
-                    ss = "select " & MainForm.ComboBox35.Text & "," & MainForm.ComboBox41.Text & "," & MainForm.ComboBox40.Text & ","
+                    ss = "select " & MainForm.ComboBox35.Text & "," & MainForm.ComboBox41.Text & "," & IIf(MainForm.ComboBox40.Text <> "", MainForm.ComboBox40.Text & ",", "")
                     If MainForm.ComboBox39.Text <> "" Then
                         ss = ss & MainForm.ComboBox39.Text.Trim & ","
                     End If
@@ -234,7 +234,7 @@ Public Class TestDb
                                 " order by " & _
                                   MainForm.ComboBox35.Text.Trim + strsort
                 Else
-                    ss = "select " & MainForm.ComboBox35.Text & "," & MainForm.ComboBox41.Text & "," & MainForm.ComboBox40.Text & ","
+                    ss = "select " & MainForm.ComboBox35.Text & "," & MainForm.ComboBox41.Text & "," & IIf(MainForm.ComboBox40.Text <> "", MainForm.ComboBox40.Text & ",", "")
                     If MainForm.ComboBox39.Text <> "" Then
                         ss = ss & MainForm.ComboBox39.Text.Trim & ","
                     End If
@@ -253,7 +253,7 @@ Public Class TestDb
                                   MainForm.ComboBox35.Text.Trim + strsort + " limit " & MainForm.TextBox76.Text.Trim
                 End If
             Else
-                ss = "select " & MainForm.ComboBox35.Text & "," & MainForm.ComboBox41.Text & "," & MainForm.ComboBox40.Text & ","
+                ss = "select " & MainForm.ComboBox35.Text & "," & MainForm.ComboBox41.Text & "," & IIf(MainForm.ComboBox40.Text <> "", MainForm.ComboBox40.Text & ",", "")
                 If MainForm.ComboBox39.Text <> "" Then
                     ss = ss & MainForm.ComboBox39.Text.Trim & ","
                 End If
@@ -312,7 +312,7 @@ Public Class TestDb
                 End While
                 dr.Close()
             End If
-            cmd.Dispose()
+            cmd1.Dispose()
             testmyconn = Nothing
         End If
         ' Reached after every branch, and also when no connection was set. In that case the list
