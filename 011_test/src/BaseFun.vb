@@ -60,8 +60,8 @@ Module BaseFun
     Const ShutDown As Long = 0
     Const RESTART As Long = 1
     Const POWEROFF As Long = 2
-    Private Declare Function RtlAdjustPrivilege Lib "ntdll" (ByVal Privilege As Long, ByVal NewValue As Long, ByVal NewThread As Long, ByVal OldValue As Long) As Long
-    Private Declare Function NtShutdownSystem Lib "ntdll" (ByVal ShutdownAction As Long) As Long
+    Private Declare Function RtlAdjustPrivilege Lib "ntdll" (ByVal Privilege As Integer, ByVal NewValue As Integer, ByVal NewThread As Integer, ByRef OldValue As Integer) As Integer
+    Private Declare Function NtShutdownSystem Lib "ntdll" (ByVal ShutdownAction As Integer) As Integer
     ''' <summary>
     ''' All settings live under HKEY_CURRENT_USER at this path, stored as strings. The Set* routines
     ''' and InitReg must use the same value names.
@@ -212,6 +212,7 @@ Module BaseFun
             regkey.SetValue("setting_setse", "1")
             setting_setse = "1"
         End If
+        regkey.Close()
     End Sub
 
     ''更新注册表
@@ -327,16 +328,19 @@ Module BaseFun
     ' 保存(创建)函数
     Public Sub SaveToFile(ByRef Conten As String, ByVal FileName As String)
         If FileName = "" Then Exit Sub
+        Dim wt As FileStream = Nothing
         Try
             ' File.Create truncates an existing file. The text is written in the default code
-            ' page, matching LoadFile, and errors are swallowed.
-            Dim wt As FileStream = File.Create(FileName)
+            ' page, matching LoadFile, and errors are passed on to the caller.
+            wt = File.Create(FileName)
             Dim btt() As Byte
             btt = System.Text.Encoding.Default.GetBytes(Conten.ToCharArray)
             wt.Write(btt, 0, btt.Length)
             wt.Close()
             wt = Nothing
         Catch ex As Exception
+            If wt IsNot Nothing Then wt.Close()
+            Throw
         End Try
     End Sub
     ''获取网站中的指定内容函数
@@ -799,6 +803,7 @@ step1:
     Public Function rnd1(ByVal info As String) As String
         Dim max, tp As Integer
         Dim mydic As New Dictionary(Of Integer, String)()
+        Dim order As New List(Of Integer)()
         info = LCase(info)
         ' Triple breaks are replaced before double ones. The other order would leave a stray
         ' "<br>" in front of the new "<p>".
@@ -815,12 +820,13 @@ step1:
             tp = Int((max + 1) * Rnd())
             If Not mydic.ContainsKey(tp) Then
                 mydic.Add(tp, cnt(tp))
+                order.Add(tp)
             End If
         End While
-        For i As Integer = 1 To mydic.Count - 1
-            If mydic.Item(i) <> "" Then
+        For i As Integer = 0 To order.Count - 1
+            If mydic.Item(order(i)) <> "" Then
                 ' Prepending puts each later entry ahead of the earlier ones in the output.
-                reStr = "<p>" & mydic.Item(i) & vbCrLf & reStr
+                reStr = "<p>" & mydic.Item(order(i)) & vbCrLf & reStr
             End If
         Next
         Return reStr
@@ -1045,7 +1051,7 @@ step1:
         Next
         If rd("ljth") <> "" Then
             ' Existing anchors are stripped first so new links are not nested inside old ones.
-            ' Each line is "text#url" and links only the first occurrence.
+            ' Each line is "text#url"; ljthpl 0 links the first occurrence, other values link all.
             nr = ReplaceHtml("</?a[^>]*>", nr)
             mStr = Split(rd("ljth").Replace(vbCrLf, vbLf), vbLf)
             For o As Integer = 0 To UBound(mStr)
@@ -1057,7 +1063,7 @@ step1:
                         If rd("ljthpl") = 0 Then
                             nr = Replace(nr, i, "<a href=""http://" & Replace(LCase(j), "http://", "") & """ target=_blank>" & i & "</a>", 1, 1)
                         Else
-                            nr = Replace(nr, i, "<a href=""http://" & Replace(LCase(j), "http://", "") & """ target=_blank>" & i & "</a>", 1, 1)
+                            nr = Replace(nr, i, "<a href=""http://" & Replace(LCase(j), "http://", "") & """ target=_blank>" & i & "</a>", 1, -1)
 
                         End If
                     End If
@@ -1214,7 +1220,7 @@ step1:
                     End If
                 Case 2
                     Randomize()
-                    tp = (UBound(mStr) + 1) * Rnd()
+                    tp = Int((UBound(mStr) + 1) * Rnd())
                     rs = mStr(tp)
                 Case Else
                     rs = ""
@@ -1239,8 +1245,8 @@ step1:
                             ' line lands between 10 and 21; only positions inside the title are
                             ' used.
                             Dim kkk As Integer = ((j1 + 1) * rrr) + tp
-                            If kkk < jjj Then
-                                mt = Left(mt, kkk) & mStr(j1) & Right(mt, jjj - kkk)
+                            If kkk < mt.Length Then
+                                mt = Left(mt, kkk) & mStr(j1) & Right(mt, mt.Length - kkk)
                             End If
                         Next
                     Case Else
@@ -1266,8 +1272,9 @@ step1:
             nr = StrConv(nr, vbTraditionalChinese)
             mt = StrConv(mt, vbTraditionalChinese)
         End If
+        Dim ffgjc As Object = rd("ffgjc")
         rd.Close()
-        If rd("ffgjc") = 1 Then
+        If ffgjc = 1 Then
             ' Runs after the Traditional Chinese conversion, so badkws entries must match
             ' converted text. Column 1 is replaced by column 2 in both body and title.
             rd = db_record("select * from badkws")

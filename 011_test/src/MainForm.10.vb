@@ -70,7 +70,9 @@ Partial Public Class MainForm
                         Application.DoEvents()
                     End If
                 Next
+                Err.Clear()
                 SaveToFile(txt, ctkwfilepath)
+                If Err.Number <> 0 Then MsgBox("导出失败：" & Err.Description, MsgBoxStyle.Exclamation, "提示") : Exit Sub
                 MsgBox("导出完成！", MsgBoxStyle.Information)
                 ShellExecute(Me.Handle.ToInt32(), "Open", ctkwfilepath, "", "", 1)
             End If
@@ -154,7 +156,9 @@ Partial Public Class MainForm
                         Application.DoEvents()
                     End If
                 Next
+                Err.Clear()
                 SaveToFile(txt, ctkwfilepath)
+                If Err.Number <> 0 Then MsgBox("导出失败：" & Err.Description, MsgBoxStyle.Exclamation, "提示") : Exit Sub
                 MsgBox("导出完成！", MsgBoxStyle.Information)
                 ShellExecute(Me.Handle.ToInt32(), "Open", ctkwfilepath, "", "", 1)
             End If

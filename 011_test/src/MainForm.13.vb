@@ -179,7 +179,9 @@ Partial Public Class MainForm
 
             Next
 
+            Err.Clear()
             BaseFun.SaveToFile(tmpstr, file)
+            If Err.Number <> 0 Then MsgBox("导出失败：" & Err.Description, MsgBoxStyle.Exclamation, "提示") : Exit Sub
             MsgBox("导出完成！", 64)
             ' ShellExecute with the "Open" verb opens the saved file in whatever program is
             ' registered for .txt files.

@@ -532,7 +532,9 @@ Partial Public Class MainForm
                         content_vcman_info = Split(wycinfo, "[=lormevio=]")
                         title = content_vcman_info(0)
                         content_vcman = content_vcman_info(1)
+                        Err.Clear()
                         BaseFun.SaveToFile(content_vcman, ListView6.Items(i).Tag)
+                        If Err.Number <> 0 Then Err.Clear() : Continue For
 
                         o = o + 1
 
