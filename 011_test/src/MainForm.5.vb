@@ -180,6 +180,7 @@ Partial Public Class MainForm
         End If
         Dim connStr As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & path.Text.Trim
         If haspass.Checked Then connStr = connStr & ";Jet OLEDB:Database Password=" & pass.Text
+        If accessConn IsNot Nothing Then accessConn.Close()
         accessConn = New OleDbConnection(connStr)
         accessConn.Open()
         If Err.Description <> "" Then
