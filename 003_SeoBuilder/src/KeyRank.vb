@@ -278,9 +278,9 @@ Public Class KeyRank
                     End If
                 End If
                 If Bflag Then
-                    ' pn is rounded down to a multiple of ten so the link opens the ten-result
-                    ' page that holds the hit. Example: I=37 gives pn=30.
-                    Baidustr = "http://www.baidu.com/s?lm=0&ie=gb2312&ct=0&wd=" & HttpUtility.UrlEncode(vKeyword, System.Text.Encoding.GetEncoding("utf-8")) & "&pn=" & I - I Mod 10
+                    ' pn is the start of the ten-result page that holds the hit. Example: I=37
+                    ' gives pn=30, I=10 gives pn=0.
+                    Baidustr = "http://www.baidu.com/s?lm=0&ie=gb2312&ct=0&wd=" & HttpUtility.UrlEncode(vKeyword, System.Text.Encoding.GetEncoding("utf-8")) & "&pn=" & (I - 1) - (I - 1) Mod 10
                     ChinaRank = I + m
                     If tgurl <> "" Then value = tgurl
                     BaiduUrlStr = value
@@ -648,7 +648,8 @@ Public Class KeyRank
             value = Split(tempstr, "<a href=""http")
             For I = 1 To UBound(value)
                 If InStr(value(I), vUrl) <> 0 Then
-                    tempurl = GetMemo(value(I), "href=""", """")
+                    ' The split removed the link's opening "http", so it is read from "://".
+                    tempurl = GetMemo(value(I), "://", """")
                     Bflag = False
                     If InStr(LCase(tempurl), "http://") <> 0 Then
                         tempurl = Replace(LCase(tempurl), "http://", "")

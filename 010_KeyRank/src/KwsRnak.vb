@@ -172,9 +172,9 @@ Public Class KwsRnak
                     If InStr(j, vUrl) <> 0 Then boolstr = True
                 End If
                 If boolstr = True Then
-                    ' The pn offset rounds the position down to a multiple of ten. A hit at c = 37
-                    ' links to pn=30.
-                    Baidustr = "http://www.baidu.com/s?lm=0&ie=gb2312&ct=0&wd=" & keyword1 & "&pn=" & (c - (c Mod 10))
+                    ' The pn offset is the start of the ten-result page holding the hit. A hit at
+                    ' c = 37 links to pn=30.
+                    Baidustr = "http://www.baidu.com/s?lm=0&ie=gb2312&ct=0&wd=" & keyword1 & "&pn=" & ((c - 1) - ((c - 1) Mod 10))
                     a = c
                     BaiduUrlStr = j
                     Return a
@@ -538,7 +538,8 @@ Public Class KwsRnak
             yhdm = Split(u, "<a href=""http")
             For c = 1 To UBound(yhdm)
                 If InStr(yhdm(c), vUrl) <> 0 Then
-                    tmpurl = BaseFun.GetMemo(yhdm(c), "href=""", """")
+                    ' As for Youdao, the split removed the link's opening "http".
+                    tmpurl = BaseFun.GetMemo(yhdm(c), "://", """")
                     boolstr = False
 
                     If InStr(LCase(tmpurl), "http://") Then
