@@ -168,18 +168,22 @@ Public Class CollectTests
             Assert.Equal("<div id=""content"">", p.C("TextBox21").Text)
             Assert.Equal("保存修改", p.C("Button29").Text)
             p.C("ComboBox21").Text = "优化"
+            ' 标题不包含 快照 and 内容必须包含 友情链接 leave one of the site's pages.
+            p.C("TextBox17").Text = "快照"
+            p.C("TextBox19").Text = "友情链接"
             p.Click("Button29")
             Assert.Equal({"实验室|优化"}, Rows(lv))
             Assert.Equal("优化", LicensedProgram.Query("select saveclass from spiderule where id=" & id))
             p.Click("Label53")
             Assert.Equal("确定添加", p.C("Button29").Text)
 
-            ' 开始采集 on the ticked rule fills content with the site's pages and Timer2 ends the run.
+            ' 开始采集 on the ticked rule fills content with the site's pages that pass its filters, and Timer2 ends
+            ' the run.
             p.Click("Button24")
             p.Click("Button100")
             PumpUntil(Function() p.C("status1").Text = "已完成", 60)
             Assert.Contains(p.Dialogs, Function(m) m.Contains("采集完毕"))
-            Assert.Equal("优化", LicensedProgram.Query("select cls from content where title='外链建设的十个方法'"))
+            Assert.Equal({"外链建设的十个方法|优化"}, Table("select title, cls from content"))
             Assert.Contains("友情链接", CStr(LicensedProgram.Query("select content from content where title='外链建设的十个方法'")))
 
             ' Exported, deleted, imported: the same rule comes back.

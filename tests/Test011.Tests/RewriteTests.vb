@@ -36,10 +36,26 @@ Public Class RewriteTests
             p.Click("Button75")
             Assert.Equal({"规则一"}, Rows(lv))
             Assert.Equal("1|0", CollectTests.Table("select tihuan, moshi from wyc where ffgjc=1 and title='规则一'").Single())
+            ' A second new rule under the same name is refused.
+            p.Click("Button75")
+            Assert.Contains(p.Dialogs, Function(m) m.Contains("伪原创规则名称：规则一，已经存在"))
+            Assert.Equal({"规则一"}, CollectTests.Table("select title from wyc"))
 
             OpenFirst(p, "ListView12")
             Assert.Equal("保存修改", p.C("Button75").Text)
             Assert.True(p.C("CheckBox18").Checked)
+            ' A custom tag saved with the rule is ticked again on load, not added once more, and
+            ' another one can still be added.
+            Dim tags As ListView = p.C("ListView13")
+            CollectTests.Answering(p, Sub() p.Click("Button80"), CollectTests.Typed("强调 <em>"))
+            tags.Items(tags.Items.Count - 1).Checked = True
+            p.Click("Button75")
+            Dim n = tags.Items.Count
+            OpenFirst(p, "ListView12")
+            Assert.Equal(n, tags.Items.Count)
+            Assert.True(tags.Items(n - 1).Checked)
+            CollectTests.Answering(p, Sub() p.Click("Button80"), CollectTests.Typed("斜体 <i>"))
+            Assert.Equal("斜体 <i>", tags.Items(n).Text)
             p.C("TextBox60").Text = "规则二"
             p.Click("Button75")
             Assert.Equal({"规则二"}, Rows(lv))
@@ -97,8 +113,9 @@ Public Class RewriteTests
         End Using
     End Sub
 
-    ' A rule whose 链接替换 holds two lines typed in its box (ending in LF alone under Mono) links both words; its
-    ' 标题中插入关键词 with two such lines and 列表中所有关键词 puts both before the title.
+    ' A rule whose 链接替换 holds two lines typed in its box (ending in LF alone under Mono) links both words, with
+    ' 替换内容中所有符合的关键词 each time they occur; 段落打乱 keeps every paragraph; its 标题中插入关键词 with two
+    ' such lines and 列表中所有关键词 puts both before the title.
     <Fact>
     Public Sub RuleWithTwoTypedLinesLinksBothWordsAndInsertsBothTitleWords()
         Using p As New LicensedProgram(Sub()
@@ -108,16 +125,19 @@ Public Class RewriteTests
             ClickNode(p, "TreeView1", 0)
             p.C("TextBox60").Text = "链接"
             p.C("TextBox59").Text = "绿茶#www.lvcha.org" & vbLf & "花园#www.huayuan.example"
+            p.C("ComboBox60").SelectedIndex = 1
+            p.C("CheckBox15").Checked = True
             p.C("TextBox68").Text = "热门" & vbLf & "推荐"
             p.C("ComboBox66").SelectedItem = "列表中所有关键词"
             p.Click("Button75")
             ClickNode(p, "TreeView1", 1)
             p.C("ComboBox59").Text = "链接"
             p.C("TextBox62").Text = "茶文化"
-            p.C("WebBrowser3").Document.Window.Frames("HtmlEditor").Document.GetElementsByTagName("BODY")(0).InnerHtml = "<p>花园里有绿茶。</p>"
+            p.C("WebBrowser3").Document.Window.Frames("HtmlEditor").Document.GetElementsByTagName("BODY")(0).InnerHtml = "花园里有绿茶。<p>花园很大。</p>"
             p.Click("Button81")
             Dim page = File.ReadAllText(Path.Combine(Application.StartupPath, "HTMLedit", "blankpage1.htm"), Text.Encoding.Default)
             Assert.Contains("<a href=""http://www.huayuan.example"" target=_blank>花园</a>里有<a href=""http://www.lvcha.org"" target=_blank>绿茶</a>", page)
+            Assert.Contains("<a href=""http://www.huayuan.example"" target=_blank>花园</a>很大", page)
             Assert.Equal("热门推荐茶文化", p.C("TextBox61").Text)
         End Using
     End Sub
@@ -139,10 +159,11 @@ Public Class RewriteTests
             p.Click("Button88")
             Assert.Equal({"美丽|漂亮|我的词库"}, Rows(lv))
 
+            ' An edit that keeps both words changes the category.
             OpenFirst(p, "ListView14")
-            p.C("TextBox65").Text = "好看"
+            p.C("ComboBox65").Text = "常用词库"
             p.Click("Button88")
-            Assert.Equal({"美丽|好看|我的词库"}, CollectTests.Table("select kws1, kws2, class from mykws"))
+            Assert.Equal({"美丽|漂亮|常用词库"}, CollectTests.Table("select kws1, kws2, class from mykws"))
             p.Click("Label154")
             Assert.Equal("确定添加", p.C("Button88").Text)
 
@@ -152,13 +173,13 @@ Public Class RewriteTests
             Assert.True(lv.Items(0).Checked)
             File.Delete(txt)
             CollectTests.Answering(p, Sub() p.Click("Button82"), CollectTests.Chosen(p, "SaveFileDialog1", txt))
-            Assert.Equal("美丽|好看|我的词库" & vbCrLf, File.ReadAllText(txt, Text.Encoding.Default))
+            Assert.Equal("美丽|漂亮|常用词库" & vbCrLf, File.ReadAllText(txt, Text.Encoding.Default))
             p.Click("Button83")
             Assert.Empty(lv.Items)
             Assert.Empty(CollectTests.Table("select id from mykws"))
             CollectTests.Answering(p, Sub() p.Click("Button87"), CollectTests.Chosen(p, "OpenFileDialog1", txt))
-            Assert.Equal({"美丽|好看|我的词库"}, Rows(lv))
-            Assert.Equal({"美丽|好看|我的词库"}, CollectTests.Table("select kws1, kws2, class from mykws"))
+            Assert.Equal({"美丽|漂亮|常用词库"}, Rows(lv))
+            Assert.Equal({"美丽|漂亮|常用词库"}, CollectTests.Table("select kws1, kws2, class from mykws"))
             lv.Items(0).Checked = True
             p.Click("Button83")
             Assert.Empty(CollectTests.Table("select id from mykws"))
