@@ -13,6 +13,11 @@ Partial Public Class Form1
     ''' Set True when BackgroundProcessSeo1 has finished its loop.
     ''' </summary>
     Dim seook2 As Boolean
+    ''' <summary>
+    ''' Held by both query threads from a site's seohis check to its write, so they cannot both insert
+    ''' today's row.
+    ''' </summary>
+    Private ReadOnly seohisLock As New Object
 
     ''' <summary>
     ''' Doubles each single quote so the value can sit inside a quoted SQL literal. For example,
@@ -89,13 +94,15 @@ Partial Public Class Form1
             ' format, so addtime matching depends on the regional setting.
             Dim cjdosql As String
             '写入数据库
-            If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'") = True Then
-                cjdosql = "update seohis set pr = '" & SeoSqlText(cjpr1) & "',alexa = '" & SeoSqlText(cjalexa) & "',sogourank = '" & SeoSqlText(cjsogourank1) & "',cnrank = '" & SeoSqlText(cjcnrank) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
-            Else
-                cjdosql = "insert into seohis (pr,alexa,sogourank,cnrank,siteurl,addtime) values ('" & SeoSqlText(cjpr1) & "','" & SeoSqlText(cjalexa) & "','" & SeoSqlText(cjsogourank1) & "','" & SeoSqlText(cjcnrank) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
-            End If
+            SyncLock seohisLock
+                If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'") = True Then
+                    cjdosql = "update seohis set pr = '" & SeoSqlText(cjpr1) & "',alexa = '" & SeoSqlText(cjalexa) & "',sogourank = '" & SeoSqlText(cjsogourank1) & "',cnrank = '" & SeoSqlText(cjcnrank) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
+                Else
+                    cjdosql = "insert into seohis (pr,alexa,sogourank,cnrank,siteurl,addtime) values ('" & SeoSqlText(cjpr1) & "','" & SeoSqlText(cjalexa) & "','" & SeoSqlText(cjsogourank1) & "','" & SeoSqlText(cjcnrank) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
+                End If
 
-            DbFun.db_do(cjdosql)
+                DbFun.db_do(cjdosql)
+            End SyncLock
 
         Next
 
@@ -167,12 +174,14 @@ Partial Public Class Form1
 
                     Dim cjdosql As String
                     '写入数据库
-                    If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'") = True Then
-                        cjdosql = "update seohis set baidus = '" & SeoSqlText(cjnc) & "',baidud = '" & SeoSqlText(cjna) & "',baidusnap = '" & SeoSqlText(cjnnb) & "',baiduzd7 = '" & SeoSqlText(cjnd) & "',baiduzd30 = '" & SeoSqlText(cjne) & "',baiduzd365 = '" & SeoSqlText(cjnk) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
-                    Else
-                        cjdosql = "insert into seohis (baidus,baidud,baidusnap,baiduzd7,baiduzd30,baiduzd365,siteurl,addtime) values ('" & SeoSqlText(cjnc) & "','" & SeoSqlText(cjna) & "','" & SeoSqlText(cjnnb) & "','" & SeoSqlText(cjnd) & "','" & SeoSqlText(cjne) & "','" & SeoSqlText(cjnk) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
-                    End If
-                    DbFun.db_do(cjdosql)
+                    SyncLock seohisLock
+                        If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'") = True Then
+                            cjdosql = "update seohis set baidus = '" & SeoSqlText(cjnc) & "',baidud = '" & SeoSqlText(cjna) & "',baidusnap = '" & SeoSqlText(cjnnb) & "',baiduzd7 = '" & SeoSqlText(cjnd) & "',baiduzd30 = '" & SeoSqlText(cjne) & "',baiduzd365 = '" & SeoSqlText(cjnk) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
+                        Else
+                            cjdosql = "insert into seohis (baidus,baidud,baidusnap,baiduzd7,baiduzd30,baiduzd365,siteurl,addtime) values ('" & SeoSqlText(cjnc) & "','" & SeoSqlText(cjna) & "','" & SeoSqlText(cjnnb) & "','" & SeoSqlText(cjnd) & "','" & SeoSqlText(cjne) & "','" & SeoSqlText(cjnk) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
+                        End If
+                        DbFun.db_do(cjdosql)
+                    End SyncLock
 
                     SetSeo(i, cjnc, cjna, cjnnb, cjnd, cjne, cjnk)
                 Case "谷歌"
@@ -201,12 +210,14 @@ Partial Public Class Form1
                     End If
 
                     Dim cjdosql As String
-                    If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'") = True Then
-                        cjdosql = "update seohis set googles = '" & SeoSqlText(cjnm) & "',googled = '" & SeoSqlText(cjnn) & "',googlezd7 = '" & SeoSqlText(cjns) & "',googlezd30 = '" & SeoSqlText(cjnp) & "',googlezd365 = '" & SeoSqlText(cjnq) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
-                    Else
-                        cjdosql = "insert into seohis (googles,googled,googlezd7,googlezd30,googlezd365,siteurl,addtime) values ('" & SeoSqlText(cjnm) & "','" & SeoSqlText(cjnn) & "','" & SeoSqlText(cjns) & "','" & SeoSqlText(cjnp) & "','" & SeoSqlText(cjnq) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
-                    End If
-                    DbFun.db_do(cjdosql)
+                    SyncLock seohisLock
+                        If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'") = True Then
+                            cjdosql = "update seohis set googles = '" & SeoSqlText(cjnm) & "',googled = '" & SeoSqlText(cjnn) & "',googlezd7 = '" & SeoSqlText(cjns) & "',googlezd30 = '" & SeoSqlText(cjnp) & "',googlezd365 = '" & SeoSqlText(cjnq) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
+                        Else
+                            cjdosql = "insert into seohis (googles,googled,googlezd7,googlezd30,googlezd365,siteurl,addtime) values ('" & SeoSqlText(cjnm) & "','" & SeoSqlText(cjnn) & "','" & SeoSqlText(cjns) & "','" & SeoSqlText(cjnp) & "','" & SeoSqlText(cjnq) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
+                        End If
+                        DbFun.db_do(cjdosql)
+                    End SyncLock
 
                     SetSeo(i, cjnm, cjnn, cjno, cjns, cjnp, cjnq)
                 Case "雅虎"
@@ -224,12 +235,14 @@ Partial Public Class Form1
                     cjnv = cs.GetYahooSnap(conbb)
 
                     Dim cjdosql As String
-                    If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'") = True Then
-                        cjdosql = "update seohis set yahoos = '" & SeoSqlText(cjnu) & "',yahood = '" & SeoSqlText(cjnx) & "',yahoosnap = '" & SeoSqlText(cjnv) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
-                    Else
-                        cjdosql = "insert into seohis (yahoos,yahood,yahoosnap,siteurl,addtime) values ('" & SeoSqlText(cjnu) & "','" & SeoSqlText(cjnx) & "','" & SeoSqlText(cjnv) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
-                    End If
-                    DbFun.db_do(cjdosql)
+                    SyncLock seohisLock
+                        If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'") = True Then
+                            cjdosql = "update seohis set yahoos = '" & SeoSqlText(cjnu) & "',yahood = '" & SeoSqlText(cjnx) & "',yahoosnap = '" & SeoSqlText(cjnv) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
+                        Else
+                            cjdosql = "insert into seohis (yahoos,yahood,yahoosnap,siteurl,addtime) values ('" & SeoSqlText(cjnu) & "','" & SeoSqlText(cjnx) & "','" & SeoSqlText(cjnv) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
+                        End If
+                        DbFun.db_do(cjdosql)
+                    End SyncLock
 
                     ' This engine has no recent-addition counts, so the last three columns show
                     ' "-".
@@ -248,12 +261,14 @@ Partial Public Class Form1
                     cjnbb = "-"
 
                     Dim cjdosql As String
-                    If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'") = True Then
-                        cjdosql = "update seohis set sogous = '" & SeoSqlText(cjnna) & "',sogoud = '" & SeoSqlText(cjna1) & "',sogousnap = '" & SeoSqlText(cjnbb) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
-                    Else
-                        cjdosql = "insert into seohis (sogous,sogoud,sogousnap,siteurl,addtime) values ('" & SeoSqlText(cjnna) & "','" & SeoSqlText(cjna1) & "','" & SeoSqlText(cjnbb) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
-                    End If
-                    DbFun.db_do(cjdosql)
+                    SyncLock seohisLock
+                        If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'") = True Then
+                            cjdosql = "update seohis set sogous = '" & SeoSqlText(cjnna) & "',sogoud = '" & SeoSqlText(cjna1) & "',sogousnap = '" & SeoSqlText(cjnbb) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
+                        Else
+                            cjdosql = "insert into seohis (sogous,sogoud,sogousnap,siteurl,addtime) values ('" & SeoSqlText(cjnna) & "','" & SeoSqlText(cjna1) & "','" & SeoSqlText(cjnbb) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
+                        End If
+                        DbFun.db_do(cjdosql)
+                    End SyncLock
 
                     SetSeo(i, cjnna, cjna1, cjnbb, "-", "-", "-")
                 Case "搜搜"
@@ -271,12 +286,14 @@ Partial Public Class Form1
                     cjmcs = "-"
 
                     Dim cjdosql As String
-                    If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'") = True Then
-                        cjdosql = "update seohis set sosos = '" & SeoSqlText(cjne1) & "',sosod = '" & SeoSqlText(cjsm) & "',sososnap = '" & SeoSqlText(cjmcs) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
-                    Else
-                        cjdosql = "insert into seohis (sosos,sosod,sososnap,siteurl,addtime) values ('" & SeoSqlText(cjne1) & "','" & SeoSqlText(cjsm) & "','" & SeoSqlText(cjmcs) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
-                    End If
-                    DbFun.db_do(cjdosql)
+                    SyncLock seohisLock
+                        If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'") = True Then
+                            cjdosql = "update seohis set sosos = '" & SeoSqlText(cjne1) & "',sosod = '" & SeoSqlText(cjsm) & "',sososnap = '" & SeoSqlText(cjmcs) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
+                        Else
+                            cjdosql = "insert into seohis (sosos,sosod,sososnap,siteurl,addtime) values ('" & SeoSqlText(cjne1) & "','" & SeoSqlText(cjsm) & "','" & SeoSqlText(cjmcs) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
+                        End If
+                        DbFun.db_do(cjdosql)
+                    End SyncLock
 
                     SetSeo(i, cjne1, cjsm, cjmcs, "-", "-", "-")
                 Case "有道"
@@ -297,12 +314,14 @@ Partial Public Class Form1
 
 
                     Dim cjdosql As String
-                    If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'") = True Then
-                        cjdosql = "update seohis set youdaos = '" & SeoSqlText(cjbcu) & "',youdaod = '" & SeoSqlText(cjbcc) & "',youdaosnap = '" & SeoSqlText(cjbcnn) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
-                    Else
-                        cjdosql = "insert into seohis (youdaos,youdaod,youdaosnap,siteurl,addtime) values ('" & SeoSqlText(cjbcu) & "','" & SeoSqlText(cjbcc) & "','" & SeoSqlText(cjbcnn) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
-                    End If
-                    DbFun.db_do(cjdosql)
+                    SyncLock seohisLock
+                        If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'") = True Then
+                            cjdosql = "update seohis set youdaos = '" & SeoSqlText(cjbcu) & "',youdaod = '" & SeoSqlText(cjbcc) & "',youdaosnap = '" & SeoSqlText(cjbcnn) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
+                        Else
+                            cjdosql = "insert into seohis (youdaos,youdaod,youdaosnap,siteurl,addtime) values ('" & SeoSqlText(cjbcu) & "','" & SeoSqlText(cjbcc) & "','" & SeoSqlText(cjbcnn) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
+                        End If
+                        DbFun.db_do(cjdosql)
+                    End SyncLock
 
                     SetSeo(i, cjbcu, cjbcc, cjbcnn, "-", "-", "-")
             End Select
