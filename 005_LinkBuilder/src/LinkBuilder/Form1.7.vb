@@ -20,6 +20,21 @@ Partial Public Class Form1
     Private ReadOnly seohisLock As New Object
 
     ''' <summary>
+    ''' Runs updatesql when today's seohis row for site exists and insertsql otherwise, under seohisLock.
+    ''' As in the query threads, a failed statement is skipped.
+    ''' </summary>
+    Private Sub SaveSeoHis(ByVal site As String, ByVal updatesql As String, ByVal insertsql As String)
+        On Error Resume Next
+        SyncLock seohisLock
+            If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(site) & "' and addtime = '" & Date.Today & "'") = True Then
+                DbFun.db_do(updatesql)
+            Else
+                DbFun.db_do(insertsql)
+            End If
+        End SyncLock
+    End Sub
+
+    ''' <summary>
     ''' Doubles each single quote so the value can sit inside a quoted SQL literal. For example,
     ''' O'Neil becomes O''Neil.
     ''' </summary>
@@ -92,17 +107,9 @@ Partial Public Class Form1
             ' only its own columns, so this pass and the engine pass can fill the same row in
             ' either order. Date.Today is joined in as text in the current culture's short date
             ' format, so addtime matching depends on the regional setting.
-            Dim cjdosql As String
             '写入数据库
-            SyncLock seohisLock
-                If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'") = True Then
-                    cjdosql = "update seohis set pr = '" & SeoSqlText(cjpr1) & "',alexa = '" & SeoSqlText(cjalexa) & "',sogourank = '" & SeoSqlText(cjsogourank1) & "',cnrank = '" & SeoSqlText(cjcnrank) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
-                Else
-                    cjdosql = "insert into seohis (pr,alexa,sogourank,cnrank,siteurl,addtime) values ('" & SeoSqlText(cjpr1) & "','" & SeoSqlText(cjalexa) & "','" & SeoSqlText(cjsogourank1) & "','" & SeoSqlText(cjcnrank) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
-                End If
-
-                DbFun.db_do(cjdosql)
-            End SyncLock
+            SaveSeoHis(conbb, "update seohis set pr = '" & SeoSqlText(cjpr1) & "',alexa = '" & SeoSqlText(cjalexa) & "',sogourank = '" & SeoSqlText(cjsogourank1) & "',cnrank = '" & SeoSqlText(cjcnrank) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'", _
+                       "insert into seohis (pr,alexa,sogourank,cnrank,siteurl,addtime) values ('" & SeoSqlText(cjpr1) & "','" & SeoSqlText(cjalexa) & "','" & SeoSqlText(cjsogourank1) & "','" & SeoSqlText(cjcnrank) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')")
 
         Next
 
@@ -172,16 +179,9 @@ Partial Public Class Form1
                         cjnk = "-"
                     End If
 
-                    Dim cjdosql As String
                     '写入数据库
-                    SyncLock seohisLock
-                        If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'") = True Then
-                            cjdosql = "update seohis set baidus = '" & SeoSqlText(cjnc) & "',baidud = '" & SeoSqlText(cjna) & "',baidusnap = '" & SeoSqlText(cjnnb) & "',baiduzd7 = '" & SeoSqlText(cjnd) & "',baiduzd30 = '" & SeoSqlText(cjne) & "',baiduzd365 = '" & SeoSqlText(cjnk) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
-                        Else
-                            cjdosql = "insert into seohis (baidus,baidud,baidusnap,baiduzd7,baiduzd30,baiduzd365,siteurl,addtime) values ('" & SeoSqlText(cjnc) & "','" & SeoSqlText(cjna) & "','" & SeoSqlText(cjnnb) & "','" & SeoSqlText(cjnd) & "','" & SeoSqlText(cjne) & "','" & SeoSqlText(cjnk) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
-                        End If
-                        DbFun.db_do(cjdosql)
-                    End SyncLock
+                    SaveSeoHis(conbb, "update seohis set baidus = '" & SeoSqlText(cjnc) & "',baidud = '" & SeoSqlText(cjna) & "',baidusnap = '" & SeoSqlText(cjnnb) & "',baiduzd7 = '" & SeoSqlText(cjnd) & "',baiduzd30 = '" & SeoSqlText(cjne) & "',baiduzd365 = '" & SeoSqlText(cjnk) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'", _
+                               "insert into seohis (baidus,baidud,baidusnap,baiduzd7,baiduzd30,baiduzd365,siteurl,addtime) values ('" & SeoSqlText(cjnc) & "','" & SeoSqlText(cjna) & "','" & SeoSqlText(cjnnb) & "','" & SeoSqlText(cjnd) & "','" & SeoSqlText(cjne) & "','" & SeoSqlText(cjnk) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')")
 
                     SetSeo(i, cjnc, cjna, cjnnb, cjnd, cjne, cjnk)
                 Case "谷歌"
@@ -209,15 +209,8 @@ Partial Public Class Form1
                         cjnq = "-"
                     End If
 
-                    Dim cjdosql As String
-                    SyncLock seohisLock
-                        If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'") = True Then
-                            cjdosql = "update seohis set googles = '" & SeoSqlText(cjnm) & "',googled = '" & SeoSqlText(cjnn) & "',googlezd7 = '" & SeoSqlText(cjns) & "',googlezd30 = '" & SeoSqlText(cjnp) & "',googlezd365 = '" & SeoSqlText(cjnq) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
-                        Else
-                            cjdosql = "insert into seohis (googles,googled,googlezd7,googlezd30,googlezd365,siteurl,addtime) values ('" & SeoSqlText(cjnm) & "','" & SeoSqlText(cjnn) & "','" & SeoSqlText(cjns) & "','" & SeoSqlText(cjnp) & "','" & SeoSqlText(cjnq) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
-                        End If
-                        DbFun.db_do(cjdosql)
-                    End SyncLock
+                    SaveSeoHis(conbb, "update seohis set googles = '" & SeoSqlText(cjnm) & "',googled = '" & SeoSqlText(cjnn) & "',googlezd7 = '" & SeoSqlText(cjns) & "',googlezd30 = '" & SeoSqlText(cjnp) & "',googlezd365 = '" & SeoSqlText(cjnq) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'", _
+                               "insert into seohis (googles,googled,googlezd7,googlezd30,googlezd365,siteurl,addtime) values ('" & SeoSqlText(cjnm) & "','" & SeoSqlText(cjnn) & "','" & SeoSqlText(cjns) & "','" & SeoSqlText(cjnp) & "','" & SeoSqlText(cjnq) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')")
 
                     SetSeo(i, cjnm, cjnn, cjno, cjns, cjnp, cjnq)
                 Case "雅虎"
@@ -234,15 +227,8 @@ Partial Public Class Form1
                     ' The snapshot is fetched whatever the third flag says.
                     cjnv = cs.GetYahooSnap(conbb)
 
-                    Dim cjdosql As String
-                    SyncLock seohisLock
-                        If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'") = True Then
-                            cjdosql = "update seohis set yahoos = '" & SeoSqlText(cjnu) & "',yahood = '" & SeoSqlText(cjnx) & "',yahoosnap = '" & SeoSqlText(cjnv) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
-                        Else
-                            cjdosql = "insert into seohis (yahoos,yahood,yahoosnap,siteurl,addtime) values ('" & SeoSqlText(cjnu) & "','" & SeoSqlText(cjnx) & "','" & SeoSqlText(cjnv) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
-                        End If
-                        DbFun.db_do(cjdosql)
-                    End SyncLock
+                    SaveSeoHis(conbb, "update seohis set yahoos = '" & SeoSqlText(cjnu) & "',yahood = '" & SeoSqlText(cjnx) & "',yahoosnap = '" & SeoSqlText(cjnv) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'", _
+                               "insert into seohis (yahoos,yahood,yahoosnap,siteurl,addtime) values ('" & SeoSqlText(cjnu) & "','" & SeoSqlText(cjnx) & "','" & SeoSqlText(cjnv) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')")
 
                     ' This engine has no recent-addition counts, so the last three columns show
                     ' "-".
@@ -260,15 +246,8 @@ Partial Public Class Form1
                     End If
                     cjnbb = "-"
 
-                    Dim cjdosql As String
-                    SyncLock seohisLock
-                        If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'") = True Then
-                            cjdosql = "update seohis set sogous = '" & SeoSqlText(cjnna) & "',sogoud = '" & SeoSqlText(cjna1) & "',sogousnap = '" & SeoSqlText(cjnbb) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
-                        Else
-                            cjdosql = "insert into seohis (sogous,sogoud,sogousnap,siteurl,addtime) values ('" & SeoSqlText(cjnna) & "','" & SeoSqlText(cjna1) & "','" & SeoSqlText(cjnbb) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
-                        End If
-                        DbFun.db_do(cjdosql)
-                    End SyncLock
+                    SaveSeoHis(conbb, "update seohis set sogous = '" & SeoSqlText(cjnna) & "',sogoud = '" & SeoSqlText(cjna1) & "',sogousnap = '" & SeoSqlText(cjnbb) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'", _
+                               "insert into seohis (sogous,sogoud,sogousnap,siteurl,addtime) values ('" & SeoSqlText(cjnna) & "','" & SeoSqlText(cjna1) & "','" & SeoSqlText(cjnbb) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')")
 
                     SetSeo(i, cjnna, cjna1, cjnbb, "-", "-", "-")
                 Case "搜搜"
@@ -285,15 +264,8 @@ Partial Public Class Form1
 
                     cjmcs = "-"
 
-                    Dim cjdosql As String
-                    SyncLock seohisLock
-                        If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'") = True Then
-                            cjdosql = "update seohis set sosos = '" & SeoSqlText(cjne1) & "',sosod = '" & SeoSqlText(cjsm) & "',sososnap = '" & SeoSqlText(cjmcs) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
-                        Else
-                            cjdosql = "insert into seohis (sosos,sosod,sososnap,siteurl,addtime) values ('" & SeoSqlText(cjne1) & "','" & SeoSqlText(cjsm) & "','" & SeoSqlText(cjmcs) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
-                        End If
-                        DbFun.db_do(cjdosql)
-                    End SyncLock
+                    SaveSeoHis(conbb, "update seohis set sosos = '" & SeoSqlText(cjne1) & "',sosod = '" & SeoSqlText(cjsm) & "',sososnap = '" & SeoSqlText(cjmcs) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'", _
+                               "insert into seohis (sosos,sosod,sososnap,siteurl,addtime) values ('" & SeoSqlText(cjne1) & "','" & SeoSqlText(cjsm) & "','" & SeoSqlText(cjmcs) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')")
 
                     SetSeo(i, cjne1, cjsm, cjmcs, "-", "-", "-")
                 Case "有道"
@@ -313,15 +285,8 @@ Partial Public Class Form1
                     cjbcnn = "-"
 
 
-                    Dim cjdosql As String
-                    SyncLock seohisLock
-                        If DbFun.db_check("select * from seohis where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'") = True Then
-                            cjdosql = "update seohis set youdaos = '" & SeoSqlText(cjbcu) & "',youdaod = '" & SeoSqlText(cjbcc) & "',youdaosnap = '" & SeoSqlText(cjbcnn) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'"
-                        Else
-                            cjdosql = "insert into seohis (youdaos,youdaod,youdaosnap,siteurl,addtime) values ('" & SeoSqlText(cjbcu) & "','" & SeoSqlText(cjbcc) & "','" & SeoSqlText(cjbcnn) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')"
-                        End If
-                        DbFun.db_do(cjdosql)
-                    End SyncLock
+                    SaveSeoHis(conbb, "update seohis set youdaos = '" & SeoSqlText(cjbcu) & "',youdaod = '" & SeoSqlText(cjbcc) & "',youdaosnap = '" & SeoSqlText(cjbcnn) & "' where siteurl = '" & SeoSqlText(conbb) & "' and addtime = '" & Date.Today & "'", _
+                               "insert into seohis (youdaos,youdaod,youdaosnap,siteurl,addtime) values ('" & SeoSqlText(cjbcu) & "','" & SeoSqlText(cjbcc) & "','" & SeoSqlText(cjbcnn) & "','" & SeoSqlText(conbb) & "','" & Date.Today & "')")
 
                     SetSeo(i, cjbcu, cjbcc, cjbcnn, "-", "-", "-")
             End Select
