@@ -196,6 +196,9 @@ Public Class StartedProgram
         web = StartWeb()
         files.Clear(fresh)
         files.Put(put)
+        ' Mono's file dialogs open on the Desktop folder and, when it is missing (a fresh account here), first show a
+        ' box of their own saying so, which can come up after a test has answered the dialog; a user's account has one.
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
         Registry.CurrentUser.DeleteSubKeyTree(regKey, False)
         setup()
         AddHandler closer.Tick, Sub()
