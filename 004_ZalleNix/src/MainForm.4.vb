@@ -29,7 +29,7 @@ Partial Public Class MainForm
         mycmd.Connection = BaseFun.myConn
         Dim rs As OleDb.OleDbDataReader
         Dim day As String
-        Dim mycls As New KeyRank.KwsRnak
+        Dim mycls As New KeyRank.KwsRank
         Dim newItem As ListViewItem
         Dim keyranks, keyrank As String
         Dim s_arr As Object

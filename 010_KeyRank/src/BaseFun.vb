@@ -1,6 +1,6 @@
 
 ''' <summary>
-''' Page fetching and text cutting for KwsRnak, as the BaseFun modules of the programs do it.
+''' Page fetching and text cutting for KwsRank, as the BaseFun modules of the programs do it.
 ''' </summary>
 Module BaseFun
     '获取首尾字符串之间的字符串

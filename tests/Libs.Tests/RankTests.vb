@@ -1,18 +1,18 @@
-''' <summary>L6: 010 KeyRank.KwsRnak against the seven engines of the web stand-in.</summary>
+''' <summary>010 KeyRank.KwsRank against the seven engines of the web stand-in.</summary>
 <Collection("web")>
 Public Class RankTests
     Private Shared Function Ranks(site As String, keyword As String, baiduMax As Integer, pages As Integer) As Integer()
-        Dim r As New KeyRank.KwsRnak With {.Url = site, .Keyword = keyword, .Maxnum = baiduMax}
+        Dim r As New KeyRank.KwsRank With {.Url = site, .Keyword = keyword, .Maxnum = baiduMax}
         Dim baidu = r.GetBaiduRank(0, 0)
         r.Maxnum = pages
         Return {baidu, r.GetGoogleRank(0, 0), r.GetYahooRank(0, 0), r.GetSogouRank(0, 0), r.GetSoSoRank(0, 0), r.GetYoudaoRank(0, 0), r.GetBingRank(0, 0)}
     End Function
 
-    ' L6: a site's rank on each of the seven engines, and the address found: www.seo-tools.com.cn is
+    ' A site's rank on each of the seven engines, and the address found: www.seo-tools.com.cn is
     ' 9th of the 12 corpus pages that hold 网站优化.
     <Fact>
     Public Sub RankOfASiteOnSevenEngines()
-        Dim r As New KeyRank.KwsRnak With {.Url = "www.seo-tools.com.cn", .Keyword = "网站优化", .Maxnum = 10}
+        Dim r As New KeyRank.KwsRank With {.Url = "www.seo-tools.com.cn", .Keyword = "网站优化", .Maxnum = 10}
         Assert.Equal(9, r.GetBaiduRank(0, 0))
         Assert.Equal("www.seo-tools.com.cn", r.BaiduUrlStr)
         r.Maxnum = 1
@@ -37,7 +37,7 @@ Public Class RankTests
     ' page 2 from 11, Youdao from its start offset.
     <Fact>
     Public Sub RanksPastTheFirstPage()
-        Dim r As New KeyRank.KwsRnak With {.Url = "www.seo-lab.cn/about.html", .Keyword = "网站优化", .Maxnum = 1000}
+        Dim r As New KeyRank.KwsRank With {.Url = "www.seo-lab.cn/about.html", .Keyword = "网站优化", .Maxnum = 1000}
         Assert.Equal(11, r.GetBaiduRank(0, 0))
         r.Maxnum = 2
         Assert.Equal(11, r.GetGoogleRank(0, 0))

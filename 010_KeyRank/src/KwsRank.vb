@@ -5,7 +5,7 @@ Imports System.Web
 ''' ...str field holds the result-page URL, ...UrlStr the matched link and ...UrlPage the page
 ''' index. Each method returns the 1-based position, or 0 when the site was not found.
 ''' </summary>
-Public Class KwsRnak
+Public Class KwsRank
     Private vUrl As String
     Private vKeyword As String
     Private vMaxnum As Integer
