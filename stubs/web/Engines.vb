@@ -1,9 +1,8 @@
 ' Stand-in for the web (stubs/web): the pages computed for each host from the corpus and the request
 ' alone (nothing canned): the search engines' result pages (counts, paging, site:/domain:/link:,
 ' snapshot dates, Baidu's ads, related searches), Baidu news, blog search and Zhidao, and the corpus
-' sites' own pages. Each page carries the markers and the charset that the callers' parsers read
-' (shared/notes/hosts.md 1.2; the code is the authority). A host with its own service is one Case
-' line in Answer and one function here.
+' sites' own pages. Each page carries the markers and the charset that the callers' parsers read.
+' A host with its own service is one Case line in Answer and one function here.
 
 Public Class Engines
     Private Shared ReadOnly BaiduHosts As String() = {"www.baidu.com", "baidu.com", "202.108.22.5", "119.75.213.61", "119.75.218.45",

@@ -1,9 +1,8 @@
 ' Stand-in for the web (stubs/web): the services other than search that the programs ask, each page
 ' computed from the corpus and the request (nothing canned), in the markup and charset that its
-' caller's parser reads (shared/notes/hosts.md 1.2; the code is the authority): the vendor's licence
-' checks (which always refuse), the rank services (PageRank, Alexa, Sogou rank, chinarank), the Baidu
-' index, the site tools (ip138, whois, same-IP sites, zbole, CNNIC's deleted domains), the four link
-' markets and Baidu's buzz lists. A service is one Case line in Answer and one function here.
+' caller's parser reads: the vendor's licence checks (which always refuse), the rank services
+' (PageRank, Alexa, Sogou rank, chinarank), the Baidu index, the site tools (ip138, whois, same-IP
+' sites, zbole, CNNIC's deleted domains), the four link markets and Baidu's buzz lists. A service is one Case line in Answer and one function here.
 
 Public Class Services
     ''' <summary>The page computed for this request, or Nothing when the host/path is no service here.</summary>

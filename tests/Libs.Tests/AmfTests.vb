@@ -1,6 +1,6 @@
 
 Public Class AmfTests
-    ' L1: the README example: a header, a target/response pair and one body of each type.
+    ' The README example: a header, a target/response pair and one body of each type.
     <Fact>
     Public Sub BuildsPacketWithHeaderAndBodiesOfEachType()
         Dim packet As New AMFPostData(AMFType.AMF3, 0, 1)

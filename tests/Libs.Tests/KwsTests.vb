@@ -1,4 +1,4 @@
-''' <summary>L4: 007 KwsBase.CKws against the engines of the web stand-in.</summary>
+''' <summary>007 KwsBase.CKws against the engines of the web stand-in.</summary>
 <Collection("web")>
 Public Class KwsTests
     Private Shared Function Words(pieces As Object, kw As Func(Of String, String)) As List(Of String)
@@ -9,7 +9,7 @@ Public Class KwsTests
         Return list
     End Function
 
-    ' L4: related keywords of a seed from Baidu, Youdao and Sogou.
+    ' Related keywords of a seed from Baidu, Youdao and Sogou.
     <Fact>
     Public Sub RelatedKeywordsOfASeed()
         Dim k As New KwsBase.CKws
@@ -20,7 +20,7 @@ Public Class KwsTests
         Assert.Empty(Words(k.GetBaiduSrc("西湖龙井的产地"), AddressOf k.GetBaiduKw))
     End Sub
 
-    ' L4: a Baidu result page read the way 004 reads it: ads told from organic results, the
+    ' A Baidu result page read the way 004 reads it: ads told from organic results, the
     ' advertiser's shown host, the organic result's address and snapshot date.
     <Fact>
     Public Sub BaiduResultPageWithAnAd()

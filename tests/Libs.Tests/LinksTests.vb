@@ -1,7 +1,7 @@
-''' <summary>L3: 006 LinkBase.Links against the corpus sites, through the web stand-in.</summary>
+''' <summary>006 LinkBase.Links against the corpus sites, through the web stand-in.</summary>
 <Collection("web")>
 Public Class LinksTests
-    ' L3: a page's link to a site: its url, text, position among the outbound links and nofollow.
+    ' A page's link to a site: its url, text, position among the outbound links and nofollow.
     <Fact>
     Public Sub CheckLinkDetailFindsTheLinkToTheSite()
         Dim lk As New LinkBase.Links With {.Url = "www.seo-lab.cn"}
@@ -24,7 +24,7 @@ Public Class LinksTests
         Assert.Equal(0, lk.linkpos)
     End Sub
 
-    ' L3: a URL checked for errors: a missing page is an error with no headers, a page that exists
+    ' A URL checked for errors: a missing page is an error with no headers, a page that exists
     ' gives its source and the server's headers.
     <Fact>
     Public Sub CheckBadLinkTellsMissingPagesFromPages()
@@ -40,7 +40,7 @@ Public Class LinksTests
         Assert.Equal("text/html; charset=gb2312", lk.linkheader("Content-Type"))
     End Sub
 
-    ' L3: a page read in its own charset, whether it declares gb2312 or utf-8.
+    ' A page read in its own charset, whether it declares gb2312 or utf-8.
     <Fact>
     Public Sub GetHttpPageReadsEachPageInItsCharset()
         Dim lk As New LinkBase.Links
@@ -50,7 +50,7 @@ Public Class LinksTests
         Assert.Contains("<title>绿茶怎么泡才好喝</title>", lk.GetHttpPage("http://www.lvcha.org/paocha.html", "utf-8"))
     End Sub
 
-    ' L3: a local file, read as gb2312.
+    ' A local file, read as gb2312.
     <Fact>
     Public Sub GetFilePageReadsALocalGb2312File()
         Dim f = System.IO.Path.GetTempFileName()

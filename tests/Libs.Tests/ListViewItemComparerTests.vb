@@ -16,7 +16,7 @@ Public Class ListViewItemComparerTests
         End Using
     End Function
 
-    ' L2: a column sorted as text, number and date, both ways.
+    ' A column sorted as text, number and date, both ways.
     <Fact>
     Public Sub SortsTextNumbersAndDatesBothWays()
         Assert.Equal({"10", "9", "a"}, Sorted(ListViewItemComparer.ComparedType.IsString, SortOrder.Ascending, "9", "a", "10"))

@@ -1,7 +1,7 @@
-''' <summary>L5: 009 kwspider.spider against Baidu news, blog search and Zhidao of the web stand-in.</summary>
+''' <summary>009 kwspider.spider against Baidu news, blog search and Zhidao of the web stand-in.</summary>
 <Collection("web")>
 Public Class SpiderTests
-    ' L5: news for a keyword: titles, times, the date rule, and the article text fetched the way 011
+    ' News for a keyword: titles, times, the date rule, and the article text fetched the way 011
     ' does (the check string from the summary, LinkBase's fetch, GetContent).
     <Fact>
     Public Sub CollectsNewsWithTitlesTimesAndText()
@@ -23,7 +23,7 @@ Public Class SpiderTests
         Assert.Contains("网站优化的投入正在逐年增加", text)
     End Sub
 
-    ' L5: blog posts for a keyword, and a post's text read by the blog host's own markers.
+    ' Blog posts for a keyword, and a post's text read by the blog host's own markers.
     <Fact>
     Public Sub CollectsBlogPostsWithTitlesTimesAndText()
         Dim sp As New kwspider.spider
@@ -37,7 +37,7 @@ Public Class SpiderTests
         Assert.Contains("交换友情链接的经验", sp.GetBlogContent(sp.GetBaiduBlogUrl(items(2)), sp.GetBaiduBlogHeader(items(2))))
     End Sub
 
-    ' L5: Zhidao questions for a keyword (the keyword goes into the address unencoded), and a
+    ' Zhidao questions for a keyword (the keyword goes into the address unencoded), and a
     ' question's text with its best answer.
     <Fact>
     Public Sub CollectsZhidaoQuestionsWithAnswers()

@@ -1,4 +1,4 @@
-' 005_LinkBuilder's jobs K3-K14, each through Form1's own handlers, behind the licence: the program is started as
+' 005_LinkBuilder's jobs, each through Form1's own handlers, behind the licence: the program is started as
 ' its users start it, then given the state checksqllogin sets after a successful login (BaseFun.vb, the end of
 ' checksqllogin). The link index and the link-resource library are made from the corpus (web.LinkDb) where
 ' the SqlClient stand-in looks for them, in the program's (the runner's) folder, as the start command makes them beside
@@ -58,7 +58,7 @@ Public Class JobTests
         Return rows
     End Function
 
-    ' K9: Button28 lists the index's pages that link to the site, its own pages left out, with their PR; the
+    ' Button28 lists the index's pages that link to the site, its own pages left out, with their PR; the
     ' list sorts by a column; an empty address is refused.
     <Fact>
     Public Sub K9BacklinksFromTheLinkIndex()
@@ -100,7 +100,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' K12: the ticked resource category's sites from the link-resource library fill ListView7.
+    ' The ticked resource category's sites from the link-resource library fill ListView7.
     <Fact>
     Public Sub K12ResourceCategoryFillsList()
         Using p = Start()
@@ -112,7 +112,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' K12 without the library (no linkresdb database): the click ends and the button is usable again.
+    ' Without the library (no linkresdb database): the click ends and the button is usable again.
     <Fact>
     Public Sub K12WithoutLibraryEnds()
         Using p = Start()
@@ -125,7 +125,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' K3: sites batch-added through Addsite under 我的网站, one a line as typed (ending in LF alone under Mono): each
+    ' Sites batch-added through Addsite under 我的网站, one a line as typed (ending in LF alone under Mono): each
     ' row is its own address in ListView14 and the website table.
     <Fact>
     Public Sub K3BatchAddSplitsLines()
@@ -146,7 +146,7 @@ Public Class JobTests
         Return CBool(f.GetType().GetMethod("CheckThread", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing))
     End Function
 
-    ' K10: the whole-site dead-link check of a site with a dead page, with ten workers, ends by itself: each link
+    ' The whole-site dead-link check of a site with a dead page, with ten workers, ends by itself: each link
     ' once in ListView5, its dead link once in ListView12, 检测完毕, no worker left, so a later tab switch is allowed.
     <Fact>
     Public Sub K10DeadLinksRunEnds()
@@ -165,7 +165,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' K11: the link map of a site fills TreeView1 and ends with no worker left; Button9/10 expand and collapse it,
+    ' The link map of a site fills TreeView1 and ends with no worker left; Button9/10 expand and collapse it,
     ' Button15 writes the sitemap file, whose links are the map's addresses.
     <Fact>
     Public Sub K11LinkMapAndSitemap()
@@ -204,7 +204,7 @@ Public Class JobTests
         Return lv14
     End Function
 
-    ' K4/K5: the ticked site's engine counts fill ListView19 and a seohis row; its history shows in ListView20.
+    ' The ticked site's engine counts fill ListView19 and a seohis row; its history shows in ListView20.
     <Fact>
     Public Sub K4SeoFiguresAndHistory()
         Using p = Start()
@@ -227,7 +227,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' K6/K7: the site's friend links are checked by ten workers (one links back, one is dead) into ListView21 and
+    ' The site's friend links are checked by ten workers (one links back, one is dead) into ListView21 and
     ' linkcheck, each once, in a first and a second check; the history lists each link as it was checked.
     <Fact>
     Public Sub K6FriendLinksCheckedAndKept()
@@ -259,7 +259,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' K6 with no link ticked: the prompt alone; nothing is checked or stored, and Button127 can be clicked again.
+    ' With no link ticked: the prompt alone; nothing is checked or stored, and Button127 can be clicked again.
     <Fact>
     Public Sub K6NoLinkTickedStoresNothing()
         Using p = Start()
@@ -277,7 +277,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' K8: a URL's friend links fill ListView8 and the run ends with 检测完毕.
+    ' A URL's friend links fill ListView8 and the run ends with 检测完毕.
     <Fact>
     Public Sub K8FriendLinkAnalysis()
         Using p = Start()
@@ -293,7 +293,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' K8: www.lvcha.org's friend www.chayuan.com.cn links back with rel="nofollow" (not its last anchor): the NoFollow
+    ' Www.lvcha.org's friend www.chayuan.com.cn links back with rel="nofollow" (not its last anchor): the NoFollow
     ' column says 发现.
     <Fact>
     Public Sub K8NofollowOfTheLinkBack()
@@ -330,7 +330,7 @@ Public Class JobTests
         closer.Start()
     End Sub
 
-    ' K13: a link market's run, stopped with Button49, leaves no thread running, so the tabs can be switched.
+    ' A link market's run, stopped with Button49, leaves no thread running, so the tabs can be switched.
     <Fact>
     Public Sub K13MarketStopEndsThread()
         Using p = Start()
@@ -351,7 +351,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' K13: each of the four link markets fills ListView11 with its sell listings (the web stand-in's market pages).
+    ' Each of the four link markets fills ListView11 with its sell listings (the web stand-in's market pages).
     <Fact>
     Public Sub K13EachMarketFillsList()
         Using p = Start()
@@ -374,7 +374,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' K14: the toolbar switches tabs, the tool tree its pages, the menus open About and the settings, the help menu
+    ' The toolbar switches tabs, the tool tree its pages, the menus open About and the settings, the help menu
     ' its pages.
     <Fact>
     Public Sub K14NavigationAndMenus()
@@ -402,7 +402,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' K6: Button103 opens the link menu (ContextMenuStrip3) as Button61 opens the site menu; its 添加 item adds the link
+    ' Button103 opens the link menu (ContextMenuStrip3) as Button61 opens the site menu; its 添加 item adds the link
     ' typed into the input box to the selected site (ListView25 and the links table).
     <Fact>
     Public Sub K6LinkMenuAddsLink()

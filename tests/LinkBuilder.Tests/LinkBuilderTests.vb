@@ -52,7 +52,7 @@ Public Class LinkBuilderTests
         End Try
     End Sub
 
-    ' K1: a login on the login page goes to checksqllogin, which finds no licence database and
+    ' A login on the login page goes to checksqllogin, which finds no licence database and
     ' refuses it; the user, edition and toolbar stay as they were.
     <Fact>
     Public Sub LoginIsRefused()
@@ -73,7 +73,7 @@ Public Class LinkBuilderTests
         End Try
     End Sub
 
-    ' K2: a version page newer than the program gives the prompt at start; its Yes starts 在线升级.exe from the
+    ' A version page newer than the program gives the prompt at start; its Yes starts 在线升级.exe from the
     ' program's folder and ends the program (End, which would end the test runner too). So the program runs as its
     ' own process, as the start command runs it, with the web stand-in as its proxy, and Yes is clicked on the
     ' screen (xdotool).

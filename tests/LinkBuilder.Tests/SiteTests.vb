@@ -1,4 +1,4 @@
-' 005_LinkBuilder's K3 (sites and categories) through Form1's own handlers, behind the licence: the program is
+' 005_LinkBuilder's sites and categories through Form1's own handlers, behind the licence: the program is
 ' started as its users start it, then given the state checksqllogin sets after a successful login (BaseFun.vb, the
 ' end of checksqllogin), as JobTests does. Input boxes, questions and file dialogs are answered as a user would.
 <Collection("LinkBuilder")>
@@ -60,7 +60,7 @@ Public Class SiteTests
         Return lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(1).Text).ToArray()
     End Function
 
-    ' K3: no site added before a category is chosen; a category added under 我的网站 and renamed; a site added to
+    ' No site added before a category is chosen; a category added under 我的网站 and renamed; a site added to
     ' it, edited, moved to 我关注的网站, exported and deleted; the category deleted. Each step in TreeView7/ListView14
     ' and in siteclass/website.
     <Fact>
@@ -108,7 +108,7 @@ Public Class SiteTests
         End Using
     End Sub
 
-    ' K3: a site list in GB2312 ("url|title" lines) imported under 我的网站 reads right in ListView14 and website; the
+    ' A site list in GB2312 ("url|title" lines) imported under 我的网站 reads right in ListView14 and website; the
     ' imported rows can be deleted at once (each keeps its row id).
     <Fact>
     Public Sub K3ImportGb2312ListThenDelete()

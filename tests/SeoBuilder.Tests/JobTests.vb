@@ -2,7 +2,7 @@
 ' The programs' tests share one Form1 (My.Forms), its folder and its settings: they run one at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-' 003_SeoBuilder's jobs (JOBS.md S1-S16, S13 aside), each through Form1's own handlers as a user clicks them, from
+' 003_SeoBuilder's jobs (the encoders aside), each through Form1's own handlers as a user clicks them, from
 ' the state the licence check (checkhtmlogin) sets on a successful login; the web stand-in answers the hosts.
 Public Class JobTests
 
@@ -115,10 +115,10 @@ Public Class JobTests
         Raise(tree, "NodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, 0, 0))
     End Sub
 
-    ' S1: 修改密码 shows its boxes; an empty or unrepeated new password is refused there, and a change reaches for
+    ' 修改密码 shows its boxes; an empty or unrepeated new password is refused there, and a change reaches for
     ' the login server, which is out of reach here (the code's connection-failure message).
     <Fact>
-    Public Sub S1_ModifyPwdRefuses()
+    Public Sub ModifyPwdRefuses()
         Using p As New Program()
             Dim f = p.Form
             LoggedIn(f)
@@ -139,9 +139,9 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' S2: a category added under a root, renamed and deleted, in the tree and in siteclass.
+    ' A category added under a root, renamed and deleted, in the tree and in siteclass.
     <Fact>
-    Public Sub S2_CategoriesAreAddedRenamedAndDeleted()
+    Public Sub CategoriesAreAddedRenamedAndDeleted()
         Using p As New Program()
             Dim f = p.Form
             LoggedIn(f)
@@ -165,10 +165,10 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' S3: sites added one by one, in a batch and from a txt file (each with its own title), edited, moved to another
+    ' Sites added one by one, in a batch and from a txt file (each with its own title), edited, moved to another
     ' category, exported and deleted.
     <Fact>
-    Public Sub S3_SitesAreAddedImportedEditedMovedExportedAndDeleted()
+    Public Sub SitesAreAddedImportedEditedMovedExportedAndDeleted()
         Dim txt = Path.Combine(Path.GetTempPath(), "seob_sites.txt")
         Dim out = Path.Combine(Path.GetTempPath(), "seob_export.txt")
         File.WriteAllText(txt, "www.a.example|甲站" & vbCrLf & "http://www.b.example|乙站" & vbCrLf, Text.Encoding.Default)
@@ -226,10 +226,10 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' S4: the ticked sites get their counts, PR and Alexa in ListView19 and today's seohis row, and the run ends
+    ' The ticked sites get their counts, PR and Alexa in ListView19 and today's seohis row, and the run ends
     ' (Timer4) with 检测完毕, ready for the next.
     <Fact>
-    Public Sub S4_TickedSitesGetTheirSeoFigures()
+    Public Sub TickedSitesGetTheirSeoFigures()
         Using p As New Program(Sub() Exec(App, "insert into website (url,title,classid,pclassid) values ('www.seo-lab.cn','实验室',1,1)"))
             Dim f = p.Form
             LoggedIn(f)
@@ -253,10 +253,10 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' S5: a site's history, each figure in its own column though a run left other figures out; then all ticked and
+    ' A site's history, each figure in its own column though a run left other figures out; then all ticked and
     ' deleted.
     <Fact>
-    Public Sub S5_HistoryKeepsItsColumnsAndIsDeleted()
+    Public Sub HistoryKeepsItsColumnsAndIsDeleted()
         Using p As New Program(Sub() Exec(App, "insert into seohis (siteurl,addtime,baidus,pr,alexa) values ('www.seo-lab.cn','" & Date.Today & "','120','3','4567')"))
             Dim f = p.Form
             LoggedIn(f)
@@ -283,10 +283,10 @@ Public Class JobTests
         Application.DoEvents()
     End Sub
 
-    ' S6: a site's friend links added (one, a batch, a file), exported and deleted; then checked, each partner page
-    ' looked at for a link back, the check stored; S7: that check is in the site's link-check history.
+    ' A site's friend links added (one, a batch, a file), exported and deleted; then checked, each partner page
+    ' looked at for a link back, the check stored; that check is in the site's link-check history.
     <Fact>
-    Public Sub S6_S7_FriendLinksAreKeptCheckedAndTheirHistoryListed()
+    Public Sub FriendLinksAreKeptCheckedAndTheirHistoryListed()
         Dim txt = Path.Combine(Path.GetTempPath(), "seob_links.txt")
         Dim out = Path.Combine(Path.GetTempPath(), "seob_links_out.txt")
         File.WriteAllText(txt, "www.webdir.net|网址导航" & vbCrLf, Text.Encoding.Default)
@@ -344,17 +344,17 @@ Public Class JobTests
             Assert.Equal(checked.Select(Function(i) String.Join("||", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text))).OrderBy(Function(s) s), stored.OrderBy(Function(s) s))
             Assert.NotEqual("", CType(Query("select lastlinktime from website").Single(), String))
 
-            ' S7: the history of the site lists the checked links with their results.
+            ' The history of the site lists the checked links with their results.
             PickSite(f, 3, 0)
             Dim his = CType(Ctl(f, "ListView1"), ListView).Items.Cast(Of ListViewItem)().ToList()
             Assert.Equal(checked.Select(Function(i) i.Text & "|" & i.SubItems(6).Text).OrderBy(Function(s) s), his.Select(Function(i) i.Text & "|" & i.SubItems(6).Text).OrderBy(Function(s) s))
         End Using
     End Sub
 
-    ' S8: keywords added to a site (one, a batch), ranked on the ticked engines, the run ends and each rank is stored;
-    ' S9: the site's rank history lists them, and they are deleted. A keyword is deleted.
+    ' Keywords added to a site (one, a batch), ranked on the ticked engines, the run ends and each rank is stored;
+    ' The site's rank history lists them, and they are deleted. A keyword is deleted.
     <Fact>
-    Public Sub S8_S9_KeywordsAreRankedAndTheirHistoryListed()
+    Public Sub KeywordsAreRankedAndTheirHistoryListed()
         Using p As New Program(Sub() Exec(App, "insert into website (url,title,classid,pclassid) values ('www.seo-lab.cn','实验室',1,1)"))
             Dim f = p.Form
             LoggedIn(f)
@@ -394,7 +394,7 @@ Public Class JobTests
             Dim stored = Query("select dayrank,keys,monthrank,baidunum from keywords order by id")
             Assert.Equal(ranks.Select(Function(r) String.Join("|", r.Split("|"c).Take(4))), stored)
 
-            ' S9: the history of the site, all keywords and dates.
+            ' The history of the site, all keywords and dates.
             PickSite(f, 5, 0)
             CType(Ctl(f, "ComboBox4"), ComboBox).SelectedIndex = 0
             Dim his = Items(Ctl(f, "ListView28"))
@@ -407,10 +407,10 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' S10: 开始体检 fills the basic check (IP and place, meta, figures, links) and ends; S11: the advanced check fills
+    ' 开始体检 fills the basic check (IP and place, meta, figures, links) and ends; the advanced check fills
     ' the site's Baidu pages, its links with their figures, the sites on its IP, and ends.
     <Fact>
-    Public Sub S10_S11_SiteChecksFillTheirLists()
+    Public Sub SiteChecksFillTheirLists()
         Using p As New Program()
             Dim f = p.Form
             LoggedIn(f)
@@ -442,10 +442,10 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' S12: the web tools: whois, IP and place, sites on the same IP, meta, keyword density, text ratio and the
+    ' The web tools: whois, IP and place, sites on the same IP, meta, keyword density, text ratio and the
     ' domains deleted today.
     <Fact>
-    Public Sub S12_WebToolsFillTheirFields()
+    Public Sub WebToolsFillTheirFields()
         Using p As New Program()
             Dim f = p.Form
             LoggedIn(f)
@@ -481,10 +481,10 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' S15: a list written as txt, htm and xls from its export menu; each list's export button hands its own list to
+    ' A list written as txt, htm and xls from its export menu; each list's export button hands its own list to
     ' the menu.
     <Fact>
-    Public Sub S15_ListsAreExportedAsTxtHtmAndXls()
+    Public Sub ListsAreExportedAsTxtHtmAndXls()
         Dim out = Path.Combine(Path.GetTempPath(), "seob_list")
         Using p As New Program(Sub() Exec(App, "insert into seohis (siteurl,addtime,baidus,pr,alexa) values ('www.seo-lab.cn','" & Date.Today & "','120','3','4567')"))
             Dim f = p.Form
@@ -531,10 +531,10 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' S16: About from the help menu and the tray menu, the settings dialog, the tray's 软件桌面, and 退出 asking first
+    ' About from the help menu and the tray menu, the settings dialog, the tray's 软件桌面, and 退出 asking first
     ' (declined here: a confirmed exit ends the process).
     <Fact>
-    Public Sub S16_AboutSettingsTrayAndExit()
+    Public Sub AboutSettingsTrayAndExit()
         Using p As New Program()
             Dim f = p.Form
             LoggedIn(f)
@@ -567,11 +567,11 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' S14: the rewriter starts from its toolbar button, from wyc\ below the program's folder (where 003's build puts
+    ' The rewriter starts from its toolbar button, from wyc\ below the program's folder (where 003's build puts
     ' it), with the user, password and expiry of the login. (Here the program's folder is the test runner's, whose own
     ' framework dlls the started program would load: that it starts is the job's result, not that it runs on.)
     <Fact>
-    Public Sub S14_CompanionProgramStartsFromItsButton()
+    Public Sub CompanionProgramStartsFromItsButton()
         Dim src = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "003_SeoBuilder", "src", "bin", "Debug", "wyc")
         Dim dst = Path.Combine(Application.StartupPath, "wyc")
         Dim made = Not Directory.Exists(dst)

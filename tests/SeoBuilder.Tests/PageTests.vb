@@ -1,6 +1,6 @@
 
 ' The browser pages of 003_SeoBuilder as a user meets them: the login page's shown boxes typed into and its button
-' pressed (S1), and the encoders of the tools page (S13), whose Form1 buttons run js.htm's script in WebBrowser3.
+' pressed, and the encoders of the tools page, whose Form1 buttons run js.htm's script in WebBrowser3.
 Public Class PageTests
 
     Private Shared ReadOnly App As [Assembly] = GetType(SeoBuilder.Form1).Assembly

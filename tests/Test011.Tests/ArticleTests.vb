@@ -1,5 +1,5 @@
 
-' T9: the collected articles in the content manager (文章采集, 采集内容管理): list, open in the editor, edit and
+' The collected articles in the content manager (文章采集, 采集内容管理): list, open in the editor, edit and
 ' save, reclassify, select and delete, each through MainForm's own handlers.
 <Collection("MainForm")>
 Public Class ArticleTests

@@ -1,5 +1,5 @@
 
-' T10-T14: batch rewrite (批量伪原创) of the local database, a folder of text files, an Access file (Jet stand-in),
+' Batch rewrite (批量伪原创) of the local database, a folder of text files, an Access file (Jet stand-in),
 ' a SQL Server database (SqlClient stand-in) and MySQL (MariaDB), each through MainForm's own handlers with the
 ' rule 改写 (美丽 → 漂亮): the ticked rows get the rewritten body and keep a clean title.
 <Collection("MainForm")>

@@ -1,5 +1,5 @@
 
-' T7 and T8: collecting articles (文章采集) by keyword and by scraping rule, each through MainForm's own handlers
+' Collecting articles (文章采集) by keyword and by scraping rule, each through MainForm's own handlers
 ' from the licensed state; the web stand-in answers Baidu news, Zhidao and the corpus sites.
 <Collection("MainForm")>
 Public Class CollectTests

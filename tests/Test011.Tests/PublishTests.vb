@@ -1,5 +1,5 @@
 
-' T15-T17: publishing (数据库发布) the ticked local articles to an Access file (Jet stand-in), a SQL Server database
+' Publishing (数据库发布) the ticked local articles to an Access file (Jet stand-in), a SQL Server database
 ' (SqlClient stand-in) and MySQL (MariaDB), each through MainForm's own handlers; db.db stays the connection.
 <Collection("MainForm")>
 Public Class PublishTests

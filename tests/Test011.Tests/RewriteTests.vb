@@ -1,5 +1,5 @@
 
-' T3-T6 (伪原创设置: rewrite rules, the rewrite test, synonyms, banned words) and T19's navigation, each through
+' 伪原创设置 (rewrite rules, the rewrite test, synonyms, banned words) and the navigation, each through
 ' MainForm's own handlers from the licensed state.
 <Collection("MainForm")>
 Public Class RewriteTests

@@ -1,5 +1,5 @@
 
-' U1 through Update.Form1: the version page and its files come from the web stand-in, which serves
+' The update through Update.Form1: the version page and its files come from the web stand-in, which serves
 ' a static folder (static/ or static-nover/ beside this file) as update.dalrenix.example.
 <Collection("Update")>
 Public Class UpdateTests
@@ -33,7 +33,7 @@ Public Class UpdateTests
         End Using
     End Sub
 
-    ' U1: the labels show the remote and local versions, the list the files; 确定更新 writes each file
+    ' The labels show the remote and local versions, the list the files; 确定更新 writes each file
     ' into the program folder (none outside it) and records the new version. The program folder is
     ' Application.StartupPath, here the test host's folder: the files have names of their own and go again.
     <Fact>

@@ -2,7 +2,7 @@
 ' The programs share the runner's folder (db.db) and the default form: the tests run one at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-' 004_ZalleNix's jobs (shared/JOBS.md Z1-Z14) started as users start them: MainForm shown, then its own handlers
+' 004_ZalleNix's jobs started as users start them: MainForm shown, then its own handlers
 ' raised through the controls (a click, a tick, a check), with the web stand-in as the HTTP proxy.
 Public Class JobTests
 
@@ -93,7 +93,7 @@ Public Class JobTests
     End Function
 
     <Fact>
-    Public Sub Z1_QueuedSeedsAreMinedOneAfterTheOtherAndEachSaved()
+    Public Sub QueuedSeedsAreMinedOneAfterTheOtherAndEachSaved()
         Dim dir = Folder()
         Using p = Start()
             Dim f = p.Form
@@ -129,7 +129,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Z1_WithCountsAndVolumesTheRowsKeepTheCorpusCountsAndTheIndexVolumes()
+    Public Sub MinedWithCountsAndVolumesTheRowsKeepTheCorpusCountsAndTheIndexVolumes()
         Using p = Start(Sub() Exec(App, "insert into kwlist (kws,setting) values ('关键词排名',1)"))
             Dim f = p.Form
             Dim tree = CType(Ctl(f, "TreeView1"), TreeView)
@@ -149,7 +149,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Z2_ImportedWordsAreMinedIntoTheFolderKeptFromTheLastStartThenDeletedAndExported()
+    Public Sub ImportedWordsAreMinedIntoTheFolderKeptFromTheLastStartThenDeletedAndExported()
         ' The save folder, named with capitals, is kept in the settings as typed and read back on the next start.
         Dim dir = Path.Combine(Folder(), "Words")
         Directory.CreateDirectory(dir)
@@ -204,7 +204,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Z3_MultiThreadMiningAndTheFreeEditionsFigureBoxes()
+    Public Sub MultiThreadMiningAndTheFreeEditionsFigureBoxes()
         Using p = Start()
             Dim f = p.Form
             CType(Ctl(f, "TabControl2"), TabControl).SelectedIndex = 2
@@ -234,7 +234,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Z5_IndexQueryOfThreeWordsEndsAndGivesTheButtonsBack()
+    Public Sub IndexQueryOfThreeWordsEndsAndGivesTheButtonsBack()
         Using p = Start()
             Dim f = p.Form
             CType(Ctl(f, "TabControl1"), TabControl).SelectedIndex = 2
@@ -260,7 +260,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Z6_StartAnalysisReportsWhatListView14Holds()
+    Public Sub StartAnalysisReportsWhatListView14Holds()
         Using p = Start()
             Dim f = p.Form
             ' (The free edition fetches no competitors: the list holds what the user has.) One ordinary row: a home
@@ -274,7 +274,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Z8_CompareGivesEachWordItsCountsAndScore()
+    Public Sub CompareGivesEachWordItsCountsAndScore()
         Using p = Start()
             Dim f = p.Form
             CType(Ctl(f, "TextBox17"), TextBox).Text = "关键词排名#网站优化"
@@ -291,7 +291,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Z9_ACategoryFillsTheHotWords()
+    Public Sub ACategoryFillsTheHotWords()
         Using p = Start()
             Dim f = p.Form
             Dim tree = CType(Ctl(f, "TreeView3"), TreeView)
@@ -308,7 +308,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Z10_TheDatabaseShowsDeletesAndEmpties()
+    Public Sub TheDatabaseShowsDeletesAndEmpties()
         Using p = Start(Sub()
                             For Each w In {"网站优化", "关键词排名", "外链建设"}
                                 Exec(App, "insert into keywords (keys,parentkeys,baidunum,monthrank,adddate) values ('" & w & "','','12','400','2011-03-15')")
@@ -334,7 +334,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Z13_TheFilterDialogFillsFiltersAndRestores()
+    Public Sub TheFilterDialogFillsFiltersAndRestores()
         Using p = Start(Sub()
                             For Each w In {"网站优化", "网站优化价格", "网站优化教程", "外链建设"}
                                 Exec(App, "insert into keywords (keys,parentkeys,baidunum,monthrank,adddate) values ('" & w & "','','12','400','2011-03-15')")
@@ -373,7 +373,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Z4_CloudMiningAnswersWithTheFreeEditionsMessage()
+    Public Sub CloudMiningAnswersWithTheFreeEditionsMessage()
         Using p = Start()
             Dim tree = CType(Ctl(p.Form, "TreeView1"), TreeView)
             Raise(tree, "NodeMouseClick", New TreeNodeMouseClickEventArgs(tree.Nodes(2), MouseButtons.Left, 1, 0, 0))
@@ -382,7 +382,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Z7_RankOfASiteForAKeywordIsFoundAndKept()
+    Public Sub RankOfASiteForAKeywordIsFoundAndKept()
         Using p = Start(Sub()
                             Exec(App, "insert into kws (txt,stat) values ('www.seo-lab.cn',0)")
                             Exec(App, "insert into kws (txt,stat) values ('网站优化',1)")
@@ -403,7 +403,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Z11_AListIsExportedAsTextAndTheOtherTypesAreRefused()
+    Public Sub AListIsExportedAsTextAndTheOtherTypesAreRefused()
         Dim dir = Folder()
         Using p = Start()
             Dim f = p.Form
@@ -421,7 +421,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Z12_ReCheckGivesTheRowTheCorpusFiguresAndKeepsItsColumns()
+    Public Sub ReCheckGivesTheRowTheCorpusFiguresAndKeepsItsColumns()
         Using p = Start()
             Dim f = p.Form
             CType(Ctl(f, "TabControl1"), TabControl).SelectedIndex = 1
@@ -443,7 +443,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Z14_MenusReachTheirActions()
+    Public Sub MenusReachTheirActions()
         Using p = Start()
             Dim f = p.Form
             Raise(Ctl(f, "mnuAbout"), "Click")
@@ -465,7 +465,7 @@ Public Class JobTests
     Public Sub EmptyFieldsAreAnsweredAndNothingRuns()
         Using p = Start()
             Dim f = p.Form
-            ' Z1 with an empty queue, Z3 without a seed, Z8 without words, Z9 without a category.
+            ' Mining with an empty queue, multi-thread mining without a seed, the compare without words, the hot words without a category.
             For Each b In {"Button1", "Button75", "Button46", "Button50"}
                 Raise(Ctl(f, b), "Click")
             Next
@@ -474,7 +474,7 @@ Public Class JobTests
             Assert.Contains("必须输入要查询的关键词！", p.Dialogs(1))
             Assert.Contains("请输入要分析的关键词", p.Dialogs(2))
             Assert.Contains("请选择一个关键词分类！", p.Dialogs(3))
-            ' Z2 with no imported word ends at once; Z5 with no word gives its buttons back.
+            ' Mining the imported words with none ends at once; the index query with no word gives its buttons back.
             Raise(Ctl(f, "Button13"), "Click")
             PumpUntil(Function() p.Dialogs.Count > 4)
             Assert.Contains("查询已结束！", p.Dialogs(4))
