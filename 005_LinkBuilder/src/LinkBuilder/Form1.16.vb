@@ -335,7 +335,7 @@ HAHA_Click:
     End Sub
 
     Private Sub Button64_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button64.Click
-        FilterLInk.Show()
+        FilterLink.Show()
     End Sub
 
     Private Sub TabPage14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabPage14.Click

@@ -1,6 +1,6 @@
 Namespace LinkBuilder
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class FilterLInk
+Partial Class FilterLink
     Inherits System.Windows.Forms.Form
 
     'Form 重写 Dispose，以清理组件列表。
@@ -144,7 +144,7 @@ Partial Class FilterLInk
         Me.mnu_ExportExcel1.Size = New System.Drawing.Size(141, 22)
         Me.mnu_ExportExcel1.Text = "导出为Excel"
         '
-        'FilterLInk
+        'FilterLink
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -156,7 +156,7 @@ Partial Class FilterLInk
         Me.Controls.Add(Me.Button89)
         Me.Controls.Add(Me.ListView5)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
-        Me.Name = "FilterLInk"
+        Me.Name = "FilterLink"
         Me.Text = "外链PR过滤"
         Me.ContextMenuStrip5.ResumeLayout(False)
         Me.ResumeLayout(False)

@@ -1,5 +1,5 @@
 Namespace LinkBuilder
-Public Class FilterLInk
+Public Class FilterLink
 
     ''' <summary>
     ''' This opens the exported file with the program the shell associates with its extension. A
@@ -41,7 +41,7 @@ Public Class FilterLInk
 
     End Sub
 
-    Private Sub FilterLInk_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FilterLink_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 
