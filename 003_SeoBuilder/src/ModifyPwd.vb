@@ -1,5 +1,5 @@
 ''' <summary>
-''' The change-password dialog that ToolStripMenuItem16 opens (Form1.15.vb): old, new and repeated password; OK
+''' The change-password dialog that ToolStripMenuItem16 opens (Form1.SessionCheck.vb): old, new and repeated password; OK
 ''' changes the password in the tables checksqllogin reads (softusers, softuser) on the same server.
 ''' </summary>
 Public Class ModifyPwd

@@ -194,7 +194,7 @@ Public Class Services
     ' email, created, expires, dns; see Corpus.vb) and the corpus' pages and links.
 
     ' www.ip138.com/ips.asp?ip=SITE-OR-IP&action=2, gb2312: "<font color="blue">SITE >> IP</font>" and
-    ' "<li>本站主数据：PLACE</li>" (003 Form1.8.vb Button15, Form1.9.vb BackgroundProcessCheck1). An IP
+    ' "<li>本站主数据：PLACE</li>" (003 Form1.WebmasterTools.vb Button15, Form1.SiteCheckup.vb BackgroundProcessCheck1). An IP
     ' is placed by the sites on it; an unknown site or IP gets the page without them.
     Private Shared Function Ip138(req As Request, c As Corpus) As Reply
         Dim q = Corpus.Bare(req.Param("ip")).Split("/"c)(0)
@@ -212,7 +212,7 @@ Public Class Services
         Return Reply.Text(sb.ToString(), "gb2312")
     End Function
 
-    ' tool.114la.com/whois/DOMAIN, utf-8: the record in <pre>...</pre> (003 Form1.8.vb Button14).
+    ' tool.114la.com/whois/DOMAIN, utf-8: the record in <pre>...</pre> (003 Form1.WebmasterTools.vb Button14).
     Private Shared Function Whois(q As String, c As Corpus) As Reply
         Dim home = HomeOf(q, c)
         Dim domain = Corpus.Bare(q).Split("/"c)(0)
@@ -234,7 +234,7 @@ Public Class Services
     End Function
 
     ' www.114best.com/ip/114.aspx?w=SITE-OR-IP, utf-8: the sites on the same IP in <div id="rl">, each
-    ' "<span><a ...>SITE</a><br>PLACE<br></span>" (003 Form1.8.vb Button25, Form1.9.vb SetAdvTj4).
+    ' "<span><a ...>SITE</a><br>PLACE<br></span>" (003 Form1.WebmasterTools.vb Button25, Form1.SiteCheckup.vb SetAdvTj4).
     Private Shared Function SameIp(req As Request, c As Corpus) As Reply
         Dim q = Corpus.Bare(req.Param("w")).Split("/"c)(0)
         Dim home = HomeOf(q, c)
@@ -252,7 +252,7 @@ Public Class Services
     ' tool.zbole.com/baidu/SITE/, utf-8: the words the site ranks for on Baidu (its pages' keywords,
     ' ranked by the Baidu stand-in's search, the first 50 results), between '<li class="l4b">网页标题</li>'
     ' and "<!--翻页-->", a row each: l1 the word (in a link), l3 its Baidu index, l4 the ranking page,
-    ' l5 the rank (003 Form1.9.vb BackgroundProcessCheck4/SetAdvTj1).
+    ' l5 the rank (003 Form1.SiteCheckup.vb BackgroundProcessCheck4/SetAdvTj1).
     Private Shared Function Zbole(q As String, c As Corpus) As Reply
         Dim home = HomeOf(q, c)
         Dim sb As New StringBuilder(Head("utf-8", Esc(q) & "百度关键词排名"))
@@ -275,7 +275,7 @@ Public Class Services
     End Function
 
     ' www.cnnic.cn/download/registar_list/{1,2,3,future1,future2}todayDel.txt, gb2312: the corpus'
-    ' dropped domains on that list, each "[domain]" (003 Form1.8.vb Button16).
+    ' dropped domains on that list, each "[domain]" (003 Form1.WebmasterTools.vb Button16).
     Private Shared Function Deleted(p As String, c As Corpus) As Reply
         Dim list = p.Substring(p.LastIndexOf("/"c) + 1).Replace("todaydel.txt", "")
         Dim names = c.Pages.Where(Function(x) x.Kind = "deleted" AndAlso x.Fact("deleted").ToLowerInvariant() = list).
@@ -456,7 +456,7 @@ Public Class Services
 #End Region
 
 #Region "Licence"
-    ' The licence servers: 003 (Form1.10.vb checkhtmlogin) reads a date as success and "no" as a wrong
+    ' The licence servers: 003 (Form1.Login.vb checkhtmlogin) reads a date as success and "no" as a wrong
     ' name or password; 004 (BaseFun.checkhtmlogin) and 005 (Form1.14.vb checkhtmlogin) read an answer
     ' without "expdate=" as a refusal. No licence exists here, so every login is refused.
     Private Shared Function Refuse() As Reply

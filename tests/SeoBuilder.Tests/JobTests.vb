@@ -19,7 +19,7 @@ Public Class JobTests
         End Sub
     End Class
 
-    ' The state checkhtmlogin (Form1.10.vb) sets when the licence server accepts a login.
+    ' The state checkhtmlogin (Form1.Login.vb) sets when the licence server accepts a login.
     Private Shared Sub LoggedIn(f As Form)
         Dim bf = App.GetType("SeoBuilder.BaseFun")
         bf.GetField("setting_user").SetValue(Nothing, "tester")
