@@ -45,8 +45,8 @@ Partial Public Class Form1
         If myConn.State = ConnectionState.Closed Then
             myConn.Open()
         End If
-        Dim oConnection As New OleDbCommand
-        oConnection.Connection = myConn
+        Dim oCommand As New OleDbCommand
+        oCommand.Connection = myConn
 
 ' Removing an item shifts the later indexes, so after each delete the scan starts over from the
 ' top.
@@ -66,10 +66,10 @@ skipstart:
                     ' The "所有日期" row is never deleted, even when checked.
                     If kk > 0 And ListView2.Items(i).Text <> "所有日期" Then
                         sqlstr = "delete * from linkcheck where checktime = ?"
-                        oConnection.CommandText = sqlstr
-                        oConnection.Parameters.Clear()
-                        oConnection.Parameters.AddWithValue("checktime", ListView2.Items(i).Text.Trim)
-                        oConnection.ExecuteNonQuery()
+                        oCommand.CommandText = sqlstr
+                        oCommand.Parameters.Clear()
+                        oCommand.Parameters.AddWithValue("checktime", ListView2.Items(i).Text.Trim)
+                        oCommand.ExecuteNonQuery()
                         ListView2.Items.Remove(ListView2.Items(i))
                         GoTo skipstart
                     End If

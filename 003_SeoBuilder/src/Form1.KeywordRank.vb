@@ -509,11 +509,11 @@ Partial Public Class Form1
     End Sub
 
     Private Sub seobaidu_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles seobaidu.CheckedChanged
-        RestColumn()
+        ResetColumn()
     End Sub
 
     Private Sub seogoogle_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles seogoogle.CheckedChanged
-        RestColumn()
+        ResetColumn()
 
     End Sub
 
@@ -525,7 +525,7 @@ Partial Public Class Form1
     ''' the checked engines. Yahoo has no backlink column and Google no snapshot column. The count
     ''' check always passes after Clear, so the site column is always first.
     ''' </summary>
-    Private Sub RestColumn()
+    Private Sub ResetColumn()
         On Error Resume Next
         ListView19.Columns.Clear()
         If ListView19.Columns.Count = 0 Then
@@ -641,56 +641,56 @@ Partial Public Class Form1
     End Sub
 
     Private Sub seoyahoo_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles seoyahoo.CheckedChanged
-        RestColumn()
+        ResetColumn()
 
     End Sub
 
     Private Sub seoindex_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles seoindex.CheckedChanged
-        RestColumn()
+        ResetColumn()
 
     End Sub
 
     Private Sub seolink_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles seolink.CheckedChanged
-        RestColumn()
+        ResetColumn()
 
     End Sub
 
     Private Sub seosnap_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles seosnap.CheckedChanged
-        RestColumn()
+        ResetColumn()
     End Sub
 
     Private Sub seosogou_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles seosogou.CheckedChanged
-        RestColumn()
+        ResetColumn()
 
     End Sub
 
     Private Sub seososo_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles seososo.CheckedChanged
-        RestColumn()
+        ResetColumn()
 
     End Sub
 
     Private Sub seoyoudao_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles seoyoudao.CheckedChanged
-        RestColumn()
+        ResetColumn()
 
     End Sub
 
     Private Sub seozd_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles seozd.CheckedChanged
-        RestColumn()
+        ResetColumn()
 
     End Sub
 
     Private Sub seopr_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles seopr.CheckedChanged
-        RestColumn()
+        ResetColumn()
 
     End Sub
 
     Private Sub seoalexa_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles seoalexa.CheckedChanged
-        RestColumn()
+        ResetColumn()
 
     End Sub
 
     Private Sub seosogourank_CheckedChanged(sender As Object, e As EventArgs) Handles seosogourank.CheckedChanged
-        RestColumn()
+        ResetColumn()
     End Sub
 
     Private Sub Button57_MouseCaptureChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button57.MouseCaptureChanged

@@ -386,7 +386,7 @@ Partial Public Class Form1
                     seook1 = False
                     listw.Clear()
                     listchkkws.Clear()
-                    tCheckKeyrRank.Abort()
+                    tCheckKeyRank.Abort()
                     Button127.Enabled = True
                     Button128.Enabled = False
                     status1.Text = "就绪"

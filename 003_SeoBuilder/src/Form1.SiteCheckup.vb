@@ -167,7 +167,7 @@ Partial Public Class Form1
     End Sub
     Private Sub BackgroundProcessCheck6(ByVal chkurl As String)
         On Error Resume Next
-        Dim keyr As New KeyRank, s11 As Links
+        Dim s11 As Links
         Dim s As New CSeo
         Dim vurl As String, vr, va, vb, vbs, vg As String, pr As New PR()
         Dim max As Integer

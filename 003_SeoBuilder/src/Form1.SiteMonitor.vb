@@ -243,8 +243,8 @@ Partial Public Class Form1
             checkkeypos = ComboBox8.Text
 
             Dim tthread As New Thread(AddressOf CheckKeyRank)
-            tCheckKeyrRank = tthread
-            tCheckKeyrRank.Start()
+            tCheckKeyRank = tthread
+            tCheckKeyRank.Start()
         End If
 
 
@@ -498,7 +498,7 @@ Partial Public Class Form1
             Button127.Enabled = True
             Button128.Enabled = False
 
-            tCheckKeyrRank.Abort()
+            tCheckKeyRank.Abort()
 
             MsgBox("检测完毕!", MsgBoxStyle.Information, "提示")
 

@@ -18,7 +18,7 @@ Partial Public Class Form1
     Dim iskwscheck As Boolean
     Dim seook1 As Boolean
     Dim t6, t7, t8, t9, t10 As System.Threading.Thread
-    Dim tCheckKeyrRank As System.Threading.Thread
+    Dim tCheckKeyRank As System.Threading.Thread
 
     Public Sub New()
         InitializeComponent()

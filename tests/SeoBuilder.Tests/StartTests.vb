@@ -37,7 +37,7 @@ Public Class StartTests
             Assert.Equal(6, CType(Ctl(f, "TabControl19"), TabControl).TabPages.Count)
             Assert.Equal(8, CType(Ctl(f, "TabControl3"), TabControl).TabPages.Count)
             Assert.Equal(2, CType(Ctl(f, "TabControl4"), TabControl).TabPages.Count)
-            ' The SEO list's columns follow the ticked boxes (RestColumn).
+            ' The SEO list's columns follow the ticked boxes (ResetColumn).
             Assert.Equal({"查询网站", "百度收录", "谷歌收录", "百度反链", "谷歌反链", "PR", "Alexa"},
                          CType(Ctl(f, "ListView19"), ListView).Columns.Cast(Of ColumnHeader)().Select(Function(c) c.Text))
 
