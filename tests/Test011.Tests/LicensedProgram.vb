@@ -1,6 +1,6 @@
 
 ' 011_test started as in StartTests, then put in the state that checksqllogin sets after a successful login
-' (MainForm.12.vb: toolbar and tabs on, user panel, 正式版, file and update menus); the job tests click from there.
+' (MainForm.Login.vb: toolbar and tabs on, user panel, 正式版, file and update menus); the job tests click from there.
 Public Class LicensedProgram
     Inherits StartedProgram
 
