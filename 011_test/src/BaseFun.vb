@@ -326,7 +326,7 @@ Module BaseFun
         End Try
     End Function
     ' 保存(创建)函数
-    Public Sub SaveToFile(ByRef Conten As String, ByVal FileName As String)
+    Public Sub SaveToFile(ByRef Content As String, ByVal FileName As String)
         If FileName = "" Then Exit Sub
         Dim wt As FileStream = Nothing
         Try
@@ -334,7 +334,7 @@ Module BaseFun
             ' page, matching LoadFile, and errors are passed on to the caller.
             wt = File.Create(FileName)
             Dim btt() As Byte
-            btt = System.Text.Encoding.Default.GetBytes(Conten.ToCharArray)
+            btt = System.Text.Encoding.Default.GetBytes(Content)
             wt.Write(btt, 0, btt.Length)
             wt.Close()
             wt = Nothing

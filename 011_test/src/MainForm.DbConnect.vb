@@ -43,7 +43,7 @@ Partial Public Class MainForm
 
         ' accessConn is connection state shared across the form. The preview opens only when it is
         ' non-Nothing, because it is the only thing handed to TestDb on this path.
-        If accessConn Is Nothing = True Then
+        If accessConn Is Nothing Then
             MsgBox("请先打开数据库获取数据表!" & vbCrLf & Err.Description)
             Exit Sub
         End If
@@ -73,7 +73,7 @@ Partial Public Class MainForm
             Button45.Focus()
             Exit Sub
         End If
-        If accessConn Is Nothing = True Then
+        If accessConn Is Nothing Then
             MsgBox("请先打开数据库获取数据表！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
@@ -122,7 +122,7 @@ Partial Public Class MainForm
             Exit Sub
         End If
 
-        If sqlserverConn Is Nothing = True Then
+        If sqlserverConn Is Nothing Then
             MsgBox("请先打开数据库获取数据表！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
@@ -174,7 +174,7 @@ Partial Public Class MainForm
         ' Checks run in order: connection, table, title, content, title differs from content, then
         ' ID. The first one that fails shows its message and returns.
         On Error Resume Next
-        If sqlserverConn Is Nothing = True Then
+        If sqlserverConn Is Nothing Then
             MsgBox("请先选择并打开数据库！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
@@ -208,7 +208,7 @@ Partial Public Class MainForm
             MsgBox("必须ID对应的字段！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
-        If sqlserverConn Is Nothing = True Then
+        If sqlserverConn Is Nothing Then
             MsgBox("请先打开数据库获取数据表!" & vbCrLf & Err.Description)
             Exit Sub
         End If
@@ -376,7 +376,7 @@ Partial Public Class MainForm
             Exit Sub
         End If
 
-        If mysqlConn Is Nothing = True Then
+        If mysqlConn Is Nothing Then
             MsgBox("请先打开数据库获取数据表！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
@@ -548,7 +548,7 @@ Partial Public Class MainForm
             Exit Sub
         End If
 
-        If sqlserverConn Is Nothing = True Then
+        If sqlserverConn Is Nothing Then
             MsgBox("请先打开数据库获取数据表！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
@@ -690,7 +690,7 @@ Partial Public Class MainForm
             Exit Sub
         End If
 
-        If mysqlConn Is Nothing = True Then
+        If mysqlConn Is Nothing Then
             MsgBox("请先打开数据库获取数据表！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If

@@ -540,9 +540,9 @@ Partial Public Class MainForm
             listkwsstat.Clear()
             ' The timer is disabled before the modal MsgBox, so later ticks do not rerun this
             ' block while the box is open.
-            Timer1.Enabled = 0
+            Timer1.Enabled = False
             Button6.Text = "开始采集"
-            Button99.Enabled = 0
+            Button99.Enabled = False
             status1.Text = "已完成"
             MsgBox("采集完毕！", MsgBoxStyle.Information, "提示")
         End If
@@ -589,9 +589,9 @@ Partial Public Class MainForm
             ' untouched.
             listrule.Clear()
             listrulestat.Clear()
-            Timer2.Enabled = 0
+            Timer2.Enabled = False
             Button100.Text = "开始采集"
-            Button20.Enabled = 0
+            Button20.Enabled = False
             status1.Text = "已完成"
             MsgBox("采集完毕！", MsgBoxStyle.Information, "提示")
         End If

@@ -192,13 +192,13 @@ Partial Public Class MainForm
             ' is split at the space to get its tag part; for "-超链接 <a>" that is "<a>".
             Dim temp = Split(rs("htmtag"), "-")
             For i = 1 To UBound(temp)
-                If TagPart(temp(i).ToString) <> "" Then
+                If TagPart(temp(i)) <> "" Then
                     ' A tag found inside the built-in list ticks the existing item whose full text
                     ' equals the piece. Any other tag ticks an existing item with the same tag
                     ' part, or else is appended as a new item holding only the tag part, and
                     ' ticked. InStr tests for a substring, so the match is against the joined
                     ' string, not against each entry separately.
-                    If InStr("<a><p><font><div><span><img><script><b><br><h1><h2><h3><iframe><*>", TagPart(temp(i).ToString)) > 0 Then
+                    If InStr("<a><p><font><div><span><img><script><b><br><h1><h2><h3><iframe><*>", TagPart(temp(i))) > 0 Then
                         For j = 0 To ListView13.Items.Count - 1
                             If temp(i) = ListView13.Items(j).Text Then
                                 ListView13.Items(j).Checked = True
@@ -207,13 +207,13 @@ Partial Public Class MainForm
                         Next
                     Else
                         For j = 0 To ListView13.Items.Count - 1
-                            If TagPart(ListView13.Items(j).Text) = TagPart(temp(i).ToString) Then
+                            If TagPart(ListView13.Items(j).Text) = TagPart(temp(i)) Then
                                 ListView13.Items(j).Checked = True
                                 Exit For
                             End If
                         Next
                         If j = ListView13.Items.Count Then
-                            ListView13.Items.Add(TagPart(temp(i).ToString))
+                            ListView13.Items.Add(TagPart(temp(i)))
                             ListView13.Items(ListView13.Items.Count - 1).Checked = True
                         End If
                     End If

@@ -19,16 +19,16 @@ Partial Public Class MainForm
 		On Error Resume Next
 		Dim i As Integer = 0
 		Dim c, ex, q As Integer
-        Dim urls, beginhtm As String
+        Dim urls, ruletitle As String
         Dim SpiderRule As OleDbDataReader
         For i = 0 To listrule.Count - 1
-            beginhtm = listrule(i)
+            ruletitle = listrule(i)
             ' The rule is marked as taken before the slow page work begins, so threads that scan
             ' past it later see 1 and skip it.
             Dim claimed As Boolean = False
             SyncLock listrulestat
-                If listrulestat(beginhtm) = 0 Then
-                    listrulestat(beginhtm) = 1
+                If listrulestat(ruletitle) = 0 Then
+                    listrulestat(ruletitle) = 1
                     claimed = True
                 End If
             End SyncLock
@@ -37,7 +37,7 @@ Partial Public Class MainForm
 
                 ' Single quotes in the title are doubled so the rule name fits inside the SQL
                 ' string literal.
-                Dim s1 As String = "select * from spiderule where title = '" & Replace(beginhtm, "'", "''") & "'"
+                Dim s1 As String = "select * from spiderule where title = '" & Replace(ruletitle, "'", "''") & "'"
                 SpiderRule = DbFun.db_record(s1)
                 ' Positions the reader on the rule row. rulespider reads its columns, so the
                 ' reader stays open until every list page of this rule is done.
@@ -114,7 +114,7 @@ Partial Public Class MainForm
                 Next
                 SpiderRule.Close()
                 ' Marks the rule finished once all its list pages have been visited.
-                listrulestat(beginhtm) = 2
+                listrulestat(ruletitle) = 2
             End If
         Next
 

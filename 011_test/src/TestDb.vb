@@ -103,7 +103,7 @@ Public Class TestDb
                     ' It also lets timer ticks run, which isdo turns away.
                     i += 1
                     If (i Mod 10 = 0) Then
-                        Label1.Text = "已获取 " & CType(ListView7.Items.Count, String) & " 条数据！"
+                        Label1.Text = "已获取 " & ListView7.Items.Count & " 条数据！"
                         My.Application.DoEvents()
                     End If
                 End While
@@ -180,7 +180,7 @@ Public Class TestDb
                     End If
                     i += 1
                     If (i Mod 10 = 0) Then
-                        Label1.Text = "已获取 " & CType(ListView7.Items.Count, String) & " 条数据！"
+                        Label1.Text = "已获取 " & ListView7.Items.Count & " 条数据！"
                         My.Application.DoEvents()
                     End If
                 End While
@@ -306,7 +306,7 @@ Public Class TestDb
                     End If
                     i += 1
                     If (i Mod 10 = 0) Then
-                        Label1.Text = "已获取 " & CType(ListView7.Items.Count, String) & " 条数据！"
+                        Label1.Text = "已获取 " & ListView7.Items.Count & " 条数据！"
                         My.Application.DoEvents()
                     End If
                 End While
