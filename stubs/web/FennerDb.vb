@@ -1,6 +1,6 @@
 ' Stand-in for the web (stubs/web): web.exe --fennerdb FOLDER builds, from the corpus, the SQL Server database of
 ' 004_ZalleNix's keyword index as the SqlClient stand-in (stubs/SqlClient) opens it, the SQLite file "fennera.mdf" in
-' FOLDER: the table BaseKws that the search-volume checkers read (MainForm.12.vb, "select monthrank from BaseKws where
+' FOLDER: the table BaseKws that the search-volume checkers read (MainForm.InfoCheckers.vb, "select monthrank from BaseKws where
 ' keyword = @kw"), a row for each keyword of the corpus pages (the words the engines' related searches and the hot-word
 ' pages are made of) with the monthly figure that the Baidu index page gives for it (月平均值, Services.vb). The keyword
 ' compares without case, as SQL Server's default collation does.

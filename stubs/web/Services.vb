@@ -155,7 +155,7 @@ Public Class Services
     ' page older than 7 days, top_keyword: all); any other name takes the keywords of the pages whose
     ' home record says "buzz: NAME". 今日搜索 is 100 a mention in the corpus, 七日累计 seven times that
     ' plus 100 a mention on pages of the last 7 days. 004 reads the word after '<td class="key">' and
-    ' the figures between "></a></td>" and "<td><a" (MainForm.7.vb Button50).
+    ' the figures between "></a></td>" and "<td><a" (MainForm.ListExport.vb Button50).
     Private Shared Function Buzz(name As String, c As Corpus) As Reply
         Dim today = DateTime.Today
         Dim pages = c.Pages.Where(Function(x) x.Kind <> "deleted" AndAlso x.Kind <> "ad").ToList()
@@ -303,9 +303,9 @@ Public Class Services
     ' the corpus (titles, text, keywords): 月平均值 is 100 a mention, 昨日 adds 100 a mention on pages
     ' dated yesterday or today; each page mentioning it puts its mentions into one age, job and
     ' education group (by its address), shown as the bars' widths. 004 reads "月平均值：N<", "昨日：N<"
-    ' (baiduindex.GetIndex), ".swf" (a word with an index, MainForm.12.vb) and per group ">年龄分布"/
+    ' (baiduindex.GetIndex), ".swf" (a word with an index, MainForm.InfoCheckers.vb) and per group ">年龄分布"/
     ' ">职业分布"/">学历分布" ... "</table>" with rows td class="no", <td>name<, tdkey">name<, "width:N%"
-    ' (MainForm.18.vb). A word without mentions gets the page without figures.
+    ' (MainForm.IndexQuery.vb). A word without mentions gets the page without figures.
     Private Shared Function BaiduIndex(req As Request, c As Corpus) As Reply
         Dim w = req.Param("word").Trim()
         Dim sb As New StringBuilder(Head("gb2312", Esc(w) & "_百度指数"))
