@@ -17,7 +17,7 @@ Partial Public Class Form1
 #Region "其他变量"
     Private chkcode As Thread
     Private Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" _
-       (ByVal hwngnd As Int32, ByVal lpOperation As String, ByVal lpFile As _
+       (ByVal hwnd As Int32, ByVal lpOperation As String, ByVal lpFile As _
         String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal _
         nShowCmd As Int32) As Int32
 #End Region

@@ -52,7 +52,7 @@ Partial Public Class FrmFilter
     '### Declare statements used for Execute later in Sub
     '#######################################################################################
 
-    Private Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwngnd As Integer, ByVal lpOperation As String, _
+    Private Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Integer, ByVal lpOperation As String, _
                       ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
 
 
@@ -215,8 +215,8 @@ Partial Public Class FrmFilter
 
     End Sub
 
-    ''''========Form1_Resize=======
-    Private Sub FrmFilter1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    ''''========FrmFilter_Resize=======
+    Private Sub FrmFilter_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' The tab control keeps a margin of 40 px in width and 90 px in height inside the form.
         ' For example, an 800×600 form gives a 760×510 tab control.
         TabControl1.Width = Me.Width - 40
@@ -441,10 +441,10 @@ Partial Public Class FrmFilter
         '右键菜单导出3
 
         If MessageBox.Show("导出成功，是否现在打开！", "系统提示", MessageBoxButtons.OKCancel, MessageBoxIcon.[Information]) = System.Windows.Forms.DialogResult.OK Then
-            Dim hwngndToInts As System.IntPtr = Me.Handle
+            Dim hwnd As System.IntPtr = Me.Handle
             ' The "Open" verb launches the file with whatever program Windows has registered for
             ' its extension. The last argument 1 shows that window normally.
-            ShellExecute(hwngndToInts.ToInt32(), "Open", filename, "", "", 1)
+            ShellExecute(hwnd.ToInt32(), "Open", filename, "", "", 1)
         End If
         status1.Text = "就绪"
     End Sub
@@ -479,8 +479,8 @@ Partial Public Class FrmFilter
         If ifSuccess Then
             '右键菜单导出6
             If MessageBox.Show("导出成功，是否现在打开！", "系统提示", MessageBoxButtons.OKCancel, MessageBoxIcon.[Information]) = System.Windows.Forms.DialogResult.OK Then
-                Dim hwngndToInts As System.IntPtr = Me.Handle
-                ShellExecute(hwngndToInts.ToInt32(), "Open", filename, "", "", 1)
+                Dim hwnd As System.IntPtr = Me.Handle
+                ShellExecute(hwnd.ToInt32(), "Open", filename, "", "", 1)
             End If
         End If
         status1.Text = "就绪"

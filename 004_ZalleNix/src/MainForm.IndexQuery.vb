@@ -165,7 +165,7 @@ Partial Public Class MainForm
         Next
         statuspg.Maximum = list.Count
         statuspg.Value = pgok
-        status4.Text = CStr(statuspg.Value) & "/" & CStr(statuspg.Maximum)
+        status4.Text = statuspg.Value & "/" & statuspg.Maximum
         ' (While Button15 still reads 请稍后... the words are being queued.)
         If pgok = list.Count And Button15.Text <> "请稍后..." Then
             Timer5.Enabled = False

@@ -16,7 +16,7 @@ Partial Public Class MainForm
 
     Dim obj As New ListViewItemComparer
     Dim lastexport, lastlistview As String
-    Private Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwngnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
+    Private Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
     Dim tgoogle As Threading.Thread
 
     Private Sub mnu_ExportTxt1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_ExportTxt1.Click

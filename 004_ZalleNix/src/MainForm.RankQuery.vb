@@ -377,7 +377,7 @@ Partial Public Class MainForm
                 If n = e.Item Then
                     sql = "update kws set txt = ? where id = " & Me.ListView15.Items.Item(n).Tag
                     mycmd.CommandText = sql
-                    mycmd.Parameters.AddWithValue("@txt", e.Label.ToString().Trim())
+                    mycmd.Parameters.AddWithValue("@txt", e.Label.Trim())
                     mycmd.ExecuteNonQuery()
                     ' Only the edited item is renamed. Its Tag holds the kws row id.
                     Exit Sub
@@ -398,13 +398,13 @@ Partial Public Class MainForm
                 ' with empty text drop out of the joined string.
                 If mytexts = "" Then
                     If Me.ListView15.Items.Item(i).Selected Then
-                        mytexts = e.Label.ToString().Trim()
+                        mytexts = e.Label.Trim()
                     Else
                         mytexts = Me.ListView15.Items.Item(i).Text.Trim
                     End If
                 Else
                     If Me.ListView15.Items.Item(i).Selected Then
-                        mytexts = mytexts & "#" & e.Label.ToString().Trim()
+                        mytexts = mytexts & "#" & e.Label.Trim()
                     Else
                         mytexts = mytexts & "#" & Me.ListView15.Items.Item(i).Text.Trim
                     End If
@@ -443,7 +443,7 @@ Partial Public Class MainForm
                 If n = e.Item Then
                     sql = "update kws set txt = ? where id = " & Me.ListView16.Items.Item(n).Tag
                     mycmd.CommandText = sql
-                    mycmd.Parameters.AddWithValue("@txt", e.Label.ToString().Trim())
+                    mycmd.Parameters.AddWithValue("@txt", e.Label.Trim())
                     mycmd.ExecuteNonQuery()
                     Exit Sub
                 End If
@@ -457,13 +457,13 @@ Partial Public Class MainForm
             For i = 0 To ListView16.Items.Count - 1
                 If mytexts = "" Then
                     If Me.ListView16.Items.Item(i).Selected Then
-                        mytexts = e.Label.ToString().Trim()
+                        mytexts = e.Label.Trim()
                     Else
                         mytexts = Me.ListView16.Items.Item(i).Text.Trim
                     End If
                 Else
                     If Me.ListView16.Items.Item(i).Selected Then
-                        mytexts = mytexts & "#" & e.Label.ToString().Trim()
+                        mytexts = mytexts & "#" & e.Label.Trim()
                     Else
                         mytexts = mytexts & "#" & Me.ListView16.Items.Item(i).Text.Trim
                     End If

@@ -170,17 +170,16 @@ Partial Public Class MainForm
             If BaseFun.RechaConn.State <> ConnectionState.Open Then BaseFun.RechaConn.Open()
             Dim rechacmd As New SqlCommand
             rechacmd.Connection = BaseFun.RechaConn
-            Dim tempstr As String = rechastr
             Dim tempkws As String
             Dim tempbdkws As String
             ' rechastr is read as "prefix-keyword" or "prefix-keyword|second"; only the text
             ' between the first and second "-" is used. For example, "1-apple|apple pie" gives
             ' tempkws "apple" and tempbdkws "apple pie".
-            If InStr(tempstr.Split(CType("-", Char))(1), "|") > 0 Then
-                tempkws = rechastr.Split(CType("-", Char))(1).Split(CType("|", Char))(0)
-                tempbdkws = rechastr.Split(CType("-", Char))(1).Split(CType("|", Char))(1)
+            If InStr(rechastr.Split("-"c)(1), "|") > 0 Then
+                tempkws = rechastr.Split("-"c)(1).Split("|"c)(0)
+                tempbdkws = rechastr.Split("-"c)(1).Split("|"c)(1)
             Else
-                tempkws = rechastr.Split(CType("-", Char))(1)
+                tempkws = rechastr.Split("-"c)(1)
                 tempbdkws = ""
             End If
             Dim strsql As String = "select rank from kws  where kw = @kw and stat =1"
@@ -249,7 +248,7 @@ Partial Public Class MainForm
         Next
         statuspg.Maximum = list.Count
         statuspg.Value = pgok
-        status4.Text = CStr(statuspg.Value) & "/" & CStr(statuspg.Maximum)
+        status4.Text = statuspg.Value & "/" & statuspg.Maximum
         ' firstok latches once every term has been expanded. It is cleared again only when a run
         ' finishes or is stopped.
         If list.Count = bdok Then firstok = True

@@ -3,7 +3,7 @@ Imports LinkBase
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Private Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwngnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
+    Private Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
 
     Friend WithEvents ListView22 As System.Windows.Forms.ListView
     Friend WithEvents ComboBox33 As System.Windows.Forms.ComboBox

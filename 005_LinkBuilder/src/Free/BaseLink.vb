@@ -11,7 +11,7 @@ Module BaseLink
     ''' <summary>
     ''' nShowCmd 1 opens the exported file normally in the program registered for its type.
     ''' </summary>
-    Private Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwngnd As Int32, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Int32) As Int32
+    Private Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Int32, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Int32) As Int32
 
     ''' <summary>
     ''' Loads the seohis history of the selected site between dt1 and dt2 into ListView20. On Error
