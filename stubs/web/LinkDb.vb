@@ -1,10 +1,10 @@
 ' Stand-in for the web (stubs/web): web.exe --linkdb FOLDER builds, from the corpus, the two SQL Server databases of
 ' 005_LinkBuilder as the SqlClient stand-in (stubs/SqlClient) opens them, SQLite files "<Database>.mdf" in FOLDER:
-'  links.mdf      the vendor's link index that the backlink analysis (Form1.10.vb, GetData25..32) searches: every page
+'  links.mdf      the vendor's link index that the backlink analysis (Form1.BacklinkAnalysis.vb, GetData25..32) searches: every page
 '                 of the corpus as a row of one of the tables link5..link12 (in turn), its columns by position: id,
 '                 page URL, its links '#'-joined, their anchors '~!'-joined (both lists start with their separator, so
 '                 item i of the one lines up with item i of the other); addresses without "http://", as the program keeps sites.
-'  linkresdb.mdf  the link-resource library (Form1.13.vb, Button19) from 005_LinkBuilder/src/linkresdb.sql.
+'  linkresdb.mdf  the link-resource library (Form1.LinkResources.vb, Button19) from 005_LinkBuilder/src/linkresdb.sql.
 Public Class LinkDb
     Public Shared Sub Make(corpusDir As String, sqlFile As String, outDir As String)
         Dim pages = Corpus.Load(corpusDir).Pages

@@ -36,7 +36,7 @@ Public Class Services
 #Region "Link markets"
     ' The four link markets list the corpus sites whose home record carries "market: HOST TYPE | QQ"
     ' (TYPE exchange, sell or buy), PerPage a page in corpus order; a page past the last lists none
-    ' (005's scrapers read every page up to their fixed last page number, Form1.14.vb Button23). The
+    ' (005's scrapers read every page up to their fixed last page number, Form1.LinkMarkets.vb Button23). The
     ' figures of a listing are the site's: PR and Alexa as above, Baidu's and Google's count of its
     ' pages (site: search of the corpus), the date of its newest page as the snapshot date.
     Private Const PerPage As Integer = 2
@@ -457,7 +457,7 @@ Public Class Services
 
 #Region "Licence"
     ' The licence servers: 003 (Form1.Login.vb checkhtmlogin) reads a date as success and "no" as a wrong
-    ' name or password; 004 (BaseFun.checkhtmlogin) and 005 (Form1.14.vb checkhtmlogin) read an answer
+    ' name or password; 004 (BaseFun.checkhtmlogin) and 005 (Form1.LinkMarkets.vb checkhtmlogin) read an answer
     ' without "expdate=" as a refusal. No licence exists here, so every login is refused.
     Private Shared Function Refuse() As Reply
         Return Reply.Text("no", "gb2312", "text/plain")
