@@ -21,7 +21,7 @@ Partial Public Class Form1
 
     '连接检测
     Dim checklinkgo As Boolean
-    Dim checklinok As Boolean
+    Dim checklinkok As Boolean
     ''' <summary>
     ''' chkurl is the URL being worked on, and oldchkurl is the one whose data list and listCheck
     ''' hold. Both buttons share these fields, so a start from either one clears the data only when
@@ -426,12 +426,12 @@ Partial Public Class Form1
             Dim nextpageurl As String
             nextpageurl = BaseFun.GetMemo(html, "class=""last next""><a class=""btn"" href=""", """")
             ' Each further results page is fetched by a recursive call, so the stack grows by one
-            ' frame per page. checklinok is set only after all later pages have returned or
+            ' frame per page. checklinkok is set only after all later pages have returned or
             ' stopped.
             Call checkwl(u, nextpageurl)
-            checklinok = True
+            checklinkok = True
         Else
-            checklinok = True
+            checklinkok = True
         End If
     End Sub
 

@@ -10,7 +10,7 @@ Partial Public Class Form1
 
     Private baseurl As String
     Private s1 As Boolean
-    Private checklinok As Boolean
+    Private checklinkok As Boolean
     Private tPr As Thread
     Dim tCheck As Thread
 
@@ -95,7 +95,6 @@ Partial Public Class Form1
     ''' finds nothing or throws, it always sets ok25 and yunok25, so Timer4 can finish the run.
     ''' </summary>
     Private Sub GetData25(ByVal s As Integer)
-        Dim objCSeo As New CSeo
         Dim strConnectionString As String = "Server=" & SqlServer & ";User ID=seo;Password=YOUR_PASSWORD;Database=links"
         Dim SqlConnection As New SqlConnection(strConnectionString)
         Try
@@ -153,7 +152,6 @@ Partial Public Class Form1
     ''' Same as GetData25, for table link6 with ok26 and yunok26.
     ''' </summary>
     Private Sub GetData26(ByVal s As Integer)
-        Dim objCSeo As New CSeo
         Dim strConnectionString As String = "Server=" & SqlServer & ";User ID=seo;Password=YOUR_PASSWORD;Database=links"
         Dim SqlConnection As New SqlConnection(strConnectionString)
         Try
@@ -201,7 +199,6 @@ Partial Public Class Form1
     ''' Same as GetData25, for table link7 with ok27 and yunok27.
     ''' </summary>
     Private Sub GetData27(ByVal s As Integer)
-        Dim objCSeo As New CSeo
         Dim strConnectionString As String = "Server=" & SqlServer & ";User ID=seo;Password=YOUR_PASSWORD;Database=links"
         Dim SqlConnection As New SqlConnection(strConnectionString)
         Try
@@ -249,7 +246,6 @@ Partial Public Class Form1
     ''' Same as GetData25, for table link8 with ok28 and yunok28.
     ''' </summary>
     Private Sub GetData28(ByVal s As Integer)
-        Dim objCSeo As New CSeo
         Dim strConnectionString As String = "Server=" & SqlServer & ";User ID=seo;Password=YOUR_PASSWORD;Database=links"
         Dim SqlConnection As New SqlConnection(strConnectionString)
         Try
@@ -297,7 +293,6 @@ Partial Public Class Form1
     ''' Same as GetData25, for table link9 with ok29 and yunok29.
     ''' </summary>
     Private Sub GetData29(ByVal s As Integer)
-        Dim objCSeo As New CSeo
         Dim strConnectionString As String = "Server=" & SqlServer & ";User ID=seo;Password=YOUR_PASSWORD;Database=links"
         Dim SqlConnection As New SqlConnection(strConnectionString)
         Try
@@ -345,7 +340,6 @@ Partial Public Class Form1
     ''' Same as GetData25, for table link10 with ok30 and yunok30.
     ''' </summary>
     Private Sub GetData30(ByVal s As Integer)
-        Dim objCSeo As New CSeo
         Dim strConnectionString As String = "Server=" & SqlServer & ";User ID=seo;Password=YOUR_PASSWORD;Database=links"
         Dim SqlConnection As New SqlConnection(strConnectionString)
         Try
@@ -394,7 +388,6 @@ Partial Public Class Form1
     ''' Same as GetData25, for table link11 with ok31 and yunok31.
     ''' </summary>
     Private Sub GetData31(ByVal s As Integer)
-        Dim objCSeo As New CSeo
         Dim strConnectionString As String = "Server=" & SqlServer & ";User ID=seo;Password=YOUR_PASSWORD;Database=links"
         Dim SqlConnection As New SqlConnection(strConnectionString)
         Try
@@ -442,7 +435,6 @@ Partial Public Class Form1
     ''' Same as GetData25, for table link12 with ok32 and yunok32.
     ''' </summary>
     Private Sub GetData32(ByVal s As Integer)
-        Dim objCSeo As New CSeo
         Dim strConnectionString As String = "Server=" & SqlServer & ";User ID=seo;Password=YOUR_PASSWORD;Database=links"
         Dim SqlConnection As New SqlConnection(strConnectionString)
         Try
@@ -487,7 +479,6 @@ Partial Public Class Form1
     End Sub
 
     Private Function getbaseurl(ByVal u As String)
-        Dim BASE As String = Split(u, "/")(0)
         Dim m = Split(u, ".")
         ' InStr matches anywhere in u, not only at the end.
         If InStr(u, ".com.cn") Or InStr(u, ".net.cn") Or InStr(u, ".org.cn") Or InStr(u, ".gov.cn") Then
@@ -667,7 +658,6 @@ Partial Public Class Form1
     End Sub
 
     Private Function IsBaseUrl(ByVal u As String) As Boolean
-        Dim BASE As String = Split(u, "/")(0)
         Dim m = Split(u, ".")
         If InStr(u, ".com.cn") Or InStr(u, ".net.cn") Or InStr(u, ".org.cn") Or InStr(u, ".gov.cn") Then
             If UBound(m) = 2 Then
@@ -705,9 +695,9 @@ Partial Public Class Form1
                 Next
             End If
         Next
-        ' checklinok is set before the abort. If tCheckLink is the thread running this method,
+        ' checklinkok is set before the abort. If tCheckLink is the thread running this method,
         ' nothing after the Abort call runs.
-        checklinok = True
+        checklinkok = True
         tCheckLink.Abort()
     End Sub
 End Class

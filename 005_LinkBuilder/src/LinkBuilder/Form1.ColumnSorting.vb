@@ -59,7 +59,7 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>在线帮助 and 意见和建议 open the site (SoftUrl) as 官方网站 opens its page: this program reads no
-    ''' help-page address of its own, and 004's twins fall back to the site when none is set.</summary>
+    ''' help-page address of its own.</summary>
     Private Sub 自定义CToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自定义CToolStripMenuItem.Click, 选项OToolStripMenuItem.Click
         ShellExecute(Me.Handle.ToInt32, "Open", SoftUrl, "", "", 1)
     End Sub
@@ -270,7 +270,7 @@ Partial Public Class Form1
 ' Removing a row shifts the indexes of the rows after it, and the For bound is fixed when the loop
 ' starts. So after each delete the scan jumps back here and starts again from row 0. The loop ends
 ' when no checked row is left.
-HAHA_Click:
+RescanChecked:
         For i = 0 To ListView1.Items.Count - 1
             If ListView1.Items(i).Checked Then
                 checkIsTrue = True
@@ -304,7 +304,7 @@ HAHA_Click:
                         End If
                         ' The row is removed from the list only after its delete command has run.
                         ListView1.Items.Remove(ListView1.Items(i))
-                        GoTo HAHA_Click
+                        GoTo RescanChecked
                     End If
                 End If
             Next

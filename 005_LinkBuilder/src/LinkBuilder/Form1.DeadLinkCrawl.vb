@@ -153,7 +153,6 @@ Partial Public Class Form1
                                         strTrueUrl = Strings.Left(strTrueUrl, Len(strTrueUrl) - 1)
                                     End If
                                     If Not strTrueUrl = "" And InStr(strTrueUrl, "]") = 0 And Not Strings.Right(strTrueUrl, 4) = ".exe" And Not Strings.Right(strTrueUrl, 4) = ".rar" And Not strTrueUrl = "#" And Not strTrueUrl = "/" And Not strTrueUrl = "" And Not strTrueUrl = "http:/" Then
-                                        Dim value3 As New ListViewItem
 
                                         If InStr(strTrueUrl, "http://") Then
                                             '检查地址是否已存在listHeader里
@@ -283,7 +282,6 @@ Partial Public Class Form1
                                             strTrueUrl = Strings.Left(strTrueUrl, Len(strTrueUrl) - 1)
                                         End If
                                         If Not strTrueUrl = "" And InStr(strTrueUrl, "]") = 0 And Not Strings.Right(strTrueUrl, 4) = ".exe" And Not Strings.Right(strTrueUrl, 4) = ".rar" And Not strTrueUrl = "#" And Not strTrueUrl = "/" And Not strTrueUrl = "" And Not strTrueUrl = "http:/" Then
-                                            Dim value3 As New ListViewItem
 
                                             If InStr(strTrueUrl, "http://") Then
                                                 '检查地址是否已存在listHeader里
@@ -424,7 +422,6 @@ Partial Public Class Form1
                                             strTrueUrl = Strings.Left(strTrueUrl, Len(strTrueUrl) - 1)
                                         End If
                                         If Not strTrueUrl = "" And InStr(strTrueUrl, "]") = 0 And Not Strings.Right(strTrueUrl, 4) = ".exe" And Not Strings.Right(strTrueUrl, 4) = ".rar" And Not strTrueUrl = "#" And Not strTrueUrl = "/" And Not strTrueUrl = "" And Not strTrueUrl = "http:/" Then
-                                            Dim value3 As New ListViewItem
 
                                             If InStr(strTrueUrl, "http://") Then
                                                 '检查地址是否已存在listHeader里

@@ -355,7 +355,6 @@ Partial Public Class Form1
                     End If
                     If linkok <> "" And InStr(linkok, "]") = 0 And Strings.Right(linkok, 4) <> ".exe" And Strings.Right(linkok, 4) <> ".rar" And linkok <> "#" And linkok <> "/" And linkok <> "" And linkok <> "http://" Then
 
-                        Dim item As New ListViewItem
                         If InStr(linkok, "http://") Then
                             ' The ContainsKey check keeps listHeader and list free of repeats. A
                             ' new link gets an empty status and depth "1".
@@ -447,9 +446,9 @@ Partial Public Class Form1
                 MsgBox("检测完毕!", MsgBoxStyle.Information, "提示")
             End If
         Else
-            ' When neither check is chosen, the end of the run depends only on the checklinok
+            ' When neither check is chosen, the end of the run depends only on the checklinkok
             ' flag.
-            If checklinok Then
+            If checklinkok Then
                 list.Clear()
                 listPr.Clear()
                 listCheck.Clear()

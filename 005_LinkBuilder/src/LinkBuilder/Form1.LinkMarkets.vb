@@ -37,7 +37,7 @@ Partial Public Class Form1
                         maxnum = 7
                         url = "http://www.384.cc/goumai.asp?p=[#]"
                 End Select
-                tCheck = New Thread(AddressOf aw)
+                tCheck = New Thread(AddressOf RunGo9Go)
                 tCheck.Start(url)
             Case 1
                 Select Case ComboBox13.SelectedIndex
@@ -51,7 +51,7 @@ Partial Public Class Form1
                         maxnum = 25
                         url = "http://www.zzzhu.net/buy.php?p=[#]"
                 End Select
-                tCheck = New Thread(AddressOf ax)
+                tCheck = New Thread(AddressOf RunZzZhu)
                 tCheck.Start(url)
             Case 2
                 Select Case ComboBox13.SelectedIndex
@@ -65,7 +65,7 @@ Partial Public Class Form1
                         maxnum = 36
                         url = "http://jy.chinaz.com/?o=list&type=link&module=buy&page=[#]"
                 End Select
-                tCheck = New Thread(AddressOf ay)
+                tCheck = New Thread(AddressOf RunChinaZ)
                 tCheck.Start(url)
             Case 3
                 Select Case ComboBox13.SelectedIndex
@@ -79,25 +79,25 @@ Partial Public Class Form1
                         maxnum = 6
                         url = "http://www.ruuhu.com/buy.asp?p=[#]"
                 End Select
-                tCheck = New Thread(AddressOf az)
+                tCheck = New Thread(AddressOf RunIpLink)
                 tCheck.Start(url)
         End Select
     End Sub
 
     ' Thread starts for Button23, one per link market.
-    Private Sub aw(ByVal o As Object)
+    Private Sub RunGo9Go(ByVal o As Object)
         GetGo9Go(o)
     End Sub
 
-    Private Sub ax(ByVal o As Object)
+    Private Sub RunZzZhu(ByVal o As Object)
         GetZzZhu(o)
     End Sub
 
-    Private Sub ay(ByVal o As Object)
+    Private Sub RunChinaZ(ByVal o As Object)
         GetChinaZ(o)
     End Sub
 
-    Private Sub az(ByVal o As Object)
+    Private Sub RunIpLink(ByVal o As Object)
         GetIpLink(o)
     End Sub
 

@@ -46,7 +46,7 @@ Partial Public Class Form1
                 node.ImageKey = "ok"
                 node.SelectedImageKey = "ok"
                 ' Element 0 is the text before the first anchor, so the loop starts at 1. The same
-                ' parsing is repeated at 216-307, and both copies must stay in step.
+                ' parsing is repeated further down, and both copies must stay in step.
                 backlink = Split(strHtml, "<a ")
 
                 For iback = 1 To UBound(backlink)
@@ -454,7 +454,7 @@ Partial Public Class Form1
         Dim j As Integer
         Dim crLink As New LinkBase.Links
         Dim s As String
-        Dim davli As String
+        Dim pagehtml As String
         While (1)
             If AbortRequested() Then Exit Sub
             ' The For bound is read once per pass. URLs added to list meanwhile are picked up on
@@ -464,20 +464,20 @@ Partial Public Class Form1
 
                 s = list(j)
                 ' While waiting is set, every iteration checks that URL. Once its text is stored,
-                ' davli is non-empty and nothing is refetched.
+                ' pagehtml is non-empty and nothing is refetched.
                 If waiting <> "" Then
                     s = waiting
                 End If
 
-                davli = listLink111(s)
-                If davli = "" Then
+                pagehtml = listLink111(s)
+                If pagehtml = "" Then
                     ' "wait" is 4 characters, below GetLink's 5-character threshold. Waiting
                     ' callers keep polling, and this loop skips the entry, because it is no longer
                     ' "".
                     listLink111(s) = "wait"
                     crLink.CheckBadLink(s)
-                    davli = crLink.websrc
-                    listLink111(s) = davli
+                    pagehtml = crLink.websrc
+                    listLink111(s) = pagehtml
                 End If
             Next
         End While

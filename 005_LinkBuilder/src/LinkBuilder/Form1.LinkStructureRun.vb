@@ -46,7 +46,6 @@ Partial Public Class Form1
 ' back here and starts again from index 0.
 nextc1:
         Dim i1 As Integer = 0
-        Dim j1 As Integer = 0
         Dim ok1 As Boolean
         For i1 = 0 To ListView25.Items.Count - 1
             If ListView25.Items(i1).Checked = True Then
@@ -139,7 +138,6 @@ nextc1:
 ' Same restart pattern as the links delete: after each removal the scan starts over from index 0.
 nextc1:
         Dim i1 As Integer = 0
-        Dim j1 As Integer = 0
         Dim ok1 As Boolean
         For i1 = 0 To ListView20.Items.Count - 1
             If ListView20.Items(i1).Checked = True Then
@@ -258,7 +256,6 @@ timflag:
         Dim osure As Integer
 nextc1:
         Dim i1 As Integer = 0
-        Dim j1 As Integer = 0
         Dim ok1 As Boolean
         For i1 = 0 To ListView2.Items.Count - 1
             If ListView2.Items(i1).Checked = True Then

@@ -251,8 +251,7 @@ Partial Public Class Form1
             End If
         Next
         If fi = list.Count Then
-            ' Stops t1 to t10, every worker Button127 can start (its Case 6 to 10 were never reached
-            ' while the loop ended at 5, and those workers ran on).
+            ' Stops t1 to t10, every worker Button127 can start.
             For tfi = 1 To 10
                 Select Case tfi
                     Case 1

@@ -147,8 +147,8 @@ Partial Public Class Form1
                         listW.Add(ListView25.Items(i).Text, "")
                     End If
                 Next
-                ' Only a run with a ticked link starts: otherwise Timer5 ended an empty run and stored it
-                ' over the last check.
+                ' Only a run with a ticked link starts, so that Timer5 never stores an empty run over the
+                ' last check.
                 If b Then
                     Timer5.Enabled = True
                     Button127.Enabled = False
