@@ -328,7 +328,7 @@ Partial Public Class Form1
             Me.Invoke(stcb, New Object() {v0, v1, v2, v3})
         Else
             For ii As Integer = 0 To ListView21.Items.Count - 1
-                If ListView21.Items(ii).Text.ToString.Trim = v0 Then
+                If ListView21.Items(ii).Text.Trim = v0 Then
                     ' This only fills a row whose columns are not yet there. SubItems counts the
                     ' item text as well, so a fresh row has 1 and a filled row has 4.
                     If ListView21.Items(ii).SubItems.Count < 3 Then
@@ -350,7 +350,7 @@ Partial Public Class Form1
             Me.Invoke(stcb, New Object() {v0, v1, v2, v3})
         Else
             For ii As Integer = 0 To ListView21.Items.Count - 1
-                If ListView21.Items(ii).Text.ToString.Trim = v0 Then
+                If ListView21.Items(ii).Text.Trim = v0 Then
                     ' This needs the three columns from SetCheck0 to be there already, and not
                     ' yet these (two workers may check the same host). Otherwise the row is left as it is.
                     If ListView21.Items(ii).SubItems.Count = 4 Then

@@ -87,8 +87,7 @@ Partial Public Class Form1
             Timer4.Enabled = True
 
             ' The thread is kept in t1 so that Button128 can abort it.
-            Dim tthread As New Thread(AddressOf BackgroundProcessSeo)
-            t1 = tthread
+            t1 = New Thread(AddressOf BackgroundProcessSeo)
             t1.Start()
 
 
@@ -136,44 +135,34 @@ Partial Public Class Form1
 
                     Select Case i
                         Case 1
-                            Dim tthread As New Thread(AddressOf BackgroundProcessCheckLink)
-                            t1 = tthread
+                            t1 = New Thread(AddressOf BackgroundProcessCheckLink)
                             t1.Start()
                         Case 2
-                            Dim tthread As New Thread(AddressOf BackgroundProcessCheckLink)
-                            t2 = tthread
+                            t2 = New Thread(AddressOf BackgroundProcessCheckLink)
                             t2.Start()
                         Case 3
-                            Dim tthread As New Thread(AddressOf BackgroundProcessCheckLink)
-                            t3 = tthread
+                            t3 = New Thread(AddressOf BackgroundProcessCheckLink)
                             t3.Start()
                         Case 4
-                            Dim tthread As New Thread(AddressOf BackgroundProcessCheckLink)
-                            t4 = tthread
+                            t4 = New Thread(AddressOf BackgroundProcessCheckLink)
                             t4.Start()
                         Case 5
-                            Dim tthread As New Thread(AddressOf BackgroundProcessCheckLink)
-                            t5 = tthread
+                            t5 = New Thread(AddressOf BackgroundProcessCheckLink)
                             t5.Start()
                         Case 6
-                            Dim tthread As New Thread(AddressOf BackgroundProcessCheckLink)
-                            t6 = tthread
+                            t6 = New Thread(AddressOf BackgroundProcessCheckLink)
                             t6.Start()
                         Case 7
-                            Dim tthread As New Thread(AddressOf BackgroundProcessCheckLink)
-                            t7 = tthread
+                            t7 = New Thread(AddressOf BackgroundProcessCheckLink)
                             t7.Start()
                         Case 8
-                            Dim tthread As New Thread(AddressOf BackgroundProcessCheckLink)
-                            t8 = tthread
+                            t8 = New Thread(AddressOf BackgroundProcessCheckLink)
                             t8.Start()
                         Case 9
-                            Dim tthread As New Thread(AddressOf BackgroundProcessCheckLink)
-                            t9 = tthread
+                            t9 = New Thread(AddressOf BackgroundProcessCheckLink)
                             t9.Start()
                         Case 10
-                            Dim tthread As New Thread(AddressOf BackgroundProcessCheckLink)
-                            t10 = tthread
+                            t10 = New Thread(AddressOf BackgroundProcessCheckLink)
                             t10.Start()
                     End Select
 
@@ -242,8 +231,7 @@ Partial Public Class Form1
             ' touches the control.
             checkkeypos = ComboBox8.Text
 
-            Dim tthread As New Thread(AddressOf CheckKeyRank)
-            tCheckKeyRank = tthread
+            tCheckKeyRank = New Thread(AddressOf CheckKeyRank)
             tCheckKeyRank.Start()
         End If
 

@@ -30,9 +30,9 @@ Partial Public Class Form1
             ' order, and only "1" triggers a lookup. For example, "a.com|101" gets page rank and
             ' Sogou, with "-" for Alexa.
             Dim str11 As String = Split(listName, "|")(0)
-            baidu = Mid(Split(listName, "|")(1).ToString, 1, 1)
-            alexaFlag = Mid(Split(listName, "|")(1).ToString, 2, 1)
-            sogouFlag = Mid(Split(listName, "|")(1).ToString, 3, 1)
+            baidu = Mid(Split(listName, "|")(1), 1, 1)
+            alexaFlag = Mid(Split(listName, "|")(1), 2, 1)
+            sogouFlag = Mid(Split(listName, "|")(1), 3, 1)
             If baidu = "1" Then
                 pageRank = p.GetPageRank(str11, -1)
             Else

@@ -96,7 +96,7 @@ Partial Public Class Form1
             If Not urls(ctubiao) = "" Then
                 solen = 0
 
-                Dim Source As String = links.GetHttpPage(urls(ctubiao).ToString.Trim(), "")
+                Dim Source As String = links.GetHttpPage(urls(ctubiao).Trim(), "")
 
 
                 tns = UBound(Split(LCase(Source), "</style>"))
