@@ -58,7 +58,7 @@ skipstart:
         If select1 = True Then
             ' kk stays 1 across the restarts, so the user confirms only once.
             If kk < 1 Then
-                If MsgBox("确实要删除这些时间段的历史记录吗？", 4, "提示") = vbYes Then kk = 1 Else Exit Sub
+                If MsgBox("确实要删除这些时间段的历史记录吗？", MsgBoxStyle.YesNo, "提示") = vbYes Then kk = 1 Else Exit Sub
             End If
             Dim sqlstr As String
             For i = 0 To ListView2.Items.Count - 1
@@ -89,7 +89,7 @@ skipstart:
             Exit Sub
         End If
         Dim sqlstr As String
-        If MsgBox("是否真的要删除此分类？", 4, "提示") = vbYes Then
+        If MsgBox("是否真的要删除此分类？", MsgBoxStyle.YesNo, "提示") = vbYes Then
             sqlstr = "delete * from siteclass where id = " & CInt(TreeView7.SelectedNode.Name)
             db_do(sqlstr)
             TreeView7.SelectedNode.Remove()

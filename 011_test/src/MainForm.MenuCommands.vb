@@ -20,14 +20,14 @@ Partial Public Class MainForm
         ' A non-empty keyword list means keyword article collection is running, so the switch is
         ' refused with an information box (style 64) and the current page stays.
         If listkws.Count > 0 Then
-            MsgBox("正在进行关键词文章采集，请先停止后再切换栏目！", 64, "提示")
+            MsgBox("正在进行关键词文章采集，请先停止后再切换栏目！", MsgBoxStyle.Information, "提示")
             Return
         End If
 
         ' This is an exact string comparison; any other status text, including an empty one, lets
         ' the switch go ahead.
         If status1.Text = "进行中..." Then
-            MsgBox("请先暂停当前的操作！", 64, "提示")
+            MsgBox("请先暂停当前的操作！", MsgBoxStyle.Information, "提示")
             Return
         End If
         TabControl1.SelectedIndex = 4
@@ -35,12 +35,12 @@ Partial Public Class MainForm
 
     Private Sub 打印PToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 打印PToolStripMenuItem.Click
         If listkws.Count > 0 Then
-            MsgBox("正在进行关键词文章采集，请先停止后再切换栏目！", 64, "提示")
+            MsgBox("正在进行关键词文章采集，请先停止后再切换栏目！", MsgBoxStyle.Information, "提示")
             Return
         End If
 
         If status1.Text = "进行中..." Then
-            MsgBox("请先暂停当前的操作！", 64, "提示")
+            MsgBox("请先暂停当前的操作！", MsgBoxStyle.Information, "提示")
             Return
         End If
         TabControl1.SelectedIndex = 0
@@ -133,7 +133,7 @@ Partial Public Class MainForm
         Next
 
         ' The completion message appears even when no line was imported.
-        MsgBox("导入完成！", 64, "提示")
+        MsgBox("导入完成！", MsgBoxStyle.Information, "提示")
 
 
     End Sub
@@ -182,7 +182,7 @@ Partial Public Class MainForm
             Err.Clear()
             BaseFun.SaveToFile(tmpstr, file)
             If Err.Number <> 0 Then MsgBox("导出失败：" & Err.Description, MsgBoxStyle.Exclamation, "提示") : Exit Sub
-            MsgBox("导出完成！", 64)
+            MsgBox("导出完成！", MsgBoxStyle.Information)
             ' ShellExecute with the "Open" verb opens the saved file in whatever program is
             ' registered for .txt files.
             ShellExecute(Me.Handle.ToInt32, "Open", file, "", "", 1)
@@ -262,12 +262,12 @@ Partial Public Class MainForm
     ''' </summary>
     Private Sub GroupBox32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupBox32.Click
         If listkws.Count > 0 Then
-            MsgBox("正在进行关键词文章采集，请先停止后再切换栏目！", 64, "提示")
+            MsgBox("正在进行关键词文章采集，请先停止后再切换栏目！", MsgBoxStyle.Information, "提示")
             Return
         End If
 
         If status1.Text = "进行中..." Then
-            MsgBox("请先暂停当前的操作！", 64, "提示")
+            MsgBox("请先暂停当前的操作！", MsgBoxStyle.Information, "提示")
             Return
         End If
         TabControl1.SelectedIndex = 0

@@ -4,7 +4,7 @@ Public Class Addsite
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If Me.TextBox1.Text = "" Then
-            MsgBox("必须要输入关键词！", 64, "提示")
+            MsgBox("必须要输入关键词！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
         If myConn.State = 0 Then
@@ -36,7 +36,7 @@ Public Class Addsite
                 Select Case Me.TextBox2.Text.Trim
                     Case "1"
                         If Form1.txtsiteclass.Text = "" Then
-                            MsgBox("请首先选择一个网站分类", 64, "提示")
+                            MsgBox("请首先选择一个网站分类", MsgBoxStyle.Information, "提示")
                             Exit Sub
                         Else
                             mstr = "网站"
@@ -82,7 +82,7 @@ Public Class Addsite
                         System.Windows.Forms.Application.DoEvents()
                     Case "2"
                         If Form1.GroupBox35.Text.Split("的")(0) = "" Then
-                            MsgBox("请首先选择一个网站", 64, "提示")
+                            MsgBox("请首先选择一个网站", MsgBoxStyle.Information, "提示")
                             Exit Sub
                         End If
                         mstr = "友链网站"
@@ -121,7 +121,7 @@ Public Class Addsite
                 End Try
             End If
         Next
-        MsgBox("成功加入" & xm & "个" & mstr & "！", 64, "提示")
+        MsgBox("成功加入" & xm & "个" & mstr & "！", MsgBoxStyle.Information, "提示")
         mycm.Dispose()
         myConn.Close()
         mycm = Nothing

@@ -477,7 +477,7 @@ Module BaseFun
                     End If
                 Next
             Else
-                MsgBox("请选择你要删除的记录", 64, "提示")
+                MsgBox("请选择你要删除的记录", MsgBoxStyle.Information, "提示")
                 Exit Sub
             End If
             Exit Do

@@ -916,7 +916,7 @@ Module BaseLink
         Dim i, j As Integer
         Dim json As String
         If tv.Nodes.Count = 0 Then
-            MsgBox("没有数据需要导出！", 64, "提示")
+            MsgBox("没有数据需要导出！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
         ' The name is cleared first so a cancelled dialog leaves it empty and the export stops.
@@ -942,7 +942,7 @@ Module BaseLink
             End If
         Next
         SaveToFile(json, savefile)
-        MsgBox("导出完成！", 64)
+        MsgBox("导出完成！", MsgBoxStyle.Information)
         ' nShowCmd 1 opens the file in a normal window with the program associated with its
         ' extension.
         ShellExecute(Form1.Handle.ToInt32, "Open", savefile, "", "", 1) '打开文件
@@ -954,7 +954,7 @@ Module BaseLink
         Dim i, j As Integer
         Dim json As String
         If tv.Nodes.Count = 0 Then
-            MsgBox("没有数据需要导出！", 64, "提示")
+            MsgBox("没有数据需要导出！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
         Form1.SaveFileDialog1.FileName = ""
@@ -991,7 +991,7 @@ Module BaseLink
         Dim i, j, m, n, k As Integer
         Dim linkname As String
         If tv.Nodes.Count = 0 Then
-            MsgBox("没有数据需要导出！", 64, "提示")
+            MsgBox("没有数据需要导出！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
 
@@ -1043,7 +1043,7 @@ Module BaseLink
         Dim i, j As Integer
         Dim line As Integer
         If tv.Nodes.Count = 0 Then
-            MsgBox("没有数据需要导出！", 64, "提示")
+            MsgBox("没有数据需要导出！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
         Form1.SaveFileDialog1.FileName = ""
