@@ -99,9 +99,9 @@ Public Class AMFPostDataBody
     Private Sub AddData(ByVal value As String)
         If value Is Nothing Then value = ""
         Dim bytelength As Integer = Text.Encoding.UTF8.GetBytes(value).Length
-        Dim ConvertBtyes() As Byte = BitConverter.GetBytes(bytelength)
-        Content.Add(ConvertBtyes(1))
-        Content.Add(ConvertBtyes(0))
+        Dim ConvertBytes() As Byte = BitConverter.GetBytes(bytelength)
+        Content.Add(ConvertBytes(1))
+        Content.Add(ConvertBytes(0))
         Content.AddRange(Text.Encoding.UTF8.GetBytes(value))
     End Sub
 

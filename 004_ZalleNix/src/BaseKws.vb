@@ -672,7 +672,7 @@ Module BaseKws
         Dim baidunum, baiduoneday As Double
         Dim zshow, zshow1, zshow2 As Double
         Dim tgtype As Integer
-        Dim fileter As Boolean
+        Dim dofilter As Boolean
 
         '实例化一些东西
         Dim cclass As New CSeo
@@ -713,13 +713,13 @@ Module BaseKws
                     ' News links and links of 5 characters or fewer are ignored.
                     If InStr(baiduurls(j), "news.baidu.com") = 0 And Len(linkstr) > 5 Then
                         ' A checktg result above 0 counts as promoted. The value 2 also sets
-                        ' fileter, so m goes through fileterad after the loop.
+                        ' dofilter, so m goes through filterad after the loop.
                         tgtype = ckws.checktg(baiduurls(j))
                         '初步过滤
                         If tgtype > 0 Then
                             m += 1
                             If tgtype = 2 Then
-                                fileter = True
+                                dofilter = True
                             End If
                         Else
                             baidutotal = ckws.GetBaiduUrlsDate(baiduurls(j))
@@ -739,8 +739,8 @@ Module BaseKws
                         Application.DoEvents()
                     End If
                 Next
-                If fileter Then
-                    m = ckws.fileterad(m)
+                If dofilter Then
+                    m = ckws.filterad(m)
                 End If
                 MainForm.ListView19.Items(l).SubItems.Add(m)
                 MainForm.ListView19.Items(l).SubItems.Add(n)

@@ -47,8 +47,8 @@ Public Class CKws
     '======================
     '获取谷歌相关搜索关键词,返回数组
     Function GetGoogleSrc(ByVal kws As String)
-        Dim sougouurl As String = "http://www.google.com.hk/search?hl=zh-CN&source=hp&q=" & System.Web.HttpUtility.UrlEncode(kws, System.Text.Encoding.GetEncoding("utf-8"))
-        Dim google As String = GetHttpPage(sougouurl, "gb2312")
+        Dim googleurl As String = "http://www.google.com.hk/search?hl=zh-CN&source=hp&q=" & System.Web.HttpUtility.UrlEncode(kws, System.Text.Encoding.GetEncoding("utf-8"))
+        Dim google As String = GetHttpPage(googleurl, "gb2312")
         Dim ts1 As String = GetMemo(google, "</em>的相关搜索", "></div></div>")
         GetGoogleSrc = Split(ts1, "<p><a")
     End Function
@@ -60,8 +60,8 @@ Public Class CKws
     '======================
     '获取阿里巴巴相关搜索关键词,返回数组
     Function GetAlibabaSrc(ByVal kws As String)
-        Dim allibabaurl As String = "http://search.china.alibaba.com/selloffer/k-" & System.Web.HttpUtility.UrlEncode(kws, System.Text.Encoding.GetEncoding("gb2312")) & "_n-y.html"
-        Dim alibaba As String = GetHttpPage(allibabaurl, "gb2312")
+        Dim alibabaurl As String = "http://search.china.alibaba.com/selloffer/k-" & System.Web.HttpUtility.UrlEncode(kws, System.Text.Encoding.GetEncoding("gb2312")) & "_n-y.html"
+        Dim alibaba As String = GetHttpPage(alibabaurl, "gb2312")
         Dim ts1 As String = GetMemo(alibaba, "<strong>您还可以找：</strong>", "</div>")
         GetAlibabaSrc = Split(ts1, "<a")
     End Function
@@ -73,8 +73,8 @@ Public Class CKws
     '======================
     '获取阿里巴巴sug搜索关键词,返回数组
     Function GetAliSugSrc(ByVal kws As String)
-        Dim allibabaurl As String = "http://suggest.china.alibaba.com/bin/suggest?type=saleoffer&q=" & System.Web.HttpUtility.UrlEncode(kws, System.Text.Encoding.GetEncoding("gb2312"))
-        Dim alibaba As String = GetHttpPage(allibabaurl, "gb2312")
+        Dim alibabaurl As String = "http://suggest.china.alibaba.com/bin/suggest?type=saleoffer&q=" & System.Web.HttpUtility.UrlEncode(kws, System.Text.Encoding.GetEncoding("gb2312"))
+        Dim alibaba As String = GetHttpPage(alibabaurl, "gb2312")
         Dim ts1 As String = GetMemo(alibaba, "result:[", "]]}")
         GetAliSugSrc = Split(ts1, "[")
     End Function
@@ -92,10 +92,10 @@ Public Class CKws
     '======================
     '获取google sogukeyword获取关键词,返回数组
     Function GetGoogleToolSrc(ByVal kws As String)
-        Dim allibabaurl As String = "http://www.google.com/sktool/api/suggestions?source=combined&q=" & System.Web.HttpUtility.UrlEncode(kws, System.Text.Encoding.GetEncoding("utf-8")) & "&start=1&num=1000&sort=traffic&desc=true"
-        Dim alibaba As String = GetHttpPage(allibabaurl, "utf-8")
+        Dim googletoolurl As String = "http://www.google.com/sktool/api/suggestions?source=combined&q=" & System.Web.HttpUtility.UrlEncode(kws, System.Text.Encoding.GetEncoding("utf-8")) & "&start=1&num=1000&sort=traffic&desc=true"
+        Dim googletool As String = GetHttpPage(googletoolurl, "utf-8")
         ' Each piece after the first starts just after {"traffic and holds one suggestion record.
-        GetGoogleToolSrc = Split(alibaba, "{""traffic")
+        GetGoogleToolSrc = Split(googletool, "{""traffic")
     End Function
     '取词
     Function GetGoogleToolKw(ByVal kws As String) As String
@@ -126,7 +126,7 @@ Public Class CKws
         End If
     End Function
     'ok,过滤相关广告
-    Function fileterad(ByVal ads As Integer) As Integer
+    Function filterad(ByVal ads As Integer) As Integer
         ' Dividing with / gives a Double that is rounded to even when stored as Integer, so 3
         ' gives 2 and 5 gives 2.
         Return ads / 2

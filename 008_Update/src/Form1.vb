@@ -195,19 +195,19 @@ Public Class Form1
 
         Prog.Maximum = fsize
 
-        Dim mysteam As Stream = myHttpWebResponse.GetResponseStream()
+        Dim mystream As Stream = myHttpWebResponse.GetResponseStream()
         Dim wfs As Stream = New FileStream(Filename, FileMode.Create)
         Dim getb(1024) As Byte
 
         Dim j As Long = 0
-        Dim i As Integer = mysteam.Read(getb, 0, getb.Length)
+        Dim i As Integer = mystream.Read(getb, 0, getb.Length)
 
         While i > 0
             j = i + j
             Application.DoEvents()
             wfs.Write(getb, 0, i)
             Prog.Value = j
-            i = mysteam.Read(getb, 0, getb.Length)
+            i = mystream.Read(getb, 0, getb.Length)
         End While
 
 
@@ -215,7 +215,7 @@ Public Class Form1
         lstview.Items(loopno).SubItems.Add("已经完成")
 
         wfs.Close()
-        mysteam.Close()
+        mystream.Close()
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

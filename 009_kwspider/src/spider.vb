@@ -291,10 +291,10 @@ Public Class spider
 
 #Region "搜搜博客"
 
-    Public Function GetSoSoBlogContent(ByVal kw As String, ByVal webpae As String) As String
+    Public Function GetSoSoBlogContent(ByVal kw As String, ByVal webpage As String) As String
         '下载html
 
-        Dim url As String = "http://blog.soso.com/qz.q?ty=blog&w=" & Trim(kw) & "&pg=" & webpae
+        Dim url As String = "http://blog.soso.com/qz.q?ty=blog&w=" & Trim(kw) & "&pg=" & webpage
         Dim webcont = GetHttpPage(url, "gb2312", 10)
         Return webcont
     End Function
@@ -429,8 +429,8 @@ Public Class spider
     Public Function GetYoudaoBlogTitle(ByVal content As String) As String
         Dim header As String
         header = GetMemo(content, "<!--TITLE BEGIN-->", "<!")
-        Dim heaer1 = Split(header, ">")(0)
-        header = Replace(header, heaer1 & ">", "")
+        Dim header1 = Split(header, ">")(0)
+        header = Replace(header, header1 & ">", "")
 
         header = Replace(header, "<font color=""#c60a00"">", "")
         header = Replace(header, "</font>", "")

@@ -346,7 +346,7 @@ Public Class KwsRank
             yhdm = Split(u, " class=""ff"" ")
             For c = 1 To UBound(yhdm)
                 If InStr(yhdm(c), vUrl) <> 0 Then
-                    tmpurl = BaseFun.GetMemo(yhdm(c), "href=" & Chr(34), Chr(34))
+                    tmpurl = BaseFun.GetMemo(yhdm(c), "href=" & ControlChars.Quote, ControlChars.Quote)
                     boolstr = False
 
                     If InStr(LCase(tmpurl), "http://") Then
@@ -410,7 +410,7 @@ Public Class KwsRank
             yhdm = Split(u, "><h3><a")
             For c = 1 To UBound(yhdm)
                 If InStr(yhdm(c), vUrl) <> 0 Then
-                    tmpurl = BaseFun.GetMemo(yhdm(c), "href=" & Chr(34), Chr(34))
+                    tmpurl = BaseFun.GetMemo(yhdm(c), "href=" & ControlChars.Quote, ControlChars.Quote)
                     boolstr = False
 
                     If InStr(LCase(tmpurl), "http://") Then
