@@ -165,13 +165,13 @@ Module BaseFun
 
         End If
         Dim kwsstr As Object = kwssetting.Split("#"c)
-        Form1.CheckBox1.Checked = IIf(kwsstr(0) = "1", True, False)
+        Form1.CheckBox1.Checked = kwsstr(0) = "1"
         ' An index outside the combo's items or a value outside a NumericUpDown's range raises an
         ' error, and that control keeps its current value.
         Form1.ComboBox23.SelectedIndex = kwsstr(1)
         Form1.NumericUpDown8.Value = CInt(kwsstr(2))
         Form1.ComboBox8.SelectedIndex = kwsstr(3)
-        Form1.CheckBox17.Checked = IIf(kwsstr(4) = "1", True, False)
+        Form1.CheckBox17.Checked = kwsstr(4) = "1"
         Form1.NumericUpDown1.Value = CInt(kwsstr(5))
 
         ' Every engine found in the saved names is checked, so "百度谷歌" checks Baidu and
@@ -254,7 +254,7 @@ Module BaseFun
     End Sub
 
     '保存到文件
-    Public Sub SaveToFile(ByRef Conten As String, ByVal FileName As String)
+    Public Sub SaveToFile(ByRef Content As String, ByVal FileName As String)
         ' Any existing file is overwritten. Text is written in the system ANSI code page, so the
         ' "charset=gb2312" in HTML exports only holds when that code page is GB2312-compatible.
         ' Errors are swallowed, and an empty name writes nothing.
@@ -264,7 +264,7 @@ Module BaseFun
         Try
             Dim Stream As System.IO.FileStream
             Stream = File.Create(FileName)
-            Dim info As Byte() = System.Text.Encoding.Default.GetBytes(Conten.ToCharArray)
+            Dim info As Byte() = System.Text.Encoding.Default.GetBytes(Content)
             Stream.Write(info, 0, info.Length)
             Stream.Close()
             Stream = Nothing
@@ -505,8 +505,8 @@ Module BaseFun
         Dim allhrefs As String '当前链接部分
         Dim linkhref As String  '当前提取的链接URL全部
         Dim linkhref_this As String  '当前提取的链接URL全部--最终版,用于判断和保存
-        Dim curentsite As String
-        Dim curenturl As String
+        Dim currentsite As String
+        Dim currenturl As String
         Dim tmplink As String
         Dim linkcount1 As Integer = 0
 
@@ -537,18 +537,18 @@ Module BaseFun
         tmplink = Replace(tmplink, "<a href='tencent", "", 1)
 
         If InStr(chkurl, "www.") > 0 Then
-            curentsite = Split(chkurl, "www.")(1)
+            currentsite = Split(chkurl, "www.")(1)
         ElseIf InStr(chkurl, "http://") > 0 Then
-            curentsite = Split(chkurl, "http://")(1)
+            currentsite = Split(chkurl, "http://")(1)
         Else
-            curentsite = chkurl
+            currentsite = chkurl
         End If
-        If Strings.Right(curentsite, 1) = "/" Then curentsite = Strings.Left(curentsite, Len(curentsite) - 1)
+        If Strings.Right(currentsite, 1) = "/" Then currentsite = Strings.Left(currentsite, Len(currentsite) - 1)
 
-        curenturl = "www." & curentsite
+        currenturl = "www." & currentsite
 
 
-        Dim tmpcursite As String = If(checksub, curenturl, curentsite)
+        Dim tmpcursite As String = If(checksub, currenturl, currentsite)
         '获取指定关键词URL的位置==开始
         If linkstr <> "" Then
             ' The range is found in a separate pass before the main loop. Without linkstr, every

@@ -688,12 +688,12 @@ Module BaseFun
     End Function
 
     '字符串存入文件
-    Sub SaveToFile(ByRef Conten As String, ByVal FileName As String)
+    Sub SaveToFile(ByRef Content As String, ByVal FileName As String)
         If FileName = "" Then Exit Sub
         Try
             Dim Fs As System.IO.FileStream
             Fs = System.IO.File.Create(FileName)
-            Dim Bt() As Byte = System.Text.Encoding.Default.GetBytes(Conten.ToCharArray)
+            Dim Bt() As Byte = System.Text.Encoding.Default.GetBytes(Content)
             Fs.Write(Bt, 0, Bt.Length)
             Fs.Close()
             Fs = Nothing

@@ -134,12 +134,12 @@ Module BaseFun
             setting_trytime = "10"
         End If
     End Sub
-    Public Sub SaveToFile(ByRef Conten As String, ByVal FileName As String)
+    Public Sub SaveToFile(ByRef Content As String, ByVal FileName As String)
         If FileName = "" Then Exit Sub
         Try
             Dim fout As System.IO.FileStream = System.IO.File.Create(FileName)
-            Dim bytesConten As Byte() = System.Text.Encoding.Default.GetBytes(Conten.ToCharArray)
-            fout.Write(bytesConten, 0, bytesConten.Length)
+            Dim bytesContent As Byte() = System.Text.Encoding.Default.GetBytes(Content)
+            fout.Write(bytesContent, 0, bytesContent.Length)
             fout.Close()
             fout = Nothing
         Catch ex As Exception
@@ -191,8 +191,8 @@ Module BaseFun
         Try
             If Left(url, 7).ToLower <> "http://" And Left(url, 8).ToLower <> "https://" Then url = "http://" & url
             Dim request As HttpWebRequest = HttpWebRequest.Create(url)
-            Dim conatiner As CookieContainer = New CookieContainer()
-            request.CookieContainer = conatiner
+            Dim container As CookieContainer = New CookieContainer()
+            request.CookieContainer = container
             If trytime = 10 Then trytime = setting_trytime
             request.Timeout = trytime * 1000
             Using response As WebResponse = request.GetResponse()

@@ -42,7 +42,7 @@ Partial Public Class Form1
                     listCheck(url) = "do"
                     Dim baidupage As String
                     Dim bdInclude As String
-                    Dim gooleinclude As String
+                    Dim googleinclude As String
                     Dim pagerank As String
                     Dim alexa As String
 
@@ -66,8 +66,8 @@ Partial Public Class Form1
                         alexa = "0"
                     End If
 
-                    gooleinclude = local.GetGoogle(url, "site")
-                    SetAlexa(url, gooleinclude, alexa)
+                    googleinclude = local.GetGoogle(url, "site")
+                    SetAlexa(url, googleinclude, alexa)
 
 
                     ' chkurl is the site to look for on the partner page. It must be set on the
@@ -112,7 +112,7 @@ Partial Public Class Form1
                     listCheck(url) = "do"
                     Dim baidupage As String
                     Dim bdInclude As String
-                    Dim gooleinclude As String
+                    Dim googleinclude As String
                     Dim pagerank As String
                     Dim alexa As String
 
@@ -130,8 +130,8 @@ Partial Public Class Form1
                         alexa = "0"
                     End If
 
-                    gooleinclude = local.GetGoogle(url, "site")
-                    SetAlexa(url, gooleinclude, alexa)
+                    googleinclude = local.GetGoogle(url, "site")
+                    SetAlexa(url, googleinclude, alexa)
 
 
                     links.Url = chkurl
@@ -168,7 +168,7 @@ Partial Public Class Form1
                     listCheck(url) = "do"
                     Dim baidupage As String
                     Dim bdInclude As String
-                    Dim gooleinclude As String
+                    Dim googleinclude As String
                     Dim pagerank As String
                     Dim alexa As String
 
@@ -186,8 +186,8 @@ Partial Public Class Form1
                         alexa = "0"
                     End If
 
-                    gooleinclude = local.GetGoogle(url, "site")
-                    SetAlexa(url, gooleinclude, alexa)
+                    googleinclude = local.GetGoogle(url, "site")
+                    SetAlexa(url, googleinclude, alexa)
 
 
                     links.Url = chkurl
@@ -224,7 +224,7 @@ Partial Public Class Form1
                     listCheck(url) = "do"
                     Dim baidupage As String
                     Dim bdInclude As String
-                    Dim gooleinclude As String
+                    Dim googleinclude As String
                     Dim pagerank As String
                     Dim alexa As String
 
@@ -242,8 +242,8 @@ Partial Public Class Form1
                         alexa = "0"
                     End If
 
-                    gooleinclude = local.GetGoogle(url, "site")
-                    SetAlexa(url, gooleinclude, alexa)
+                    googleinclude = local.GetGoogle(url, "site")
+                    SetAlexa(url, googleinclude, alexa)
 
 
                     links.Url = chkurl
@@ -280,7 +280,7 @@ Partial Public Class Form1
                     listCheck(url) = "do"
                     Dim baidupage As String
                     Dim bdInclude As String
-                    Dim gooleinclude As String
+                    Dim googleinclude As String
                     Dim pagerank As String
                     Dim alexa As String
 
@@ -298,8 +298,8 @@ Partial Public Class Form1
                         alexa = "0"
                     End If
 
-                    gooleinclude = local.GetGoogle(url, "site")
-                    SetAlexa(url, gooleinclude, alexa)
+                    googleinclude = local.GetGoogle(url, "site")
+                    SetAlexa(url, googleinclude, alexa)
 
 
                     links.Url = chkurl
@@ -336,7 +336,7 @@ Partial Public Class Form1
                     listCheck(url) = "do"
                     Dim baidupage As String
                     Dim bdInclude As String
-                    Dim gooleinclude As String
+                    Dim googleinclude As String
                     Dim pagerank As String
                     Dim alexa As String
 
@@ -354,8 +354,8 @@ Partial Public Class Form1
                         alexa = "0"
                     End If
 
-                    gooleinclude = local.GetGoogle(url, "site")
-                    SetAlexa(url, gooleinclude, alexa)
+                    googleinclude = local.GetGoogle(url, "site")
+                    SetAlexa(url, googleinclude, alexa)
 
 
                     links.Url = chkurl
@@ -392,7 +392,7 @@ Partial Public Class Form1
                     listCheck(url) = "do"
                     Dim baidupage As String
                     Dim bdInclude As String
-                    Dim gooleinclude As String
+                    Dim googleinclude As String
                     Dim pagerank As String
                     Dim alexa As String
 
@@ -410,8 +410,8 @@ Partial Public Class Form1
                         alexa = "0"
                     End If
 
-                    gooleinclude = local.GetGoogle(url, "site")
-                    SetAlexa(url, gooleinclude, alexa)
+                    googleinclude = local.GetGoogle(url, "site")
+                    SetAlexa(url, googleinclude, alexa)
 
 
                     links.Url = chkurl
@@ -448,7 +448,7 @@ Partial Public Class Form1
                     listCheck(url) = "do"
                     Dim baidupage As String
                     Dim bdInclude As String
-                    Dim gooleinclude As String
+                    Dim googleinclude As String
                     Dim pagerank As String
                     Dim alexa As String
 
@@ -466,8 +466,8 @@ Partial Public Class Form1
                         alexa = "0"
                     End If
 
-                    gooleinclude = local.GetGoogle(url, "site")
-                    SetAlexa(url, gooleinclude, alexa)
+                    googleinclude = local.GetGoogle(url, "site")
+                    SetAlexa(url, googleinclude, alexa)
 
 
                     links.Url = chkurl
