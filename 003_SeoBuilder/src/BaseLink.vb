@@ -76,10 +76,10 @@ Module BaseLink
     End Sub
     Public Sub QuerySeo()
         Dim sql As String, sitename As String
-        Dim googles As String, googled As String, googlezd7 As String, googlezd30 As String, googlezd365 As String, yahoos As String, yahood As String, yahoosnap As String
+        Dim googles As String, googled As String, googlezd30 As String, googlezd7 As String, googlezd365 As String, yahoos As String, yahood As String, yahoosnap As String
         Dim pr1 As String, sogourank As String = "-", cnrank As String = "-", alexa As String = "-"
-        Dim zsogous As String, zsogoud As String, ysogous As String, ysogoud As String, ysogousnap As String, zsosos As String, zsososnap As String, ysosos As String
-        Dim zyoudaos As String, zyoudaod As String, zyoudaosnap As String, yyoudaos As String, yyoudaod As String, yyoudaosnap As String
+        Dim sogous As String, sogoud As String, baidus As String, baidud As String, sogousnap As String, sosos As String, sososnap As String, baidusnap As String
+        Dim baiduzd7 As String, baiduzd30 As String, baiduzd365 As String, youdaos As String, youdaod As String, youdaosnap As String
         Dim objx As New CSeo, newpr As New PR
         If myConn.State = ConnectionState.Closed Then myConn.Open()
         Dim da As New OleDbCommand, dr As OleDbDataReader
@@ -95,37 +95,36 @@ Module BaseLink
                 ' still holds the earlier rows.
                 If CheckInSeo(sitename, Form1.ListView19) = False Then
                     If Form1.seobaidu.Checked = True Then
-                        ' The engine name is the row text. The Baidu figures go into ysogous,
-                        ' ysogoud, ysosos and the zyoudao* variables, which the save step writes
-                        ' to the baidu* columns.
+                        ' The engine name is the row text. Each figure is saved to the seohis column
+                        ' of its own name.
                         Form1.ListView19.Items.Add("百度") : Application.DoEvents()
-                        If Form1.seoindex.Checked = True Then ysogous = objx.GetBaidu(sitename, "site", 0) Else ysogous = "-"
-                        Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(ysogous) : Application.DoEvents()
-                        If Form1.seolink.Checked = True Then ysogoud = objx.GetBaidu(sitename, "link", 0) Else ysogoud = "-"
-                        Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(ysogoud) : Application.DoEvents()
-                        If Form1.seosnap.Checked = True Then ysosos = objx.GetBaiduSnap(sitename) Else ysosos = "-"
-                        Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(ysosos) : Application.DoEvents()
+                        If Form1.seoindex.Checked = True Then baidus = objx.GetBaidu(sitename, "site", 0) Else baidus = "-"
+                        Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(baidus) : Application.DoEvents()
+                        If Form1.seolink.Checked = True Then baidud = objx.GetBaidu(sitename, "link", 0) Else baidud = "-"
+                        Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(baidud) : Application.DoEvents()
+                        If Form1.seosnap.Checked = True Then baidusnap = objx.GetBaiduSnap(sitename) Else baidusnap = "-"
+                        Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(baidusnap) : Application.DoEvents()
                         ' Week, month and year counts are fetched with "7", "30" and "365" and
                         ' shown together in one cell.
                         If Form1.seozd.Checked = True Then
-                            zyoudaos = objx.GetBaiduZd(sitename, "7")
-                            zyoudaod = objx.GetBaiduZd(sitename, "30")
-                            zyoudaosnap = objx.GetBaiduZd(sitename, "365")
-                            Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add("周:" & zyoudaos & " 月:" & zyoudaod & " 年:" & zyoudaosnap)
+                            baiduzd7 = objx.GetBaiduZd(sitename, "7")
+                            baiduzd30 = objx.GetBaiduZd(sitename, "30")
+                            baiduzd365 = objx.GetBaiduZd(sitename, "365")
+                            Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add("周:" & baiduzd7 & " 月:" & baiduzd30 & " 年:" & baiduzd365)
                         Else
-                            zyoudaos = "-"
-                            zyoudaod = "-"
-                            zyoudaosnap = "-"
+                            baiduzd7 = "-"
+                            baiduzd30 = "-"
+                            baiduzd365 = "-"
                             Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add("-")
                         End If
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(sitename) : Application.DoEvents()
                     Else
-                        ysogous = "-"
-                        ysogoud = "-"
-                        ysosos = "-"
-                        zyoudaos = "-"
-                        zyoudaod = "-"
-                        zyoudaosnap = "-"
+                        baidus = "-"
+                        baidud = "-"
+                        baidusnap = "-"
+                        baiduzd7 = "-"
+                        baiduzd30 = "-"
+                        baiduzd365 = "-"
                     End If
 
 
@@ -137,13 +136,13 @@ Module BaseLink
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(googled) : Application.DoEvents()
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add("-") : Application.DoEvents()
                         If Form1.seozd.Checked = True Then
-                            googlezd30 = objx.GetGoogleZd(sitename, "w")
-                            googlezd7 = objx.GetGoogleZd(sitename, "m")
+                            googlezd7 = objx.GetGoogleZd(sitename, "w")
+                            googlezd30 = objx.GetGoogleZd(sitename, "m")
                             googlezd365 = objx.GetGoogleZd(sitename, "y")
-                            Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add("周:" & googlezd30 & " 月:" & googlezd7 & " 年:" & googlezd365)
+                            Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add("周:" & googlezd7 & " 月:" & googlezd30 & " 年:" & googlezd365)
                         Else
-                            googlezd30 = "-"
                             googlezd7 = "-"
+                            googlezd30 = "-"
                             googlezd365 = "-"
                             Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add("-")
                         End If
@@ -151,8 +150,8 @@ Module BaseLink
                     Else
                         googles = "-"
                         googled = "-"
-                        googlezd30 = "-"
                         googlezd7 = "-"
+                        googlezd30 = "-"
                         googlezd365 = "-"
                     End If
 
@@ -175,49 +174,49 @@ Module BaseLink
 
                     If Form1.seosogou.Checked = True Then
                         Form1.ListView19.Items.Add("搜狗") : Application.DoEvents()
-                        If Form1.seoindex.Checked = True Then zsogous = objx.GetSogou(sitename, "site") Else zsogous = "-"
-                        Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(zsogous) : Application.DoEvents()
-                        If Form1.seolink.Checked = True Then zsogoud = objx.GetSogou(sitename, "link") Else zsogoud = "-"
-                        Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(zsogoud) : Application.DoEvents()
-                        If Form1.seosnap.Checked = True Then ysogousnap = objx.GetSogouSnap(sitename) Else ysogousnap = "-"
-                        Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(ysogousnap) : Application.DoEvents()
+                        If Form1.seoindex.Checked = True Then sogous = objx.GetSogou(sitename, "site") Else sogous = "-"
+                        Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(sogous) : Application.DoEvents()
+                        If Form1.seolink.Checked = True Then sogoud = objx.GetSogou(sitename, "link") Else sogoud = "-"
+                        Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(sogoud) : Application.DoEvents()
+                        If Form1.seosnap.Checked = True Then sogousnap = objx.GetSogouSnap(sitename) Else sogousnap = "-"
+                        Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(sogousnap) : Application.DoEvents()
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add("-")
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(sitename) : Application.DoEvents()
                     Else
-                        zsogous = "-"
-                        zsogoud = "-"
-                        ysogousnap = "-"
+                        sogous = "-"
+                        sogoud = "-"
+                        sogousnap = "-"
                     End If
 
 
                     If Form1.seososo.Checked = True Then
                         Form1.ListView19.Items.Add("搜搜") : Application.DoEvents()
-                        If Form1.seoindex.Checked = True Then zsosos = objx.GetSoso(sitename, "site") Else zsosos = "-"
-                        Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(zsosos) : Application.DoEvents()
+                        If Form1.seoindex.Checked = True Then sosos = objx.GetSoso(sitename, "site") Else sosos = "-"
+                        Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(sosos) : Application.DoEvents()
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add("-") : Application.DoEvents()
-                        If Form1.seosnap.Checked = True Then zsososnap = objx.GetSosoSnap(sitename) Else zsososnap = "-"
-                        Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(zsososnap) : Application.DoEvents()
+                        If Form1.seosnap.Checked = True Then sososnap = objx.GetSosoSnap(sitename) Else sososnap = "-"
+                        Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(sososnap) : Application.DoEvents()
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add("-")
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(sitename) : Application.DoEvents()
                     Else
-                        zsosos = "-"
-                        zsososnap = "-"
+                        sosos = "-"
+                        sososnap = "-"
                     End If
 
                     If Form1.seoyoudao.Checked = True Then
                         Form1.ListView19.Items.Add("有道") : Application.DoEvents()
-                        If Form1.seoindex.Checked = True Then yyoudaos = objx.GetYoudao(sitename, "site") Else yyoudaos = "-"
-                        Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(yyoudaos) : Application.DoEvents()
-                        If Form1.seolink.Checked = True Then yyoudaod = objx.GetYoudao(sitename, "link") Else yyoudaod = "-"
-                        Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(yyoudaod) : Application.DoEvents()
-                        If Form1.seosnap.Checked = True Then yyoudaosnap = objx.GetYoudaoSnap(sitename) Else yyoudaosnap = "-"
-                        Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(yyoudaosnap) : Application.DoEvents()
+                        If Form1.seoindex.Checked = True Then youdaos = objx.GetYoudao(sitename, "site") Else youdaos = "-"
+                        Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(youdaos) : Application.DoEvents()
+                        If Form1.seolink.Checked = True Then youdaod = objx.GetYoudao(sitename, "link") Else youdaod = "-"
+                        Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(youdaod) : Application.DoEvents()
+                        If Form1.seosnap.Checked = True Then youdaosnap = objx.GetYoudaoSnap(sitename) Else youdaosnap = "-"
+                        Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(youdaosnap) : Application.DoEvents()
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add("-")
                         Form1.ListView19.Items(Form1.ListView19.Items.Count - 1).SubItems.Add(sitename) : Application.DoEvents()
                     Else
-                        yyoudaos = "-"
-                        yyoudaod = "-"
-                        yyoudaosnap = "-"
+                        youdaos = "-"
+                        youdaod = "-"
+                        youdaosnap = "-"
                     End If
 
                     ' PR is only saved, not shown in ListView19.
@@ -242,28 +241,28 @@ Module BaseLink
                         ' must come in the same order as the column fragments added to sql. A
                         ' value of "-" means the figure was not fetched, and leaving it out keeps
                         ' what today's row already holds for that column.
-                        If Not ysogous = "-" Then sql &= "baidus = ?, " : AddParam(da, ysogous)
-                        If Not ysogoud = "-" Then sql &= "baidud = ?, " : AddParam(da, ysogoud)
-                        If Not ysosos = "-" Then sql &= "baidusnap = ?, " : AddParam(da, ysosos)
-                        If Not zyoudaos = "-" Then sql &= "baiduzd7 = ?, " : AddParam(da, zyoudaos)
-                        If Not zyoudaod = "-" Then sql &= "baiduzd30 = ?, " : AddParam(da, zyoudaod)
-                        If Not zyoudaosnap = "-" Then sql &= "baiduzd365 = ?, " : AddParam(da, zyoudaosnap)
+                        If Not baidus = "-" Then sql &= "baidus = ?, " : AddParam(da, baidus)
+                        If Not baidud = "-" Then sql &= "baidud = ?, " : AddParam(da, baidud)
+                        If Not baidusnap = "-" Then sql &= "baidusnap = ?, " : AddParam(da, baidusnap)
+                        If Not baiduzd7 = "-" Then sql &= "baiduzd7 = ?, " : AddParam(da, baiduzd7)
+                        If Not baiduzd30 = "-" Then sql &= "baiduzd30 = ?, " : AddParam(da, baiduzd30)
+                        If Not baiduzd365 = "-" Then sql &= "baiduzd365 = ?, " : AddParam(da, baiduzd365)
                         If Not googles = "-" Then sql &= "googles = ?, " : AddParam(da, googles)
                         If Not googled = "-" Then sql &= "googled = ?, " : AddParam(da, googled)
-                        If Not googlezd30 = "-" Then sql &= "googlezd7 = ?, " : AddParam(da, googlezd30)
-                        If Not googlezd7 = "-" Then sql &= "googlezd30 = ?, " : AddParam(da, googlezd7)
+                        If Not googlezd7 = "-" Then sql &= "googlezd7 = ?, " : AddParam(da, googlezd7)
+                        If Not googlezd30 = "-" Then sql &= "googlezd30 = ?, " : AddParam(da, googlezd30)
                         If Not googlezd365 = "-" Then sql &= "googlezd365 = ?, " : AddParam(da, googlezd365)
                         If Not yahoos = "-" Then sql &= "yahoos = ?, " : AddParam(da, yahoos)
                         If Not yahood = "-" Then sql &= "yahood = ?, " : AddParam(da, yahood)
                         If Not yahoosnap = "-" Then sql &= "yahoosnap = ?, " : AddParam(da, yahoosnap)
-                        If Not zsogous = "-" Then sql &= "sogous = ?, " : AddParam(da, zsogous)
-                        If Not zsogoud = "-" Then sql &= "sogoud = ?, " : AddParam(da, zsogoud)
-                        If Not ysogousnap = "-" Then sql &= "sogousnap = ?, " : AddParam(da, ysogousnap)
-                        If Not zsosos = "-" Then sql &= "sosos = ?, " : AddParam(da, zsosos)
-                        If Not zsososnap = "-" Then sql &= "sososnap = ?, " : AddParam(da, zsososnap)
-                        If Not yyoudaos = "-" Then sql &= "youdaos = ?, " : AddParam(da, yyoudaos)
-                        If Not yyoudaod = "-" Then sql &= "youdaod = ?, " : AddParam(da, yyoudaod)
-                        If Not yyoudaosnap = "-" Then sql &= "youdaosnap = ?, " : AddParam(da, yyoudaosnap)
+                        If Not sogous = "-" Then sql &= "sogous = ?, " : AddParam(da, sogous)
+                        If Not sogoud = "-" Then sql &= "sogoud = ?, " : AddParam(da, sogoud)
+                        If Not sogousnap = "-" Then sql &= "sogousnap = ?, " : AddParam(da, sogousnap)
+                        If Not sosos = "-" Then sql &= "sosos = ?, " : AddParam(da, sosos)
+                        If Not sososnap = "-" Then sql &= "sososnap = ?, " : AddParam(da, sososnap)
+                        If Not youdaos = "-" Then sql &= "youdaos = ?, " : AddParam(da, youdaos)
+                        If Not youdaod = "-" Then sql &= "youdaod = ?, " : AddParam(da, youdaod)
+                        If Not youdaosnap = "-" Then sql &= "youdaosnap = ?, " : AddParam(da, youdaosnap)
                         If Not pr1 = "-" Then sql &= "pr = ?, " : AddParam(da, pr1)
                         If Not alexa = "-" Then sql &= "alexa = ?, " : AddParam(da, alexa)
                         If Not cnrank = "-" Then sql &= "cnrank = ?, " : AddParam(da, cnrank)
@@ -283,7 +282,7 @@ Module BaseLink
                         ' The twenty-seven values must line up one to one with the twenty-seven "?"
                         ' placeholders; addtime is a literal, not a parameter. Unlike the update
                         ' branch, "-" values are stored as they are here.
-                        For Each value As String In New String() {ysogous, ysogoud, ysosos, zyoudaos, zyoudaod, zyoudaosnap, googles, googled, googlezd30, googlezd7, googlezd365, yahoos, yahood, yahoosnap, zsogous, zsogoud, ysogousnap, zsosos, zsososnap, yyoudaos, yyoudaod, yyoudaosnap, pr1, alexa, sogourank, cnrank, sitename}
+                        For Each value As String In New String() {baidus, baidud, baidusnap, baiduzd7, baiduzd30, baiduzd365, googles, googled, googlezd7, googlezd30, googlezd365, yahoos, yahood, yahoosnap, sogous, sogoud, sogousnap, sosos, sososnap, youdaos, youdaod, youdaosnap, pr1, alexa, sogourank, cnrank, sitename}
                             AddParam(da, value)
                         Next
                         da.CommandText = sql

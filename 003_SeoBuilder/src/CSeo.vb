@@ -623,7 +623,7 @@ Public Class CSeo
                 ' given in hours is reported as today.
                 GetSogouSnap = ar(UBound(ar))
                 If InStr(GetSogouSnap, "小时") Then
-                    GetSogouSnap = CDate(Date.Today)
+                    GetSogouSnap = Date.Today
                 End If
                 If Not IsDate(GetSogouSnap) Then
                     GetSogouSnap = "-"
@@ -678,7 +678,7 @@ Public Class CSeo
                 ar = Split(t, "&nbsp;")
                 GetSosoSnap = ar(UBound(ar))
                 If InStr(GetSosoSnap, "小时") Then
-                    GetSosoSnap = CDate(Date.Today)
+                    GetSosoSnap = Date.Today
                 End If
                 If Not IsDate(GetSosoSnap) Then
                     GetSosoSnap = "-"
@@ -746,7 +746,7 @@ Public Class CSeo
                 ar = Split(t, " - ")
                 GetYoudaoSnap = ar(UBound(ar))
                 If InStr(GetYoudaoSnap, "小时") Then
-                    GetYoudaoSnap = CDate(Date.Today)
+                    GetYoudaoSnap = Date.Today
                 End If
                 If Not IsDate(GetYoudaoSnap) Then
                     GetYoudaoSnap = "-"

@@ -80,7 +80,7 @@ Public Class KeyRank
         BaiduUrlStr = ""
         Baidustr = ""
         Dim tempurl As String = ""
-        Dim ChinaRank As Integer = 0
+        Dim baidurank As Integer = 0
         Dim m As Integer
         Dim tgurl As String = ""
         ' A Maxnum of exactly 1000 is a special case: eight requests of 100 results each (pn 0,
@@ -185,10 +185,10 @@ Public Class KeyRank
                         Baidustr = "http://www.baidu.com/s?lm=0&ie=gb2312&ct=0&wd=" & HttpUtility.UrlEncode(vKeyword, System.Text.Encoding.GetEncoding("utf-8")) & "&pn=" & (J - 1) * 100 & "&rn=100"
                         ' The rank counts all earlier 100-result pages plus the paid entries
                         ' passed over. Example: J=3, I=5, m=2 gives 5 + 200 + 2 = 207.
-                        ChinaRank = I + (J - 1) * 100 + m
+                        baidurank = I + (J - 1) * 100 + m
                         If tgurl <> "" Then value = tgurl
                         BaiduUrlStr = value
-                        Return ChinaRank
+                        Return baidurank
                     End If
                 Next I
             Next J
@@ -281,10 +281,10 @@ Public Class KeyRank
                     ' pn is the start of the ten-result page that holds the hit. Example: I=37
                     ' gives pn=30, I=10 gives pn=0.
                     Baidustr = "http://www.baidu.com/s?lm=0&ie=gb2312&ct=0&wd=" & HttpUtility.UrlEncode(vKeyword, System.Text.Encoding.GetEncoding("utf-8")) & "&pn=" & (I - 1) - (I - 1) Mod 10
-                    ChinaRank = I + m
+                    baidurank = I + m
                     If tgurl <> "" Then value = tgurl
                     BaiduUrlStr = value
-                    Return ChinaRank
+                    Return baidurank
                 End If
             Next I
         End If
