@@ -7,24 +7,24 @@ Public Class Addsite
             MsgBox("必须要输入关键词！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
-        If myConn.State = 0 Then
+        If myConn.State = ConnectionState.Closed Then
             myConn.Open()
         End If
         Dim mycm As New OleDbCommand
         mycm.Connection = myConn
         Dim myrd As OleDbDataReader
         Dim i As Integer, xm As Integer, compid As Integer
-        Dim mstr As String, Class_Id As String, Pclass_Id As String
+        Dim mstr As String, siteurl As String, sitetitle As String
         Dim str As String
         Dim myarray() As String
         Dim mysearch As String, ss As String
         Dim str2 As String
-        Dim articletype As Integer
+        Dim psiteclass As Integer
         mysearch = Me.TextBox1.Text
         ss = mysearch
         myarray = Split(ss.Replace(vbCrLf, vbLf), vbLf)
-        Class_Id = ""
-        Pclass_Id = ""
+        siteurl = ""
+        sitetitle = ""
         mstr = ""
         xm = 0
         For i = 0 To UBound(myarray)
@@ -40,38 +40,38 @@ Public Class Addsite
                             Exit Sub
                         Else
                             mstr = "网站"
-                            Class_Id = str.Split("#")(0)
+                            siteurl = str.Split("#")(0)
 
-                            If InStr(Class_Id, ".") Then
-                                Pclass_Id = str.Split("#")(1)
+                            If InStr(siteurl, ".") Then
+                                sitetitle = str.Split("#")(1)
                                 str2 = "select id from website where url = ?"
                                 mycm.CommandText = str2
                                 mycm.Parameters.Clear()
-                                mycm.Parameters.AddWithValue("@url", Replace(Class_Id.ToLower.Trim, "http://", ""))
+                                mycm.Parameters.AddWithValue("@url", Replace(siteurl.ToLower.Trim, "http://", ""))
                                 myrd = mycm.ExecuteReader
                                 If Not myrd.HasRows Then
                                     myrd.Close()
                                     If Form1.txtsiteclass.Text = "1" Or Form1.txtsiteclass.Text = "2" Then
                                         str2 = "insert into website (url,title,classid,pclassid) values (?,?,?,?)"
                                         mycm.Parameters.Clear()
-                                        mycm.Parameters.AddWithValue("@url", Replace((Class_Id.ToLower.Trim), "http://", ""))
-                                        mycm.Parameters.AddWithValue("@title", Pclass_Id)
+                                        mycm.Parameters.AddWithValue("@url", Replace((siteurl.ToLower.Trim), "http://", ""))
+                                        mycm.Parameters.AddWithValue("@title", sitetitle)
                                         mycm.Parameters.AddWithValue("@classid", CInt(Form1.txtsiteclass.Text))
                                         mycm.Parameters.AddWithValue("@pclassid", CInt(Form1.txtsiteclass.Text))
                                     Else
-                                        articletype = DbFun.db_query("siteclass", "parentid", "id=" & Form1.txtsiteclass.Text)
+                                        psiteclass = DbFun.db_query("siteclass", "parentid", "id=" & Form1.txtsiteclass.Text)
                                         str2 = "insert into website (url,title,classid,pclassid) values (?,?,?,?)"
                                         mycm.Parameters.Clear()
-                                        mycm.Parameters.AddWithValue("@url", Replace((Class_Id.ToLower.Trim), "http://", ""))
-                                        mycm.Parameters.AddWithValue("@title", Pclass_Id)
+                                        mycm.Parameters.AddWithValue("@url", Replace((siteurl.ToLower.Trim), "http://", ""))
+                                        mycm.Parameters.AddWithValue("@title", sitetitle)
                                         mycm.Parameters.AddWithValue("@classid", CInt(Form1.txtsiteclass.Text))
-                                        mycm.Parameters.AddWithValue("@pclassid", articletype)
+                                        mycm.Parameters.AddWithValue("@pclassid", psiteclass)
                                     End If
                                     mycm.CommandText = str2
                                     mycm.ExecuteNonQuery()
                                     xm = xm + 1
-                                    Form1.ListView14.Items.Add(Class_Id)
-                                    Form1.ListView14.Items(Form1.ListView14.Items.Count - 1).SubItems.Add(Pclass_Id)
+                                    Form1.ListView14.Items.Add(siteurl)
+                                    Form1.ListView14.Items(Form1.ListView14.Items.Count - 1).SubItems.Add(sitetitle)
                                     compid = BaseLink.GetMaxSiteId
                                     Form1.ListView14.Items(Form1.ListView14.Items.Count - 1).Tag = compid
                                 Else
@@ -86,27 +86,27 @@ Public Class Addsite
                             Exit Sub
                         End If
                         mstr = "友链网站"
-                        Class_Id = str.Split("#")(0)
-                        If InStr(Class_Id, ".") Then
-                            Pclass_Id = str.Split("#")(1)
+                        siteurl = str.Split("#")(0)
+                        If InStr(siteurl, ".") Then
+                            sitetitle = str.Split("#")(1)
                             str2 = "select id from links where website = ? and linkurl = ?"
                             mycm.CommandText = str2
                             mycm.Parameters.Clear()
                             mycm.Parameters.AddWithValue("@website", Form1.GroupBox35.Text.Split("的")(0))
-                            mycm.Parameters.AddWithValue("@linkurl", Replace(Class_Id.ToLower.Trim, "http://", ""))
+                            mycm.Parameters.AddWithValue("@linkurl", Replace(siteurl.ToLower.Trim, "http://", ""))
                             myrd = mycm.ExecuteReader
                             If Not myrd.HasRows Then
                                 myrd.Close()
                                 str2 = "insert into links (website,linktitle,linkurl) values (?,?,?)"
                                 mycm.Parameters.Clear()
                                 mycm.Parameters.AddWithValue("@website", Form1.GroupBox35.Text.Split("的")(0))
-                                mycm.Parameters.AddWithValue("@linktitle", Pclass_Id.ToLower.Trim)
-                                mycm.Parameters.AddWithValue("@linkurl", Replace((Class_Id.ToLower.Trim), "http://", ""))
+                                mycm.Parameters.AddWithValue("@linktitle", sitetitle.ToLower.Trim)
+                                mycm.Parameters.AddWithValue("@linkurl", Replace((siteurl.ToLower.Trim), "http://", ""))
                                 mycm.CommandText = str2
                                 mycm.ExecuteNonQuery()
                                 xm = xm + 1
-                                Form1.ListView25.Items.Add(Class_Id)
-                                Form1.ListView25.Items(Form1.ListView25.Items.Count - 1).SubItems.Add(Pclass_Id)
+                                Form1.ListView25.Items.Add(siteurl)
+                                Form1.ListView25.Items(Form1.ListView25.Items.Count - 1).SubItems.Add(sitetitle)
                                 compid = BaseLink.GetMaxLinkId
                                 Form1.ListView25.Items(Form1.ListView25.Items.Count - 1).Tag = compid
                             Else

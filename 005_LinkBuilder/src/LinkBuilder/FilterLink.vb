@@ -59,7 +59,7 @@ Public Class FilterLink
         ' differs.
         ListviewToHtml(ListView5, a, True, 12)
         If MessageBox.Show("导出成功，是否现在打开！", "系统提示", MessageBoxButtons.OKCancel, MessageBoxIcon.Information) = Windows.Forms.DialogResult.OK Then
-            Shell("notepad " & a, 1)
+            Shell("notepad " & a, AppWinStyle.NormalFocus)
         End If
     End Sub
 
