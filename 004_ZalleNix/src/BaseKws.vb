@@ -1106,11 +1106,11 @@ Nextrow:
                     Next
 ' The scan restarts from the top after each removal, because removing a row moves the indexes
 ' after it.
-Replce1:
+RestartRemoval:
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).Checked = False Then
                             MainForm.ListView33.Items.Remove(MainForm.ListView33.Items(i))
-                            GoTo Replce1
+                            GoTo RestartRemoval
                         End If
                     Next
                     For i = 0 To MainForm.ListView33.Items.Count - 1
@@ -1295,7 +1295,7 @@ Replce1:
                     For i = 1 To UBound(temparr)
                         MainForm.ListView35.Items(CInt(temparr(i))).Checked = True
                     Next
-Replce1:
+RestartRemoval:
                     For i = 0 To MainForm.ListView35.Items.Count - 1
                         If MainForm.ListView35.Items(i).Checked = False Then
                             ' Shows the shrinking row count and yields, since the restart loop can
@@ -1303,7 +1303,7 @@ Replce1:
                             MainForm.status4.Text = MainForm.ListView35.Items.Count
                             My.Application.DoEvents()
                             MainForm.ListView35.Items.Remove(MainForm.ListView35.Items(i))
-                            GoTo Replce1
+                            GoTo RestartRemoval
                         End If
                     Next
                     For i = 0 To MainForm.ListView35.Items.Count - 1

@@ -47,10 +47,7 @@ Partial Public Class MainForm
         ' Any failing step below is skipped and loading continues, so later setup still runs if an
         ' earlier call throws.
         On Error Resume Next
-        Dim pintment As Point
-        pintment.X = 2
-        pintment.Y = 26
-        TabControl1.Location = pintment
+        TabControl1.Location = New Point(2, 26)
         WebBrowser1.ScriptErrorsSuppressed = False
         TabControl1.SelectedIndex = 0
 
@@ -378,7 +375,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub MainForm_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If MessageBox.Show("您确定要退出系统吗！", "系统提示", MessageBoxButtons.OKCancel, MessageBoxIcon.Information) = Windows.Forms.DialogResult.OK Then
             ' The status text must match this string exactly, or closing is allowed while a job
             ' runs.
