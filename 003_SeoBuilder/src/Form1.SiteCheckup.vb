@@ -144,7 +144,7 @@ Partial Public Class Form1
         End If
     End Sub
     ' Started by SetAdvTj4 with the checked site once list2 holds the same-IP sites.
-    Private Sub f(ByVal chkurl As Object)
+    Private Sub RunCheck8(ByVal chkurl As Object)
         BackgroundProcessCheck8(chkurl)
     End Sub
     Private Sub BackgroundProcessCheck8(ByVal chkurl As String)

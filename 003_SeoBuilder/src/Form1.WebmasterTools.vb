@@ -499,7 +499,7 @@ Partial Public Class Form1
                 list2.Add(val)
             Next
 
-            t5 = New Thread(AddressOf Me.f)
+            t5 = New Thread(AddressOf Me.RunCheck8)
             t5.Start(Replace(LCase(ComboBox3.Text.Trim), "http://", ""))
 
 

@@ -20,8 +20,8 @@ Partial Public Class MainForm
     Private ischeckinfo As Boolean
     Private exportsavepath As String
     Private exporttype As String
-    Private tyoudao As Thread
-    Private tsogou As Thread
+    Private tspidercheck As Thread
+    Private tcheckinfo As Thread
 
     Friend WithEvents TextBox9 As System.Windows.Forms.TextBox
     Friend WithEvents Button9 As System.Windows.Forms.Button
@@ -390,7 +390,7 @@ Partial Public Class MainForm
             ' Pending work means the run was paused, so the suspended thread is resumed instead of
             ' starting over.
             If listcheck.Count > 0 Then
-                tyoudao.Resume()
+                tspidercheck.Resume()
                 Timer3.Enabled = True
 
             Else
@@ -417,7 +417,7 @@ Partial Public Class MainForm
             Button13.Text = "开始挖掘"
             ' The thread is suspended, not aborted, so the start branch can Resume it with its
             ' work intact.
-            tyoudao.Suspend()
+            tspidercheck.Suspend()
             Timer3.Enabled = False
         End If
 
@@ -438,8 +438,8 @@ Partial Public Class MainForm
         Timer4.Enabled = False
         ' Both threads are aborted before the dictionaries are cleared, so no thread keeps writing
         ' into them after the reset.
-        tyoudao.Abort()
-        tsogou.Abort()
+        tspidercheck.Abort()
+        tcheckinfo.Abort()
         listcheck.Clear()
         '避免有线程未完成 导致本地库重复记录
         listcheckkws.Clear()
@@ -458,7 +458,7 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' Driver of a TabPage4 run (Button13), as Timer8 is of TabPage3's: takes the next keyword of
-    ''' ListView3 into lastkws and lets tyoudao expand it into ListView4; once tyoudao is done, tsogou
+    ''' ListView3 into lastkws and lets tspidercheck expand it into ListView4; once tspidercheck is done, tcheckinfo
     ''' checks the figures when CheckBox9 is ticked (it tags the keyword's row "ok"), then the words
     ''' are saved to TextBox9 in ComboBox1's type and the next keyword is taken. The run ends as
     ''' Button97 ends it. busy keeps the DoEvents of the setters from running a tick within a tick.
@@ -473,23 +473,23 @@ Partial Public Class MainForm
                 If ListView3.Items(i).SubItems(1).Text = "" Then
                     lastkws = ListView3.Items(i).Text
                     ListView3.Items(i).Tag = ""
-                    tyoudao = New Thread(AddressOf SpiderCheckKws)
-                    tyoudao.Start()
+                    tspidercheck = New Thread(AddressOf SpiderCheckKws)
+                    tspidercheck.Start()
                     Setkwsinfo0(lastkws, "进行中", "")
                     Exit For
                 End If
             Next
             If lastkws = "" Then Button97_Click(Button97, e)
-        ElseIf tyoudao.IsAlive Then
+        ElseIf tspidercheck.IsAlive Then
         ElseIf CheckBox9.Checked And Not ischeckinfo Then
             ischeckinfo = True
-            tsogou = New Thread(New ParameterizedThreadStart(AddressOf SpiderCheckKwsInfo))
-            tsogou.Start(lastkws)
+            tcheckinfo = New Thread(New ParameterizedThreadStart(AddressOf SpiderCheckKwsInfo))
+            tcheckinfo.Start(lastkws)
             Timer4.Enabled = True
         ElseIf Not CheckBox9.Checked Or Setkwsok(lastkws) Then
             ischeckinfo = False
             Timer4.Enabled = False
-            tsogou.Abort()
+            tcheckinfo.Abort()
             If exporttype <> "不保存" Then BaseKws.SaveKwsTxt1(listcheck, listcheckinfo, lastkws, exportsavepath, exporttype)
             Setkwsinfo0(lastkws, "已完成", "")
             lastkws = ""
@@ -502,24 +502,24 @@ Partial Public Class MainForm
         busy = False
     End Sub
 
-    ''' <summary>True when tsogou has tagged the ListView3 row of keyword v0 "ok" (Setkwsinfo00).</summary>
+    ''' <summary>True when tcheckinfo has tagged the ListView3 row of keyword v0 "ok" (Setkwsinfo00).</summary>
     Private Function Setkwsok(ByVal v0 As String) As Boolean
         For i = 0 To ListView3.Items.Count - 1
             If ListView3.Items(i).Text = v0 Then Return ListView3.Items(i).Tag = "ok"
         Next
     End Function
 
-    ''' <summary>Watchdog of tsogou, as Timer6 is of scheck1: a checker that died is started again.</summary>
+    ''' <summary>Watchdog of tcheckinfo, as Timer6 is of scheck1: a checker that died is started again.</summary>
     Private Sub Timer4_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer4.Tick
         On Error Resume Next
-        If ischeckinfo And Not tsogou.IsAlive Then
-            tsogou = New Thread(New ParameterizedThreadStart(AddressOf SpiderCheckKwsInfo))
-            tsogou.Start(lastkws)
+        If ischeckinfo And Not tcheckinfo.IsAlive Then
+            tcheckinfo = New Thread(New ParameterizedThreadStart(AddressOf SpiderCheckKwsInfo))
+            tcheckinfo.Start(lastkws)
         End If
     End Sub
 
     ''' <summary>
-    ''' tyoudao: expands lastkws and then the words found from it, as SpiderBaiduList does, until
+    ''' tspidercheck: expands lastkws and then the words found from it, as SpiderBaiduList does, until
     ''' nothing is left, maxkwsnum words are found or it is stopped.
     ''' </summary>
     Private Sub SpiderCheckKws()
@@ -736,8 +736,8 @@ Partial Public Class MainForm
 
         SetKwsInfo1(key, zx, zs & "-" & dq)
 
-        ' When this runs on the tgoogle thread, the abort ends the thread at this line.
-        tgoogle.Abort()
+        ' When this runs on the trecheck thread, the abort ends the thread at this line.
+        trecheck.Abort()
 
     End Sub
 

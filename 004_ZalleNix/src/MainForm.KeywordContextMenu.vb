@@ -17,7 +17,7 @@ Partial Public Class MainForm
     Dim obj As New ListViewItemComparer
     Dim lastexport, lastlistview As String
     Private Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
-    Dim tgoogle As Threading.Thread
+    Dim trecheck As Threading.Thread
 
     Private Sub mnu_ExportTxt1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_ExportTxt1.Click
         SaveFileDialog1.Filter = "文本文档(*.txt)|*.txt"
@@ -73,10 +73,10 @@ Partial Public Class MainForm
                 ListView1.Items(n).SubItems.Add("-1")
                 ' The row shows its "-1" values before the lookup thread starts.
                 Application.DoEvents()
-                ' skey is passed to the thread as its start parameter. tgoogle is overwritten on
+                ' skey is passed to the thread as its start parameter. trecheck is overwritten on
                 ' each click.
-                tgoogle = New Threading.Thread(AddressOf Me.getkright)
-                tgoogle.Start(skey)
+                trecheck = New Threading.Thread(AddressOf Me.getkright)
+                trecheck.Start(skey)
             Case "listview33"
                 If ListView33.SelectedItems.Count = 0 Then Exit Sub
                 skey = ListView33.SelectedItems(0).Text.Trim.ToLower
@@ -88,8 +88,8 @@ Partial Public Class MainForm
                 ListView33.Items(n).SubItems.Add("-1")
                 ListView33.Items(n).SubItems.Add("-1")
                 Application.DoEvents()
-                tgoogle = New Threading.Thread(AddressOf Me.getkright1)
-                tgoogle.Start(skey)
+                trecheck = New Threading.Thread(AddressOf Me.getkright1)
+                trecheck.Start(skey)
             Case "listview8"
                 If ListView8.SelectedItems.Count = 0 Then Exit Sub
                 skey = ListView8.SelectedItems(0).Text.Trim.ToLower
@@ -101,8 +101,8 @@ Partial Public Class MainForm
                 ListView8.Items(n).SubItems.Add("-1")
                 ListView8.Items(n).SubItems.Add("-1")
                 Application.DoEvents()
-                tgoogle = New Threading.Thread(AddressOf Me.getkright2)
-                tgoogle.Start(skey)
+                trecheck = New Threading.Thread(AddressOf Me.getkright2)
+                trecheck.Start(skey)
             Case "listview22"
                 If ListView22.SelectedItems.Count = 0 Then Exit Sub
                 skey = ListView22.SelectedItems(0).Text.Trim.ToLower
@@ -119,8 +119,8 @@ Partial Public Class MainForm
                 ListView22.Items(n).SubItems.Add("-1")
                 ListView22.Items(n).SubItems.Add(pkey)
                 Application.DoEvents()
-                tgoogle = New Threading.Thread(AddressOf Me.getkright3)
-                tgoogle.Start(skey)
+                trecheck = New Threading.Thread(AddressOf Me.getkright3)
+                trecheck.Start(skey)
         End Select
     End Sub
 

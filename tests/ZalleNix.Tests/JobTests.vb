@@ -185,7 +185,7 @@ Public Class JobTests
             Assert.Equal({"关键词排名.txt", "网站优化技巧.txt", "网站优化教程.txt"}, Directory.GetFiles(dir).Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x).ToArray())
             Assert.Contains("关键词排名查询", File.ReadAllText(Path.Combine(dir, "关键词排名.txt"), Text.Encoding.Default))
             ' No worker is left: the last word's expander and checker have ended.
-            Dim alive = Function() {"tyoudao", "tsogou"}.Any(Function(t) CType(f.GetType().GetField(t, Inst).GetValue(f), Threading.Thread).IsAlive)
+            Dim alive = Function() {"tspidercheck", "tcheckinfo"}.Any(Function(t) CType(f.GetType().GetField(t, Inst).GetValue(f), Threading.Thread).IsAlive)
             PumpUntil(Function() Not alive(), 5)
             Assert.False(alive(), "a worker is left")
 
