@@ -6,11 +6,11 @@ Public Class ListViewItemComparerTests
             For Each c In cells
                 lv.Items.Add(New ListViewItem(New String() {"row", c}))
             Next
-            Dim obj As New ListViewItemComparer
-            obj.Type = type
-            obj.Column = 1
-            obj.Sorting = order
-            lv.ListViewItemSorter = obj
+            Dim comparer As New ListViewItemComparer
+            comparer.Type = type
+            comparer.Column = 1
+            comparer.Sorting = order
+            lv.ListViewItemSorter = comparer
             lv.Sort()
             Return lv.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text).ToArray()
         End Using

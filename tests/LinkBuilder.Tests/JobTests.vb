@@ -12,7 +12,7 @@ Public Class JobTests
         Dim p As New StartedProgram(App, "My.MyProject", "Form1", "LinkBuilder.BaseFun", "Software\LinkBuilder",
                                     {"db.db.sql", Path.Combine("loginweb", "login.html")}, {"db.db"},
                                     AddressOf MakeDatabases,
-                                    Function(fm) CType(Ctl(fm, "WebBrowser1"), Object).Document IsNot Nothing AndAlso CType(Ctl(fm, "WebBrowser2"), Object).Document IsNot Nothing)
+                                    Function(fm) Ctl(fm, "WebBrowser1").Document IsNot Nothing AndAlso Ctl(fm, "WebBrowser2").Document IsNot Nothing)
         Dim f = p.Form
         For Each name In {"ToolStrip1", "TabControl1"}
             CType(Ctl(f, name), Control).Enabled = True
@@ -49,7 +49,7 @@ Public Class JobTests
         Dim rows As New List(Of String)
         Dim conn As Object = Activator.CreateInstance(App.GetType("System.Data.OleDb.OleDbConnection"), "Provider = Microsoft.Jet.OLEDB.4.0; Data Source =" & Application.StartupPath & "\db.db")
         conn.Open()
-        Dim r As Object = CType(Activator.CreateInstance(App.GetType("System.Data.OleDb.OleDbCommand"), sql, conn), Object).ExecuteReader()
+        Dim r As Object = Activator.CreateInstance(App.GetType("System.Data.OleDb.OleDbCommand"), sql, conn).ExecuteReader()
         While r.Read()
             rows.Add(String.Join("|", Cells(r).Select(Function(v) v.ToString())))
         End While
@@ -61,7 +61,7 @@ Public Class JobTests
     ' Button28 lists the index's pages that link to the site, its own pages left out, with their PR; the
     ' list sorts by a column; an empty address is refused.
     <Fact>
-    Public Sub K9BacklinksFromTheLinkIndex()
+    Public Sub BacklinksFromTheLinkIndex()
         Using p = Start()
             Dim f = p.Form
             Click(f, "ToolStripButton2")
@@ -102,7 +102,7 @@ Public Class JobTests
 
     ' The ticked resource category's sites from the link-resource library fill ListView7.
     <Fact>
-    Public Sub K12ResourceCategoryFillsList()
+    Public Sub ResourceCategoryFillsList()
         Using p = Start()
             Dim f = p.Form
             Dim lv6 = Find(Of ListView)(f, "ListView6")
@@ -114,7 +114,7 @@ Public Class JobTests
 
     ' Without the library (no linkresdb database): the click ends and the button is usable again.
     <Fact>
-    Public Sub K12WithoutLibraryEnds()
+    Public Sub ResourceListWithoutLibraryEnds()
         Using p = Start()
             Dim f = p.Form
             File.Delete(Path.Combine(Application.StartupPath, "linkresdb.mdf"))
@@ -128,7 +128,7 @@ Public Class JobTests
     ' Sites batch-added through Addsite under 我的网站, one a line as typed (ending in LF alone under Mono): each
     ' row is its own address in ListView14 and the website table.
     <Fact>
-    Public Sub K3BatchAddSplitsLines()
+    Public Sub BatchAddSplitsLines()
         Using p = Start()
             Dim f = p.Form
             CType(Ctl(f, "txtsiteclass"), TextBox).Text = "1"
@@ -149,7 +149,7 @@ Public Class JobTests
     ' The whole-site dead-link check of a site with a dead page, with ten workers, ends by itself: each link
     ' once in ListView5, its dead link once in ListView12, 检测完毕, no worker left, so a later tab switch is allowed.
     <Fact>
-    Public Sub K10DeadLinksRunEnds()
+    Public Sub DeadLinksRunEnds()
         Using p = Start()
             Dim f = p.Form
             Find(Of ComboBox)(f, "ComboBox8").Text = "www.chayuan.com.cn/gongxiao.html"
@@ -168,7 +168,7 @@ Public Class JobTests
     ' The link map of a site fills TreeView1 and ends with no worker left; Button9/10 expand and collapse it,
     ' Button15 writes the sitemap file, whose links are the map's addresses.
     <Fact>
-    Public Sub K11LinkMapAndSitemap()
+    Public Sub LinkMapAndSitemap()
         Using p = Start()
             Dim f = p.Form
             Find(Of ComboBox)(f, "ComboBox9").Text = "www.seo-lab.cn"
@@ -206,7 +206,7 @@ Public Class JobTests
 
     ' The ticked site's engine counts fill ListView19 and a seohis row; its history shows in ListView20.
     <Fact>
-    Public Sub K4SeoFiguresAndHistory()
+    Public Sub SeoFiguresAndHistory()
         Using p = Start()
             Dim f = p.Form
             Dim lv14 = ShowMySite(f, "www.seo-lab.cn")
@@ -230,7 +230,7 @@ Public Class JobTests
     ' The site's friend links are checked by ten workers (one links back, one is dead) into ListView21 and
     ' linkcheck, each once, in a first and a second check; the history lists each link as it was checked.
     <Fact>
-    Public Sub K6FriendLinksCheckedAndKept()
+    Public Sub FriendLinksCheckedAndKept()
         Using p = Start()
             Dim f = p.Form
             Dim lv14 = ShowMySite(f, "www.seo-lab.cn")
@@ -261,7 +261,7 @@ Public Class JobTests
 
     ' With no link ticked: the prompt alone; nothing is checked or stored, and Button127 can be clicked again.
     <Fact>
-    Public Sub K6NoLinkTickedStoresNothing()
+    Public Sub NoLinkTickedStoresNothing()
         Using p = Start()
             Dim f = p.Form
             Dim lv14 = ShowMySite(f, "www.seo-lab.cn")
@@ -279,7 +279,7 @@ Public Class JobTests
 
     ' A URL's friend links fill ListView8 and the run ends with 检测完毕.
     <Fact>
-    Public Sub K8FriendLinkAnalysis()
+    Public Sub FriendLinkAnalysis()
         Using p = Start()
             Dim f = p.Form
             Find(Of ComboBox)(f, "ComboBox1").Text = "www.seo-lab.cn"
@@ -296,7 +296,7 @@ Public Class JobTests
     ' Www.lvcha.org's friend www.chayuan.com.cn links back with rel="nofollow" (not its last anchor): the NoFollow
     ' column says 发现.
     <Fact>
-    Public Sub K8NofollowOfTheLinkBack()
+    Public Sub NofollowOfTheLinkBack()
         Using p = Start()
             Dim f = p.Form
             Find(Of ComboBox)(f, "ComboBox1").Text = "www.lvcha.org"
@@ -332,7 +332,7 @@ Public Class JobTests
 
     ' A link market's run, stopped with Button49, leaves no thread running, so the tabs can be switched.
     <Fact>
-    Public Sub K13MarketStopEndsThread()
+    Public Sub MarketStopEndsThread()
         Using p = Start()
             Dim f = p.Form
             Click(f, "ToolStripButton3")
@@ -353,7 +353,7 @@ Public Class JobTests
 
     ' Each of the four link markets fills ListView11 with its sell listings (the web stand-in's market pages).
     <Fact>
-    Public Sub K13EachMarketFillsList()
+    Public Sub EachMarketFillsList()
         Using p = Start()
             Dim f = p.Form
             Click(f, "ToolStripButton3")
@@ -377,7 +377,7 @@ Public Class JobTests
     ' The toolbar switches tabs, the tool tree its pages, the menus open About and the settings, the help menu
     ' its pages.
     <Fact>
-    Public Sub K14NavigationAndMenus()
+    Public Sub NavigationAndMenus()
         Using p = Start()
             Dim f = p.Form
             Dim tabs = Find(Of TabControl)(f, "TabControl1")
@@ -405,7 +405,7 @@ Public Class JobTests
     ' Button103 opens the link menu (ContextMenuStrip3) as Button61 opens the site menu; its 添加 item adds the link
     ' typed into the input box to the selected site (ListView25 and the links table).
     <Fact>
-    Public Sub K6LinkMenuAddsLink()
+    Public Sub LinkMenuAddsLink()
         Using p = Start()
             Dim f = p.Form
             Dim lv14 = ShowMySite(f, "www.seo-lab.cn")

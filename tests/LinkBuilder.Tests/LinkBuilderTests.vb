@@ -78,11 +78,11 @@ Public Class LinkBuilderTests
     ' own process, as the start command runs it, with the web stand-in as its proxy, and Yes is clicked on the
     ' screen (xdotool).
     <Fact>
-    Public Sub K2NewerVersionPromptYesStartsUpdater()
-        Dim page = Here(Path.Combine("k2", "update.example", "linkbuilder", "ver.htm"))
+    Public Sub NewerVersionPromptYesStartsUpdater()
+        Dim page = Here(Path.Combine("newver", "update.example", "linkbuilder", "ver.htm"))
         Directory.CreateDirectory(Path.GetDirectoryName(page))
         File.WriteAllText(page, "<input id=""prever"" value=""""><input id=""ver"" value=""9.9"">")
-        Dim hadDb = File.Exists(Here("db.db")), srv = StartWeb(Here("k2")), updater As Process = Nothing
+        Dim hadDb = File.Exists(Here("db.db")), srv = StartWeb(Here("newver")), updater As Process = Nothing
         Dim start As New ProcessStartInfo("mono", "外链建设者.exe") With {.WorkingDirectory = Here(""), .UseShellExecute = False}
         start.EnvironmentVariables("http_proxy") = "http://127.0.0.1:" & srv.Port
         Dim program = Process.Start(start)
@@ -99,7 +99,7 @@ Public Class LinkBuilderTests
             If Not program.HasExited Then program.Kill()
             If updater IsNot Nothing Then updater.Kill()
             srv.Stop()
-            Directory.Delete(Here("k2"), True)
+            Directory.Delete(Here("newver"), True)
             If Not hadDb Then File.Delete(Here("db.db"))
         End Try
     End Sub

@@ -64,7 +64,7 @@ Public Class SiteTests
     ' it, edited, moved to 我关注的网站, exported and deleted; the category deleted. Each step in TreeView7/ListView14
     ' and in siteclass/website.
     <Fact>
-    Public Sub K3CategoryAndSiteLifecycle()
+    Public Sub CategoryAndSiteLifecycle()
         Using p = Start()
             Dim f = p.Form
             Dim tv7 = Find(Of TreeView)(f, "TreeView7"), lv14 = Find(Of ListView)(f, "ListView14")
@@ -111,7 +111,7 @@ Public Class SiteTests
     ' A site list in GB2312 ("url|title" lines) imported under 我的网站 reads right in ListView14 and website; the
     ' imported rows can be deleted at once (each keeps its row id).
     <Fact>
-    Public Sub K3ImportGb2312ListThenDelete()
+    Public Sub ImportGb2312ListThenDelete()
         Using p = Start()
             Dim f = p.Form
             Dim tv7 = Find(Of TreeView)(f, "TreeView7"), lv14 = Find(Of ListView)(f, "ListView14")

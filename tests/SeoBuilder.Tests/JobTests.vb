@@ -243,7 +243,7 @@ Public Class JobTests
             Assert.Equal({"提示|检测完毕!"}, p.Dialogs)
             Assert.Equal("开始查询SEO指数", CType(Ctl(f, "Button127"), Button).Text)
             Assert.True(CType(Ctl(f, "Button127"), Button).Enabled)
-            Assert.Equal("就绪", CType(Ctl(f, "status1"), Object).Text)
+            Assert.Equal("就绪", Ctl(f, "status1").Text)
             Dim row = Items(Ctl(f, "ListView19")).Single().Split("|"c)
             Assert.Equal(8, row.Length)
             Assert.Equal("www.seo-lab.cn", row(0))
@@ -342,7 +342,7 @@ Public Class JobTests
             Assert.Equal({"www.chayuan.com.cn"}, Query("select website from linkcheck"))
             Dim stored = Query("select checkstr from linkcheck").Single().Split({vbCrLf}, StringSplitOptions.None)
             Assert.Equal(checked.Select(Function(i) String.Join("||", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text))).OrderBy(Function(s) s), stored.OrderBy(Function(s) s))
-            Assert.NotEqual("", CType(Query("select lastlinktime from website").Single(), String))
+            Assert.NotEqual("", Query("select lastlinktime from website").Single())
 
             ' The history of the site lists the checked links with their results.
             PickSite(f, 3, 0)
@@ -560,7 +560,7 @@ Public Class JobTests
 
             p.Dialogs.Clear()
             Answering(p, Sub() Click(f, "chkalexa"), Pressed(DialogResult.Cancel))
-            CType(Ctl(f, "status1"), Object).Text = "进行中..."
+            Ctl(f, "status1").Text = "进行中..."
             Answering(p, Sub() Click(f, "帮助HToolStripMenuItem"), Pressed(DialogResult.OK))
             Assert.Equal({"系统提示|您确定要退出系统吗！", "系统提示|您确定要退出系统吗！", "提示|请选停止进行中的操作！"}, p.Dialogs)
             Assert.True(f.Visible)

@@ -216,7 +216,7 @@ Public Class StartedProgram
         closer.Stop()
         DisposeForm(Form)
         web.Stop()
-        CType(Field(app, baseFun, "myConn"), Object).Close()
+        Field(app, baseFun, "myConn").Close()
         files.Restore()
     End Sub
 End Class
