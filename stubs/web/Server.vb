@@ -82,9 +82,8 @@ Public Class Server
     Public Shared Function Start(port As Integer, corpusDir As String, staticDir As String) As Server
         Dim s As New Server(corpusDir, staticDir)
         s.listener = New TcpListener(IPAddress.Loopback, port)
-        ' A restart binds the port again at once: the connections the last run left (closed by a killed
-        ' server, so in TIME_WAIT on its port for a minute) made the bind fail, and the program then ran
-        ' with no proxy and got empty pages (such as its version page).
+        ' A restart binds the port again at once, though connections of the last run (closed by a killed
+        ' server) still wait in TIME_WAIT on it.
         s.listener.Server.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, True)
         s.listener.Start()
         s.vPort = CType(s.listener.LocalEndpoint, IPEndPoint).Port
@@ -155,9 +154,8 @@ Public Class Server
     Private Sub Serve(c As TcpClient)
         Try
             c.ReceiveTimeout = 120000
-            ' An answer goes out in several writes (head, chunk size, body, end): without NoDelay each
-            ' waited for the client's delayed ACK (40 ms), so the link-market scrapers' hundreds of
-            ' pages took minutes.
+            ' An answer goes out in several writes (head, chunk size, body, end): NoDelay sends each at
+            ' once instead of waiting for the client's delayed ACK.
             c.NoDelay = True
             c.SendTimeout = 15000
             Dim ns = c.GetStream()

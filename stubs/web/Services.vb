@@ -234,7 +234,7 @@ Public Class Services
     End Function
 
     ' www.114best.com/ip/114.aspx?w=SITE-OR-IP, utf-8: the sites on the same IP in <div id="rl">, each
-    ' "<span><a ...>SITE</a><br>PLACE<br></span>" (003 Form1.WebmasterTools.vb Button25, Form1.SiteCheckup.vb SetAdvTj4).
+    ' "<span><a ...>SITE</a><br>PLACE<br></span>" (003 Form1.WebmasterTools.vb Button25 and SetAdvTj4).
     Private Shared Function SameIp(req As Request, c As Corpus) As Reply
         Dim q = Corpus.Bare(req.Param("w")).Split("/"c)(0)
         Dim home = HomeOf(q, c)
