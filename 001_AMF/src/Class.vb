@@ -106,8 +106,7 @@ Public Class AMFPostDataBody
     End Sub
 
     Private Sub AddData(ByVal number As Double)
-        Dim number_bytes(7) As Byte
-        number_bytes = BitConverter.GetBytes(number)
+        Dim number_bytes() As Byte = BitConverter.GetBytes(number)
         ' Reversing the IEEE bytes puts the double in big-endian order.
         For y = 7 To 0 Step -1
             Content.Add(number_bytes(y))

@@ -77,7 +77,7 @@ Public Class ListViewItemComparer
                     result = String.Compare(xText, yText)
                 End If
             ' Text order puts "10" before "9", so numbers need IsNumeric.
-            Case ComparedType.IsString : result = String.Compare(CType(x, ListViewItem).SubItems(col).Text, CType(y, ListViewItem).SubItems(col).Text)
+            Case ComparedType.IsString : result = String.Compare(xText, yText)
         End Select
 
         ' Any order other than Ascending, None included, reverses the result.

@@ -6,7 +6,7 @@ Public Class AddKws
             MsgBox("必须要输入关键词！", vbInformation, "提示")
             Exit Sub
         End If
-        Dim sql As String, m As Integer, n As String
+        Dim sql As String, n As String
         If myConn.State = ConnectionState.Closed Then myConn.Open()
         Dim cmd As New OleDb.OleDbCommand
         Dim dr As OleDb.OleDbDataReader

@@ -43,7 +43,7 @@ Public Class Links
     ''' <summary>检查目标页面外链(城外外链)</summary>
     ''' <param name="chkurl">目标网站</param>
     Public Function CheckLinkDetail(ByVal chkurl As String) As String
-        Dim i As Integer, k As Integer, s As String, a() As String, tstr As String, nostr As String, strurl As String, linkstr() As String, checkstr As String
+        Dim i As Integer, k As Integer, s As String, a() As String, tstr As String, strurl As String, linkstr() As String, checkstr As String
         Dim linkcount As Integer, nofollow As Boolean
 
         linkerr = False

@@ -57,10 +57,9 @@ Public Class Form1
             Dim fs As FileStream = IO.File.Open(FileName, FileMode.Open)
             Dim rtntext(CType(fs.Length, Int32)) As Byte
             fs.Read(rtntext, 0, CType(fs.Length, Int32))
-            Dim enc As Text.Encoding = System.Text.Encoding.Default
             fs.Close()
             fs = Nothing
-            LoadFile = New String(enc.GetChars(rtntext))
+            LoadFile = New String(System.Text.Encoding.Default.GetChars(rtntext))
         Catch ex As Exception
             LoadFile = ""
         End Try

@@ -78,9 +78,7 @@ Public Class spider
     Public Function GetBaiduNewsTime(ByVal content As String) As String
         Dim st = GetMemo(content, "<nobr>", "</nobr>")
         st = Trim(st)
-        Dim stArr = Split(st, " ")
-        Dim stx = stArr(0)
-        st = Replace(st, stx + " ", "")
+        st = Replace(st, Split(st, " ")(0) + " ", "")
         Return st
 
     End Function

@@ -328,15 +328,14 @@ Public Class KwsRank
     Public Function GetSogouRank(ByVal s As Integer, ByVal rank As Integer, Optional ByVal jq As Boolean = False) As Integer
         Dim u, str As String
         Dim yhdm As Object
-        Dim a, b, c, d, k As Integer
-        Dim tmpurl, tzurl As String
+        Dim a, b, c, k As Integer
+        Dim tmpurl As String
         Dim keyword1 As String
         Dim boolstr As Boolean
         On Error Resume Next
         keyword1 = HttpUtility.UrlEncode(vKeyword, System.Text.Encoding.GetEncoding("gb2312"))
         SogouUrlStr = ""
         Sogoustr = ""
-        tzurl = ""
         a = 0
         For b = s To vMaxnum - 1
 
@@ -378,7 +377,6 @@ Public Class KwsRank
                 boolstr = False
             End If
 
-            d = 0
 
             System.Threading.Thread.Sleep(Delay * 1000)
         Next
@@ -392,15 +390,14 @@ Public Class KwsRank
     Public Function GetSoSoRank(ByVal s As Integer, ByVal rank As Integer, Optional ByVal jq As Boolean = False) As Integer
         Dim u, str As String
         Dim yhdm As Object
-        Dim a, b, c, d, k As Integer
-        Dim tmpurl, tzurl As String
+        Dim a, b, c, k As Integer
+        Dim tmpurl As String
         Dim keyword1 As String
         Dim boolstr As Boolean
         On Error Resume Next
         keyword1 = HttpUtility.UrlEncode(vKeyword, System.Text.Encoding.GetEncoding("gb2312"))
         SoSoUrlStr = ""
         SoSostr = ""
-        tzurl = ""
         a = 0
         For b = s To vMaxnum - 1
 
@@ -440,7 +437,6 @@ Public Class KwsRank
                 boolstr = False
             End If
 
-            d = 0
 
             System.Threading.Thread.Sleep(Delay * 1000)
         Next
@@ -454,15 +450,14 @@ Public Class KwsRank
     Public Function GetYoudaoRank(ByVal s As Integer, ByVal rank As Integer, Optional ByVal jq As Boolean = False) As Integer
         Dim u, str As String
         Dim yhdm As Object
-        Dim a, b, c, d, k As Integer
-        Dim tmpurl, tzurl As String
+        Dim a, b, c, k As Integer
+        Dim tmpurl As String
         Dim keyword1 As String
         Dim boolstr As Boolean
         On Error Resume Next
         keyword1 = HttpUtility.UrlEncode(vKeyword, System.Text.Encoding.GetEncoding("utf-8"))
         YoudaoUrlStr = ""
         Youdaostr = ""
-        tzurl = ""
         a = 0
         For b = s To vMaxnum - 1
 
@@ -506,7 +501,6 @@ Public Class KwsRank
                 boolstr = False
             End If
 
-            d = 0
 
             System.Threading.Thread.Sleep(Delay * 1000)
         Next
@@ -520,15 +514,14 @@ Public Class KwsRank
     Public Function GetBingRank(ByVal s As Integer, ByVal rank As Integer, Optional ByVal jq As Boolean = False) As Integer
         Dim u, str As String
         Dim yhdm As Object
-        Dim a, b, c, d, k As Integer
-        Dim tmpurl, tzurl As String
+        Dim a, b, c, k As Integer
+        Dim tmpurl As String
         Dim keyword1 As String
         Dim boolstr As Boolean
         On Error Resume Next
         keyword1 = HttpUtility.UrlEncode(vKeyword, System.Text.Encoding.GetEncoding("utf-8"))
         BingUrlStr = ""
         Bingstr = ""
-        tzurl = ""
         a = 0
         For b = s To vMaxnum - 1
 
@@ -569,7 +562,6 @@ Public Class KwsRank
                 boolstr = False
             End If
 
-            d = 0
 
             System.Threading.Thread.Sleep(Delay * 1000)
         Next

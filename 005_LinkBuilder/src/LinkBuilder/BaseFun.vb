@@ -39,7 +39,7 @@ Module BaseFun
     Public setting_autosavenum As String
 
     Sub GetConnected()
-        Dim varstr, encodingstr As String
+        Dim encodingstr As String
         Dim DbArray() As String
         DbArray = Split(Application.StartupPath, IO.Path.DirectorySeparatorChar)
         Dim webroot As String = Replace(Application.StartupPath, IO.Path.DirectorySeparatorChar & DbArray(UBound(DbArray)), "")
