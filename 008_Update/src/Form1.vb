@@ -142,6 +142,7 @@ Public Class Form1
         Dim rf As String
         Dim lf As String
         Dim i As Integer
+        Dim failed As Boolean
         For i = 0 To ListView1.Items.Count - 1
             rf = ListView1.Items(i).Tag
             lf = Application.StartupPath & ListView1.Items(i).SubItems(1).Text
@@ -149,9 +150,15 @@ Public Class Form1
             If Not IsInsideFolder(Application.StartupPath, lf) Then
                 Continue For
             End If
-            DownloadFile(rf, lf, ListView1, i)
+            If Not DownloadFile(rf, lf, ListView1, i) Then failed = True
             Application.DoEvents()
         Next
+        ' A file that did not come whole keeps the old version recorded, so the update can be run again.
+        If failed Then
+            MsgBox("部分文件下载失败，请重新更新！", MsgBoxStyle.Critical, "提示")
+            Button2.Enabled = True
+            Exit Sub
+        End If
 
         Dim regRoot As RegistryKey = Registry.CurrentUser
         Dim regSubKey As RegistryKey
@@ -180,14 +187,17 @@ Public Class Form1
         End Try
     End Function
 
-    Public Sub DownloadFile(ByVal URL As String, ByVal Filename As String, ByVal lstview As ListView, ByVal loopno As Integer)
+    ' Returns True once the file came whole; until then it is written beside its place (.part), so a failed
+    ' download leaves the old file as it was.
+    Public Function DownloadFile(ByVal URL As String, ByVal Filename As String, ByVal lstview As ListView, ByVal loopno As Integer) As Boolean
         On Error Resume Next
         Dim myHttpWebRequest As HttpWebRequest
         Dim myHttpWebResponse As HttpWebResponse
         myHttpWebRequest = WebRequest.Create(URL)
         myHttpWebResponse = myHttpWebRequest.GetResponse()
 
-        Dim fsize As Long
+        ' -1 (no size) stays when the request failed.
+        Dim fsize As Long = -1
         fsize = myHttpWebResponse.ContentLength
         lstview.Items(loopno).SubItems.Add(fsize)
         lstview.Items(loopno).SubItems.Add("正在下载")
@@ -195,7 +205,7 @@ Public Class Form1
         Prog.Maximum = fsize
 
         Dim mystream As Stream = myHttpWebResponse.GetResponseStream()
-        Dim wfs As Stream = New FileStream(Filename, FileMode.Create)
+        Dim wfs As Stream = New FileStream(Filename & ".part", FileMode.Create)
         Dim getb(1024) As Byte
 
         Dim j As Long = 0
@@ -206,16 +216,27 @@ Public Class Form1
             Application.DoEvents()
             wfs.Write(getb, 0, i)
             Prog.Value = j
+            ' A read that fails leaves i at 0 and ends the loop.
+            i = 0
             i = mystream.Read(getb, 0, getb.Length)
         End While
-
+        ' Stays False when the response or the file is missing or holds fewer bytes than were announced.
+        Dim whole As Boolean = (wfs.Length = fsize)
 
         lstview.Items(loopno).SubItems.RemoveAt(3)
-        lstview.Items(loopno).SubItems.Add("已经完成")
 
         wfs.Close()
         mystream.Close()
-    End Sub
+        If whole Then
+            File.Delete(Filename)
+            File.Move(Filename & ".part", Filename)
+        End If
+        ' A .part file still there means the download or the move failed: it goes, and the row says so.
+        whole = whole And Not File.Exists(Filename & ".part")
+        File.Delete(Filename & ".part")
+        lstview.Items(loopno).SubItems.Add(IIf(whole, "已经完成", "下载失败"))
+        Return whole
+    End Function
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         On Error Resume Next

@@ -76,6 +76,40 @@ Public Class UpdateTests
         End Try
     End Sub
 
+    ' A file the server doesn't have: the old file stays as it was, its row says 下载失败, the message says so and
+    ' the old version stays recorded, so the update can be run again.
+    <Fact>
+    Public Sub AFailedDownloadKeepsTheOldFileAndVersion()
+        Dim oldVer = RegVer()
+        SetRegVer("1.0")
+        Dim local = Path.Combine(Application.StartupPath, "lormevio-gone.dat")
+        File.WriteAllText(local, "old")
+        Dim srv = StartWeb(Here("static-missing"))
+        Try
+            Dim f As New Update.Form1()
+            f.Show()
+            Dim lv = Find(Of ListView)(f, "ListView1")
+            PumpUntil(Function() lv.Items.Count > 0)
+            Dim rows As New List(Of String)
+            Dim said = AnswerBox(f, Sub() Find(Of Button)(f, "Button2").PerformClick(),
+                                 Function(box)
+                                     rows.Add(String.Join("|", lv.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text)))
+                                     Return DialogText(box)
+                                 End Function)
+            Assert.Contains("下载失败", said)
+            Assert.EndsWith("|下载失败", rows.Single())
+            Assert.Equal("old", File.ReadAllText(local))
+            Assert.False(File.Exists(local & ".part"))
+            Assert.Equal("1.0", RegVer())
+            Assert.True(Find(Of Button)(f, "Button2").Enabled)
+            f.Dispose()
+        Finally
+            srv.Stop()
+            SetRegVer(oldVer)
+            File.Delete(local)
+        End Try
+    End Sub
+
     ' A page without a version: the labels say so, and 确定更新 stops at its message without
     ' downloading or recording anything.
     <Fact>
