@@ -31,6 +31,7 @@ Public Class spider
             httpstream = httpresponse.GetResponseStream()
             streamreader = New System.IO.StreamReader(httpstream, System.Text.Encoding.GetEncoding(encode))
             Dim content = streamreader.ReadToEnd()
+            httpresponse.Close()
             Return content
         Catch ex As Exception
             Return ex.ToString
@@ -376,7 +377,7 @@ Public Class spider
         st = GetMemo(content, "stat"">", "<")
         dt = Split(st, " ")(1)
 
-        If InStr(dt, "小时前") <> 0 Then
+        If InStr(dt, "小时前") <> 0 Or InStr(dt, "昨天") <> 0 Then
             If InStr(dt, "小时前") <> 0 Then
                 dt = Today
             ElseIf InStr(dt, "昨天") <> 0 Then
@@ -442,7 +443,7 @@ Public Class spider
         Dim st As String
         st = GetMemo(content, "<!--DATE BEGIN-->", "<")
 
-        If InStr(st, "小时前") <> 0 Then
+        If InStr(st, "小时前") <> 0 Or InStr(st, "昨天") <> 0 Then
             If InStr(st, "小时前") <> 0 Then
                 st = Today
             ElseIf InStr(st, "昨天") <> 0 Then

@@ -37,6 +37,14 @@ Public Class SpiderTests
         Assert.Contains("交换友情链接的经验", sp.GetBlogContent(sp.GetBaiduBlogUrl(items(2)), sp.GetBaiduBlogHeader(items(2))))
     End Sub
 
+    ' Youdao's times of news and blog posts: 昨天 is the day before today.
+    <Fact>
+    Public Sub YoudaoTimesOfYesterdayAreTheDayBefore()
+        Dim sp As New kwspider.spider
+        Assert.Equal(Date.Today.AddDays(-1), CDate(sp.GetYoudaoNewsTime("<span class=""stat"">新浪网 昨天 10:20</span>")))
+        Assert.Equal(Date.Today.AddDays(-1), CDate(sp.GetYoudaoBlogTime("<!--DATE BEGIN-->昨天 10:20</span>")))
+    End Sub
+
     ' Zhidao questions for a keyword (the keyword goes into the address unencoded), and a
     ' question's text with its best answer.
     <Fact>
