@@ -50,6 +50,7 @@ Public Class Links
         linktxt = ""
         linkurl = ""
         linkpos = 0
+        linknum = 0
         linknofollow = False
 
 

@@ -22,6 +22,11 @@ Public Class LinksTests
         Assert.Equal("未发现本站链接", lk.CheckLinkDetail("http://www.chayuan.com.cn/"))
         Assert.Equal("", lk.linkurl)
         Assert.Equal(0, lk.linkpos)
+
+        ' A page that can't be fetched has no outbound links, whatever the page before had.
+        lk.CheckLinkDetail("http://www.chayuan.com.cn/old.html")
+        Assert.True(lk.linkerr)
+        Assert.Equal(0, lk.linknum)
     End Sub
 
     ' A URL checked for errors: a missing page is an error with no headers, a page that exists
