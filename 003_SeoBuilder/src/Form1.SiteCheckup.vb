@@ -392,9 +392,14 @@ Partial Public Class Form1
             For ii As Integer = 0 To list.Count - 1
                 ss4a = list(ii)
                 ' An empty value marks a host still waiting. It is set to "do" before the slow
-                ' lookups and to "ok" afterwards, so each pass handles a host at most once.
-                If listw.Item(ss4a) = "" Then
-                    listw.Item(ss4a) = "do"
+                ' lookups and to "ok" afterwards, so each pass handles a host at most once. The
+                ' check and the mark are made under one lock, so no two workers take one host.
+                Dim take As Boolean = False
+                SyncLock listw
+                    take = listw.Item(ss4a) = ""
+                    If take Then listw.Item(ss4a) = "do"
+                End SyncLock
+                If take Then
                     s4 = s4 + 1
                     ss2 = pr.GetPageRank(ss4a, -1)
                     va = s.GetAlexa(ss4a)

@@ -19,6 +19,16 @@ Partial Public Class Form1
     Dim t10 As Thread
 
 #Region "批量检测"
+    ' A worker takes url only while its status is empty: the check and the "do" mark are made under one lock, so
+    ' no two workers take the same URL.
+    Private Function ClaimCheck(ByVal url As String) As Boolean
+        SyncLock listCheck
+            If listCheck(url) <> "" Then Return False
+            listCheck(url) = "do"
+            Return True
+        End SyncLock
+    End Function
+
     ''' <summary>
     ''' Worker for the batch check. It repeatedly scans the shared URL list and handles each URL
     ''' whose status is empty. When a full pass handles nothing, it stops its own thread.
@@ -38,8 +48,7 @@ Partial Public Class Form1
 
                 ' Marking the URL "do" before the slow lookups makes the other workers skip it on
                 ' their scans.
-                If listCheck(url) = "" Then
-                    listCheck(url) = "do"
+                If ClaimCheck(url) Then
                     Dim baidupage As String
                     Dim bdInclude As String
                     Dim googleinclude As String
@@ -108,8 +117,7 @@ Partial Public Class Form1
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
-                If listCheck(url) = "" Then
-                    listCheck(url) = "do"
+                If ClaimCheck(url) Then
                     Dim baidupage As String
                     Dim bdInclude As String
                     Dim googleinclude As String
@@ -164,8 +172,7 @@ Partial Public Class Form1
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
-                If listCheck(url) = "" Then
-                    listCheck(url) = "do"
+                If ClaimCheck(url) Then
                     Dim baidupage As String
                     Dim bdInclude As String
                     Dim googleinclude As String
@@ -220,8 +227,7 @@ Partial Public Class Form1
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
-                If listCheck(url) = "" Then
-                    listCheck(url) = "do"
+                If ClaimCheck(url) Then
                     Dim baidupage As String
                     Dim bdInclude As String
                     Dim googleinclude As String
@@ -276,8 +282,7 @@ Partial Public Class Form1
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
-                If listCheck(url) = "" Then
-                    listCheck(url) = "do"
+                If ClaimCheck(url) Then
                     Dim baidupage As String
                     Dim bdInclude As String
                     Dim googleinclude As String
@@ -332,8 +337,7 @@ Partial Public Class Form1
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
-                If listCheck(url) = "" Then
-                    listCheck(url) = "do"
+                If ClaimCheck(url) Then
                     Dim baidupage As String
                     Dim bdInclude As String
                     Dim googleinclude As String
@@ -388,8 +392,7 @@ Partial Public Class Form1
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
-                If listCheck(url) = "" Then
-                    listCheck(url) = "do"
+                If ClaimCheck(url) Then
                     Dim baidupage As String
                     Dim bdInclude As String
                     Dim googleinclude As String
@@ -444,8 +447,7 @@ Partial Public Class Form1
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
-                If listCheck(url) = "" Then
-                    listCheck(url) = "do"
+                If ClaimCheck(url) Then
                     Dim baidupage As String
                     Dim bdInclude As String
                     Dim googleinclude As String
