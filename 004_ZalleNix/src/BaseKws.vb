@@ -706,7 +706,7 @@ Module BaseKws
                 baidumonth = Split(baiduindex, "-")(0)  '取百度月指数
                 MainForm.ListView19.Items(l).SubItems.Add(tempstr1)
                 MainForm.ListView19.Items(l).SubItems.Add(baidumonth)
-                m = 0 : recentnum = 0 : n = 0
+                m = 0 : recentnum = 0 : n = 0 : dofilter = False
                 baiduurls = ckws.GetBaiduUrlSrc(tempstr2, 0)
                 For j = 1 To UBound(baiduurls)
                     linkstr = ckws.GetBaiduUrls(baiduurls(j))  '取连接地址
@@ -961,10 +961,11 @@ Module BaseKws
                 Exit Sub
             End If
             If MainForm.ListView22.Items(rowcount).ImageKey = "" Then
-                ' Removes the five columns from index 2 onward, keeping keyword and parent, so the
-                ' new values append from column 2.
+                ' Removes the five columns from index 2 onward in both lists, keeping keyword and parent,
+                ' so the new values append from column 2.
                 For num = 0 To 4
                     MainForm.ListView22.Items(rowcount).SubItems.RemoveAt(2)
+                    MainForm.ListView23.Items(rowcount).SubItems.RemoveAt(2)
                 Next
                 If MainForm.CheckBox20.Checked Then
                     My.Application.DoEvents()

@@ -18,7 +18,8 @@ Partial Public Class FrmFilter
         isexit = False
         status1.Text = "进行中..."
         ' Every error from here on is skipped. A cell is read through CellToLong, which fails on
-        ' text that is not a number or a missing cell.
+        ' text that is not a number or a missing cell; a threshold as CLng reads it (rounded to even), but as a
+        ' Double, which a number too large for a Long doesn't make throw.
         On Error Resume Next
         Dim index1, index2 As Integer
         Dim x1 As String
@@ -71,7 +72,7 @@ Partial Public Class FrmFilter
                         If MainForm.ListView35.Items(index1).SubItems(1).Text <> "-" And MainForm.ListView35.Items(index1).SubItems(1).Text <> "" Then
                             ' Thousands separators are removed before the number is read, so
                             ' "1,234" becomes 1234.
-                            If CellToLong(MainForm.ListView35.Items(index1), 1, v) AndAlso v = CLng(MainForm.TextBox39.Text) Then
+                            If CellToLong(MainForm.ListView35.Items(index1), 1, v) AndAlso v = Math.Round(CDbl(MainForm.TextBox39.Text)) Then
                                 str2 = str2 & "," & index1
 
                             End If
@@ -81,7 +82,7 @@ Partial Public Class FrmFilter
                 Case 0
                     For index1 = 0 To MainForm.ListView35.Items.Count - 1
                         If MainForm.ListView35.Items(index1).SubItems(1).Text <> "-" And MainForm.ListView35.Items(index1).SubItems(1).Text <> "" Then
-                            If CellToLong(MainForm.ListView35.Items(index1), 1, v) AndAlso v > CLng(MainForm.TextBox39.Text) Then
+                            If CellToLong(MainForm.ListView35.Items(index1), 1, v) AndAlso v > Math.Round(CDbl(MainForm.TextBox39.Text)) Then
                                 str2 = str2 & "," & index1
 
                             End If
@@ -91,7 +92,7 @@ Partial Public Class FrmFilter
                 Case 1
                     For index1 = 0 To MainForm.ListView35.Items.Count - 1
                         If MainForm.ListView35.Items(index1).SubItems(1).Text <> "-" And MainForm.ListView35.Items(index1).SubItems(1).Text <> "" Then
-                            If CellToLong(MainForm.ListView35.Items(index1), 1, v) AndAlso v < CLng(MainForm.TextBox39.Text) Then
+                            If CellToLong(MainForm.ListView35.Items(index1), 1, v) AndAlso v < Math.Round(CDbl(MainForm.TextBox39.Text)) Then
                                 str2 = str2 & "," & index1
 
                             End If
@@ -127,7 +128,7 @@ Partial Public Class FrmFilter
                 Case 2
                     For index1 = 0 To MainForm.ListView35.Items.Count - 1
                         If MainForm.ListView35.Items(index1).SubItems(2).Text <> "-" And MainForm.ListView35.Items(index1).SubItems(2).Text <> "" Then
-                            If CellToLong(MainForm.ListView35.Items(index1), 2, v) AndAlso v = CLng(MainForm.TextBox38.Text) Then
+                            If CellToLong(MainForm.ListView35.Items(index1), 2, v) AndAlso v = Math.Round(CDbl(MainForm.TextBox38.Text)) Then
                                 str3 = str3 & "," & index1
 
                             End If
@@ -137,7 +138,7 @@ Partial Public Class FrmFilter
                 Case 0
                     For index1 = 0 To MainForm.ListView35.Items.Count - 1
                         If MainForm.ListView35.Items(index1).SubItems(2).Text <> "-" And MainForm.ListView35.Items(index1).SubItems(2).Text <> "" Then
-                            If CellToLong(MainForm.ListView35.Items(index1), 2, v) AndAlso v > CLng(MainForm.TextBox38.Text) Then
+                            If CellToLong(MainForm.ListView35.Items(index1), 2, v) AndAlso v > Math.Round(CDbl(MainForm.TextBox38.Text)) Then
                                 str3 = str3 & "," & index1
 
                             End If
@@ -147,7 +148,7 @@ Partial Public Class FrmFilter
                 Case 1
                     For index1 = 0 To MainForm.ListView35.Items.Count - 1
                         If MainForm.ListView35.Items(index1).SubItems(2).Text <> "-" And MainForm.ListView35.Items(index1).SubItems(2).Text <> "" Then
-                            If CellToLong(MainForm.ListView35.Items(index1), 2, v) AndAlso v < CLng(MainForm.TextBox38.Text) Then
+                            If CellToLong(MainForm.ListView35.Items(index1), 2, v) AndAlso v < Math.Round(CDbl(MainForm.TextBox38.Text)) Then
                                 str3 = str3 & "," & index1
 
                             End If
@@ -176,7 +177,7 @@ Partial Public Class FrmFilter
                 Case 2
                     For index1 = 0 To MainForm.ListView35.Items.Count - 1
                         If MainForm.ListView35.Items(index1).SubItems(3).Text <> "-" And MainForm.ListView35.Items(index1).SubItems(3).Text <> "" Then
-                            If CellToLong(MainForm.ListView35.Items(index1), 3, v) AndAlso v = CLng(MainForm.TextBox36.Text) Then
+                            If CellToLong(MainForm.ListView35.Items(index1), 3, v) AndAlso v = Math.Round(CDbl(MainForm.TextBox36.Text)) Then
                                 str4 = str4 & "," & index1
 
                             End If
@@ -186,7 +187,7 @@ Partial Public Class FrmFilter
                 Case 0
                     For index1 = 0 To MainForm.ListView35.Items.Count - 1
                         If MainForm.ListView35.Items(index1).SubItems(3).Text <> "-" And MainForm.ListView35.Items(index1).SubItems(3).Text <> "" Then
-                            If CellToLong(MainForm.ListView35.Items(index1), 3, v) AndAlso v > CLng(MainForm.TextBox36.Text) Then
+                            If CellToLong(MainForm.ListView35.Items(index1), 3, v) AndAlso v > Math.Round(CDbl(MainForm.TextBox36.Text)) Then
                                 str4 = str4 & "," & index1
 
                             End If
@@ -196,7 +197,7 @@ Partial Public Class FrmFilter
                 Case 1
                     For index1 = 0 To MainForm.ListView35.Items.Count - 1
                         If MainForm.ListView35.Items(index1).SubItems(3).Text <> "-" And MainForm.ListView35.Items(index1).SubItems(3).Text <> "" Then
-                            If CellToLong(MainForm.ListView35.Items(index1), 3, v) AndAlso v < CLng(MainForm.TextBox36.Text) Then
+                            If CellToLong(MainForm.ListView35.Items(index1), 3, v) AndAlso v < Math.Round(CDbl(MainForm.TextBox36.Text)) Then
                                 str4 = str4 & "," & index1
 
                             End If

@@ -12,7 +12,9 @@ Partial Public Class FrmFilter
         isexit = False
         status1.Text = "进行中..."
         ' Any runtime error is skipped and the run carries on instead of stopping. A cell is read
-        ' through CellToLong, which fails on text that is not a number or a missing cell.
+        ' through CellToLong, which fails on text that is not a number or a missing cell; a threshold
+        ' as CLng reads it (rounded to even), but as a Double, which a number too large for a Long
+        ' doesn't make throw.
         On Error Resume Next
 
         '域名section
@@ -76,7 +78,7 @@ Partial Public Class FrmFilter
                         If MainForm.ListView22.Items(i).SubItems(2).Text <> "-" And MainForm.ListView22.Items(i).SubItems(2).Text <> "" Then
                             ' Thousands separators are removed before converting, so "12,345"
                             ' compares as 12345.
-                            If CellToLong(MainForm.ListView22.Items(i), 2, v) AndAlso v = CLng(MainForm.TextBox26.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 2, v) AndAlso v = Math.Round(CDbl(MainForm.TextBox26.Text)) Then
                                 refer1 = refer1 & "," & i
                             End If
                         End If
@@ -84,7 +86,7 @@ Partial Public Class FrmFilter
                 Case 0
                     For i = 0 To MainForm.ListView22.Items.Count - 1
                         If MainForm.ListView22.Items(i).SubItems(2).Text <> "-" And MainForm.ListView22.Items(i).SubItems(2).Text <> "" Then
-                            If CellToLong(MainForm.ListView22.Items(i), 2, v) AndAlso v > CLng(MainForm.TextBox26.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 2, v) AndAlso v > Math.Round(CDbl(MainForm.TextBox26.Text)) Then
                                 refer1 = refer1 & "," & i
                             End If
                         End If
@@ -92,7 +94,7 @@ Partial Public Class FrmFilter
                 Case 1
                     For i = 0 To MainForm.ListView22.Items.Count - 1
                         If MainForm.ListView22.Items(i).SubItems(2).Text <> "-" And MainForm.ListView22.Items(i).SubItems(2).Text <> "" Then
-                            If CellToLong(MainForm.ListView22.Items(i), 2, v) AndAlso v < CLng(MainForm.TextBox26.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 2, v) AndAlso v < Math.Round(CDbl(MainForm.TextBox26.Text)) Then
                                 refer1 = refer1 & "," & i
                             End If
                         End If
@@ -126,7 +128,7 @@ Partial Public Class FrmFilter
                 Case 2
                     For i = 0 To MainForm.ListView22.Items.Count - 1
                         If MainForm.ListView22.Items(i).SubItems(3).Text <> "-" And MainForm.ListView22.Items(i).SubItems(3).Text <> "" Then
-                            If CellToLong(MainForm.ListView22.Items(i), 3, v) AndAlso v = CLng(MainForm.TextBox20.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 3, v) AndAlso v = Math.Round(CDbl(MainForm.TextBox20.Text)) Then
                                 target1 = target1 & "," & i
                             End If
                         End If
@@ -134,7 +136,7 @@ Partial Public Class FrmFilter
                 Case 0
                     For i = 0 To MainForm.ListView22.Items.Count - 1
                         If MainForm.ListView22.Items(i).SubItems(3).Text <> "-" And MainForm.ListView22.Items(i).SubItems(3).Text <> "" Then
-                            If CellToLong(MainForm.ListView22.Items(i), 3, v) AndAlso v > CLng(MainForm.TextBox20.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 3, v) AndAlso v > Math.Round(CDbl(MainForm.TextBox20.Text)) Then
                                 target1 = target1 & "," & i
                             End If
                         End If
@@ -142,7 +144,7 @@ Partial Public Class FrmFilter
                 Case 1
                     For i = 0 To MainForm.ListView22.Items.Count - 1
                         If MainForm.ListView22.Items(i).SubItems(3).Text <> "-" And MainForm.ListView22.Items(i).SubItems(3).Text <> "" Then
-                            If CellToLong(MainForm.ListView22.Items(i), 3, v) AndAlso v < CLng(MainForm.TextBox20.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 3, v) AndAlso v < Math.Round(CDbl(MainForm.TextBox20.Text)) Then
                                 target1 = target1 & "," & i
                             End If
                         End If
@@ -169,7 +171,7 @@ Partial Public Class FrmFilter
                 Case 2
                     For i = 0 To MainForm.ListView22.Items.Count - 1
                         If MainForm.ListView22.Items(i).SubItems(4).Text <> "-" And MainForm.ListView22.Items(i).SubItems(4).Text <> "" Then
-                            If CellToLong(MainForm.ListView22.Items(i), 4, v) AndAlso v = CLng(MainForm.TextBox19.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 4, v) AndAlso v = Math.Round(CDbl(MainForm.TextBox19.Text)) Then
 
 
                                 target2 = target2 & "," & i
@@ -179,7 +181,7 @@ Partial Public Class FrmFilter
                 Case 0
                     For i = 0 To MainForm.ListView22.Items.Count - 1
                         If MainForm.ListView22.Items(i).SubItems(4).Text <> "-" And MainForm.ListView22.Items(i).SubItems(4).Text <> "" Then
-                            If CellToLong(MainForm.ListView22.Items(i), 4, v) AndAlso v > CLng(MainForm.TextBox19.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 4, v) AndAlso v > Math.Round(CDbl(MainForm.TextBox19.Text)) Then
 
 
                                 target2 = target2 & "," & i
@@ -189,7 +191,7 @@ Partial Public Class FrmFilter
                 Case 1
                     For i = 0 To MainForm.ListView22.Items.Count - 1
                         If MainForm.ListView22.Items(i).SubItems(4).Text <> "-" And MainForm.ListView22.Items(i).SubItems(4).Text <> "" Then
-                            If CellToLong(MainForm.ListView22.Items(i), 4, v) AndAlso v < CLng(MainForm.TextBox19.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 4, v) AndAlso v < Math.Round(CDbl(MainForm.TextBox19.Text)) Then
 
                                 target2 = target2 & "," & i
                             End If
@@ -222,7 +224,7 @@ Partial Public Class FrmFilter
                 Case 2
                     For i = 0 To MainForm.ListView22.Items.Count - 1
                         If MainForm.ListView22.Items(i).SubItems(5).Text <> "-" And MainForm.ListView22.Items(i).SubItems(5).Text <> "" Then
-                            If CellToLong(MainForm.ListView22.Items(i), 5, v) AndAlso v = CLng(MainForm.TextBox18.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 5, v) AndAlso v = Math.Round(CDbl(MainForm.TextBox18.Text)) Then
 
                                 target3 = target3 & "," & i
 
@@ -233,7 +235,7 @@ Partial Public Class FrmFilter
                 Case 0
                     For i = 0 To MainForm.ListView22.Items.Count - 1
                         If MainForm.ListView22.Items(i).SubItems(5).Text <> "-" And MainForm.ListView22.Items(i).SubItems(5).Text <> "" Then
-                            If CellToLong(MainForm.ListView22.Items(i), 5, v) AndAlso v > CLng(MainForm.TextBox18.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 5, v) AndAlso v > Math.Round(CDbl(MainForm.TextBox18.Text)) Then
                                 target3 = target3 & "," & i
 
                             End If
@@ -242,7 +244,7 @@ Partial Public Class FrmFilter
                 Case 1
                     For i = 0 To MainForm.ListView22.Items.Count - 1
                         If MainForm.ListView22.Items(i).SubItems(5).Text <> "-" And MainForm.ListView22.Items(i).SubItems(5).Text <> "" Then
-                            If CellToLong(MainForm.ListView22.Items(i), 5, v) AndAlso v < CLng(MainForm.TextBox18.Text) Then
+                            If CellToLong(MainForm.ListView22.Items(i), 5, v) AndAlso v < Math.Round(CDbl(MainForm.TextBox18.Text)) Then
                                 target3 = target3 & "," & i
 
                             End If

@@ -74,7 +74,7 @@ Partial Public Class FrmFilter
                         If MainForm.ListView33.Items(i).SubItems(1).Text <> "-" And MainForm.ListView33.Items(i).SubItems(1).Text <> "" Then
                             ' Thousands separators are removed first. For example, "1,234" becomes
                             ' 1234.
-                            If CellToLong(MainForm.ListView33.Items(i), 1, v) AndAlso v = CLng(MainForm.TextBox34.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 1, v) AndAlso v = Math.Round(CDbl(MainForm.TextBox34.Text)) Then
                                 temp2 = temp2 & "," & i
                             End If
                         End If
@@ -82,7 +82,7 @@ Partial Public Class FrmFilter
                 Case 0 '大于
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(1).Text <> "-" And MainForm.ListView33.Items(i).SubItems(1).Text <> "" Then
-                            If CellToLong(MainForm.ListView33.Items(i), 1, v) AndAlso v > CLng(MainForm.TextBox34.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 1, v) AndAlso v > Math.Round(CDbl(MainForm.TextBox34.Text)) Then
                                 temp2 = temp2 & "," & i
                             End If
                         End If
@@ -90,7 +90,7 @@ Partial Public Class FrmFilter
                 Case 1 '小于
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(1).Text <> "-" And MainForm.ListView33.Items(i).SubItems(1).Text <> "" Then
-                            If CellToLong(MainForm.ListView33.Items(i), 1, v) AndAlso v < CLng(MainForm.TextBox34.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 1, v) AndAlso v < Math.Round(CDbl(MainForm.TextBox34.Text)) Then
                                 temp2 = temp2 & "," & i
                             End If
                         End If
@@ -124,7 +124,7 @@ Partial Public Class FrmFilter
                 Case 2 '等于
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(2).Text <> "-" And MainForm.ListView33.Items(i).SubItems(2).Text <> "" Then
-                            If CellToLong(MainForm.ListView33.Items(i), 2, v) AndAlso v = CLng(MainForm.TextBox33.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 2, v) AndAlso v = Math.Round(CDbl(MainForm.TextBox33.Text)) Then
                                 temp3 = temp3 & "," & i
                             End If
                         End If
@@ -132,7 +132,7 @@ Partial Public Class FrmFilter
                 Case 0 '大于
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(2).Text <> "-" And MainForm.ListView33.Items(i).SubItems(2).Text <> "" Then
-                            If CellToLong(MainForm.ListView33.Items(i), 2, v) AndAlso v > CLng(MainForm.TextBox33.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 2, v) AndAlso v > Math.Round(CDbl(MainForm.TextBox33.Text)) Then
                                 temp3 = temp3 & "," & i
                             End If
                         End If
@@ -140,7 +140,7 @@ Partial Public Class FrmFilter
                 Case 1 '小于
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(2).Text <> "-" And MainForm.ListView33.Items(i).SubItems(2).Text <> "" Then
-                            If CellToLong(MainForm.ListView33.Items(i), 2, v) AndAlso v < CLng(MainForm.TextBox33.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 2, v) AndAlso v < Math.Round(CDbl(MainForm.TextBox33.Text)) Then
                                 temp3 = temp3 & "," & i
                             End If
                         End If
@@ -166,7 +166,7 @@ Partial Public Class FrmFilter
                 Case 2 '等于
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(3).Text <> "-" And MainForm.ListView33.Items(i).SubItems(3).Text <> "" Then
-                            If CellToLong(MainForm.ListView33.Items(i), 3, v) AndAlso v = CLng(MainForm.TextBox32.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 3, v) AndAlso v = Math.Round(CDbl(MainForm.TextBox32.Text)) Then
                                 temp4 = temp4 & "," & i
                             End If
                         End If
@@ -174,7 +174,7 @@ Partial Public Class FrmFilter
                 Case 0 '大于
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(3).Text <> "-" And MainForm.ListView33.Items(i).SubItems(3).Text <> "" Then
-                            If CellToLong(MainForm.ListView33.Items(i), 3, v) AndAlso v > CLng(MainForm.TextBox32.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 3, v) AndAlso v > Math.Round(CDbl(MainForm.TextBox32.Text)) Then
                                 temp4 = temp4 & "," & i
                             End If
                         End If
@@ -182,7 +182,7 @@ Partial Public Class FrmFilter
                 Case 1 '小于
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(3).Text <> "-" And MainForm.ListView33.Items(i).SubItems(3).Text <> "" Then
-                            If CellToLong(MainForm.ListView33.Items(i), 3, v) AndAlso v < CLng(MainForm.TextBox32.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 3, v) AndAlso v < Math.Round(CDbl(MainForm.TextBox32.Text)) Then
                                 temp4 = temp4 & "," & i
                             End If
                         End If
@@ -209,7 +209,7 @@ Partial Public Class FrmFilter
                 Case 2
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(4).Text <> "-" And MainForm.ListView33.Items(i).SubItems(4).Text <> "" Then
-                            If CellToLong(MainForm.ListView33.Items(i), 4, v) AndAlso v = CLng(MainForm.TextBox31.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 4, v) AndAlso v = Math.Round(CDbl(MainForm.TextBox31.Text)) Then
                                 temp5 = temp5 & "," & i
                             End If
                         End If
@@ -217,7 +217,7 @@ Partial Public Class FrmFilter
                 Case 0
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(4).Text <> "-" And MainForm.ListView33.Items(i).SubItems(4).Text <> "" Then
-                            If CellToLong(MainForm.ListView33.Items(i), 4, v) AndAlso v > CLng(MainForm.TextBox31.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 4, v) AndAlso v > Math.Round(CDbl(MainForm.TextBox31.Text)) Then
                                 temp5 = temp5 & "," & i
                             End If
                         End If
@@ -225,7 +225,7 @@ Partial Public Class FrmFilter
                 Case 1
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(4).Text <> "-" And MainForm.ListView33.Items(i).SubItems(4).Text <> "" Then
-                            If CellToLong(MainForm.ListView33.Items(i), 4, v) AndAlso v < CLng(MainForm.TextBox31.Text) Then
+                            If CellToLong(MainForm.ListView33.Items(i), 4, v) AndAlso v < Math.Round(CDbl(MainForm.TextBox31.Text)) Then
                                 temp5 = temp5 & "," & i
                             End If
                         End If

@@ -296,6 +296,9 @@ Partial Public Class MainForm
     Private Sub Button24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button24.Click
         Try
 
+            ' Abort throws on a suspended thread, so threads that a pause left suspended are resumed first.
+            If scheck1.ThreadState And (Threading.ThreadState.Suspended Or Threading.ThreadState.SuspendRequested) Then scheck1.Resume()
+            If tCheckIndex.ThreadState And (Threading.ThreadState.Suspended Or Threading.ThreadState.SuspendRequested) Then tCheckIndex.Resume()
             NowKwsZt = False
             ' Abort ends both threads, so the next start builds new ones. The keyword rows stay in
             ' the lists.

@@ -247,8 +247,13 @@ Partial Public Class MainForm
             cmd.Parameters.AddWithValue("@baidunum", baidu)
             ' The date text follows the current culture's format, with slashes turned into dashes.
             cmd.Parameters.AddWithValue("@adddate", Replace(Now.Date, "/", "-"))
-            cmd.ExecuteNonQuery()
-            MsgBox("加入成功！", MsgBoxStyle.Information, "提示")
+            ' A failed insert leaves added at 0 and is reported as such.
+            Dim added As Integer = cmd.ExecuteNonQuery()
+            If added > 0 Then
+                MsgBox("加入成功！", MsgBoxStyle.Information, "提示")
+            Else
+                MsgBox("加入失败！", MsgBoxStyle.Exclamation, "提示")
+            End If
         End If
         cmd.Dispose()
         cmd = Nothing

@@ -70,9 +70,9 @@ Partial Public Class MainForm
 
                     Dim searchnum, PVal As String
                     searchnum = ss
-                    ' A "0" or "-1" in either value skips the ratio, which also keeps the divisor
-                    ' from being zero. The score column then gets "0".
-                    If searchnum <> "0" And searchnum <> "-1" And (v1 <> "0" And v1 <> "-1") Then
+                    ' A missing figure ("", "0", "-1") in either value skips the ratio, which also keeps
+                    ' the divisor from being zero. The score column then gets "0", so the row keeps its columns.
+                    If Val(searchnum) > 0 And Val(v1) > 0 Then
                         ' Example: ss "500" and v1 "2000" give 500 / 2000 * 10000 = 2500, stored
                         ' as text and passed to GetSeoZs.
                         PVal = CLng(searchnum) / CLng(v1) * 10000
@@ -172,7 +172,7 @@ Partial Public Class MainForm
 
                     Dim searchnum, PVal As String
                     searchnum = ss
-                    If searchnum <> "0" And searchnum <> "-1" And (v1 <> "0" And v1 <> "-1") Then
+                    If Val(searchnum) > 0 And Val(v1) > 0 Then
                         PVal = CLng(searchnum) / CLng(v1) * 10000
                         Dim zs As Decimal = GetSeoZs(PVal)
 
@@ -216,7 +216,7 @@ Partial Public Class MainForm
 
                     Dim searchnum, PVal As String
                     searchnum = ss
-                    If searchnum <> "0" And searchnum <> "-1" And (v1 <> "0" And v1 <> "-1") Then
+                    If Val(searchnum) > 0 And Val(v1) > 0 Then
                         PVal = CLng(searchnum) / CLng(v1) * 10000
                         Dim zs As Decimal = GetSeoZs(PVal)
 

@@ -442,6 +442,30 @@ Public Class JobTests
         End Using
     End Sub
 
+    ' 加入数据库 stores the selected row of ListView1 in keywords; an insert the database refuses is reported as failed.
+    <Fact>
+    Public Sub ARowIsAddedToTheDatabaseAndARefusedOneIsReported()
+        Using p = Start()
+            Dim f = p.Form
+            CType(Ctl(f, "TabControl1"), TabControl).SelectedIndex = 1
+            CType(Ctl(f, "TabControl2"), TabControl).SelectedIndex = 0
+            Dim l1 = Lv(f, "ListView1")
+            l1.Items.Add("网站优化").SubItems.AddRange({"网站", "12", "400", "30"})
+            l1.Items.Add("外链建设").SubItems.AddRange({"网站", "5", "100", "8"})
+            Raise(l1, "MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+            l1.Items(0).Selected = True
+            Raise(Ctl(f, "mnu_adddb"), "Click")
+            Assert.Contains("加入成功", p.Dialogs.Last())
+            Exec(App, "create trigger refuse before insert on keywords begin select raise(abort, 'refused'); end")
+            l1.Items(0).Selected = False
+            l1.Items(1).Selected = True
+            Raise(Ctl(f, "mnu_adddb"), "Click")
+            Assert.Contains("加入失败", p.Dialogs.Last())
+            Raise(CType(Ctl(f, "TreeView4"), TreeView), "NodeMouseClick", New TreeNodeMouseClickEventArgs(CType(Ctl(f, "TreeView4"), TreeView).Nodes(0), MouseButtons.Left, 1, 0, 0))
+            Assert.Equal({"网站优化"}, Lv(f, "ListView22").Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub MenusReachTheirActions()
         Using p = Start()
