@@ -117,6 +117,11 @@ Public Class SiteTests
             Dim tv7 = Find(Of TreeView)(f, "TreeView7"), lv14 = Find(Of ListView)(f, "ListView14")
             Dim list = Here("sitelist.txt")
             File.WriteAllText(list, "www.seo-lab.cn|网站优化实验室" & vbCrLf & "www.lvcha.org|绿茶网" & vbCrLf, Text.Encoding.GetEncoding("gb2312"))
+            ' Before a category is chosen nothing is stored or listed, and the import says it failed.
+            Answer(p, Sub() Click(f, "ToolStripMenuItem4"), list)
+            Assert.Contains("导入失败", p.Dialogs.Last())
+            Assert.Empty(lv14.Items)
+            Assert.Empty(JobTests.Query("select id from website"))
             ClickNode(f, tv7.Nodes(0))
             Answer(p, Sub() Click(f, "ToolStripMenuItem4"), list)
             File.Delete(list)

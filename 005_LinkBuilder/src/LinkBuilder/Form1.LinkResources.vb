@@ -167,7 +167,13 @@ Partial Public Class Form1
                         sql = "insert into website (url,title,classid,pclassid) values ('" & Replace(Replace(CStr(bb(0)).Trim.ToLower, "http://", ""), "'", "''") & "','" & Replace(bb(1).ToString.Trim, "'", "''") & "'," & txtsiteclass.Text & "," & CStr(pid) & ")"
                     End If
 
+                    Err.Clear()
                     db_do(sql)
+                    ' A row that was not stored (no category chosen, or the insert failed) ends the import.
+                    If Err.Number <> 0 Then
+                        MsgBox("导入失败：" & Err.Description, MsgBoxStyle.Exclamation, "提示")
+                        Exit Sub
+                    End If
                     ListView14.Items.Add(bb(0))
                     ListView14.Items(ListView14.Items.Count - 1).SubItems.Add(bb(1))
                     ListView14.Items(ListView14.Items.Count - 1).Tag = BaseLink.GetMaxSiteId()
