@@ -386,9 +386,10 @@ Partial Public Class MainForm
                                 Next
                             End If
                             ' Marks the keyword finished for Timer1 and resets the saved-article
-                            ' counter for the next keyword.
+                            ' counter and the quota flag for the next keyword.
                             listkwsstat(kwsstr) = 2
                             currentpage = 0
+                            nextpage = False
                         ' Q&A walks result pages for the keyword, checking each entry's date and,
                         ' while CheckBox1 is ticked, its title against the content table.
                         Case "问答"

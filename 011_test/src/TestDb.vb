@@ -22,8 +22,8 @@ Public Class TestDb
     ''' </summary>
     Public Sub loaddb()
         ' Any failing statement is skipped and the next one runs. If opening or querying fails, dr
-        ' stays Nothing, the read loop is skipped, and the form still reports completion and
-        ' enables the exit button.
+        ' stays Nothing, the read loop is skipped, and the form reports the error and enables the
+        ' exit button.
         On Error Resume Next
         isdo = True
         If Not testoleconn Is Nothing Then
@@ -106,6 +106,9 @@ Public Class TestDb
                         Label1.Text = "已获取 " & ListView7.Items.Count & " 条数据！"
                         My.Application.DoEvents()
                     End If
+                    ' A column that can't be read or a lost connection ends the load (a failed Read would
+                    ' otherwise go on into the loop for ever).
+                    If Err.Number <> 0 Then Exit While
                 End While
                 dr.Close()
             End If
@@ -183,6 +186,9 @@ Public Class TestDb
                         Label1.Text = "已获取 " & ListView7.Items.Count & " 条数据！"
                         My.Application.DoEvents()
                     End If
+                    ' A column that can't be read or a lost connection ends the load (a failed Read would
+                    ' otherwise go on into the loop for ever).
+                    If Err.Number <> 0 Then Exit While
                 End While
                 dr.Close()
             End If
@@ -309,6 +315,9 @@ Public Class TestDb
                         Label1.Text = "已获取 " & ListView7.Items.Count & " 条数据！"
                         My.Application.DoEvents()
                     End If
+                    ' A column that can't be read or a lost connection ends the load (a failed Read would
+                    ' otherwise go on into the loop for ever).
+                    If Err.Number <> 0 Then Exit While
                 End While
                 dr.Close()
             End If
@@ -316,8 +325,12 @@ Public Class TestDb
             testmyconn = Nothing
         End If
         ' Reached after every branch, and also when no connection was set. In that case the list
-        ' stays empty.
-        Label1.Text = "数据加载完毕!"
+        ' stays empty. An error on the way (opening, querying or reading) is shown instead.
+        If Err.Number <> 0 Then
+            Label1.Text = "数据加载失败：" & Err.Description
+        Else
+            Label1.Text = "数据加载完毕!"
+        End If
         Label2.Text = ""
         ' The exit button stays disabled until loading ends, so the form cannot be hidden partway
         ' through a load.

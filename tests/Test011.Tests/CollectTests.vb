@@ -118,6 +118,29 @@ Public Class CollectTests
         End Using
     End Sub
 
+    ' Blog keywords on one thread: the first (at the top) fills its quota on blog.sina.com.cn, and the next is still
+    ' looked for on every host (its post is on blog.163.com).
+    <Fact>
+    Public Sub EachBlogKeywordIsLookedForOnEveryHost()
+        Using p As New LicensedProgram(Sub()
+                                       End Sub)
+            p.Tab(2)
+            For Each k In {({"绿茶", "茶博文"}), ({"网站优化", "优化博文"})}
+                p.C("txtkw").Text = k(0)
+                p.C("source2").Checked = True
+                p.C("txtmaxnum").Text = "1"
+                p.C("txtclass").Text = k(1)
+                p.Click("Button1")
+            Next
+            p.C("NumericUpDown2").Value = 1
+            p.Click("Button2")
+            p.Click("Button6")
+            PumpUntil(Function() p.C("status1").Text = "已完成", 90)
+            Assert.Equal("我的网站优化心得", LicensedProgram.Query("select title from content where cls='优化博文'"))
+            Assert.Equal("春天喝绿茶的好处", LicensedProgram.Query("select title from content where cls='茶博文'"))
+        End Using
+    End Sub
+
     ' The rule of the corpus site www.seo-lab.cn: its home page lists the articles in the top bar.
     Private Shared Sub FillRule(p As LicensedProgram)
         p.C("TextBox8").Text = "实验室"

@@ -26,6 +26,30 @@ Public Class PublishTests
         p.Click(selectAll)
     End Sub
 
+    ' The preview (Button46) of the rows the chosen fields read from the Access table: TestDb's status line once the
+    ' load has ended.
+    Private Shared Function Preview(p As LicensedProgram) As String
+        Dim said As String = Nothing
+        Dim closer = CType(GetType(StartedProgram).GetField("closer", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(p), Timer)
+        closer.Stop()
+        Dim t As New Timer With {.Interval = 30}
+        AddHandler t.Tick, Sub()
+                               Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.Modal AndAlso o.Name = "TestDb")
+                               If box Is Nothing OrElse Not CType(Ctl(box, "Button1"), Button).Enabled Then Return
+                               t.Stop()
+                               said = CType(Ctl(box, "Label1"), Label).Text
+                               box.Close()
+                           End Sub
+        t.Start()
+        Try
+            p.Click("Button46")
+        Finally
+            t.Dispose()
+            closer.Start()
+        End Try
+        Return said
+    End Function
+
     <Fact>
     Public Sub ToAccessFileThenBackToDbDb()
         Dim mdb = Path.Combine(Path.GetTempPath(), "t011-pub.mdb")
@@ -44,6 +68,9 @@ Public Class PublishTests
                 p.Click("Button50")
                 Assert.Equal(2L, CLng(LicensedProgram.Query("select count(*) from posts", mdb)))
                 Assert.Equal("美丽的花园|甲网|张三|2025-12-30", LicensedProgram.Query("select pbody||'|'||psource||'|'||pauthor||'|'||ptime from posts where ptitle='花园'", mdb))
+                ' The table changes under the chosen fields (its body column renamed): the preview says it failed.
+                LicensedProgram.Query("alter table posts rename column pbody to gone", mdb)
+                Assert.StartsWith("数据加载失败", Preview(p))
                 ' Later local calls go to db.db again.
                 Assert.Same(p.Var("BaseFun", "myConn"), p.Var("DbFun", "dbconn"))
                 p.Tab(2)
