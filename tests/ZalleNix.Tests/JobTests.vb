@@ -372,6 +372,28 @@ Public Class JobTests
         End Using
     End Sub
 
+    ' A threshold too large for a Long: no row's count is greater, so the database filter passes none.
+    <Fact>
+    Public Sub TheFilterPassesNoRowAboveAThresholdTooLargeForALong()
+        Using p = Start(Sub() Exec(App, "insert into keywords (keys,parentkeys,baidunum,monthrank,adddate) values ('网站优化','','12','400','2011-03-15')"))
+            Dim f = p.Form
+            Dim tree = CType(Ctl(f, "TreeView4"), TreeView)
+            Raise(tree, "NodeMouseClick", New TreeNodeMouseClickEventArgs(tree.Nodes(0), MouseButtons.Left, 1, 0, 0))
+            CType(Ctl(f, "TextBox26"), TextBox).Text = "99999999999999999999"
+            CType(Ctl(f, "ComboBox15"), ComboBox).SelectedIndex = 0
+            Dim d = DefaultForm(App, "My.MyProject", "FrmFilter")
+            CType(Ctl(d, "TabControl1"), TabControl).SelectedIndex = 3
+            CType(Ctl(d, "Timer1"), Timer).Enabled = True
+            d.Show()
+            Try
+                PumpUntil(Function() CType(Ctl(d, "status1"), ToolStripItem).Text = "已完成")
+                Assert.Empty(Lv(d, "ListView4").Items)
+            Finally
+                d.Close()
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub CloudMiningAnswersWithTheFreeEditionsMessage()
         Using p = Start()
