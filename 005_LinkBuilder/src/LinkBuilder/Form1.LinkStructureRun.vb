@@ -623,7 +623,7 @@ checknext1:
             osite = list(i)
             ' listCheck uses "" for pending, "do" for in progress and "ok" for done. The site is
             ' marked "do" before the slow lookups so a later pass does not pick it up again.
-            If ClaimCheck(osite) Then
+            If ClaimCheck(listCheck, osite) Then
                 mysite = iseo.GetBaidu(osite, "site")
                 mypr = ipr.GetPageRank(osite, -1)
                 chktp = iseo.GetBaiduSnap(osite)
@@ -675,7 +675,7 @@ checknext2:
         For i = 0 To list.Count - 1
             osite = list(i)
             ' Shares listCheck and the same "" / "do" / "ok" states with BackgroundProcessCheck1.
-            If ClaimCheck(osite) Then
+            If ClaimCheck(listCheck, osite) Then
                 mysite = iseo.GetBaidu(osite, "site")
                 mypr = ipr.GetPageRank(osite, -1)
                 chktp = iseo.GetBaiduSnap(osite)

@@ -19,12 +19,12 @@ Partial Public Class Form1
     Dim t10 As Thread
 
 #Region "批量检测"
-    ' A worker takes url only while its status is empty: the check and the "do" mark are made under one lock, so
-    ' no two workers take the same URL.
-    Private Function ClaimCheck(ByVal url As String) As Boolean
-        SyncLock listCheck
-            If listCheck(url) <> "" Then Return False
-            listCheck(url) = "do"
+    ' A worker takes url only while its status in map is empty: the check and the "do" mark are made under the
+    ' map's lock, so no two workers take the same URL.
+    Private Function ClaimCheck(ByVal map As Dictionary(Of String, String), ByVal url As String) As Boolean
+        SyncLock map
+            If map(url) <> "" Then Return False
+            map(url) = "do"
             Return True
         End SyncLock
     End Function
@@ -48,7 +48,7 @@ Partial Public Class Form1
 
                 ' Marking the URL "do" before the slow lookups makes the other workers skip it on
                 ' their scans.
-                If ClaimCheck(url) Then
+                If ClaimCheck(listCheck, url) Then
                     Dim baidupage As String
                     Dim bdInclude As String
                     Dim googleinclude As String
@@ -117,7 +117,7 @@ Partial Public Class Form1
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
-                If ClaimCheck(url) Then
+                If ClaimCheck(listCheck, url) Then
                     Dim baidupage As String
                     Dim bdInclude As String
                     Dim googleinclude As String
@@ -172,7 +172,7 @@ Partial Public Class Form1
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
-                If ClaimCheck(url) Then
+                If ClaimCheck(listCheck, url) Then
                     Dim baidupage As String
                     Dim bdInclude As String
                     Dim googleinclude As String
@@ -227,7 +227,7 @@ Partial Public Class Form1
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
-                If ClaimCheck(url) Then
+                If ClaimCheck(listCheck, url) Then
                     Dim baidupage As String
                     Dim bdInclude As String
                     Dim googleinclude As String
@@ -282,7 +282,7 @@ Partial Public Class Form1
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
-                If ClaimCheck(url) Then
+                If ClaimCheck(listCheck, url) Then
                     Dim baidupage As String
                     Dim bdInclude As String
                     Dim googleinclude As String
@@ -337,7 +337,7 @@ Partial Public Class Form1
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
-                If ClaimCheck(url) Then
+                If ClaimCheck(listCheck, url) Then
                     Dim baidupage As String
                     Dim bdInclude As String
                     Dim googleinclude As String
@@ -392,7 +392,7 @@ Partial Public Class Form1
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
-                If ClaimCheck(url) Then
+                If ClaimCheck(listCheck, url) Then
                     Dim baidupage As String
                     Dim bdInclude As String
                     Dim googleinclude As String
@@ -447,7 +447,7 @@ Partial Public Class Form1
             For i As Integer = 0 To list.Count - 1
                 Dim url As String = list(i)
 
-                If ClaimCheck(url) Then
+                If ClaimCheck(listCheck, url) Then
                     Dim baidupage As String
                     Dim bdInclude As String
                     Dim googleinclude As String

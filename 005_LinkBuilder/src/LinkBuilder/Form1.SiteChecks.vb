@@ -280,11 +280,9 @@ L01:
         If AbortRequested() Then Exit Sub
         For i = 0 To list.Count - 1
             link = list.Item(i)
+            ' Read apart from the If: a key missing from listW raises here and leaves take False.
             Dim take As Boolean = False
-            SyncLock listW
-                take = listW(link) = ""
-                If take Then listW(link) = "do"
-            End SyncLock
+            take = ClaimCheck(listW, link)
             If take Then
                 v4 = PRObject.GetPageRank(link, -1)
                 v1 = seo.GetAlexa(link)
