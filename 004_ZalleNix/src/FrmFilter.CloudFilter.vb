@@ -221,15 +221,18 @@ Partial Public Class FrmFilter
         End If
         TabControl1.Enabled = True
         Dim SArray = Split(clist, ",")
+        ' Ticks left from an earlier run or by hand are cleared first, so only the rows in clist are
+        ' ticked and copied.
+        For index1 = 0 To MainForm.ListView35.Items.Count - 1
+            MainForm.ListView35.Items(index1).Checked = False
+        Next
 
         For index1 = 1 To UBound(SArray, 1)
 
-            ' Only ticks rows in the main list. Rows that were already ticked stay ticked.
+            ' Only ticks rows in the main list.
             MainForm.ListView35.Items(CInt(SArray(index1))).Checked = True
 
         Next
-        ' Copies every ticked row, not just those in clist, so rows ticked before this call are
-        ' copied too.
         For index1 = 0 To MainForm.ListView35.Items.Count - 1
 
             ' Stops at the next row once Button1 has set isexit. Rows already copied stay in the

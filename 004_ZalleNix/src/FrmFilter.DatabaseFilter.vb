@@ -272,6 +272,11 @@ Partial Public Class FrmFilter
         Dim arr As Object
         '以上只获得组合的重组后的结果
         arr = Split(result1, ",")
+        ' Ticks left from an earlier run or by hand are cleared first, so only this run's matches
+        ' are copied.
+        For i = 0 To MainForm.ListView22.Items.Count - 1
+            MainForm.ListView22.Items(i).Checked = False
+        Next
         ' Element 0 is the empty piece before the leading comma.
         For i = 1 To UBound(arr)
 
@@ -279,7 +284,6 @@ Partial Public Class FrmFilter
 
         Next
 
-        ' Nothing here clears a tick, so rows ticked before this run are copied as well.
         For i = 0 To MainForm.ListView22.Items.Count - 1
             ' isexit is reset at the start, so only a change made while DoEvents runs can end the
             ' copy early.

@@ -251,9 +251,12 @@ Partial Public Class FrmFilter
 
         ' temp6 has the same leading-comma layout, so element 0 is empty and skipped.
         arr1 = Split(temp6, ",")
+        ' Checks left from an earlier run or by hand are cleared first, so only this run's matches
+        ' are copied by the loop below.
+        For i = 0 To MainForm.ListView33.Items.Count - 1
+            MainForm.ListView33.Items(i).Checked = False
+        Next
         For i = 1 To UBound(arr1)
-            ' Checks are only set, never cleared. Rows that were already checked before this run
-            ' are therefore copied by the loop below as well.
             MainForm.ListView33.Items(CInt(arr1(i))).Checked = True
         Next
 

@@ -40,8 +40,8 @@ Partial Public Class MainForm
     Friend WithEvents Button61 As System.Windows.Forms.Button
 
     Private Sub ComboBox10_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox10.SelectedIndexChanged
-        ' Any failing statement is skipped and the next one runs. A failed query leaves the list
-        ' cleared or partly filled instead of raising an error.
+        ' Any failing statement is skipped and the next one runs. A failed open, query or read ends
+        ' its read loop, and the status line shows the error.
         On Error Resume Next
         Dim cmd As OleDbCommand
         Dim reader As OleDbDataReader
@@ -76,6 +76,7 @@ Partial Public Class MainForm
                 ComboBox9.Items.Clear()
                 ComboBox9.Items.Add("所有网站")
                 Do While reader.Read
+                    If Err.Number <> 0 Then Exit Do
                     ComboBox9.Items.Add(reader(0))
                 Loop
                 reader.Close()
@@ -111,6 +112,7 @@ Partial Public Class MainForm
                 ComboBox9.Items.Clear()
                 ComboBox9.Items.Add("所有网站")
                 Do While reader.Read
+                    If Err.Number <> 0 Then Exit Do
                     ComboBox9.Items.Add(reader(0))
                 Loop
                 reader.Close()
@@ -147,6 +149,7 @@ Partial Public Class MainForm
         cmd.CommandText = sqlstr
         reader = cmd.ExecuteReader
         Do While reader.Read
+            If Err.Number <> 0 Then Exit Do
             ' Only the seven engine names below create a list row. The second argument is the
             ' image key that picks the row's icon.
             Select Case Trim(reader(1))
@@ -177,6 +180,7 @@ Partial Public Class MainForm
             itm.Tag = reader(0)
         Loop
         reader.Close()
+        If Err.Number <> 0 Then status1.Text = "历史记录读取失败：" & Err.Description
         cmd.Dispose()
         ' Under On Error Resume Next a failed step is skipped rather than ending the handler, so
         ' this reset is still reached.
@@ -212,6 +216,7 @@ Partial Public Class MainForm
                 ComboBox10.Items.Clear()
                 ComboBox10.Items.Add("所有关键词")
                 Do While reader.Read
+                    If Err.Number <> 0 Then Exit Do
                     ComboBox10.Items.Add(reader(0))
                 Loop
                 reader.Close()
@@ -244,6 +249,7 @@ Partial Public Class MainForm
                 ComboBox10.Items.Clear()
                 ComboBox10.Items.Add("所有关键词")
                 Do While reader.Read
+                    If Err.Number <> 0 Then Exit Do
                     ComboBox10.Items.Add(reader(0))
                 Loop
                 reader.Close()
@@ -276,6 +282,7 @@ Partial Public Class MainForm
         cmd.CommandText = sqlstr
         reader = cmd.ExecuteReader
         Do While reader.Read
+            If Err.Number <> 0 Then Exit Do
             Select Case Trim(reader(1))
                 Case "百度"
                     itm = ListView21.Items.Add("百度", "baidu")
@@ -303,6 +310,7 @@ Partial Public Class MainForm
             itm.Tag = reader(0)
         Loop
         reader.Close()
+        If Err.Number <> 0 Then status1.Text = "历史记录读取失败：" & Err.Description
         cmd.Dispose()
         c2load = False
     End Sub
@@ -372,6 +380,7 @@ Partial Public Class MainForm
         cmd.CommandText = sqlstr
         reader = cmd.ExecuteReader
         Do While reader.Read
+            If Err.Number <> 0 Then Exit Do
             Select Case Trim(reader(1))
                 Case "百度"
                     itm = ListView21.Items.Add("百度", "baidu")
@@ -398,6 +407,7 @@ Partial Public Class MainForm
             itm.Tag = reader(0)
         Loop
         reader.Close()
+        If Err.Number <> 0 Then status1.Text = "历史记录读取失败：" & Err.Description
         cmd.Dispose()
     End Sub
     ''' <summary>
@@ -420,6 +430,7 @@ Partial Public Class MainForm
         ComboBox9.Items.Clear()
         ComboBox9.Items.Add("所有网站")
         Do While reader.Read
+            If Err.Number <> 0 Then Exit Do
             ComboBox9.Items.Add(reader(0))
         Loop
         ' Always true once the "all" entry is added. Selecting index 0 raises that combo's
@@ -434,6 +445,7 @@ Partial Public Class MainForm
         ComboBox10.Items.Clear()
         ComboBox10.Items.Add("所有关键词")
         Do While reader.Read
+            If Err.Number <> 0 Then Exit Do
             ComboBox10.Items.Add(reader(0))
         Loop
         reader.Close()
@@ -446,6 +458,7 @@ Partial Public Class MainForm
         ComboBox11.Items.Clear()
         ComboBox11.Items.Add("所有引擎")
         Do While reader.Read
+            If Err.Number <> 0 Then Exit Do
             ComboBox11.Items.Add(reader(0))
         Loop
         reader.Close()
@@ -457,6 +470,7 @@ Partial Public Class MainForm
         reader = cmd.ExecuteReader
         ListView21.Items.Clear()
         Do While reader.Read
+            If Err.Number <> 0 Then Exit Do
             Select Case Trim(reader(1))
                 Case "百度"
                     itm = ListView21.Items.Add("百度", "baidu")
@@ -483,6 +497,7 @@ Partial Public Class MainForm
             itm.Tag = reader(0)
         Loop
         reader.Close()
+        If Err.Number <> 0 Then status1.Text = "历史记录读取失败：" & Err.Description
         cmd.Dispose()
     End Sub
     Private Sub Button56_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button56.Click

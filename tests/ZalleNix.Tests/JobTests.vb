@@ -349,6 +349,8 @@ Public Class JobTests
             Raise(tree, "NodeMouseClick", New TreeNodeMouseClickEventArgs(tree.Nodes(0), MouseButtons.Left, 1, 0, 0))
             CType(Ctl(f, "TextBox27"), TextBox).Text = "网站优化"
             CType(Ctl(f, "ComboBox16"), ComboBox).SelectedIndex = 0
+            ' A row ticked by hand beforehand that fails the condition is not taken.
+            Lv(f, "ListView22").Items(3).Checked = True
             Dim d = DefaultForm(App, "My.MyProject", "FrmFilter")
             CType(Ctl(d, "TabControl1"), TabControl).SelectedIndex = 3
             CType(Ctl(d, "Timer1"), Timer).Enabled = True
@@ -421,6 +423,13 @@ Public Class JobTests
             Dim baidu = Lv(f, "ListView18").Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "百度")
             Assert.True(CInt(baidu.SubItems(1).Text) > 0, String.Join(";", Rows(Lv(f, "ListView18"))))
             Assert.Contains("seo-lab.cn", baidu.SubItems(2).Text)
+            ' The history lists the rank kept; a history that can't be read (its table gone) ends and says so.
+            Assert.Equal("百度", Lv(f, "ListView21").Items(0).Text)
+            Exec(App, "drop table ranks")
+            Dim tree = CType(Ctl(f, "TreeView2"), TreeView)
+            Raise(tree, "NodeMouseClick", New TreeNodeMouseClickEventArgs(tree.Nodes(2), MouseButtons.Left, 1, 0, 0))
+            Assert.StartsWith("历史记录读取失败", CType(Ctl(f, "status1"), ToolStripItem).Text)
+            Assert.Empty(Lv(f, "ListView21").Items)
         End Using
     End Sub
 
