@@ -73,10 +73,9 @@ Module BaseKws
                 End If
             Case 1
                 If MainForm.CheckBox11.Checked = True Then
-                    ' GetKws is not a pure read. Each call marks the next unfinished checked row
-                    ' of ListView6 as 进行中. When no such row is left it returns "", and InStr with
-                    ' an empty search string returns 1, so the test passes.
-                    If InStr(kw, GetKws) <> 0 Then
+                    ' The seed being mined (tcheckkws) is read, not claimed. With none it is "", and
+                    ' InStr with an empty search string returns 1, so the test passes.
+                    If InStr(kw, MainForm.tcheckkws) <> 0 Then
                         gote = True
                     Else
                         gote = False
@@ -177,8 +176,8 @@ Module BaseKws
     ''' <summary>
     ''' Saves the last row of lstview to the keywords table. It inserts when the keyword is absent
     ''' and updates only when the stored adddate is not today, so repeat runs on the same day leave
-    ''' the row as it is. n picks parentkeys: 0 uses TextBox1, 1 uses GetKws (which also claims a
-    ''' ListView6 row), 2 uses the keyword itself.
+    ''' the row as it is. n picks parentkeys: 0 uses TextBox1, 1 uses the seed being mined
+    ''' (tcheckkws), 2 uses the keyword itself.
     ''' </summary>
     Public Sub checkdb(ByVal lstview As ListView, ByVal n As Integer)
         On Error Resume Next
@@ -207,7 +206,7 @@ Module BaseKws
             Case 0
                 keys = MainForm.TextBox1.Text.Trim.ToLower
             Case 1
-                keys = GetKws()
+                keys = MainForm.tcheckkws
             Case 2
                 keys = dbstr
         End Select
@@ -444,10 +443,10 @@ Module BaseKws
     Public Function ExportData(ByVal lstview As ListView, ByVal fileext As String, Optional ByVal num As Integer = 0) As Boolean
         On Error Resume Next
         Dim filepath As String
-        ' The name is folder\keyword-timestamp.ext. GetKws here claims the next pending keyword
-        ' row. The space, ":" and "/" in Now() become "-" because ":" and "/" are not allowed in
-        ' Windows file names.
-        filepath = MainForm.TextBox9.Text & "\" & GetKws() & "-" & Replace(Replace(Replace(Now(), " ", "-"), ":", "-"), "/", "-") & "." & fileext
+        ' The name is folder\keyword-timestamp.ext, the keyword being the seed being mined. The
+        ' space, ":" and "/" in Now() become "-" because ":" and "/" are not allowed in Windows file
+        ' names.
+        filepath = MainForm.TextBox9.Text & "\" & MainForm.tcheckkws & "-" & Replace(Replace(Replace(Now(), " ", "-"), ":", "-"), "/", "-") & "." & fileext
         ' Collapses the doubled backslash produced when TextBox9 already ends with "\".
         filepath = Replace(filepath, "\\", "\")
         If fileext = "xls" Then
@@ -838,6 +837,8 @@ Module BaseKws
                 MainForm.GroupBox19.Enabled = True
                 MainForm.Button63.Enabled = True
                 MainForm.status1.Text = "已暂停"
+                myReader.Close()
+                myCmd.Dispose()
                 Exit Sub
             End If
             MainForm.statuspg.Value += 1
@@ -1123,6 +1124,8 @@ RestartRemoval:
                         For j = 0 To UBound(temparr)
                             If InStr(MainForm.ListView33.Items(i).Text, temparr(j)) > 0 Then
                                 tempi &= "," & i
+                                ' Each index is listed once, as the shifted removal below needs.
+                                Exit For
                             End If
                         Next
                     Next
@@ -1143,7 +1146,7 @@ RestartRemoval:
                 Case 2
                     For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(2).Text <> "-" And MainForm.ListView33.Items(i).SubItems(2).Text <> "" Then
-                            If CLng(Replace(MainForm.ListView33.Items(i).SubItems(1).Text, ",", "")) <> CInt(MainForm.TextBox34.Text) Then
+                            If CLng(Replace(MainForm.ListView33.Items(i).SubItems(2).Text, ",", "")) <> CInt(MainForm.TextBox34.Text) Then
                                 tempi &= "," & i
                             End If
                         End If
@@ -1184,7 +1187,7 @@ RestartRemoval:
                         End If
                     Next
                 Case 0
-                    For i = 1 To MainForm.ListView33.Items.Count - 1
+                    For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(3).Text <> "-" And MainForm.ListView33.Items(i).SubItems(3).Text <> "" Then
                             If CLng(Replace(MainForm.ListView33.Items(i).SubItems(3).Text, ",", "")) <= CLng(MainForm.TextBox33.Text) Then
                                 tempi &= "," & i
@@ -1192,7 +1195,7 @@ RestartRemoval:
                         End If
                     Next
                 Case 1
-                    For i = 1 To MainForm.ListView33.Items.Count - 1
+                    For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(3).Text <> "-" And MainForm.ListView33.Items(i).SubItems(3).Text <> "" Then
                             If CLng(Replace(MainForm.ListView33.Items(i).SubItems(3).Text, ",", "")) >= CLng(MainForm.TextBox33.Text) Then
                                 tempi &= "," & i
@@ -1218,7 +1221,7 @@ RestartRemoval:
                         End If
                     Next
                 Case 0
-                    For i = 1 To MainForm.ListView33.Items.Count - 1
+                    For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(4).Text <> "-" And MainForm.ListView33.Items(i).SubItems(4).Text <> "" Then
                             If CLng(Replace(MainForm.ListView33.Items(i).SubItems(4).Text, ",", "")) <= CLng(MainForm.TextBox32.Text) Then
                                 tempi &= "," & i
@@ -1226,7 +1229,7 @@ RestartRemoval:
                         End If
                     Next
                 Case 1
-                    For i = 1 To MainForm.ListView33.Items.Count - 1
+                    For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(4).Text <> "-" And MainForm.ListView33.Items(i).SubItems(4).Text <> "" Then
                             If CLng(Replace(MainForm.ListView33.Items(i).SubItems(4).Text, ",", "")) >= CLng(MainForm.TextBox32.Text) Then
                                 tempi &= "," & i
@@ -1252,7 +1255,7 @@ RestartRemoval:
                         End If
                     Next
                 Case 0
-                    For i = 1 To MainForm.ListView33.Items.Count - 1
+                    For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(5).Text <> "-" And MainForm.ListView33.Items(i).SubItems(5).Text <> "" Then
                             If CDbl(Replace(MainForm.ListView33.Items(i).SubItems(5).Text, ",", "")) <= CDbl(MainForm.TextBox31.Text) Then
                                 tempi &= "," & i
@@ -1260,7 +1263,7 @@ RestartRemoval:
                         End If
                     Next
                 Case 1
-                    For i = 1 To MainForm.ListView33.Items.Count - 1
+                    For i = 0 To MainForm.ListView33.Items.Count - 1
                         If MainForm.ListView33.Items(i).SubItems(5).Text <> "-" And MainForm.ListView33.Items(i).SubItems(5).Text <> "" Then
                             If CDbl(Replace(MainForm.ListView33.Items(i).SubItems(5).Text, ",", "")) >= CDbl(MainForm.TextBox31.Text) Then
                                 tempi &= "," & i
@@ -1316,6 +1319,8 @@ RestartRemoval:
                         For j = 0 To UBound(temparr)
                             If InStr(MainForm.ListView35.Items(i).Text, temparr(j)) > 0 Then
                                 tempi &= "," & i
+                                ' Each index is listed once, as the shifted removal below needs.
+                                Exit For
                             End If
                         Next
                     Next
@@ -1331,7 +1336,7 @@ RestartRemoval:
                 Case 2
                     For i = 0 To MainForm.ListView35.Items.Count - 1
                         If MainForm.ListView35.Items(i).SubItems(2).Text <> "-" And MainForm.ListView35.Items(i).SubItems(2).Text <> "" Then
-                            If CLng(Replace(MainForm.ListView35.Items(i).SubItems(1).Text, ",", "")) <> CInt(MainForm.TextBox39.Text) Then
+                            If CLng(Replace(MainForm.ListView35.Items(i).SubItems(2).Text, ",", "")) <> CInt(MainForm.TextBox39.Text) Then
                                 tempi &= "," & i
                             End If
                         End If
@@ -1371,7 +1376,7 @@ RestartRemoval:
                         End If
                     Next
                 Case 0
-                    For i = 1 To MainForm.ListView35.Items.Count - 1
+                    For i = 0 To MainForm.ListView35.Items.Count - 1
                         If MainForm.ListView35.Items(i).SubItems(3).Text <> "-" And MainForm.ListView35.Items(i).SubItems(3).Text <> "" Then
                             If CLng(Replace(MainForm.ListView35.Items(i).SubItems(3).Text, ",", "")) <= CLng(MainForm.TextBox38.Text) Then
                                 tempi &= "," & i
@@ -1379,7 +1384,7 @@ RestartRemoval:
                         End If
                     Next
                 Case 1
-                    For i = 1 To MainForm.ListView35.Items.Count - 1
+                    For i = 0 To MainForm.ListView35.Items.Count - 1
                         If MainForm.ListView35.Items(i).SubItems(3).Text <> "-" And MainForm.ListView35.Items(i).SubItems(3).Text <> "" Then
                             If CLng(Replace(MainForm.ListView35.Items(i).SubItems(3).Text, ",", "")) >= CLng(MainForm.TextBox38.Text) Then
                                 tempi &= "," & i
@@ -1405,7 +1410,7 @@ RestartRemoval:
                         End If
                     Next
                 Case 0
-                    For i = 1 To MainForm.ListView35.Items.Count - 1
+                    For i = 0 To MainForm.ListView35.Items.Count - 1
                         If MainForm.ListView35.Items(i).SubItems(4).Text <> "-" And MainForm.ListView35.Items(i).SubItems(4).Text <> "" Then
                             If CLng(Replace(MainForm.ListView35.Items(i).SubItems(4).Text, ",", "")) <= CLng(MainForm.TextBox36.Text) Then
                                 tempi &= "," & i
@@ -1413,7 +1418,7 @@ RestartRemoval:
                         End If
                     Next
                 Case 1
-                    For i = 1 To MainForm.ListView35.Items.Count - 1
+                    For i = 0 To MainForm.ListView35.Items.Count - 1
                         If MainForm.ListView35.Items(i).SubItems(4).Text <> "-" And MainForm.ListView35.Items(i).SubItems(4).Text <> "" Then
                             If CLng(Replace(MainForm.ListView35.Items(i).SubItems(4).Text, ",", "")) >= CLng(MainForm.TextBox36.Text) Then
                                 tempi &= "," & i

@@ -164,9 +164,9 @@ Partial Public Class MainForm
                 t8.Abort()
                 t9.Resume()
                 t9.Abort()
-                ' Only values 1 to 3 match a checker thread. A higher NumericUpDown2 value aborts
-                ' no more than the three.
-                For i = 1 To NumericUpDown2.Value
+                ' All three checker threads are aborted, since the tick above starts all three
+                ' whatever NumericUpDown2 says.
+                For i = 1 To 3
                     Select Case i
                         Case 1
                             scheck1.Abort()
@@ -773,6 +773,8 @@ Partial Public Class MainForm
                     ' by position, so the parameter name is ignored.
                     sql = "select id,keys,dayrank,monthrank,baidunum,adddate from keywords where keys = ? and adddate = #" & Replace(Date.Today, "/", "-") & "#"
                     cmd = New OleDbCommand(sql, BaseFun.myConn)
+                    ' The three checker threads share myConn, so it is used under its lock.
+                    Monitor.Enter(BaseFun.myConn)
                     If BaseFun.myConn.State = ConnectionState.Closed Then BaseFun.myConn.Open()
                     cmd.Connection = BaseFun.myConn
                     cmd.CommandText = sql
@@ -800,6 +802,7 @@ Partial Public Class MainForm
                         em = False
                     End If
                     rs.Close()
+                    Monitor.Exit(BaseFun.myConn)
 
                     ' Only this figure is reused from today's row. The index figures below are
                     ' always fetched again.

@@ -38,7 +38,7 @@ Partial Public Class MainForm
     Private adddb As Boolean
     Private tnum As Integer
     Private snum As Integer
-    Private tcheckkws As String
+    Friend tcheckkws As String
     Private scheck1, scheck2, scheck3, scheck4, scheck5 As Thread
 
     Friend WithEvents TabControl2 As System.Windows.Forms.TabControl
@@ -388,9 +388,12 @@ h1:
         Dim key As String
         Dim CSeo1 As New CSeo
         Dim baiduindex1 As New baiduindex.GetIndex
+        ' The checker threads share myConn, so each use of it is held under its lock.
+        Monitor.Enter(BaseFun.myConn)
         If BaseFun.myConn.State = ConnectionState.Closed Then
             BaseFun.myConn.Open()
         End If
+        Monitor.Exit(BaseFun.myConn)
         Do While 1 = 1
             For i = 0 To list.Count - 1
                 key = list.Item(i)
@@ -405,6 +408,7 @@ h1:
                     myCmd.Connection = BaseFun.myConn
                     myCmd.CommandText = sql
                     myCmd.Parameters.AddWithValue("keys", Trim(key))
+                    Monitor.Enter(BaseFun.myConn)
                     myData = myCmd.ExecuteReader
                     myData.Read()
                     ' "-" marks a value that is not cached and must be fetched.
@@ -423,6 +427,7 @@ h1:
                         doflag = False
                     End If
                     myData.Close()
+                    Monitor.Exit(BaseFun.myConn)
 
                     If baidunum = "-" Then baidunum = CSeo1.GetBaidu(key, "")
                     If daynum = "-" Or monthint = "-" Then
@@ -461,7 +466,9 @@ h1:
                                 myCmd.Parameters.AddWithValue("keys", Trim(key))
                             End If
                             myCmd.CommandText = sql
+                            Monitor.Enter(BaseFun.myConn)
                             myCmd.ExecuteNonQuery()
+                            Monitor.Exit(BaseFun.myConn)
                         End If
                     End If
                     myCmd.Dispose()
