@@ -180,7 +180,7 @@ Public Class spider
 #Region "百度知道"
     Public Function GetBaiduZhidaoContent(ByVal kw As String, ByVal i As Integer) As String
         '下载html
-        Dim url As String = "http://zhidao.baidu.com/q?word=" & Trim(kw) & "&tn=ikaslist&pn=" & 10 * (i - 1)
+        Dim url As String = "http://zhidao.baidu.com/q?word=" & System.Web.HttpUtility.UrlEncode(Trim(kw), System.Text.Encoding.GetEncoding("gb2312")) & "&tn=ikaslist&pn=" & 10 * (i - 1)
         Dim content = GetHttpPage(url, "gb2312", 10)
         Return content
     End Function
@@ -251,7 +251,7 @@ Public Class spider
     Public Function GetSoSoNewsContent(ByVal kws As String, ByVal page As String) As String
         '下载html
 
-        Dim url As String = "http://news.soso.com/n.q?w=" & Trim(kws) & "&pg=" & page
+        Dim url As String = "http://news.soso.com/n.q?w=" & System.Web.HttpUtility.UrlEncode(Trim(kws), System.Text.Encoding.GetEncoding("gb2312")) & "&pg=" & page
         Dim webcont = GetHttpPage(url, "gb2312", 10)
         Return webcont
 
@@ -293,7 +293,7 @@ Public Class spider
     Public Function GetSoSoBlogContent(ByVal kw As String, ByVal webpage As String) As String
         '下载html
 
-        Dim url As String = "http://blog.soso.com/qz.q?ty=blog&w=" & Trim(kw) & "&pg=" & webpage
+        Dim url As String = "http://blog.soso.com/qz.q?ty=blog&w=" & System.Web.HttpUtility.UrlEncode(Trim(kw), System.Text.Encoding.GetEncoding("gb2312")) & "&pg=" & webpage
         Dim webcont = GetHttpPage(url, "gb2312", 10)
         Return webcont
     End Function
@@ -375,6 +375,8 @@ Public Class spider
         Dim dt As String
         Dim st As String
         st = GetMemo(content, "stat"">", "<")
+        ' A time with no source before it (no space), or none at all, is read whole.
+        If InStr(st, " ") = 0 Then st = " " & st
         dt = Split(st, " ")(1)
 
         If InStr(dt, "小时前") <> 0 Or InStr(dt, "昨天") <> 0 Then

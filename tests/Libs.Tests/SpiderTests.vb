@@ -37,16 +37,18 @@ Public Class SpiderTests
         Assert.Contains("交换友情链接的经验", sp.GetBlogContent(sp.GetBaiduBlogUrl(items(2)), sp.GetBaiduBlogHeader(items(2))))
     End Sub
 
-    ' Youdao's times of news and blog posts: 昨天 is the day before today.
+    ' Youdao's times of news and blog posts: 昨天 is the day before today; a news time with no
+    ' source before it is read as well.
     <Fact>
     Public Sub YoudaoTimesOfYesterdayAreTheDayBefore()
         Dim sp As New kwspider.spider
+        Assert.Equal(Date.Today, CDate(sp.GetYoudaoNewsTime("<span class=""stat"">3小时前</span>")))
         Assert.Equal(Date.Today.AddDays(-1), CDate(sp.GetYoudaoNewsTime("<span class=""stat"">新浪网 昨天 10:20</span>")))
         Assert.Equal(Date.Today.AddDays(-1), CDate(sp.GetYoudaoBlogTime("<!--DATE BEGIN-->昨天 10:20</span>")))
     End Sub
 
-    ' Zhidao questions for a keyword (the keyword goes into the address unencoded), and a
-    ' question's text with its best answer.
+    ' Zhidao questions for a keyword (the keyword goes into the address encoded, so a "+" stays
+    ' one), and a question's text with its best answer.
     <Fact>
     Public Sub CollectsZhidaoQuestionsWithAnswers()
         Dim sp As New kwspider.spider
@@ -61,5 +63,6 @@ Public Class SpiderTests
         Assert.EndsWith("<br><b>最佳答案：</b><br>先把网站结构和每页的标题关键词做好，再坚持更新原创内容，适当交换相关行业的友情链接。", content)
         ' Page 2 of the questions is empty.
         Assert.Equal(0, UBound(sp.GetBaiduZhidaoSp(sp.GetBaiduZhidaoContent("网站优化", 2))))
+        Assert.Contains("value=""c++ 教程""", sp.GetBaiduZhidaoContent("c++ 教程", 1))
     End Sub
 End Class
