@@ -41,7 +41,7 @@ Partial Public Class MainForm
 
     Private Sub ComboBox10_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox10.SelectedIndexChanged
         ' Any failing statement is skipped and the next one runs. A failed open, query or read ends
-        ' its read loop, and the status line shows the error.
+        ' its read loop, and the status line says so.
         On Error Resume Next
         Dim cmd As OleDbCommand
         Dim reader As OleDbDataReader
@@ -180,7 +180,7 @@ Partial Public Class MainForm
             itm.Tag = reader(0)
         Loop
         reader.Close()
-        If Err.Number <> 0 Then status1.Text = "历史记录读取失败：" & Err.Description
+        If Err.Number <> 0 Then status1.Text = "历史记录读取失败"
         cmd.Dispose()
         ' Under On Error Resume Next a failed step is skipped rather than ending the handler, so
         ' this reset is still reached.
@@ -310,7 +310,7 @@ Partial Public Class MainForm
             itm.Tag = reader(0)
         Loop
         reader.Close()
-        If Err.Number <> 0 Then status1.Text = "历史记录读取失败：" & Err.Description
+        If Err.Number <> 0 Then status1.Text = "历史记录读取失败"
         cmd.Dispose()
         c2load = False
     End Sub
@@ -407,7 +407,7 @@ Partial Public Class MainForm
             itm.Tag = reader(0)
         Loop
         reader.Close()
-        If Err.Number <> 0 Then status1.Text = "历史记录读取失败：" & Err.Description
+        If Err.Number <> 0 Then status1.Text = "历史记录读取失败"
         cmd.Dispose()
     End Sub
     ''' <summary>
@@ -497,7 +497,7 @@ Partial Public Class MainForm
             itm.Tag = reader(0)
         Loop
         reader.Close()
-        If Err.Number <> 0 Then status1.Text = "历史记录读取失败：" & Err.Description
+        If Err.Number <> 0 Then status1.Text = "历史记录读取失败"
         cmd.Dispose()
     End Sub
     Private Sub Button56_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button56.Click
