@@ -1103,6 +1103,10 @@ Nextrow:
                         Next
                     Next
                     temparr = Split(tempi, ",")
+                    ' Marks left from before are cleared first, so only this run's matches are kept.
+                    For i = 0 To MainForm.ListView33.Items.Count - 1
+                        MainForm.ListView33.Items(i).Checked = False
+                    Next
                     For i = 1 To UBound(temparr)
                         MainForm.ListView33.Items(CInt(temparr(i))).Checked = True
                     Next
@@ -1296,6 +1300,10 @@ RestartRemoval:
                         Next
                     Next
                     temparr = Split(tempi, ",")
+                    ' Marks left from before are cleared first, so only this run's matches are kept.
+                    For i = 0 To MainForm.ListView35.Items.Count - 1
+                        MainForm.ListView35.Items(i).Checked = False
+                    Next
                     For i = 1 To UBound(temparr)
                         MainForm.ListView35.Items(CInt(temparr(i))).Checked = True
                     Next

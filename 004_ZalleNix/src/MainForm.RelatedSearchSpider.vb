@@ -489,9 +489,9 @@ retry:
         t9.Abort()
         If Me.CheckBox31.Checked = True Or Me.CheckBox25.Checked = True Then
             Dim im As Decimal
-            ' Only counts 1 to 5 have a thread, so a higher NumericUpDown2 value aborts nothing
-            ' more.
-            For im = 1 To Me.NumericUpDown2.Value
+            ' Every checker thread is aborted, since Timer1 starts the first three whatever
+            ' NumericUpDown2 says.
+            For im = 1 To 5
                 Select Case im
                     Case 1
                         scheck1.Abort()
